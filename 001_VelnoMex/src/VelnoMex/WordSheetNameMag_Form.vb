@@ -1,0 +1,106 @@
+Namespace VelnoMex
+Public Class WordSheetNameMag_Form
+    Private WordSheetNameList As New List(Of WordSheetNameItem)
+    Private CurrentRunsheetName As String = ""
+
+    Private Sub WordSheetNameMag_Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        On Error Resume Next
+        WordSheetNameConfiger.ReadConfig(WordSheetNameList)
+        Me.ListView1.Items.Clear()
+        For Each x In WordSheetNameList
+            Me.ListView1.Items.Add(x.name)
+        Next
+    End Sub
+
+    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
+        On Error Resume Next
+        ' Only a single selection loads a table; with none or several selected the grid keeps its
+        ' previous section.
+        If Me.ListView1.SelectedItems.Count = 1 Then
+            Dim key As String = Me.ListView1.SelectedItems(0).Text
+            Dim item As WordSheetNameItem = GetWordSheetNameItem(key)
+            Call FillData(item)
+        End If
+    End Sub
+
+    Private Function GetWordSheetNameItem(ByVal name As String) As WordSheetNameItem
+        On Error Resume Next
+        ' The first entry whose name matches exactly is returned.
+        For Each x In Me.WordSheetNameList
+            If x.name = name Then
+                Return x
+            End If
+        Next
+        Return Nothing
+    End Function
+
+    Private Sub FillData(ByVal item As WordSheetNameItem)
+        On Error Resume Next
+        Me.DataGridView1.Rows.Clear()
+        Me.GroupBox3.Text = "关系对"
+        ' Reset before the Nothing check so that a failed lookup leaves an empty grid and a save
+        ' button that refuses to run.
+        Me.CurrentRunsheetName = ""
+        If item Is Nothing Then
+            Exit Sub
+        End If
+        Me.GroupBox3.Text = item.name & "关系对"
+        Me.CurrentRunsheetName = item.name
+        For Each xx In item.SheetNameMap
+            Dim index As Integer = Me.DataGridView1.Rows.Add()
+            Me.DataGridView1.Rows(index).Cells(0).Value = xx.Key
+            Me.DataGridView1.Rows(index).Cells(1).Value = xx.Value
+        Next
+    End Sub
+
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+        On Error Resume Next
+        ' An empty name means no section is shown in the grid, so there is no entry to write to.
+        If Me.CurrentRunsheetName = "" Then
+            Dialogs.MessageDialogs.ShowMsg("错误，模块不正确，无法添加", Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "")
+            Exit Sub
+        End If
+        ' EndEdit commits the cell still being edited, so its text is in Value before the rows are
+        ' read; without it the last typed short name would not be saved.
+        Me.DataGridView1.EndEdit()
+
+        For Each item In Me.WordSheetNameList
+            If item.name = Me.CurrentRunsheetName Then
+                ' The map is rebuilt entirely from the grid rows, in grid order.
+                item.SheetNameMap.Clear()
+                For i As Integer = 0 To Me.DataGridView1.Rows.Count - 1
+                    Dim a As String = Me.DataGridView1.Rows(i).Cells(0).Value.ToString
+                    Dim b As String = Me.DataGridView1.Rows(i).Cells(1).Value.ToString
+                    item.SheetNameMap.Add(a, b)
+                Next
+                ' The whole list is written back, not just this section.
+                WordSheetNameConfiger.SaveConfig(Me.WordSheetNameList)
+                Dialogs.MessageDialogs.ShowMsg("保存成功！", Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "")
+                Exit For
+            End If
+        Next
+
+    End Sub
+
+    Private Sub 删除选中ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 删除选中ToolStripMenuItem.Click
+        On Error Resume Next
+        If Me.ListView1.SelectedItems.Count > 0 Then
+            For Each item As ListViewItem In Me.ListView1.SelectedItems
+                Dim key As String = item.Text
+                For Each x In Me.WordSheetNameList
+                    If x.name = key Then
+                        WordSheetNameList.Remove(x)
+                    End If
+                Next
+            Next
+            WordSheetNameConfiger.SaveConfig(Me.WordSheetNameList)
+            Dialogs.MessageDialogs.ShowMsg("删除成功！", Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "")
+            Me.ListView1.Items.Clear()
+            For Each x In Me.WordSheetNameList
+                Me.ListView1.Items.Add(x.name)
+            Next
+        End If
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,481 @@
+Option Compare Text
+Option Explicit On
+Imports System.Reflection
+Imports ExcelClipboard.ClipboardNative
+Imports VelnoMex.Component
+Imports VelnoMex.Constant
+Imports VelnoMex.Utils
+Imports Microsoft.Office.Interop
+Namespace VelnoMex
+Partial Public Class WorkHour_Form
+    Inherits MyForm
+
+    Private ReadOnly OgRLAf6ifDq As Object
+    Private XKGLAGwRmTJ As String
+    Private AC2LA6iVO6h As Dictionary(Of String, List(Of mY3xg949wDEyq77WqHl))
+    Private YZ9LAnpOpNs As Dictionary(Of String, String)
+    Private ReadOnly s4oLACt9N0u As Object
+    Private ReadOnly Tp4LAm1Mm3Z As Object
+    Private ReadOnly Gl2LAeML9A2 As Object
+
+    Private Sub Calculate_Time(ByVal a As Excel.Range, ByVal WTlst As List(Of WorkTimeNS.GradeItem))
+
+        On Error Resume Next
+
+        procbar.Value = 10
+        lbl_stat.Text = XPara.Text_ProcessData
+        Me.Refresh()
+
+        Dim xApp1 As New AppFast(False)
+        xApp1.Enter()
+
+        Dim orgWs As Excel.Worksheet = a.Worksheet
+        Dim t_ws As Excel.Worksheet = Nothing
+        Dim t_wb As Excel.Workbook = DirectCast(orgWs.Parent, Excel.Workbook)
+
+        t_ws = DirectCast(t_wb.Worksheets.Add(Missing.Value, orgWs), Excel.Worksheet)
+        t_ws.Name = WorkSheetHelper.GetNearlyValidWsName(t_wb, XPara.Text_WorkTime_Ws)
+
+        a.Copy(t_ws.Cells(1, 1))
+        ' From here a refers to the copy, so every row index below is a row of the new sheet and
+        ' the source sheet is left unchanged.
+        a = RangeHelper.GetDataRange(t_ws.UsedRange)
+
+        ' Excel will not sort a range that holds merged cells, so columns 1 and 2 are unmerged
+        ' before SortTimeSheet.
+        area_unmerge(GLB.xlApp.Union(a.Columns(1), a.Columns(2)))
+
+
+        ' Sorting by column 1, then 2, then 3 keeps each person's rows together and in order;
+        ' DataCompute pairs consecutive entries and depends on this.
+        SortTimeSheet(t_ws, a)
+
+
+        Dim T_His_dict As New Dictionary(Of String, List(Of lbrSol4TlG7Po5UEDf0))
+
+        Dim b As Object(,) = Nothing
+
+        ' DataCompute reads b(i, 1) from i = 2, which treats b as indexed from 1 with the header
+        ' in row 1.
+        UnUseExcelHelper.ReadRange(a, b)
+        '数据整理
+        DataCompute(a, b, T_His_dict)
+        Calulate_BeginEnd_T_Dif(T_His_dict)
+
+
+        ' Results start three columns right of the data's first column. For data starting in A1,
+        ' the five result columns are D:H.
+        Dim r_ind As Integer = 3
+
+        Dim Row_Cnt As Integer = a.Rows.Count
+        Dim Col_Cnt As Integer = 5
+
+
+        ' arr is indexed from 0, so a range row r goes to arr row r - 1, and row 0 holds the
+        ' titles.
+        Dim arr As Object(,) = New Object(Row_Cnt - 1, Col_Cnt - 1) {}
+
+        '标题
+        TitleInfo(arr)
+
+        ' All results are written in one Value assignment instead of cell by cell.
+        CType(a.Cells(1, 1).Offset(0, r_ind).Resize(Row_Cnt, Col_Cnt), Excel.Range).Value = arr
+
+
+        '乙方把计算结果放在左侧，甲方将结果放在右侧必须标记，以便提取
+        If YZ9LAnpOpNs.Count = 0 Then
+            DataClear(t_ws.UsedRange, AC2LA6iVO6h, r_ind)
+        End If
+
+        xApp1.Quit()
+
+        procbar.Value = 100
+        lbl_stat.Text = XPara.完成
+
+    End Sub
+
+
+    Private Sub SortTimeSheet(ByVal ws As Excel.Worksheet, ByVal _Rng As Excel.Range)
+
+
+        On Error Resume Next
+
+        With ws.Sort
+
+            .SortFields.Clear()
+            .SortFields.Add(_Rng.Columns(1), Excel.XlSortOn.xlSortOnValues)
+            .SortFields.Add(_Rng.Columns(2), Excel.XlSortOn.xlSortOnValues)
+            .SortFields.Add(_Rng.Columns(3), Excel.XlSortOn.xlSortOnValues)
+
+            .SetRange(_Rng)
+            ' With xlYes the first row is kept out of the sort, so titles stay in row 1.
+            .Header = Excel.XlYesNoGuess.xlYes
+            .MatchCase = False
+            .Orientation = Excel.XlSortOrientation.xlSortColumns
+            ' xlPinYin sorts Chinese text by its pinyin reading.
+            .SortMethod = Excel.XlSortMethod.xlPinYin
+
+            .Apply()
+        End With
+    End Sub
+
+    Private Sub TitleInfo(ByRef a As Object(,))
+
+        '这里不要改名改顺序，打印依赖了
+        a(0, 0) = XPara.Text_XingMing '姓名
+        a(0, 1) = XPara.Text_RiQi '日期
+        a(0, 2) = XPara.Text_ShiJian '时间
+        a(0, 3) = XPara.Text_DiDian '地点
+        a(0, 4) = XPara.FWNMag_Title
+
+        For Each key As String In AC2LA6iVO6h.Keys
+            Dim lst As List(Of mY3xg949wDEyq77WqHl) = AC2LA6iVO6h(key)
+
+            ' The row number is the second part of the key split on XKGLAGwRmTJ, so a name must
+            ' not contain that separator.
+            Dim r_nd As Integer = CInt(Split(key, XKGLAGwRmTJ)(1))
+
+
+            ' Every item is written to the same row, so only the last item's values remain.
+            For i1 As Integer = 0 To lst.Count - 1
+
+                a(r_nd - 1, 0) = lst(i1).MENHHzweIV0
+                a(r_nd - 1, 1) = lst(i1).ijnHgcTXtng
+                a(r_nd - 1, 2) = lst(i1).up5Hg4iy0nB
+                a(r_nd - 1, 3) = lst(i1).KMoHgoyl5TG
+            Next
+        Next
+
+        For Each item As String In YZ9LAnpOpNs.Keys
+
+            Dim row_ind As Integer = CInt(Split(item, XKGLAGwRmTJ)(1))
+
+            a(row_ind - 1, 4) = YZ9LAnpOpNs(item)
+
+        Next
+
+    End Sub
+
+
+    Function NameTrim(ByVal a As String) As String
+
+        Dim s As String = a
+
+        ' Nothing becomes an empty string; any other value is returned as it is, spaces included.
+        If s Is Nothing Then
+            s = ""
+        End If
+
+        If s = String.Empty Then
+            s = ""
+        End If
+
+        Return s
+    End Function
+
+
+    Private Sub DataCompute(ByVal a As Excel.Range, ByVal b As Object, ByRef c As Dictionary(Of String, List(Of lbrSol4TlG7Po5UEDf0)))
+
+        On Error Resume Next
+        '申请人、签到时间、签退时间（如果缺失或姓名为空白则不用计算，不再程序提示）
+        Dim ds As Excel.Range = a
+
+        '把所有的签到信息按人员归纳，然后按时间顺序排列
+        Dim d As New Dictionary(Of String, List(Of B4QCls4un7G5fjN7QsL))
+
+
+        Dim c2 As String = ""
+
+        ' r_sgnin is never reset per person, so the in/out flag alternates over all kept rows in
+        ' sheet order; a person's first entry is 2 when an earlier person had an odd count.
+        Dim r_sgnin As Boolean = True
+        '索引在2，表头在1 
+        Dim c1 As String
+        Dim row_ind As Integer
+        Dim row_str As String
+        Dim jgc1 As Object
+        For i As Integer = 2 To ds.Rows.Count
+            Dim lst As New List(Of B4QCls4un7G5fjN7QsL)
+            c1 = b(i, 1) '姓名
+            row_ind = i
+            row_str = b(i, 2) '时间
+
+            ' Rows missing a name or a time get a note and are left out of pairing. When the name
+            ' is Nothing, the key starts with the separator.
+            If c1 Is Nothing Or row_str Is Nothing Then
+                '姓名或时间为空
+                YZ9LAnpOpNs.Add(c1 & XKGLAGwRmTJ & i, Gl2LAeML9A2)
+                Continue For
+            End If
+
+            jgc1 = b(i, 3) '结果
+
+            ' Rows with an empty column 3 are not counted as clock entries and do not flip
+            ' r_sgnin.
+            If NameTrim(jgc1) <> "" Then
+
+
+                Dim sb As New B4QCls4un7G5fjN7QsL
+                sb.NkmHgH5ngJ4 = row_ind
+                sb.aqSHgg3JRSo = RawString2Date(row_str, jgc1)
+
+                If r_sgnin Then
+                    sb.SVGHgXZFsJv = 1
+                    r_sgnin = False
+                Else
+                    sb.SVGHgXZFsJv = 2
+                    r_sgnin = True
+                End If
+                lst.Add(sb)
+            End If
+
+            ' A person whose rows all had an empty column 3 still gets an empty list; a count of 0
+            ' is even, so it yields no pairs and no note.
+            If d.ContainsKey(c1) Then
+                d.Item(c1).AddRange(lst)
+            Else
+                d.Add(c1, lst)
+            End If
+
+        Next
+
+        '每个人的数量
+        '结果
+        For Each key As String In d.Keys
+            Dim lst As List(Of B4QCls4un7G5fjN7QsL) = d.Item(key)
+            ' With an odd count no pairs are built for this person, and a single note is put on
+            ' their first kept row.
+            If lst.Count Mod 2 <> 0 Then
+                YZ9LAnpOpNs.Add(key & XKGLAGwRmTJ & lst(0).NkmHgH5ngJ4, s4oLACt9N0u)
+                '签到、签退数量不匹配用字典记录下这个元素的键值，错误代码
+                Continue For
+            End If
+
+            Dim cnt As Integer = lst.Count - 1
+
+            ' Each pair is keyed by the row of its first entry, so results and notes land on that
+            ' row. For example, entries on rows 5, 6, 7 and 8 give the keys name, separator, 5 and
+            ' name, separator, 7.
+            For j As Integer = 0 To cnt Step 2
+                Dim str_key As String = ""
+
+                str_key = key & XKGLAGwRmTJ & lst(j).NkmHgH5ngJ4
+
+                If lst(j).SVGHgXZFsJv = lst(j + 1).SVGHgXZFsJv Then
+                    ' After a same-flag pair, the rest of this person's pairs are skipped.
+                    YZ9LAnpOpNs.Add(str_key, Tp4LAm1Mm3Z)
+                    Exit For
+                End If
+
+                Dim DB1 As DateTime = lst(j).aqSHgg3JRSo
+                Dim de1 As DateTime = lst(j + 1).aqSHgg3JRSo
+
+
+                Dim t_bde As New lbrSol4TlG7Po5UEDf0
+                t_bde.sUUHHCmQTsl = DB1
+                t_bde.cmyHHmqOHxI = de1
+
+                If c.ContainsKey(str_key) Then
+                    Dim t_lst1 As List(Of lbrSol4TlG7Po5UEDf0) = c(str_key)
+                    t_lst1.Add(t_bde)
+
+                Else
+                    Dim t_lst1 As New List(Of lbrSol4TlG7Po5UEDf0)
+                    t_lst1.Add(t_bde)
+                    c.Add(str_key, t_lst1)
+
+                End If
+
+                If Not AC2LA6iVO6h.ContainsKey(str_key) Then
+                    AC2LA6iVO6h.Add(str_key, New List(Of mY3xg949wDEyq77WqHl))
+                End If
+
+            Next
+        Next
+
+    End Sub
+
+
+    Private Sub AddToDict(ByVal a As String, ByVal info As List(Of mY3xg949wDEyq77WqHl), ByRef b As Dictionary(Of String, List(Of mY3xg949wDEyq77WqHl)))
+
+        On Error Resume Next
+        If b.ContainsKey(a) Then
+            Dim lst As List(Of mY3xg949wDEyq77WqHl) = b(a)
+            lst.AddRange(info)
+        Else
+            b.Add(a, info)
+        End If
+
+    End Sub
+
+    Private Function SumList(ByVal lst As List(Of Object)) As Double
+
+        Dim r As Double = 0
+
+        For Each item As Object In lst
+            If item Is Nothing Then
+            ElseIf IsNumeric(item) Then
+
+                r += Convert.ToDouble(item)
+            End If
+        Next
+
+        Return r
+    End Function
+
+
+    Private Function AddNumber(ByVal a As Double, ByVal b As Object) As Double
+
+        If b Is Nothing Then
+            Return a
+        Else
+
+            If IsNumeric(b) Then
+                a += Convert.ToDouble(b)
+            End If
+            Return a
+        End If
+    End Function
+
+
+    Private Function CountNonZero(ByVal a As Double, ByVal b As Object) As Double
+
+        If b Is Nothing Then
+            Return a
+        Else
+
+            If b <> 0 Then
+                a += 1
+            End If
+            Return a
+        End If
+    End Function
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+
+        On Error Resume Next
+
+        Dim name As String = TextBox4.Text
+        Dim date1 As String = TextBox5.Text
+        Dim time1 As String = TextBox6.Text
+        Dim mng As Boolean = ch2.Checked
+        If Not IsValidDate(date1) Or Not IsValidDate(time1) Then
+            MSGTT(XPara.Text_DateFormatError)
+            Exit Sub
+        End If
+
+
+        Dim bd As ListViewItem = ListView2.Items.Add(name)
+        bd.SubItems.Add(date1)
+        bd.SubItems.Add(time1)
+        If mng Then
+            ' A row always gets a fourth subitem, either the marker or an empty string, so every
+            ' row has the same number of columns.
+            bd.SubItems.Add(OgRLAf6ifDq)
+        Else
+            bd.SubItems.Add("")
+        End If
+        bd = Nothing
+
+        TextBox4.Text = ""
+        TextBox5.Text = ""
+        TextBox6.Text = ""
+        ch2.Checked = False
+
+
+    End Sub
+
+    Private Sub ListView2_Click(sender As Object, e As EventArgs) Handles ListView2.Click
+
+        On Error Resume Next
+        ContextMenuStrip2.Show(Cursor.Position.X, Cursor.Position.Y)
+
+    End Sub
+
+    Private Sub 删除ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles 删除ToolStripMenuItem2.Click
+        If ListView2.SelectedItems.Count = 1 Then
+            Dim ab As Integer = ListView2.SelectedItems(0).Index
+
+            ListView2.Items.RemoveAt(ab)
+        End If
+    End Sub
+
+    Private Sub 保存此方案ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles 保存此方案ToolStripMenuItem2.Click
+        Button2_Click(sender, EventArgs.Empty)
+    End Sub
+
+    Private Sub LoadPlan_Click(sender As Object, e As EventArgs)
+
+        On Error Resume Next
+        Dim t1 As New WorkTimeItemSelect_Form
+
+        If t1.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+
+
+        Dim s As String = t1.m_SelectName
+
+        If s.Trim = "" Then
+
+        Else
+            Dim m As WorkTimeNS.WorkTimeItem = FindWorkTimeItem(s)
+            If m Is Nothing Then
+                MSGTT(XPara.Text_NotFindWorkTimeStd)
+
+            Else
+                ' The list is cleared only once the plan has been found.
+                ListView2.Items.Clear()
+                For Each item As WorkTimeNS.GradeItem In m.lst
+                    Dim bd As ListViewItem = ListView2.Items.Add(item.grade)
+                    bd.SubItems.Add(item.min)
+                    bd.SubItems.Add(item.max)
+                    If item.jb Then
+                        bd.SubItems.Add(OgRLAf6ifDq)
+                    Else
+                        bd.SubItems.Add("")
+                    End If
+                    bd = Nothing
+                Next
+
+
+            End If
+        End If
+
+    End Sub
+
+    Private Sub ManagePlan_Click(sender As Object, e As EventArgs)
+        On Error Resume Next
+        Dim t1 As New WorkTimeMag_Form
+        t1.ShowDialog()
+    End Sub
+
+    Private Sub SavePlan_Click(sender As Object, e As EventArgs)
+
+        On Error Resume Next
+        Dim m As New WorkTimeNS.WorkTimeItem
+
+        m.name = InputBox(XPara.Text_NewEntryName, XPara.Text_WorkTime)
+        ' A cancelled InputBox returns an empty string, and nothing is saved.
+        If m.name = "" Then Exit Sub
+        m.lst.AddRange(GetGradeList(ListView2))
+
+        Dim t As New List(Of WorkTimeNS.WorkTimeItem)
+
+        WorkTimeNS.WorkTimeConfiger.ReadConfig(t)
+
+        ' Option Compare Text makes this name match ignore case, so a plan whose name differs from
+        ' a saved one only in case is refused.
+        For Each item As WorkTimeNS.WorkTimeItem In t
+            If item.name = m.name Then
+                MSGTT(ResText.FormatArray(XPara.Text_WorkTime_Rep, "", item.name))
+                Exit Sub
+            End If
+        Next
+
+        t.Add(m)
+        ' The whole list is saved again, and only after no name match was found.
+        WorkTimeNS.WorkTimeConfiger.SaveConfig(t)
+        MSGTT(XPara.Text_SavePlan_)
+
+    End Sub
+
+End Class
+End Namespace

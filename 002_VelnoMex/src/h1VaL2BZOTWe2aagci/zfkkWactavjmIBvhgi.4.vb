@@ -1,0 +1,460 @@
+Namespace h1VaL2BZOTWe2aagci
+    Partial Friend Class zfkkWactavjmIBvhgi
+
+        ''' <summary>
+        ''' Each property fetches its text on every read, and nothing is cached here. A change to
+        ''' the culture field or to the thread's UI culture takes effect on the next read.
+        ''' </summary>
+        Friend Shared ReadOnly Property x39ULKNNV2p() As String
+            Get
+                ' The literal is the resource name and must match the entry exactly. It is
+                ' separate from the property name, so renaming the property alone keeps the lookup
+                ' working, while editing the literal breaks it. If the chosen culture lacks the
+                ' entry, the lookup falls back through the parent cultures to the neutral
+                ' resources. If none of them has it, GetString returns Nothing rather than
+                ' throwing, so callers must allow for Nothing. It throws
+                ' MissingManifestResourceException only when no usable resource set is found at
+                ' all. It throws InvalidOperationException when the entry exists but is not a
+                ' string.
+                Return ResourceManager.GetString("x39ULKNNV2p", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property HScULETZhMI() As String
+            Get
+                Return ResourceManager.GetString("HScULETZhMI", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Bo9ULBUytsl() As String
+            Get
+                Return ResourceManager.GetString("Bo9ULBUytsl", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property pSdUL7FHxkK() As String
+            Get
+                Return ResourceManager.GetString("pSdUL7FHxkK", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property KlsULfwqexO() As String
+            Get
+                Return ResourceManager.GetString("KlsULfwqexO", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property rQAULGcqvVk() As String
+            Get
+                Return ResourceManager.GetString("rQAULGcqvVk", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property nCIULnw7LEV() As String
+            Get
+                Return ResourceManager.GetString("nCIULnw7LEV", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property aTHULmO6wX9() As String
+            Get
+                Return ResourceManager.GetString("aTHULmO6wX9", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property fvvUL8g8V5P() As String
+            Get
+                Return ResourceManager.GetString("fvvUL8g8V5P", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property j9rULzYs2AL() As String
+            Get
+                Return ResourceManager.GetString("j9rULzYs2AL", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property EkqUN47CZh2() As String
+            Get
+                Return ResourceManager.GetString("EkqUN47CZh2", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ErPUNUuKxwF() As String
+            Get
+                Return ResourceManager.GetString("ErPUNUuKxwF", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Uv2UNNHFVRP() As String
+            Get
+                Return ResourceManager.GetString("Uv2UNNHFVRP", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property PiNUNa4e2GX() As String
+            Get
+                Return ResourceManager.GetString("PiNUNa4e2GX", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property zBWUNH0DRro() As String
+            Get
+                Return ResourceManager.GetString("zBWUNH0DRro", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property hu0UNXtHNlk() As String
+            Get
+                Return ResourceManager.GetString("hu0UNXtHNlk", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ae1UNDZQfaJ() As String
+            Get
+                Return ResourceManager.GetString("ae1UNDZQfaJ", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property D9sUNwcRiS6() As String
+            Get
+                Return ResourceManager.GetString("D9sUNwcRiS6", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property yHxUN3j7M3g() As String
+            Get
+                Return ResourceManager.GetString("yHxUN3j7M3g", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property CmbUN5FmF8M() As String
+            Get
+                Return ResourceManager.GetString("CmbUN5FmF8M", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property rJhUN9SqIms() As String
+            Get
+                Return ResourceManager.GetString("rJhUN9SqIms", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property DdJUNyUcobv() As String
+            Get
+                Return ResourceManager.GetString("DdJUNyUcobv", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property xDXUNRljmUV() As String
+            Get
+                Return ResourceManager.GetString("xDXUNRljmUV", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property IRYUNx9rSbw() As String
+            Get
+                Return ResourceManager.GetString("IRYUNx9rSbw", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property kGmUNZjx1AM() As String
+            Get
+                Return ResourceManager.GetString("kGmUNZjx1AM", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property FsgUNq32CUe() As String
+            Get
+                Return ResourceManager.GetString("FsgUNq32CUe", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property KrhUNFGyuAs() As String
+            Get
+                Return ResourceManager.GetString("KrhUNFGyuAs", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property x0QUNQ9NLee() As String
+            Get
+                Return ResourceManager.GetString("x0QUNQ9NLee", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ayTUNOZ0Xtk() As String
+            Get
+                Return ResourceManager.GetString("ayTUNOZ0Xtk", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property mJDUNka0oSr() As String
+            Get
+                Return ResourceManager.GetString("mJDUNka0oSr", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property JFUUNWdilCo() As String
+            Get
+                Return ResourceManager.GetString("JFUUNWdilCo", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property NFvUNKgxOeL() As String
+            Get
+                Return ResourceManager.GetString("NFvUNKgxOeL", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ebWUNEkHHZd() As String
+            Get
+                Return ResourceManager.GetString("ebWUNEkHHZd", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property EBnUNB70nZV() As String
+            Get
+                Return ResourceManager.GetString("EBnUNB70nZV", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property nDqUN7h3T4f() As String
+            Get
+                Return ResourceManager.GetString("nDqUN7h3T4f", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property LBvUNfZS0EY() As String
+            Get
+                Return ResourceManager.GetString("LBvUNfZS0EY", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property g15UNGN2o5F() As String
+            Get
+                Return ResourceManager.GetString("g15UNGN2o5F", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property vHMUNnKyJ3E() As String
+            Get
+                Return ResourceManager.GetString("vHMUNnKyJ3E", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property U6iUNm6Gpbh() As String
+            Get
+                Return ResourceManager.GetString("U6iUNm6Gpbh", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property F65UN8gU9y1() As String
+            Get
+                Return ResourceManager.GetString("F65UN8gU9y1", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property rjWUNzeMyik() As String
+            Get
+                Return ResourceManager.GetString("rjWUNzeMyik", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ujVUj4hZaup() As String
+            Get
+                Return ResourceManager.GetString("ujVUj4hZaup", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property inkUjUJtbJf() As String
+            Get
+                Return ResourceManager.GetString("inkUjUJtbJf", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property lleUjNb3jOy() As String
+            Get
+                Return ResourceManager.GetString("lleUjNb3jOy", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property n9XUjaJ9a1v() As String
+            Get
+                Return ResourceManager.GetString("n9XUjaJ9a1v", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property kwqUjH3onmi() As String
+            Get
+                Return ResourceManager.GetString("kwqUjH3onmi", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property BSCUjXp2s0S() As String
+            Get
+                Return ResourceManager.GetString("BSCUjXp2s0S", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property hhlUjDmcdu8() As String
+            Get
+                Return ResourceManager.GetString("hhlUjDmcdu8", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property H0mUjw2ox5R() As String
+            Get
+                Return ResourceManager.GetString("H0mUjw2ox5R", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property IfIUj3so2TV() As String
+            Get
+                Return ResourceManager.GetString("IfIUj3so2TV", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property s2VUj5Fg2Cm() As String
+            Get
+                Return ResourceManager.GetString("s2VUj5Fg2Cm", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property qvwUj9ZIumt() As String
+            Get
+                Return ResourceManager.GetString("qvwUj9ZIumt", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property pYfUjyDnqZF() As String
+            Get
+                Return ResourceManager.GetString("pYfUjyDnqZF", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property fZ4UjRqEdGv() As String
+            Get
+                Return ResourceManager.GetString("fZ4UjRqEdGv", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property MbhUjxX1Idn() As String
+            Get
+                Return ResourceManager.GetString("MbhUjxX1Idn", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ccWUjZ4og6G() As String
+            Get
+                Return ResourceManager.GetString("ccWUjZ4og6G", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property FYpUjq86S5U() As String
+            Get
+                Return ResourceManager.GetString("FYpUjq86S5U", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property GeAUjFBR1sm() As String
+            Get
+                Return ResourceManager.GetString("GeAUjFBR1sm", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property HRlUjQX6FsN() As String
+            Get
+                Return ResourceManager.GetString("HRlUjQX6FsN", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ilnUjOFnM0B() As String
+            Get
+                Return ResourceManager.GetString("ilnUjOFnM0B", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property iEhUjkf2qt3() As String
+            Get
+                Return ResourceManager.GetString("iEhUjkf2qt3", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property spPUjWW3Oxv() As String
+            Get
+                Return ResourceManager.GetString("spPUjWW3Oxv", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TQNUjKstjGn() As String
+            Get
+                Return ResourceManager.GetString("TQNUjKstjGn", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property pLUUjEmcfwd() As String
+            Get
+                Return ResourceManager.GetString("pLUUjEmcfwd", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property yqvUjBOwVGY() As String
+            Get
+                Return ResourceManager.GetString("yqvUjBOwVGY", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property rrHUj7DsXEq() As String
+            Get
+                Return ResourceManager.GetString("rrHUj7DsXEq", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property VD5UjfN9DLm() As String
+            Get
+                Return ResourceManager.GetString("VD5UjfN9DLm", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property u91UjG6xZoS() As String
+            Get
+                Return ResourceManager.GetString("u91UjG6xZoS", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property cEyUjnRg8qm() As String
+            Get
+                Return ResourceManager.GetString("cEyUjnRg8qm", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property nTXUjmWqOP1() As String
+            Get
+                Return ResourceManager.GetString("nTXUjmWqOP1", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property RqdUj801u7J() As String
+            Get
+                Return ResourceManager.GetString("RqdUj801u7J", fTqUgjQolIA)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property RmDUjz0FBCI() As String
+            Get
+                Return ResourceManager.GetString("RmDUjz0FBCI", fTqUgjQolIA)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' A new text needs both an entry in the resources and a property whose literal names that
+        ''' entry. A property without a matching entry still compiles, but it yields Nothing at run
+        ''' time.
+        ''' </summary>
+        Friend Shared ReadOnly Property OowUa43q9vW() As String
+            Get
+                Return ResourceManager.GetString("OowUa43q9vW", fTqUgjQolIA)
+            End Get
+        End Property
+    End Class
+End Namespace

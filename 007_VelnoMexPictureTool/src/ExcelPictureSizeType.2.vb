@@ -1,0 +1,10 @@
+''' <summary>
+''' 图片调整得方式
+''' </summary>
+Public Enum ExcelPictureSizeType
+    FileSize = 0    '图片大小
+    CellSize = 1    '单元格大小
+    CellHeight = 2  '单元高度
+    FixedSize = 3   '固定大小
+    CellWidth = 4   '单元宽度
+End Enum

@@ -1,0 +1,5 @@
+Imports Microsoft.Office.Interop.Excel
+
+Public Class Main
+
+End Class

@@ -1,0 +1,439 @@
+Option Strict On
+Option Explicit On
+
+
+Imports VelnoMex.Component
+Namespace Global.BDxx7Gc7joKnAoeWm9
+Partial Friend Module wN8B5F6OGam15JdZoU
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property T6q8lJOP9H() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("T6q8lJOP9H", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property EXE8FGIrIf() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("EXE8FGIrIf", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property KWt8vP4qmf() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("KWt8vP4qmf", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property gJQ8r9rc2S() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("gJQ8r9rc2S", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property qwZ8pebcDT() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("qwZ8pebcDT", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property VGF8q3dios() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("VGF8q3dios", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property YDS82VXBog() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("YDS82VXBog", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property PiR86eXjyt() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("PiR86eXjyt", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property wnf8xgPZDe() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("wnf8xgPZDe", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property hnm8Z6ES4g() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("hnm8Z6ES4g", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property cFtEw1VwJZ() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("cFtEw1VwJZ", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property htEEgbYbH7() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("htEEgbYbH7", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property jgMEDH73Td() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("jgMEDH73Td", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property zKsE4W9DKd() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("zKsE4W9DKd", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property sMkE1a91ox() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("sMkE1a91ox", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property PpgE8ojV51() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("PpgE8ojV51", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property cfiEQHJr57() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("cfiEQHJr57", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property yL4Eoisa9i() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("yL4Eoisa9i", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property yN0EIoNDs9() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("yN0EIoNDs9", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property xPPEM4LYEp() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("xPPEM4LYEp", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property vCaE5VsXDJ() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("vCaE5VsXDJ", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property lMLEHOApaB() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("lMLEHOApaB", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property R6vEtNdiD9() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("R6vEtNdiD9", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property Ml8EbriOPW() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("Ml8EbriOPW", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property SlqEaloPhe() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("SlqEaloPhe", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property YALEkJRqkZ() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("YALEkJRqkZ", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property VOkEGgqHn4() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("VOkEGgqHn4", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property RSLEhJTG81() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("RSLEhJTG81", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property jV3EiaL2oN() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("jV3EiaL2oN", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property M0uEP99ov8() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("M0uEP99ov8", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property vdUEJGLsWR() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("vdUEJGLsWR", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property KgaElHREGg() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("KgaElHREGg", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property k7oEFb4YQ0() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("k7oEFb4YQ0", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property fOgEvFk0f8() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("fOgEvFk0f8", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property PxSErEtnr1() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("PxSErEtnr1", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property rpFEp3lhVo() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("rpFEp3lhVo", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property in2Equqf5Y() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("in2Equqf5Y", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property jZYE2lIKCS() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("jZYE2lIKCS", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property z1vE6ZRxm4() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("z1vE6ZRxm4", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property B4hExIDS8X() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("B4hExIDS8X", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property e7OEZTwWRv() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("e7OEZTwWRv", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property W77QwrkQLF() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("W77QwrkQLF", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Looks up a localized resource of type System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property K9YQghHPxD() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = gHLogsRS7.GetObject("K9YQghHPxD", XQgQUNdgtc)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+End Module
+End Namespace

@@ -1,0 +1,48 @@
+Public Class MyMsgBox
+
+    ''' <summary>
+    ''' Stays 0 if no button is pressed, and is never reset between calls.
+    ''' </summary>
+    Public SelectResult As Integer = 0
+
+    Private Sub MyMsgBox_Load(sender As Object, e As EventArgs) Handles Me.Load
+
+    End Sub
+
+    Public Function ShowDlg(title As String, prompt As String, btn1 As String, btn2 As String, Optional btn3 As String = "") As Object
+
+        ResetControls(title, prompt, btn1, btn2, btn3)
+
+        ' Every button returns OK and closing the window returns Cancel; SelectResult tells which
+        ' button was pressed.
+        Dim result = ShowDialog()
+        Return result
+    End Function
+
+    Public Sub ResetControls(title As String, prompt As String, btn1 As String, btn2 As String, Optional btn3 As String = "")
+        Me.Text = title
+        Label1.Text = prompt
+        Button1.Text = btn1
+        Button2.Text = btn2
+        Button3.Text = btn3
+        If btn3 = "" Then
+            Button3.Visible = False
+            ' The offset is from the current position, so each call with an empty btn3 moves
+            ' Button2 another 70 pixels.
+            Button2.Location = New Point(Button2.Location.X + 70, Button2.Location.Y)
+        End If
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        SelectResult = 1
+        DialogResult = DialogResult.OK
+    End Sub
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        SelectResult = 2
+        DialogResult = DialogResult.OK
+    End Sub
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        SelectResult = 3
+        DialogResult = DialogResult.OK
+    End Sub
+End Class

@@ -1,0 +1,158 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class MyWizard
+    Inherits System.Windows.Forms.UserControl
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MyWizard))
+        Me.P_CTL = New System.Windows.Forms.Panel()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.btnNext = New System.Windows.Forms.Button()
+        Me.btnPrev = New System.Windows.Forms.Button()
+        Me.P_Main = New System.Windows.Forms.Panel()
+        Me.tabPages = New System.Windows.Forms.TabControl()
+        Me.TabPage1 = New System.Windows.Forms.TabPage()
+        Me.TabPage2 = New System.Windows.Forms.TabPage()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.lblCur = New System.Windows.Forms.Label()
+        Me.lblTitle = New System.Windows.Forms.Label()
+        Me.P_CTL.SuspendLayout()
+        Me.P_Main.SuspendLayout()
+        Me.tabPages.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'P_CTL
+        '
+        Me.P_CTL.Controls.Add(Me.Label1)
+        Me.P_CTL.Controls.Add(Me.btnCancel)
+        Me.P_CTL.Controls.Add(Me.btnNext)
+        Me.P_CTL.Controls.Add(Me.btnPrev)
+        resources.ApplyResources(Me.P_CTL, "P_CTL")
+        Me.P_CTL.Name = "P_CTL"
+        '
+        'Label1
+        '
+        Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        resources.ApplyResources(Me.Label1, "Label1")
+        Me.Label1.Name = "Label1"
+        '
+        'btnCancel
+        '
+        resources.ApplyResources(Me.btnCancel, "btnCancel")
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.UseVisualStyleBackColor = True
+        '
+        'btnNext
+        '
+        resources.ApplyResources(Me.btnNext, "btnNext")
+        Me.btnNext.Name = "btnNext"
+        Me.btnNext.UseVisualStyleBackColor = True
+        '
+        'btnPrev
+        '
+        resources.ApplyResources(Me.btnPrev, "btnPrev")
+        Me.btnPrev.Name = "btnPrev"
+        Me.btnPrev.UseVisualStyleBackColor = True
+        '
+        'P_Main
+        '
+        Me.P_Main.Controls.Add(Me.tabPages)
+        resources.ApplyResources(Me.P_Main, "P_Main")
+        Me.P_Main.Name = "P_Main"
+        '
+        'tabPages
+        '
+        Me.tabPages.Controls.Add(Me.TabPage1)
+        Me.tabPages.Controls.Add(Me.TabPage2)
+        resources.ApplyResources(Me.tabPages, "tabPages")
+        Me.tabPages.Name = "tabPages"
+        Me.tabPages.SelectedIndex = 0
+        '
+        'TabPage1
+        '
+        resources.ApplyResources(Me.TabPage1, "TabPage1")
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.UseVisualStyleBackColor = True
+        '
+        'TabPage2
+        '
+        resources.ApplyResources(Me.TabPage2, "TabPage2")
+        Me.TabPage2.Name = "TabPage2"
+        Me.TabPage2.UseVisualStyleBackColor = True
+        '
+        'Panel1
+        '
+        Me.Panel1.BackColor = System.Drawing.Color.White
+        Me.Panel1.Controls.Add(Me.Label2)
+        Me.Panel1.Controls.Add(Me.lblCur)
+        Me.Panel1.Controls.Add(Me.lblTitle)
+        resources.ApplyResources(Me.Panel1, "Panel1")
+        Me.Panel1.Name = "Panel1"
+        '
+        'Label2
+        '
+        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        resources.ApplyResources(Me.Label2, "Label2")
+        Me.Label2.Name = "Label2"
+        '
+        'lblCur
+        '
+        resources.ApplyResources(Me.lblCur, "lblCur")
+        Me.lblCur.Name = "lblCur"
+        '
+        'lblTitle
+        '
+        resources.ApplyResources(Me.lblTitle, "lblTitle")
+        Me.lblTitle.Name = "lblTitle"
+        '
+        'MyWizard
+        '
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.P_Main)
+        Me.Controls.Add(Me.P_CTL)
+        Me.Name = "MyWizard"
+        resources.ApplyResources(Me, "$this")
+        Me.P_CTL.ResumeLayout(False)
+        Me.P_Main.ResumeLayout(False)
+        Me.tabPages.ResumeLayout(False)
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents lblTitle As Label
+    Friend WithEvents lblCur As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents tabPages As TabControl
+    Friend WithEvents TabPage1 As TabPage
+    Friend WithEvents TabPage2 As TabPage
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents P_CTL As Panel
+    Friend WithEvents btnCancel As Button
+    Friend WithEvents btnNext As Button
+    Friend WithEvents btnPrev As Button
+    Friend WithEvents P_Main As Panel
+End Class

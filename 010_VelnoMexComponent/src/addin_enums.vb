@@ -1,0 +1,98 @@
+''' <summary>
+''' none is 0, so an unset field of this type reads as none.
+''' </summary>
+Public Enum LanguageType
+    none = 0
+    zh_cn = 1
+    en = 2
+End Enum
+
+Public Enum RangeAddressStyle
+    Range
+    WsRange
+    WbWsRange
+End Enum
+
+Public Enum WriteRngFmt
+    None
+    Before
+    After
+End Enum
+
+Public Enum AppFastType
+    None
+    Normal
+    All
+End Enum
+
+''' <summary>
+''' Values start at 1, so the default value 0 matches no member.
+''' </summary>
+Public Enum WsSelectType
+    TargetWs = 1
+    CurWs = 2
+    AllWs = 3
+End Enum
+
+''' <summary>
+''' Values start at 1, so the default value 0 matches no member.
+''' </summary>
+Public Enum WbSelectType
+    TargetWb = 1
+    CurWb = 2
+    AllWb = 3
+End Enum
+
+Public Enum BakType
+    File = 0
+    RngValue = 1
+    RngFmt = 2
+    Rng = 3
+    WorkSheet = 4
+End Enum
+
+Public Enum BakState
+    None
+    Saved
+    OK
+End Enum
+
+''' <summary>
+''' Members fall into two groups, 2 to 9 and 101 to 108; no member has value 1.
+''' </summary>
+Public Enum CheckCond
+
+    None = 0
+
+    BookProtected = 2
+    SheetProtected = 3
+    RangeProtected = 4
+
+    MoreOneHundredMillion = 5
+    MoreLimitAreaBlocks = 6
+    HasPivotTable = 7
+    HasPartArrayFormula = 8
+    HasPartSpillFormula = 9
+
+    HasMergeCells = 101
+
+    MultiSheets = 102
+    HasFormula = 103
+    MoreOneRows = 104
+
+    MoreAreas = 105
+    MoreOneCols = 106
+    HasDataTable = 107
+    IsBlank = 108
+
+End Enum
+
+
+''' <summary>
+''' Before is 1 and After is 2, following None at 0.
+''' </summary>
+Public Enum BackupOrder
+    None = 0
+    Before
+    After
+End Enum

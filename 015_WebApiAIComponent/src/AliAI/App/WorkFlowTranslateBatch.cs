@@ -1,0 +1,57 @@
+using System;
+using System.Collections.Generic;
+using System.Threading.Tasks;
+using System.Net.Http;
+using Newtonsoft.Json;
+using WebApi.v3.Model;
+using WebApi.AIComponent.AliAI.App;
+
+namespace WebApi.AIComponent.AliAI.App
+{
+    /// <summary>
+    /// Sends several texts with one target language in a single translation call.
+    /// </summary>
+    public class WorkFlowTranslateBatch
+    {
+        private AppBase app = null;
+
+        public WorkFlowTranslateBatch(string appId, string apiKey)
+        {
+            app = new AppBase(appId, apiKey, "");
+        }
+
+
+        /// <summary>  
+        /// 发送文本消息  
+        /// </summary>  
+        public async Task<ResponseData> SendMsg(List<string> txtList, string lan, WebAIModelEnum modelId)
+        {
+            ResponseData rd = new ResponseData();
+            try
+            {
+                // 创建请求对象  
+                Dictionary<string, object> dic = new Dictionary<string, object>();
+                // Every text in the list is translated to the same "lan" value.
+                dic.Add("txtList", txtList);
+                dic.Add("lan", lan);
+                dic.Add("modelId", modelId);
+
+                Request request = new Request();
+                request.input = new RequestMessage();
+                request.input.prompt = " ";
+                request.input.biz_params = dic;
+
+                rd = await app.SendMsg(request);
+                return rd;
+            }
+            catch (Exception ex)
+            {
+                rd.rpy = null;
+                rd.isSucceed = false;
+                rd.msg = ex.Message;
+                return rd;
+            }
+        }
+
+    }
+}

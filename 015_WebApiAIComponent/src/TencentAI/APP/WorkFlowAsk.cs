@@ -1,0 +1,46 @@
+using Newtonsoft.Json.Linq;
+using System;
+using System.Collections.Generic;
+using System.Threading.Tasks;
+using WebApi.AIComponent.TencentAI.Lke;
+
+namespace WebApi.AIComponent.TencentAI.APP
+{
+    /// <summary>
+    /// Sends one question plus optional data to a chat workflow as custom variables.
+    /// </summary>
+    public class WorkFlowAsk
+    {
+        AILke lke = null;
+
+        protected string sseUrl = "https://wss.lke.cloud.tencent.com/v1/qbot/chat/sse";
+        public WorkFlowAsk(string botAppKey)
+        {
+            lke = new AILke(sseUrl, botAppKey);
+        }
+        public async Task<string> SendMsg(string question, string data = "")
+        {
+            // A fresh session and visitor per call keeps each request free of earlier conversation
+            // context.
+            string sessionId = Guid.NewGuid().ToString();
+            string visitorId = Guid.NewGuid().ToString();
+
+            Dictionary<string, string> customVariables = new Dictionary<string, string>();
+
+            // Failures come back as the exception message, not thrown, so callers get error text
+            // and results through the same string.
+            try
+            {
+                customVariables["question"] = question;
+                customVariables["data"] = data;
+
+                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
+                return result;
+            }
+            catch(Exception e)
+            {
+                return e.Message;
+            }
+        }
+    }
+}

@@ -1,0 +1,43 @@
+using Newtonsoft.Json.Linq;
+using System;
+using System.Collections.Generic;
+using System.Threading.Tasks;
+using WebApi.AIComponent.TencentAI.Lke;
+
+namespace WebApi.AIComponent.TencentAI.APP
+{
+    /// <summary>
+    /// Extracts from one text according to a caller-supplied rule.
+    /// </summary>
+    public class WorkFlowExtract
+    {
+        AILke lke = null;
+        protected string sseUrl = "https://wss.lke.cloud.tencent.com/v1/qbot/chat/sse";
+        public WorkFlowExtract(string botAppKey)
+        {
+            lke = new AILke(sseUrl, botAppKey);
+        }
+        public async Task<string> SendMsg(string txt, string extractRule)
+        {
+            string sessionId = Guid.NewGuid().ToString();
+            string visitorId = Guid.NewGuid().ToString();
+
+            Dictionary<string, string> customVariables = new Dictionary<string, string>();
+
+            // Errors are returned as text, so the result may be an exception message rather than
+            // extracted content.
+            try
+            {
+                customVariables["txt"] = txt;
+                customVariables["extractRule"] = extractRule;
+
+                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
+                return result;
+            }
+            catch (Exception e)
+            {
+                return e.Message;
+            }
+        }
+    }
+}

@@ -1,0 +1,42 @@
+using Newtonsoft.Json.Linq;
+using System;
+using System.Collections.Generic;
+using System.Threading.Tasks;
+using WebApi.AIComponent.TencentAI.Lke;
+
+namespace WebApi.AIComponent.TencentAI.APP
+{
+    /// <summary>
+    /// Generates text from a single input through the workflow.
+    /// </summary>
+    public class WorkFlowGenerate
+    {
+        AILke lke = null;
+        protected string sseUrl = "https://wss.lke.cloud.tencent.com/v1/qbot/chat/sse";
+        public WorkFlowGenerate(string botAppKey)
+        {
+            lke = new AILke(sseUrl, botAppKey);
+        }
+        public async Task<string> SendMsg(string txt)
+        {
+            // New identifiers on every call mean generation never depends on a previous call.
+            string sessionId = Guid.NewGuid().ToString();
+            string visitorId = Guid.NewGuid().ToString();
+
+            Dictionary<string, string> customVariables = new Dictionary<string, string>();
+
+            // Any exception, including from the stream reader, comes back as the returned string.
+            try
+            {
+                customVariables["txt"] = txt;
+
+                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
+                return result;
+            }
+            catch(Exception e)
+            {
+                return e.Message;
+            }
+        }
+    }
+}
