@@ -25,7 +25,7 @@ namespace WebApi.AIComponent.AliAI.App
         /// The placeholder segment is replaced by the app id in the constructor, so this is only a
         /// template until then.
         /// </summary>
-        protected string endpoint = "https://dashscope.aliyuncs.com/api/v1/apps/YOUR_APP_ID/completion";
+        protected string endpoint = VendorUrls.DashScope + "/api/v1/apps/YOUR_APP_ID/completion";
         protected string modelId = "";
         public AppBase(string appId, string apiKey, string modelId)
         {

@@ -12,7 +12,7 @@ namespace WebApi.AIComponent.ByteDanceAI.APP
     public class AppBase
     {
         protected string workFlow_appId = "";
-        protected string url = "https://api.coze.cn/v1/workflow/run";
+        protected string url = VendorUrls.Coze + "/v1/workflow/run";
         protected string token = "";
 
         public AppBase(string token, string workFlow_appId)

@@ -13,7 +13,7 @@ namespace WebApi.AIComponent.TencentAI.APP
     {
         AILke lke = null;
 
-        protected string sseUrl = "https://wss.lke.cloud.tencent.com/v1/qbot/chat/sse";
+        protected string sseUrl = VendorUrls.LkeSse;
         public WorkFlowAskBatch(string botAppKey)
         {
             lke = new AILke(sseUrl, botAppKey);

@@ -12,7 +12,7 @@ namespace WebApi.AIComponent.TencentAI.APP
     public class WorkFlowSplit
     {
         AILke lke = null;
-        protected string sseUrl = "https://wss.lke.cloud.tencent.com/v1/qbot/chat/sse";
+        protected string sseUrl = VendorUrls.LkeSse;
         public WorkFlowSplit(string botAppKey)
         {
             lke = new AILke(sseUrl, botAppKey);
