@@ -1,4 +1,5 @@
 Namespace VelnoMex
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class AdvDirectory_Form
     Inherits VelnoMex.Component.MyForm
 

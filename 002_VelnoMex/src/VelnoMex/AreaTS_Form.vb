@@ -44,7 +44,7 @@ Partial Public Class AreaTS_Form
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents HelpButtonB1 As VelnoMex.Component.HelpButtonB
 
-    Private Sub AreaTS_Form_Load(sender As Object, e As EventArgs)
+    Private Sub AreaTS_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Every range box starts from the same current selection, whatever tab is used.
         tbRngArea1.Init(GLB.xlApp.Selection)
         tbRngArea11.Init(GLB.xlApp.Selection)

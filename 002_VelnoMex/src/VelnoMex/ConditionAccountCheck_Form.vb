@@ -30,7 +30,7 @@ Partial Public Class ConditionAccountCheck_Form
     Friend WithEvents Label10 As Label
 
 
-    Private Sub ConditionAccountCheck_Form_Load(sender As Object, e As EventArgs)
+    Private Sub ConditionAccountCheck_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         On Error Resume Next
 

@@ -28,7 +28,7 @@ Partial Public Class Dimension_Form
     Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
 
-    Private Sub Dimension_Form_Load(sender As Object, e As EventArgs)
+    Private Sub Dimension_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any failure while loading is skipped, so the dialog still opens with whatever did load.
         On Error Resume Next
         With TabControl1

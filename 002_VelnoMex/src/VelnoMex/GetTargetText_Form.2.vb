@@ -44,7 +44,7 @@ Partial Public Class GetTargetText_Form
     Friend WithEvents HelpButtonB1 As Component.HelpButtonB
 
 #Region "   page load"
-    Private Sub Form_Load(sender As Object, e As EventArgs)
+    Private Sub Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any error here moves on to the next line, so one failing Init or combo setup does not
         ' stop the rest.
         On Error Resume Next

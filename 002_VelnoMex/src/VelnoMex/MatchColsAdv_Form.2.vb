@@ -57,18 +57,18 @@ Partial Public Class MatchColsAdv_Form
                 Return
             End If
 
-            Dim oCmdMsg = J6PLInmvAEq(dgvPre)
+            Dim oCmdMsg = GetRltConditionPre(dgvPre)
             If oCmdMsg <> "" Then
                 Task.ShowError(oCmdMsg, MsgBoxStyle.OkOnly, MsgTitle)
                 Return
             End If
 
-            Dim writeColCond = c30LImVwGVw(j5vLIGjxWDh(dgvPre, 2, False), curRng)
-            Dim writeColRlt = j5vLIGjxWDh(dgvPre, 2, True)
-            Dim writeColName = KhMLI65u7I7(dgvPre, 2, True)
+            Dim writeColCond = GetWriteColsHasCol(GetListColConditionPre(dgvPre, 2, False), curRng)
+            Dim writeColRlt = GetListColConditionPre(dgvPre, 2, True)
+            Dim writeColName = GetListColConditionSuf(dgvPre, 2, True)
 
-            Dim srcColCond = c30LImVwGVw(j5vLIGjxWDh(dgvPre, 1, False), srcRng)
-            Dim srcColWrt = c30LImVwGVw(j5vLIGjxWDh(dgvPre, 1, True), srcRng)
+            Dim srcColCond = GetWriteColsHasCol(GetListColConditionPre(dgvPre, 1, False), srcRng)
+            Dim srcColWrt = GetWriteColsHasCol(GetListColConditionPre(dgvPre, 1, True), srcRng)
 
             If writeColCond.Count = 0 Or writeColRlt.Count = 0 Or srcColCond.Count = 0 Or srcColWrt.Count = 0 Then
                 Task.ShowError(LangText.txtNoWriteCol, MsgBoxStyle.Information, MsgTitle)

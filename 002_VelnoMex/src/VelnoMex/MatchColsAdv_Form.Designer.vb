@@ -1,6 +1,13 @@
 Namespace VelnoMex
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class MatchColsAdv_Form
     Inherits Component.MyForm
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+    Private components As System.ComponentModel.IContainer
 
     '注意: 以下过程是 Windows 窗体设计器所必需的
     '可以使用 Windows 窗体设计器修改它。

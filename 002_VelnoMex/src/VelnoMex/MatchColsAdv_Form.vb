@@ -50,7 +50,7 @@ Partial Public Class MatchColsAdv_Form
     ''' Runs when the dialog opens. It points the sheet pickers at whatever is active in Excel, then
     ''' fills the option controls.
     ''' </summary>
-    Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' ActiveWorkbook is Nothing when Excel has no workbook open, so each picker is filled only
         ' under a guard and may stay empty.
         Dim Wb As Excel.Workbook = GLB.xlApp.ActiveWorkbook

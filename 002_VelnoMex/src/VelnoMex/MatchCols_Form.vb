@@ -63,7 +63,7 @@ Partial Public Class MatchCols_Form
     ''' There is no Handles clause here, so this runs only if it is attached to Load with
     ''' AddHandler.
     ''' </summary>
-    Private Sub Form_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub Form_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Call InitLvConds()
     End Sub
 

@@ -1,5 +1,6 @@
 Imports VelnoMex.Component
 Namespace VelnoMex
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class MatchOneCol_Form
 
 

@@ -33,7 +33,7 @@ Partial Public Class MatchOneCol_Form
     Friend WithEvents Label30 As System.Windows.Forms.Label
     Friend WithEvents HelpButtonB1 As VelnoMex.Component.HelpButtonB
 
-    Private Sub MatchOneCol_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MatchOneCol_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
 
             CheckControl()

@@ -1,4 +1,5 @@
 Namespace VelnoMex
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class MultiReplace_Form
     Inherits Component.MyForm
 

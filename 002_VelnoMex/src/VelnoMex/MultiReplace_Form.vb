@@ -8,7 +8,7 @@ Partial Public Class MultiReplace_Form
 
     Friend WithEvents ckDateTime As CheckBox
 
-    Private Sub MultiReplace_Form_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MultiReplace_Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ListBox1.AllowDrop = True
         ' Index 0 picks the default font option; setting it throws if the list is empty.
         cbFontCell.SelectedIndex = 0

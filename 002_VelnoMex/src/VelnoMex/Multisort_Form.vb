@@ -43,7 +43,7 @@ Partial Public Class Multisort_Form
     Dim arr1(,) As Object
 
 
-    Private Sub Multisort_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Multisort_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
         '锁定窗口尺寸
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle

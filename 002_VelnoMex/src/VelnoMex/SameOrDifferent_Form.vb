@@ -15,7 +15,7 @@ Partial Public Class SameOrDifferent_Form: Inherits MyForm
     Friend WithEvents PanelBtn1 As Panel
     Friend WithEvents Label13 As Label
     
-    Private Sub SameOrDifferent_Form_Load(a As Object, b As EventArgs)
+    Private Sub SameOrDifferent_Form_Load(a As Object, b As EventArgs) Handles MyBase.Load
         On Error Resume Next 
         Me._LoadShowIcon()
         Me._LoadChangeSelectOkCancel()

@@ -33,7 +33,7 @@ Partial Public Class TemplateFill_FormV2
 
     Dim p_rng_termary As List(Of String)
 
-    Private Sub TemplateFill_FormV2_Load(sender As Object, e As EventArgs)
+    Private Sub TemplateFill_FormV2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
         init_dgv()
         ComboBoxGroup.SelectedIndex = 0

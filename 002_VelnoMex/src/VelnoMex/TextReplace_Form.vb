@@ -28,7 +28,7 @@ Partial Public Class TextReplace_Form
     Friend WithEvents ColReplace As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents ColDel As System.Windows.Forms.DataGridViewButtonColumn
 
-    Private Sub TextReplace_Form_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextReplace_Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TabControl1.SelectedIndex = 0
         ' Every range box starts from the current selection, so each tab previews the same cells
         ' until changed.

@@ -28,14 +28,14 @@ Partial Public Class WsSplit_Form
         '先检查输入处理
         If Me.ckAddSumfx2.Checked Then
             Dim txt As String = Me.txtSumCol2.Text
-            If txt = "" OrElse Not IsAddressStr(txt) Then
+            If txt = "" OrElse Not IsValidColumnList(txt) Then
                 CommHelper.MSGTT(Res.Get("MSG_SumCol_Error"), vbOKOnly, Res.Get("Text_Info"))
                 Exit Sub
             End If
         End If
         If Me.ckDelCol2.Checked Then
             Dim txtDel As String = Me.txtDelCol2.Text
-            If txtDel = "" OrElse Not IsAddressStr(txtDel) Then
+            If txtDel = "" OrElse Not IsValidColumnList(txtDel) Then
                 CommHelper.MSGTT(Res.Get("MSG_DelCol_Error"), vbOKOnly, Res.Get("Text_Info"))
                 Exit Sub
             End If
@@ -57,7 +57,7 @@ Partial Public Class WsSplit_Form
 
         Me.Button3.Text = Res.Get("Text_Processing")
 
-        Run_Func()
+        xlWs = sheet : SplitByRowCount()
 
         Me.Button3.Text = Res.Get("Text_OK")
 

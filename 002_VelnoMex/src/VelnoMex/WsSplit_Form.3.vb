@@ -14,7 +14,7 @@ Partial Public Class WsSplit_Form
     Private Sub SplitWorksheet()
         On Error Resume Next
         '获取激活工作表
-        Dim ws As Excel.Worksheet = ActWs
+        Dim ws As Excel.Worksheet = Me.ws
         If ws Is Nothing Then
             CommHelper.MSGTT(CONSTANTS.Splt125, vbInformation, CONSTANTS.Splt2)
             Exit Sub

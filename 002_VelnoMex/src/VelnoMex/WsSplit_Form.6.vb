@@ -75,7 +75,7 @@ Partial Public Class WsSplit_Form
         For nn As Integer = Rc + ns To nr Step 1 '拆分行列：行赋值
             CRg = ws_.Cells(nn, CCol)
             If unm AndAlso CRg.MergeCells Then    '保留合并单元
-                CRg = MIpleMADR28(CRg)
+                CRg = GetTotolMergeRange(CRg)
                 CRg.Value = X
                 ' Moves nn past the rows of the returned range, so a merged block takes one number
                 ' and the next number goes below it.
@@ -273,12 +273,12 @@ Partial Public Class WsSplit_Form
             ' The colon is removed before it is added again, so repeated toggling never stacks
             ' colons.
             ckSavetoWb.Text = ckSavetoWb.Text.Replace("：", "") & "："
-            If Panel1.Top + Panel1.Height > GroupBox4.Height Then w6nl8XnH7f1(True)
+            If Panel1.Top + Panel1.Height > GroupBox4.Height Then ResizeSaveOptions(True)
         Else
             ckSavetoWb.Text = ckSavetoWb.Text.Replace("：", "")
             ' Shrinks only when neither of the other save options is checked, since they may still
             ' need the space.
-            If ckSaveToWb2.Checked = False And ckSaveToWb3.Checked = False And Panel1.Top + Panel1.Height < GroupBox4.Height Then w6nl8XnH7f1(False)
+            If ckSaveToWb2.Checked = False And ckSaveToWb3.Checked = False And Panel1.Top + Panel1.Height < GroupBox4.Height Then ResizeSaveOptions(False)
         End If
     End Sub
 
@@ -292,10 +292,10 @@ Partial Public Class WsSplit_Form
         ckSheetKeep2.Visible = ckSaveToWb2.Checked
         If ckSaveToWb2.Checked Then
             ckSaveToWb2.Text = ckSaveToWb2.Text.Replace("：", "") & "："
-            If Panel3.Top + Panel3.Height > GroupBox7.Height Then w6nl8XnH7f1(True)
+            If Panel3.Top + Panel3.Height > GroupBox7.Height Then ResizeSaveOptions(True)
         Else
             ckSaveToWb2.Text = ckSaveToWb2.Text.Replace("：", "")
-            If ckSavetoWb.Checked = False And ckSaveToWb3.Checked = False And Panel3.Top + Panel3.Height < GroupBox7.Height Then w6nl8XnH7f1(False)
+            If ckSavetoWb.Checked = False And ckSaveToWb3.Checked = False And Panel3.Top + Panel3.Height < GroupBox7.Height Then ResizeSaveOptions(False)
         End If
     End Sub
 

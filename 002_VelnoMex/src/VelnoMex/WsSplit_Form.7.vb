@@ -71,7 +71,7 @@ Partial Public Class WsSplit_Form
         Button4.Enabled = False
         Button7.Enabled = False
         Button4.Text = 正在拆分
-        Call do_sub()
+        mSrcWs = activews : Call Split1_()
         Button4.Text = 拆分工作表
         Button4.Enabled = True
         Button7.Enabled = True

@@ -1,5 +1,12 @@
 Namespace VelnoMex
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class WsSplit_Form : Inherits VelnoMex.Component.MyForm
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  

@@ -42,7 +42,7 @@ Partial Public Class WsSplit_Form
     Friend WithEvents ckSheetKeep As CheckBox
     Friend WithEvents ckSheetKeep2 As CheckBox
 
-    Private Sub FormLoad(sender As Object, e As EventArgs)
+    Private Sub FormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         ' A failing step is skipped so the remaining defaults still load.
         On Error Resume Next
 
@@ -81,6 +81,7 @@ Partial Public Class WsSplit_Form
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click, Button2.Click
         Me.Close()
     End Sub
+    Private ws As MSExcel.Worksheet
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
         ws = GLB.xlApp.ActiveSheet
@@ -93,7 +94,7 @@ Partial Public Class WsSplit_Form
             '添加公式 
             Dim colname As String = txtSumCol.Text
             ' An empty or unknown sum column cancels the whole run before the backup is taken.
-            If colname = "" OrElse Not (Me.IsColumnExists(colname)) Then
+            If colname = "" OrElse Not (Me.IsValidColumnList(colname)) Then
                 CommHelper.MSGTT(R.Msg_InputCols)
                 Exit Sub
             End If
@@ -101,7 +102,7 @@ Partial Public Class WsSplit_Form
 
         If ckDelCol.Checked Then
             Dim rdelcol As String = txtDelCol.Text
-            If rdelcol = "" OrElse Not (Me.IsColumnExists(rdelcol)) Then
+            If rdelcol = "" OrElse Not (Me.IsValidColumnList(rdelcol)) Then
                 CommHelper.MSGTT(R.Msg_ColumnNumberError)
                 Exit Sub
             End If
@@ -121,7 +122,7 @@ Partial Public Class WsSplit_Form
         Button1.Enabled = False
         Button2.Enabled = False
         Button1.Text = R.Com_Dealing
-        WsSplit()
+        SplitWorksheet()
         Button1.Text = R.Btn_WsSplit
         Button1.Enabled = True
         Button2.Enabled = True
