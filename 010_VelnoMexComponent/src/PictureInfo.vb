@@ -1,7 +1,6 @@
 Imports System.Drawing
 Imports System.Windows.Forms
 
-Namespace VelnoMex
 Public Class PictureInfo
     Inherits PictureBox
 
@@ -12,4 +11,3 @@ Public Class PictureInfo
     End Sub
 
 End Class
-End Namespace
