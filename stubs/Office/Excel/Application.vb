@@ -21,6 +21,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Event SheetSelectionChange As AppEvents_SheetSelectionChangeEventHandler Implements Application.SheetSelectionChange
         Public Event SheetActivate As AppEvents_SheetActivateEventHandler Implements Application.SheetActivate
+        Public Event SheetDeactivate As AppEvents_SheetDeactivateEventHandler Implements Application.SheetDeactivate
         Public Event SheetChange As AppEvents_SheetChangeEventHandler Implements Application.SheetChange
         Public Event NewWorkbook As AppEvents_NewWorkbookEventHandler Implements Application.NewWorkbook
         Public Event WorkbookOpen As AppEvents_WorkbookOpenEventHandler Implements Application.WorkbookOpen
@@ -39,8 +40,10 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub OnSheetChange(ws As WorksheetClass, target As RangeClass)
             If EnableEvents Then RaiseEvent SheetChange(ws, target)
         End Sub
-        Friend Sub OnSheetActivate(ws As WorksheetClass)
-            If EnableEvents Then RaiseEvent SheetActivate(ws)
+        Friend Sub OnSheetActivate(ws As WorksheetClass, old As WorksheetClass)
+            If Not EnableEvents Then Return
+            If old IsNot Nothing Then RaiseEvent SheetDeactivate(old)
+            RaiseEvent SheetActivate(ws)
         End Sub
         Friend Sub OnWorkbookOpened(wb As WorkbookClass, isNew As Boolean)
             If EnableEvents Then

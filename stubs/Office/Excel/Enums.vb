@@ -291,3 +291,30 @@ Namespace Microsoft.Office.Interop.Excel
         xlErrNA = 2042
     End Enum
 End Namespace
+Namespace Microsoft.Office.Interop.Excel
+    Public Enum XlDVType
+        xlValidateInputOnly = 0
+        xlValidateWholeNumber = 1
+        xlValidateDecimal = 2
+        xlValidateList = 3
+        xlValidateDate = 4
+        xlValidateTime = 5
+        xlValidateTextLength = 6
+        xlValidateCustom = 7
+    End Enum
+    Public Enum XlDVAlertStyle
+        xlValidAlertStop = 1
+        xlValidAlertWarning = 2
+        xlValidAlertInformation = 3
+    End Enum
+    Public Enum XlFormatConditionOperator
+        xlBetween = 1
+        xlNotBetween = 2
+        xlEqual = 3
+        xlNotEqual = 4
+        xlGreater = 5
+        xlLess = 6
+        xlGreaterEqual = 7
+        xlLessEqual = 8
+    End Enum
+End Namespace

@@ -6,6 +6,7 @@ Imports System.Runtime.InteropServices
 Namespace Microsoft.Office.Interop.Excel
     Public Delegate Sub AppEvents_SheetSelectionChangeEventHandler(Sh As Object, Target As Range)
     Public Delegate Sub AppEvents_SheetActivateEventHandler(Sh As Object)
+    Public Delegate Sub AppEvents_SheetDeactivateEventHandler(Sh As Object)
     Public Delegate Sub AppEvents_SheetChangeEventHandler(Sh As Object, Target As Range)
     Public Delegate Sub AppEvents_NewWorkbookEventHandler(Wb As Workbook)
     Public Delegate Sub AppEvents_WorkbookOpenEventHandler(Wb As Workbook)
@@ -87,6 +88,7 @@ Namespace Microsoft.Office.Interop.Excel
         Inherits _Application
         Event SheetSelectionChange As AppEvents_SheetSelectionChangeEventHandler
         Event SheetActivate As AppEvents_SheetActivateEventHandler
+        Event SheetDeactivate As AppEvents_SheetDeactivateEventHandler
         Event SheetChange As AppEvents_SheetChangeEventHandler
         Event NewWorkbook As AppEvents_NewWorkbookEventHandler
         Event WorkbookOpen As AppEvents_WorkbookOpenEventHandler
@@ -257,6 +259,7 @@ Namespace Microsoft.Office.Interop.Excel
         ReadOnly Property Hyperlinks As Hyperlinks
         ReadOnly Property ListObject As ListObject
         ReadOnly Property PivotTable As PivotTable
+        ReadOnly Property Validation As Validation
         Function Activate() As Object
         Function [Select]() As Object
         Function Clear() As Object

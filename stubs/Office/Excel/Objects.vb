@@ -1012,3 +1012,63 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
     End Module
 End Namespace
+
+Namespace Microsoft.Office.Interop.Excel
+    ''' <summary>Data validation of a range, kept in the NPOI sheet (lists, whole numbers, decimals, text length, custom).</summary>
+    Public Class Validation
+        Private ReadOnly _r As RangeClass
+        Friend Sub New(r As RangeClass)
+            _r = r
+        End Sub
+        Private Function Regions() As NPOI.SS.Util.CellRangeAddressList
+            Dim l As New NPOI.SS.Util.CellRangeAddressList()
+            For Each a In _r.AreaList
+                l.AddCellRangeAddress(a.R1 - 1, a.C1 - 1, a.R2 - 1, a.C2 - 1)
+            Next
+            Return l
+        End Function
+        Public Sub Add(Type As XlDVType, Optional AlertStyle As Object = Nothing, Optional [Operator] As Object = Nothing, Optional Formula1 As Object = Nothing, Optional Formula2 As Object = Nothing)
+            Delete()
+            Dim helper = _r.Ws.Sh.GetDataValidationHelper()
+            Dim f1 = CStr(If(Formula1, "")).TrimStart("="c), f2 = CStr(If(Formula2, "")).TrimStart("="c)
+            Dim op = If([Operator] Is Nothing, OperatorType.BETWEEN, CInt([Operator]) - 1)
+            Dim c As IDataValidationConstraint
+            Select Case Type
+                Case XlDVType.xlValidateList
+                    c = If(CStr(Formula1).StartsWith("="), helper.CreateFormulaListConstraint(f1), helper.CreateExplicitListConstraint(f1.Split(","c)))
+                Case XlDVType.xlValidateWholeNumber : c = helper.CreateintConstraint(op, f1, f2)
+                Case XlDVType.xlValidateDecimal : c = helper.CreateDecimalConstraint(op, f1, f2)
+                Case XlDVType.xlValidateTextLength : c = helper.CreateTextLengthConstraint(op, f1, f2)
+                Case Else : c = helper.CreateCustomConstraint(f1)
+            End Select
+            Dim dv = helper.CreateValidation(c, Regions())
+            dv.ErrorStyle = If(AlertStyle Is Nothing, 0, CInt(AlertStyle) - 1)
+            dv.ShowErrorBox = True
+            _r.Ws.Sh.AddValidationData(dv)
+        End Sub
+        ''' <summary>Removes the validations whose cells overlap the range (NPOI can only drop them whole).</summary>
+        Public Sub Delete()
+            Dim x = TryCast(_r.Ws.Sh, NPOI.XSSF.UserModel.XSSFSheet)
+            If x Is Nothing Then Return
+            Dim ct = x.GetCTWorksheet()
+            If ct.dataValidations Is Nothing Then Return
+            Dim keep = ct.dataValidations.dataValidation.Where(Function(v) Not v.sqref.Split(" "c).Any(Function(s)
+                                                                                                         Dim a As Area, y As Area
+                                                                                                         Return XlAddr.TryParseArea(s, _r.Ws.MaxRow, _r.Ws.MaxCol, a) AndAlso _r.AreaList.Any(Function(b) b.Intersect(a, y))
+                                                                                                     End Function)).ToList()
+            ct.dataValidations.dataValidation = keep
+            ct.dataValidations.count = CUInt(keep.Count)
+        End Sub
+        Public ReadOnly Property Type As Integer
+            Get
+                Return If(_r.Ws.Sh.GetDataValidations().Count = 0, 0, CInt(XlDVType.xlValidateList))
+            End Get
+        End Property
+        Public Property InCellDropdown As Boolean = True
+        Public Property IgnoreBlank As Boolean = True
+        Public Property ShowError As Boolean = True
+        Public Property ShowInput As Boolean = True
+        Public Property ErrorMessage As String = ""
+        Public Property InputMessage As String = ""
+    End Class
+End Namespace

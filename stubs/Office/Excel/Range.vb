@@ -821,6 +821,12 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        Public ReadOnly Property Validation As Validation Implements Range.Validation
+            Get
+                Return New Validation(Me)
+            End Get
+        End Property
+
         ' ---- actions ----
         Public Function Activate() As Object Implements Range.Activate
             Dim sel = Ws.SelectionRange

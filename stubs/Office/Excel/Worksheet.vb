@@ -291,8 +291,9 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Activate() Implements _Worksheet.Activate
             WB.Activate()
             If WB.ActiveWs Is Me Then Return
+            Dim old = WB.ActiveWs
             WB.ActiveWs = Me
-            WB.App.OnSheetActivate(Me)
+            WB.App.OnSheetActivate(Me, old)
         End Sub
         Public Sub [Select](Optional Replace As Object = Nothing) Implements _Worksheet.Select
             Activate()
