@@ -12,7 +12,7 @@ namespace VelnoMex.Utils
     /// File and path helpers: clean names, split paths, list, copy, pick, check locks and read
     /// lines.
     /// </summary>
-    public class FileHelper
+    public partial class FileHelper
     {
 
         public static object FilterFileName(string FileName, bool isFull = false)

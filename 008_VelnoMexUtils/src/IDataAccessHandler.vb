@@ -20,6 +20,14 @@ Public Class WorkBookHelper
         End If
     End Function
 
+    ''' <summary>The 1-based column, within rng, of the first cell of rng's first row whose text is txt; 0 when none.</summary>
+    Public Shared Function GetRelativeNumFromString(rng As Excel.Range, txt As String) As Integer
+        For i As Integer = 1 To rng.Columns.Count
+            If CStr(rng.Cells(1, i).Text) = txt Then Return i
+        Next
+        Return 0
+    End Function
+
     Public Shared Function GetTargetWbName(ByVal wbName As String) As Excel.Workbook
         ' Returns Nothing when no open workbook has this name.
         On Error Resume Next

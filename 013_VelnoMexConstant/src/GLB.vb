@@ -30,6 +30,8 @@ Public Module GLB
     Public Const UsedRange As String = "使用区域"
     ''' <summary>Extension of the old binary workbook, whose sheets hold 65536 rows and 256 columns.</summary>
     Public Const XlsxExt As String = ".xls"
+    ''' <summary>Joins a name and its counter, as in "Sheet1-2".</summary>
+    Public Const SymBar As String = "-"
 
     Public ReadOnly Property ConfigPath As String
         Get
