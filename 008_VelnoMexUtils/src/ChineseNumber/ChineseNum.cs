@@ -258,6 +258,47 @@ namespace VelnoMex.Utils.ChineseNumber
         }
 
         /// <summary>
+        /// 阿拉伯数字转人民币大写金额, rounded to 分: 1234.5 gives 壹仟贰佰叁拾肆元伍角, 100 gives
+        /// 壹佰元整, 1.05 gives 壹元零伍分. Runs of zeros read as one 零; a section (万/亿) of zeros is
+        /// left out. RMB2Num reads the result back.
+        /// </summary>
+        public static string Num2RMBNew(decimal m)
+        {
+            const string digits = "零壹贰叁肆伍陆柒捌玖";
+            string[] units = { "", "拾", "佰", "仟" };
+            string[] sections = { "", "万", "亿", "万亿" };
+            string sign = m < 0 ? "负" : "";
+            long fen = (long)Math.Round(Math.Abs(m) * 100, MidpointRounding.AwayFromZero);
+            long yuan = fen / 100;
+            int jiao = (int)(fen / 10 % 10), cent = (int)(fen % 10);
+            string intPart = "";
+            bool zero = false;
+            for (int sec = 0; yuan > 0; sec++, yuan /= 10000)
+            {
+                int part = (int)(yuan % 10000);
+                string s = "";
+                for (int i = 0, p = part; i < 4; i++, p /= 10)
+                {
+                    int d = p % 10;
+                    if (d == 0) { if (s != "" && !s.StartsWith("零")) s = "零" + s; }
+                    else s = digits[d] + units[i] + s;
+                    if (p / 10 == 0) break;
+                }
+                if (part == 0) { zero = intPart != ""; continue; }
+                if (zero && !intPart.StartsWith("零")) intPart = "零" + intPart;
+                intPart = s + sections[sec] + intPart;
+                zero = part < 1000 && yuan >= 10000;
+            }
+            if (intPart.StartsWith("零")) intPart = intPart.Substring(1);
+            string ret = intPart == "" ? "" : intPart + "元";
+            if (jiao == 0 && cent == 0) return sign + (ret == "" ? "零元" : ret) + "整";
+            if (jiao > 0) ret += digits[jiao] + "角";
+            else if (ret != "") ret += "零";
+            if (cent > 0) ret += digits[cent] + "分";
+            return sign + ret;
+        }
+
+        /// <summary>
         /// 阿拉伯数字转英文金额
         /// </summary>
         /// <param name="m"></param>
