@@ -144,7 +144,7 @@ namespace VelnoMex.UDF
                 string ret;
                 // Only the top-left cell of a multi-cell reference is read.
                 curRng = (Excel.Range)curRng.Cells[1, 1];
-                if (curRng.HasFormula)
+                if ((bool)curRng.HasFormula)
                 {
                     //如果有公式则返回公式本身
                     ret = curRng.Formula.ToString();

@@ -3,7 +3,7 @@ using System.Drawing;
 using System.Drawing.Imaging;
 using System.IO;
 using System.Runtime.InteropServices;
-using VelnoMex.QrCodeZXingNs;
+using VelnoMex.Utils.QrCodeZXingNs;
 using Microsoft.Office.Core;
 using Microsoft.Office.Interop.Excel;
 using ExcelDna.Integration;

@@ -2,6 +2,7 @@ using ExcelDna.Integration;
 using System;
 using System.Diagnostics;
 using System.Threading;
+using VelnoMex.UDF.Comm;
 
 namespace VelnoMex.UDF
 {

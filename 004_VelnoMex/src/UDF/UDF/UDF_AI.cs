@@ -1,7 +1,6 @@
 using ExcelDna.Integration;
 using VelnoMex.UDF.Comm;
 using VelnoMex.UDF.Subform;
-using JPinyin;
 using Microsoft.Office.Interop.Excel;
 using Newtonsoft.Json;
 using System;
@@ -606,26 +605,26 @@ namespace VelnoMex.UDF.UDF
         #region 获取ai模型
         /// <summary>
         /// Maps the model number shown in the argument help to the service enum. Any number outside
-        /// 0 to 5 falls back to DeepSeek_v3, so 9 or -1 behaves like the default 0.
+        /// 0 to 5 falls back to DeepSeek_V3, so 9 or -1 behaves like the default 0.
         /// </summary>
         private static WebAIModelEnum GetAIModel(int model) 
         { 
             switch (model)
             {
                 case 0:
-                    return WebAIModelEnum.DeepSeek_v3;
+                    return WebAIModelEnum.DeepSeek_V3;
                 case 1:
-                    return WebAIModelEnum.DeepSeek_r1;
+                    return WebAIModelEnum.DeepSeek_R1;
                 case 2:
-                    return WebAIModelEnum.Ali_Max;
+                    return WebAIModelEnum.TongYi_MAX;
                 case 3:
-                    return WebAIModelEnum.Ali_Plus;
+                    return WebAIModelEnum.TongYi_Plus;
                 case 4:
-                    return WebAIModelEnum.DB;
+                    return WebAIModelEnum.DouBao;
                 case 5:
-                    return WebAIModelEnum.Tencent;
+                    return WebAIModelEnum.HunYuan;
                 default:
-                    return WebAIModelEnum.DeepSeek_v3;
+                    return WebAIModelEnum.DeepSeek_V3;
             }
         }
         #endregion

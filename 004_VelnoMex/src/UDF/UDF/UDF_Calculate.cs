@@ -65,7 +65,7 @@ namespace VelnoMex.UDF.UDF
             }
 
             //该单元格没有合并单元，直接求和返回
-            if (!orgRg.MergeCells)
+            if (!(bool)orgRg.MergeCells)
             {
                 // Without a merge the whole number area is summed as given, whatever the size of
                 // the reference area.
@@ -124,7 +124,7 @@ namespace VelnoMex.UDF.UDF
             }
 
             //该单元格没有合并单元，直接返回单元格个数
-            if (!orgRg.MergeCells)
+            if (!(bool)orgRg.MergeCells)
             {
                 // For a range that is not merged this is the count of all its cells, such as 6 for
                 // a 2-by-3 area.
