@@ -181,7 +181,8 @@ Namespace Microsoft.Office.Core
 
     Public Class COMAddIns
         Implements IEnumerable
-        Friend ReadOnly Items As New List(Of COMAddIn)
+        ''' <summary>The add-ins the host loaded.</summary>
+        Public ReadOnly Items As New List(Of COMAddIn)
         Default Public ReadOnly Property Item(Index As Object) As COMAddIn
             Get
                 If TypeOf Index Is String Then Return Items.Find(Function(a) a.ProgId = CStr(Index))
