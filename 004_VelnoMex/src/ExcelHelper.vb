@@ -342,6 +342,19 @@ Public Class ExcelHelper
         Return rng
     End Function
 
+    ' 001 calls these without the Application; it is GLB.xlApp.
+    Public Shared Function GetSelectionValid() As Excel.Range
+        Return GetSelectionValid(GLB.xlApp)
+    End Function
+
+    Public Shared Function ReadRange(rng As Excel.Range, ByRef data As Object(,)) As Boolean
+        Return ReadRange(GLB.xlApp, rng, data)
+    End Function
+
+    Public Shared Function WriteRange(tar As Excel.Range, ByRef data As Object(,), rows As Int64, cols As Int64) As Boolean
+        Return WriteRange(GLB.xlApp, tar, data, rows, cols)
+    End Function
+
     Public Shared Function GetWithoutFirstRow(rng As Excel.Range) As Excel.Range
         On Error Resume Next
         If rng Is Nothing Then Return Nothing

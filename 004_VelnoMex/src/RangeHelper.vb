@@ -59,7 +59,7 @@ Public Class RangeHelper
             ' The proposed area is selected before the prompt so the user sees it; cancel
             ' reselects the original range and returns Nothing.
             rngMaxArea.Select()
-            If Common.MSGTT("不能选择整行或整列。" & vbCrLf & _
+            If CommHelper.MSGTT("不能选择整行或整列。" & vbCrLf & _
                      "将自动转为有效选区: " & newAdr & "，是否继续？", MsgBoxStyle.OkCancel, "calvevo") = MsgBoxResult.Ok Then
                 all = rngMaxArea
             Else

@@ -9,7 +9,7 @@ Partial Public Class UDF
     ''' nt &gt; 0 returns the nt-th match from the top. nt = -1 joins all matches with commas. Any
     ''' other value returns the last match.
     ''' </summary>
-    Public Function MLookup(ByVal v, ByVal area, ByVal colIndex As Integer, ByVal nt As Integer)
+    Public Function MLookup(ByVal v As Object, ByVal area As Object, ByVal colIndex As Integer, ByVal nt As Integer)
 
         On Error Resume Next
 
@@ -44,7 +44,7 @@ Partial Public Class UDF
         End If
 
         ' Areas spanning 65536 rows or more are trimmed to the UsedRange before reading.
-        If aRange.RowLast - aRange.RowFirst + 1 >= 65536 Then
+        If aRange.Rows.Count >= 65536 Then
             r = MLookupGetRltRange(v1, aRange, colIndex, nt)
         Else
             r = MLookupGetRltReference(v1, aRange, colIndex, nt)
@@ -53,9 +53,9 @@ Partial Public Class UDF
         Return r
     End Function
 
-    Private Function MLookupGetRltReference(ByVal arr1, ByVal area As Excel.Range, ByVal colIndex As Integer, ByVal nt As Integer)
+    Private Function MLookupGetRltReference(ByVal arr1 As Object, ByVal area As Excel.Range, ByVal colIndex As Integer, ByVal nt As Integer)
         On Error Resume Next
-        Dim rows(,) = area.Value
+        Dim rows(,) As Object = area.Value
         Dim ic As Integer = 0
         Dim a2_value As String = ""
         Dim a1_value As String = ""
@@ -133,7 +133,7 @@ Partial Public Class UDF
         '无结果,返回错误值
         Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
     End Function
-    Private Function MLookupGetRltRange(ByVal arr1, ByVal area As Excel.Range, ByVal colIndex As Integer, ByVal nt As Integer)
+    Private Function MLookupGetRltRange(ByVal arr1 As Object, ByVal area As Excel.Range, ByVal colIndex As Integer, ByVal nt As Integer)
         On Error Resume Next
         '匹配区域的实际范围，无空行空列等空白行/列
         Dim r As Excel.Range = area

@@ -12,7 +12,7 @@ Partial Public Class UDF
         ''' <param name="cITo">1-9的索引序号</param>
         ''' <param name="cOto">10-32的索引序号</param>
         ''' <returns></returns>
-        Public Function BaseConvert(ByVal cell, ByVal originBase As Integer, ByVal targetBase As Integer, Optional ByVal minLen As Integer = 0, Optional ByVal cITo As String = "I", Optional ByVal cOto As String = "O")
+        Public Function BaseConvert(ByVal cell As Object, ByVal originBase As Integer, ByVal targetBase As Integer, Optional ByVal minLen As Integer = 0, Optional ByVal cITo As String = "I", Optional ByVal cOto As String = "O")
 
         ' Converts between bases 2 to 36, with an optional fraction after ".". The digit table
         ' holds 0-9, then A-Z, then "." at index 36. Callers may swap in other characters for I

@@ -343,7 +343,7 @@ Partial Public Class UDF
     ''' and 5. A numeric start is 1-based within area. A Range start uses its row relative to area's
     ''' first row.
     ''' </summary>
-    Public Function SumNRow(ByVal area, Optional ByVal startRowIndex As Object = 1, Optional ByVal interval_row As Integer = 1)
+    Public Function SumNRow(ByVal area As Object, Optional ByVal startRowIndex As Object = 1, Optional ByVal interval_row As Integer = 1)
         On Error Resume Next
         If isRangeRef(area) = False Then
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
@@ -372,7 +372,7 @@ Partial Public Class UDF
         Return sum
     End Function
 
-    Public Function SumNCol(ByVal area, Optional ByVal startColIndex As Object = 1, Optional ByVal interval_col As Integer = 1)
+    Public Function SumNCol(ByVal area As Object, Optional ByVal startColIndex As Object = 1, Optional ByVal interval_col As Integer = 1)
         On Error Resume Next
         ' This writes an Application-wide error-checking option on every call, not a per-formula
         ' setting.
@@ -409,7 +409,7 @@ Partial Public Class UDF
     ''' Joins cell texts by row or by column. Input that is not a Range is returned unchanged. One
     ''' list is shared by all cells, so duplicates are detected across the whole range.
     ''' </summary>
-    Public Function TextJoinEx(ByVal range, Optional ByVal delimiter As String = "", Optional ByVal ignoreBlank As Boolean = True, Optional ByVal ignoreRepeat As Boolean = True, Optional ByVal ignoreMerge As Boolean = True, Optional ByVal isByRow As Boolean = True)
+    Public Function TextJoinEx(ByVal range As Object, Optional ByVal delimiter As String = "", Optional ByVal ignoreBlank As Boolean = True, Optional ByVal ignoreRepeat As Boolean = True, Optional ByVal ignoreMerge As Boolean = True, Optional ByVal isByRow As Boolean = True)
         On Error Resume Next
         Dim rng As Excel.Range
         If TypeName(range).ToLower() = "range" Then
@@ -514,7 +514,7 @@ Partial Public Class UDF
     ''' different cells can each be picked. When fewer values exist than requested, all are returned
     ''' in sheet order.
     ''' </summary>
-    Public Function RandomSampling(ByVal Range, ByVal RandomQty As Integer, Optional ByVal AllowedRepeat As Boolean = True)
+    Public Function RandomSampling(ByVal Range As Object, ByVal RandomQty As Integer, Optional ByVal AllowedRepeat As Boolean = True)
         On Error Resume Next
         If isRangeRef(Range) = False Then
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)

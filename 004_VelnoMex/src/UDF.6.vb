@@ -277,7 +277,7 @@ Partial Public Class UDF
     ''' Decimal Math.Round uses banker's rounding, so 2.5 gives 2 and 3.5 gives 4, unlike Excel
     ''' ROUND.
     ''' </summary>
-    Public Function RoundEx(ByVal orgValue, ByVal n As Integer)
+    Public Function RoundEx(ByVal orgValue As Object, ByVal n As Integer)
         On Error Resume Next
         If IsNothing(orgValue) Or IsNothing(n) Then
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)

@@ -8,7 +8,7 @@ Partial Public Class UDF
     ''' at the start, a negative index counts from the end, and 0 gives "". "a-b,c" split on "-" and
     ''' "," with index -1 gives "c".
     ''' </summary>
-    Public Function TextSplit(ByVal orgString, ByVal index As Integer, ByVal sepor1 As String, Optional ByVal sepor2 As String = "", Optional ByVal sepor3 As String = "", Optional ByVal sepor4 As String = "", Optional ByVal sepor5 As String = "")
+    Public Function TextSplit(ByVal orgString As Object, ByVal index As Integer, ByVal sepor1 As String, Optional ByVal sepor2 As String = "", Optional ByVal sepor3 As String = "", Optional ByVal sepor4 As String = "", Optional ByVal sepor5 As String = "")
         On Error Resume Next
         ' This writes an Application-wide error-checking option on every call.
         GLB.xlApp.ErrorCheckingOptions.EmptyCellReferences = True
@@ -132,7 +132,7 @@ Partial Public Class UDF
     ''' Each sp is "low,high,label". The first section whose inclusive bounds contain the number
     ''' returns its label. With "0,59,fail" and "60,100,pass", 60 gives "pass". No match gives "".
     ''' </summary>
-    Public Function NumSection(ByVal orgValue, ByVal sp1 As String, Optional ByVal sp2 As String = "", Optional ByVal sp3 As String = "", Optional ByVal sp4 As String = "", Optional ByVal sp5 As String = "", Optional ByVal sp6 As String = "", Optional ByVal sp7 As String = "", Optional ByVal sp8 As String = "")
+    Public Function NumSection(ByVal orgValue As Object, ByVal sp1 As String, Optional ByVal sp2 As String = "", Optional ByVal sp3 As String = "", Optional ByVal sp4 As String = "", Optional ByVal sp5 As String = "", Optional ByVal sp6 As String = "", Optional ByVal sp7 As String = "", Optional ByVal sp8 As String = "")
         On Error Resume Next
         orgValue = RngorStr(orgValue, True)
         If String.IsNullOrEmpty(orgValue) Then
@@ -259,7 +259,7 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim arr(,) = area.Value
+        Dim arr(,) As Object = area.Value
         ' A single-cell area does not give a 2-D array and ends here with #N/A.
         If Not (TypeOf arr Is Object(,)) Then
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
@@ -425,7 +425,7 @@ Partial Public Class UDF
     ''' bFirst returns initials only. Otherwise the full pinyin is joined with sepor, and format is
     ''' cast directly to the JPinyin PinyinFormat enum.
     ''' </summary>
-    Public Function PinYin(ByVal orgValue, Optional ByVal bFirst As Boolean = False, Optional ByVal sepor As String = "", Optional ByVal format As Integer = 1)
+    Public Function PinYin(ByVal orgValue As Object, Optional ByVal bFirst As Boolean = False, Optional ByVal sepor As String = "", Optional ByVal format As Integer = 1)
         On Error Resume Next
         Dim str As String = RngorStr(orgValue, True)
         If String.IsNullOrEmpty(str) Then
@@ -613,7 +613,7 @@ Partial Public Class UDF
     ''' end_txt, both markers included. Negative counts search from the end. If the end comes before
     ''' the start, the result is "".
     ''' </summary>
-    Public Function CutMid(ByVal orgString, ByVal start_index As Integer, ByVal start_txt As String, ByVal end_index As Integer, ByVal end_txt As String)
+    Public Function CutMid(ByVal orgString As Object, ByVal start_index As Integer, ByVal start_txt As String, ByVal end_index As Integer, ByVal end_txt As String)
         On Error Resume Next
         GLB.xlApp.ErrorCheckingOptions.EmptyCellReferences = True
         Dim str As String = RngorStr(orgString, True)
@@ -668,7 +668,7 @@ Partial Public Class UDF
     ''' characters after the marker. For "ab-cdef" with the marker "-" at index 2: 2 gives "cd", -1
     ''' gives "b", 0 gives "-cdef".
     ''' </summary>
-    Public Function CutMid2(ByVal orgString, ByVal start_index As Integer, ByVal start_txt As String, Optional ByVal num_chars As Integer = 0)
+    Public Function CutMid2(ByVal orgString As Object, ByVal start_index As Integer, ByVal start_txt As String, Optional ByVal num_chars As Integer = 0)
         On Error Resume Next
         GLB.xlApp.ErrorCheckingOptions.EmptyCellReferences = True
         Dim str As String = RngorStr(orgString, True)
@@ -732,7 +732,7 @@ Partial Public Class UDF
     ''' returns the groups of the first match: Index 0 joins groups 1 onward, and other values pick
     ''' a group number or count from the end.
     ''' </summary>
-    Public Function RegexRlt(ByVal Str, ByVal Patt As String, ByVal ActionID As Integer, Optional ByVal RepStr As Object = "", Optional ByVal Index As Integer = 0, Optional ByVal Sep As String = "")
+    Public Function RegexRlt(ByVal Str As Object, ByVal Patt As String, ByVal ActionID As Integer, Optional ByVal RepStr As Object = "", Optional ByVal Index As Integer = 0, Optional ByVal Sep As String = "")
         On Error Resume Next
         ' Because of On Error Resume Next, a failing step such as an index with no match leaves
         ' this empty string.
@@ -786,7 +786,7 @@ Partial Public Class UDF
     ''' makes its index a 1-based character position instead. For "abcdef" with positions 2 and 4
     ''' the result is "aef".
     ''' </summary>
-    Public Function DelMid(ByVal orgString, ByVal start_index As Integer, ByVal start_txt As String, ByVal end_index As Integer, ByVal end_txt As String)
+    Public Function DelMid(ByVal orgString As Object, ByVal start_index As Integer, ByVal start_txt As String, ByVal end_index As Integer, ByVal end_txt As String)
         On Error Resume Next
         GLB.xlApp.ErrorCheckingOptions.EmptyCellReferences = True
         Dim str As String = RngorStr(orgString, True)
@@ -843,7 +843,7 @@ Partial Public Class UDF
     ''' characters before it. A positive value deletes that many after the marker. For "abcdef" with
     ''' start 2, no marker and 2, the result is "abef". With start 3 and -1 the result is "acdef".
     ''' </summary>
-    Public Function DelMidLength(ByVal orgString, ByVal start_index As Integer, Optional ByVal start_txt As String = "", Optional ByVal num_chars As Integer = 0)
+    Public Function DelMidLength(ByVal orgString As Object, ByVal start_index As Integer, Optional ByVal start_txt As String = "", Optional ByVal num_chars As Integer = 0)
         On Error Resume Next
         GLB.xlApp.ErrorCheckingOptions.EmptyCellReferences = True
         Dim str As String = RngorStr(orgString, True)
@@ -912,7 +912,7 @@ Partial Public Class UDF
     ''' marker; otherwise the text is inserted before it. "abc" with start 2 and "X" gives "abXc",
     ''' or "aXbc" when isRight is False.
     ''' </summary>
-    Public Function InsertMid(ByVal orgString, ByVal start_index As Integer, ByVal start_txt As String, ByVal insert_text, Optional ByVal isRight As Boolean = True)
+    Public Function InsertMid(ByVal orgString As Object, ByVal start_index As Integer, ByVal start_txt As String, ByVal insert_text As Object, Optional ByVal isRight As Boolean = True)
         On Error Resume Next
         GLB.xlApp.ErrorCheckingOptions.EmptyCellReferences = True
         Dim str As String = RngorStr(orgString, True)

@@ -45,7 +45,7 @@ Partial Public Class UDF
     ''' Draws a barcode picture over outRange as a side effect and returns "". code_type 0 to 7
     ''' selects the symbology. Any other value, or an encoder returning no image, gives #N/A.
     ''' </summary>
-    Public Function QRCodeZXing(ByVal oneCell, ByVal outRange As Excel.Range, ByVal code_type As Integer, Optional ByVal width As Integer = 100, Optional ByVal height As Integer = 100)
+    Public Function QRCodeZXing(ByVal oneCell As Object, ByVal outRange As Excel.Range, ByVal code_type As Integer, Optional ByVal width As Integer = 100, Optional ByVal height As Integer = 100)
         On Error Resume Next
         ' This writes an Application-wide error-checking option on every call.
         GLB.xlApp.ErrorCheckingOptions.EmptyCellReferences = False

@@ -8,7 +8,7 @@ Partial Public Class UDF
     ''' numbers 1 to 360. Every later row holds its own value over its span of degrees and 0
     ''' everywhere else.
     ''' </summary>
-    Public Function AssistSR(ByVal area, ByVal type As Integer, Optional ByVal index As Integer = 0)
+    Public Function AssistSR(ByVal area As Object, ByVal type As Integer, Optional ByVal index As Integer = 0)
 
         On Error Resume Next
         If isRangeRef(area) = False Then                                    '参数不正确
@@ -16,7 +16,7 @@ Partial Public Class UDF
         End If
 
         Dim objArea As Excel.Range = area
-        Dim arrRows(,) = area.value
+        Dim arrRows(,) As Object = area.value
         Dim columnsCount As Long = objArea.Columns.Count
         Dim rowsCount As Long = objArea.Rows.Count
         If columnsCount < 2 Or rowsCount < 2 Then
@@ -86,7 +86,7 @@ Partial Public Class UDF
 
 
     '辅助区域构建通用函数，参数：数据区域、返回行列标识、返回索引
-    Public Function AssistMR(ByVal area, Optional ByVal index As Integer = 0)
+    Public Function AssistMR(ByVal area As Object, Optional ByVal index As Integer = 0)
 
         On Error Resume Next
         If isRangeRef(area) = False Then                                    '参数不正确
@@ -95,7 +95,7 @@ Partial Public Class UDF
 
         Dim arr
         Dim aRange As Excel.Range = area
-        Dim arrRows(,) = aRange.Value
+        Dim arrRows(,) As Object = aRange.Value
         Dim columnsCount As Long = aRange.Columns.Count
         Dim rowsCount As Long = aRange.Rows.Count
 
