@@ -15,14 +15,18 @@ Namespace Microsoft.Office.Interop.Excel
                 Return Items().Count
             End Get
         End Property
-        Default Public ReadOnly Property Item(Index As Object) As T
+        ' As in Excel's type library: Item is a method (C# calls .Item(i)) and _Default the default property.
+        Default Public ReadOnly Property _Default(Index As Object) As T
             Get
-                If TypeOf Index Is String Then Return ByName(CStr(Index))
-                Dim i = CInt(Index)
-                If i < 1 OrElse i > Items().Count Then Throw New COMException("The index into the specified collection is out of bounds.")
-                Return Items()(i - 1)
+                Return Item(Index)
             End Get
         End Property
+        Public Function Item(Index As Object) As T
+            If TypeOf Index Is String Then Return ByName(CStr(Index))
+            Dim i = CInt(Index)
+            If i < 1 OrElse i > Items().Count Then Throw New COMException("The index into the specified collection is out of bounds.")
+            Return Items()(i - 1)
+        End Function
         Protected Overridable Function ByName(name As String) As T
             Throw New COMException("The item with the specified name wasn't found.")
         End Function

@@ -38,6 +38,9 @@ Namespace Microsoft.Office.Tools
 
         Protected Sub New()
         End Sub
+        ''' <summary>The constructor VSTO's generated ThisAddIn calls; the factory and ids are not needed here.</summary>
+        Protected Sub New(factory As Object, serviceProvider As IServiceProvider, primaryCookie As String, identifier As String)
+        End Sub
         Protected Sub New(factory As Factory, serviceProvider As IServiceProvider, primaryCookie As String, identifier As String)
         End Sub
 
