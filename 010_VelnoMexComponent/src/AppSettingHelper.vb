@@ -4,6 +4,12 @@ Imports VelnoMex.Utils
 Imports Newtonsoft.Json.Linq
 
 Public Class AppSettingHelper
+    Public Const SECTION_MAINWIN As String = "MainWin"
+    Public Const KEY_EnableUndo As String = "EnableUndo"
+    Public Const KEY_IsShowSaveTip As String = "IsShowSaveTip"
+    Public Const config_ControlSet As String = "ControlSet"
+    Public Const config_AutoSaveUserFormSetting As String = "AutoSaveUserFormSetting"
+
 
     ''' <summary>
     ''' Resolved once when the class is first used, so the file always sits beside the program,

@@ -5,7 +5,7 @@ Public Class AreaHtSelect
     End Sub
 
     Public Function GetUsedRange(ws As Microsoft.Office.Interop.Excel.Worksheet) As Microsoft.Office.Interop.Excel.Range
-        GetUsedRange = Utils.RangeHelper.GetUsedRange(ws, Constant.GLB.onlyDataArea)
+        GetUsedRange = RangeHelper.GetUsedRange(ws, Constant.GLB.onlyDataArea)
     End Function
     ''' <summary>
     ''' Here b2 is the tail row count. With 10 used rows, header 2 and tail 1, this gives rows 3 to
@@ -16,7 +16,7 @@ Public Class AreaHtSelect
         Dim i1 As Integer = Convert.ToInt32(Me.b1.Value)
         Dim i2 As Integer = Convert.ToInt32(Me.b2.Value)
 
-        Dim r0 As Microsoft.Office.Interop.Excel.Range = Utils.RangeHelper.GetUsedRange(ws, Constant.GLB.onlyDataArea)
+        Dim r0 As Microsoft.Office.Interop.Excel.Range = RangeHelper.GetUsedRange(ws, Constant.GLB.onlyDataArea)
 
 
         ' At least one data row must remain, otherwise Nothing.

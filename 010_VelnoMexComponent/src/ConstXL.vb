@@ -45,6 +45,7 @@ Public Enum CellType
     Formula_Logic
     Formula_Number
     Formula_Text
+    [Default]
 End Enum
 
 

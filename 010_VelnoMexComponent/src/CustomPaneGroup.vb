@@ -109,6 +109,34 @@ Partial Public Class CustomPaneGroup
         GLB.xlRibbonUI.InvalidateControl(m_ToggleBtnName)
     End Function
 
+    ''' <summary>
+    ''' 挂上 / 取下 Excel 事件处理（XL_* 方法）
+    ''' </summary>
+    Private Sub StartExcelEvent()
+        StopExcelEvent()
+        AddHandler GLB.xlApp.WindowActivate, AddressOf Xl_WindowActivate
+        AddHandler GLB.xlApp.SheetSelectionChange, AddressOf XL_SheetSelectionChange
+        AddHandler GLB.xlApp.SheetActivate, AddressOf XL_SheetActivate
+        AddHandler GLB.xlApp.NewWorkbook, AddressOf XL_NewWorkbook
+        AddHandler GLB.xlApp.WorkbookOpen, AddressOf XL_WorkbookOpen
+        AddHandler GLB.xlApp.WorkbookActivate, AddressOf XL_WorkbookActivate
+        AddHandler GLB.xlApp.WorkbookDeactivate, AddressOf XL_WorkbookDeactivate
+        AddHandler GLB.xlApp.WorkbookBeforeSave, AddressOf XL_WorkbookBeforeSave
+        AddHandler GLB.xlApp.WorkbookBeforeClose, AddressOf XL_WorkbookBeforeClose
+    End Sub
+
+    Private Sub StopExcelEvent()
+        RemoveHandler GLB.xlApp.WindowActivate, AddressOf Xl_WindowActivate
+        RemoveHandler GLB.xlApp.SheetSelectionChange, AddressOf XL_SheetSelectionChange
+        RemoveHandler GLB.xlApp.SheetActivate, AddressOf XL_SheetActivate
+        RemoveHandler GLB.xlApp.NewWorkbook, AddressOf XL_NewWorkbook
+        RemoveHandler GLB.xlApp.WorkbookOpen, AddressOf XL_WorkbookOpen
+        RemoveHandler GLB.xlApp.WorkbookActivate, AddressOf XL_WorkbookActivate
+        RemoveHandler GLB.xlApp.WorkbookDeactivate, AddressOf XL_WorkbookDeactivate
+        RemoveHandler GLB.xlApp.WorkbookBeforeSave, AddressOf XL_WorkbookBeforeSave
+        RemoveHandler GLB.xlApp.WorkbookBeforeClose, AddressOf XL_WorkbookBeforeClose
+    End Sub
+
     Protected Overridable Sub Pane_VisibleChanged(sender As Object, e As EventArgs)
 
         Dim pane As Microsoft.Office.Tools.CustomTaskPane = sender

@@ -30,7 +30,7 @@ Public Class ExcelShape
                         res.Add(sp)
                     End If
                     If sp.Type = Office.MsoShapeType.msoGroup Then
-                        For Each spc In sp.GroupItems
+                        For Each spc As Excel.Shape In sp.GroupItems
                             If spc.Type = Office.MsoShapeType.msoPicture Or spc.Type = Office.MsoShapeType.msoLinkedPicture Then
                                 res.Add(spc)
                             End If
@@ -135,7 +135,7 @@ Public Class ExcelShape
                     count += 1
                 End If
                 If sp.Type = Office.MsoShapeType.msoGroup Then
-                    For Each spc In sp.GroupItems
+                    For Each spc As Excel.Shape In sp.GroupItems
                         If spc.Type = Office.MsoShapeType.msoPicture Or spc.Type = Office.MsoShapeType.msoLinkedPicture Then
                             count += 1
                         End If
@@ -232,7 +232,7 @@ Public Class ExcelShape
                 If sp.Type = Office.MsoShapeType.msoGroup Then
                     Dim sre = ws.Application.Intersect(tar, sp.TopLeftCell)
                     If sre IsNot Nothing Then
-                        For Each spc In sp.GroupItems
+                        For Each spc As Excel.Shape In sp.GroupItems
                             If spc.Type = Office.MsoShapeType.msoPicture Or spc.Type = Office.MsoShapeType.msoLinkedPicture Then
                                 count += 1
                             End If
@@ -987,11 +987,11 @@ Public Class ExcelShape
             If imgInfoWithPaths.Count > 0 Then
                 Dim maxConcurrent = Math.Min(8, imgInfoWithPaths.Count)
                 Using semaphore = New Threading.SemaphoreSlim(maxConcurrent)
-                    Dim tasks = New List(Of Task)()
+                    Dim tasks = New List(Of System.Threading.Tasks.Task)()
                     For Each tuple In imgInfoWithPaths
                         tasks.Add(FillImageDataAsync(tuple.imgInfo, tuple.pathOrUrl, semaphore, cancellationToken))
                     Next
-                    Await Task.WhenAll(tasks).ConfigureAwait(False)
+                    Await System.Threading.Tasks.Task.WhenAll(tasks).ConfigureAwait(False)
                 End Using
             End If
 
@@ -1059,7 +1059,7 @@ Public Class ExcelShape
     End Function
 
     ' 辅助方法：异步读取单个图片（支持本地和网络文件）
-    Private Shared Async Function FillImageDataAsync(imgInfo As ExcelObjectDefine.CellImageInfo, pathOrUrl As String, semaphore As Threading.SemaphoreSlim, cancellationToken As Threading.CancellationToken) As Task
+    Private Shared Async Function FillImageDataAsync(imgInfo As ExcelObjectDefine.CellImageInfo, pathOrUrl As String, semaphore As Threading.SemaphoreSlim, cancellationToken As Threading.CancellationToken) As System.Threading.Tasks.Task
         Await semaphore.WaitAsync(cancellationToken).ConfigureAwait(False)
         Try
             Try

@@ -38,7 +38,7 @@ Public Class FunctionsManager
             _funLst.AddRange(funDic.Values.ToArray)
             Return True
         Catch ex As Exception
-            Log.Err(ex.ToString)
+            Utils.Log.Err(ex.ToString)
             Return False
         End Try
     End Function

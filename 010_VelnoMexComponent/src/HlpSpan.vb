@@ -1,6 +1,6 @@
 Imports System.Windows.Forms.VisualStyles
 
-Friend Class HlpSpan
+Public Class SplitButton
     Inherits Label
 
     Public m_bkColor As Color = Color.Transparent
@@ -10,6 +10,11 @@ Friend Class HlpSpan
     Public m_bSelected As Boolean = False
 
     Private m_enableHover As Boolean = True
+
+    ''' <summary>
+    ''' 设计器写入的按钮属性；Label 无视觉样式背景，值只保存
+    ''' </summary>
+    Public Property UseVisualStyleBackColor As Boolean
 
     Public Property EnableHover() As Boolean
         Get
@@ -36,7 +41,7 @@ Friend Class HlpSpan
            Or ControlStyles.UserPaint, True)
 
         AutoSize = False
-        Me.TextAlign = ContentAlignment.MiddleCenter
+        Me.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
 
     End Sub
 
@@ -354,7 +359,7 @@ Friend Class HlpSpan
                             item.Size = New Size(ItemWidth - 1, ItemHeight * _ItemHeightFactor)
                         End If
 
-                        item.TextAlign = ContentAlignment.MiddleCenter
+                        item.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
                         heig = heig + item.Height
                     End If
                 Next

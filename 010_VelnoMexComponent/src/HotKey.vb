@@ -12,5 +12,13 @@ Public Class HotKey
     Public kc As KeyCombine
     Public msgHandler As HotKeyMsgHandler
     Public isRemoveAble As Boolean
+    Public isEnable As Boolean
+    Public isSystemHotKey As Boolean
+
+    Public Function Clone() As HotKey
+        Dim hk = CType(MemberwiseClone(), HotKey)
+        If kc IsNot Nothing Then hk.kc = kc.Clone()
+        Return hk
+    End Function
 
 End Class

@@ -131,12 +131,12 @@ Public Class HotKeyManagr
     Public Shared Function ShowEditHotkeyDialog(Optional funName As String = "", Optional hotKeyText As String = "") As Boolean
         On Error Resume Next
         Dim hkm As New HotKeyInput
-        hkm.setFuncName(funName)
-        hkm.setDefaultkc(hotKeyText)
+        hkm.ActName = funName
+        hkm.ActMethod = hotKeyText
         If hkm.ShowDialog() <> DialogResult.OK Then Return False
         ' Maps each hotkey name to its key text. A name that is missing from it is treated as
         ' deleted.
-        Dim rlt As Dictionary(Of String, String) = hkm.getKc
+        Dim rlt As Dictionary(Of String, String) = hkm.YqMiuhfFbI
 
         ' 如果返回的是true，则遍历设置键值
 

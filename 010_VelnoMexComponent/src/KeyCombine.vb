@@ -124,6 +124,10 @@ Public Class KeyCombine
     End Function
 
 
+    Public Function Clone() As KeyCombine
+        Return CType(MemberwiseClone(), KeyCombine)
+    End Function
+
     Public Function Equal(kc As KeyCombine) As Boolean
         If isAlt = kc.isAlt And isControl = kc.isControl And isShift = kc.isShift And nkey = kc.nkey Then Return True
         Return False

@@ -19,6 +19,10 @@ Public Class MultiAreaDatar
 
 #Region "变量定义"
     ''' <summary>
+    ''' rectData 的起始下标（行列都从 1 开始）
+    ''' </summary>
+    Public Const START As Integer = 1
+    ''' <summary>
     ''' 选区
     ''' </summary>
     Private selectionRange As Excel.Range = Nothing

@@ -94,7 +94,7 @@ Public Class NoviceTip
 			path.AddLine(rect.X, CSng(rect.Height * 3 / 5) - radius, rect.X, radius)
 
 			path.CloseFigure()
-			Dim m = New Matrix()
+			Dim m = New Drawing2D.Matrix()
 			' The body is shifted down by the same 40 pixels so it sits where the up-pointing body
 			' does, and the pointer ends near the bottom edge.
 			m.Translate(0, andingTriRect)

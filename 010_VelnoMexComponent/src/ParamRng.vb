@@ -12,7 +12,7 @@ Public Class ParamRng
     ''' <summary>
     ''' Starts as a new MultiAreaDatar, so AreaOpear is not Nothing unless a caller assigns Nothing.
     ''' </summary>
-    Private m_mAreaData As VelnoMex.Utils.MultiAreaDatar = New VelnoMex.Utils.MultiAreaDatar()
+    Private m_mAreaData As MultiAreaDatar = New MultiAreaDatar()
 
 
     ''' <summary>
@@ -38,8 +38,8 @@ Public Class ParamRng
     ''' <summary>
     ''' 保存数据的读取数据
     ''' </summary>
-    Public Property AreaOpear As VelnoMex.Utils.MultiAreaDatar
-        Set(value As VelnoMex.Utils.MultiAreaDatar)
+    Public Property AreaOpear As MultiAreaDatar
+        Set(value As MultiAreaDatar)
             m_mAreaData = value
         End Set
         Get

@@ -1947,7 +1947,7 @@ Public Class RangeHelper
     ''' <param name="Type">0 公式 1 数值 2文本 4 逻辑值 8 引用 16 错误值 64 常量数组 </param>
     ''' <returns>返回所选地址</returns>
     ''' <remarks></remarks>
-    Public Shared Function InputBoxRange(curForm As Windows.Forms.Form, Optional Prompt As String = "", Optional Title As String = "",
+    Public Shared Function InputBoxRange(curForm As System.Windows.Forms.Form, Optional Prompt As String = "", Optional Title As String = "",
                                     Optional DefaultTxt As String = "",
                                     Optional Type As Integer = 8) As Excel.Range
         On Error Resume Next
@@ -1978,11 +1978,11 @@ Public Class RangeHelper
     ''' <param name="Title"></param>
     ''' <param name="DefaultTxt"></param>
     ''' <remarks></remarks>
-    Public Shared Function InputBoxRange(curForm As Windows.Forms.Form, KeepMinimizeForm As Boolean, Optional Prompt As String = "", Optional Title As String = "",
+    Public Shared Function InputBoxRange(curForm As System.Windows.Forms.Form, KeepMinimizeForm As Boolean, Optional Prompt As String = "", Optional Title As String = "",
                                     Optional DefaultTxt As String = "") As Excel.Range
         On Error Resume Next
         If curForm IsNot Nothing Then
-            curForm.WindowState = Windows.Forms.FormWindowState.Minimized
+            curForm.WindowState = System.Windows.Forms.FormWindowState.Minimized
             curForm.Visible = False
         End If
         Dim re As Excel.Range = GLB.xlApp.InputBox(Prompt, Title, DefaultTxt,
@@ -1992,7 +1992,7 @@ Public Class RangeHelper
         ' KeepMinimizeForm is False.
         If curForm IsNot Nothing Then
             If Not KeepMinimizeForm Then
-                curForm.WindowState = Windows.Forms.FormWindowState.Normal
+                curForm.WindowState = System.Windows.Forms.FormWindowState.Normal
             End If
         End If
         Return re

@@ -172,7 +172,7 @@ Public Class Report
             AddItem(ReportMsgType.Success, Me.MsgLst.Count + 1, info, rng.Worksheet.Name & "!" & rng.Address(False, False), wb.FullName)
         End If
     End Sub
-    Public Sub AddSuccess(info As String, rci As Utils.ReportCellInfo)
+    Public Sub AddSuccess(info As String, rci As ReportCellInfo)
         If rci Is Nothing Then
             AddItem(ReportMsgType.Success, Me.MsgLst.Count + 1, info, "", "")
         Else
@@ -196,7 +196,7 @@ Public Class Report
             AddItem(ReportMsgType.Tip, Me.MsgLst.Count + 1, info, rng.Worksheet.Name & "!" & rng.Address(False, False), wb.FullName)
         End If
     End Sub
-    Public Sub AddTip(info As String, rci As Utils.ReportCellInfo)
+    Public Sub AddTip(info As String, rci As ReportCellInfo)
         If rci Is Nothing Then
             AddItem(ReportMsgType.Tip, Me.MsgLst.Count + 1, info, "", "")
         Else
@@ -220,7 +220,7 @@ Public Class Report
             AddItem(ReportMsgType.Warning, Me.MsgLst.Count + 1, info, rng.Worksheet.Name & "!" & rng.Address(False, False), wb.FullName)
         End If
     End Sub
-    Public Sub AddWarning(info As String, rci As Utils.ReportCellInfo)
+    Public Sub AddWarning(info As String, rci As ReportCellInfo)
         If rci Is Nothing Then
             AddItem(ReportMsgType.Warning, Me.MsgLst.Count + 1, info, "", "")
         Else
@@ -244,7 +244,7 @@ Public Class Report
             AddItem(ReportMsgType.Err, Me.MsgLst.Count + 1, info, rng.Worksheet.Name & "!" & rng.Address(False, False), wb.FullName)
         End If
     End Sub
-    Public Sub AddError(info As String, rci As Utils.ReportCellInfo)
+    Public Sub AddError(info As String, rci As ReportCellInfo)
         If rci Is Nothing Then
             AddItem(ReportMsgType.Err, Me.MsgLst.Count + 1, info, "", "")
         Else

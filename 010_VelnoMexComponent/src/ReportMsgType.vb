@@ -6,4 +6,5 @@ Public Enum ReportMsgType
     Tip = 1
     Warning = 2
     Err = 3
+    Info = Tip
 End Enum

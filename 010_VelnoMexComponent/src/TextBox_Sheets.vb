@@ -60,6 +60,10 @@ Public Class TextBox_Sheets
 
 		Return lstWS
 	End Function
+
+	Public Function GetSelectedAllWorkSheets() As List(Of Excel.Worksheet)
+		Return GetSheets()
+	End Function
 	Private Sub SelectWS()
 		Dim frmWs As New SheetsSelectForm
 		frmWs.StartPosition = FormStartPosition.CenterParent

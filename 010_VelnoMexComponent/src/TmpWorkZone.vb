@@ -31,6 +31,15 @@ Public Class TmpWorkZone
         Return tmpWb.Worksheets(1)
     End Function
 
+    ''' <summary>
+    ''' 新建临时工作簿（模板打不开时用）
+    ''' </summary>
+    Private Shared Function GenTmpWb() As Workbook
+        Dim wb As Workbook = xlApp.Workbooks.Add()
+        AddHandler xlApp.WorkbookBeforeClose, AddressOf TmpWb_BeforeClose
+        Return wb
+    End Function
+
     Public Shared Sub ClearTmpWs()
         WorkSheetHelper.ClearSheet(tmpWs)
     End Sub

@@ -151,7 +151,7 @@ Public Class UserFormSettingMag
             ' and is only logged.
             For Each ci In scm.ctrlLst
                 Dim sCtrlName As String = ci.Name
-                For Each pv In ci.PropLst
+                For Each pv As PropValue In ci.PropLst
                     scm.SetCtrlInfo(fm, sCtrlName, pv)
                 Next
             Next

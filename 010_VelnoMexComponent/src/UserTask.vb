@@ -296,7 +296,7 @@ Public Class UserTask
         End If
         Try
             If Backup.BakState = BakState.Saved Then
-                Backup.DoOK(_title)
+                Backup.Backup_DoOK(_title)
             End If
             If _model IsNot Nothing Then
                 ' Records opened without a form get a close time; form records get a complete
@@ -344,7 +344,7 @@ Public Class UserTask
         End If
         Try
             If Backup.BakState = BakState.Saved Then
-                Backup.DoOK(_title)
+                Backup.Backup_DoOK(_title)
             End If
             If _model IsNot Nothing Then
                 If String.IsNullOrEmpty(_model.FormName) Then
@@ -377,7 +377,7 @@ Public Class UserTask
         End If
         Try
             If Backup.BakState = BakState.Saved Then
-                Backup.DoOK(_title)
+                Backup.Backup_DoOK(_title)
             End If
 
             If _model IsNot Nothing Then

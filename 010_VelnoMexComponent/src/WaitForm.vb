@@ -223,6 +223,15 @@ Public Class WaitForm
 
     End Sub
 
+    ''' <summary>
+    ''' 用户是否已请求停止（点了取消）
+    ''' </summary>
+    Public ReadOnly Property isStop As Boolean
+        Get
+            Return Waiter.IsUserCancel
+        End Get
+    End Property
+
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         SetUserCancel()
     End Sub

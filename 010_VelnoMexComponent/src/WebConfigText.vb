@@ -47,6 +47,13 @@ Public Class WebConfigText
         Return False
     End Function
 
+    ''' <summary>
+    ''' 记录连接信息（level 越大越严重）
+    ''' </summary>
+    Private Sub putInfoServer(msg As String, level As Integer)
+        Utils.Log.Info($"[{level}] {msg}")
+    End Sub
+
     Private Sub ShowAuthContent()
         Dim url As String = "http://www.service.example/home/auth.api." '应用程序URL
 

@@ -11,6 +11,20 @@ Public Enum RangeAddressStyle
     Range
     WsRange
     WbWsRange
+    Default_Address
+    R1C1
+    AbsoluteRowAndColumn
+    Normal
+    XY
+    ModuleCA
+    WorkbookNameRange
+    DollarSign_In_Row_And_Col
+    Absolute
+    A1
+    TwoTextbox
+    Relative
+    A1_Row_Column
+    Both
 End Enum
 
 Public Enum WriteRngFmt
@@ -23,6 +37,16 @@ Public Enum AppFastType
     None
     Normal
     All
+    Fast
+    NoEvent
+    Multi
+    Selection
+    [On]
+    Media
+    HugeData
+    Formula
+    ExcelApp
+    Calculate
 End Enum
 
 ''' <summary>
@@ -84,6 +108,34 @@ Public Enum CheckCond
     MoreOneCols = 106
     HasDataTable = 107
     IsBlank = 108
+
+    Is_PrgRng
+    IsRow16384
+    IsRow1048576
+    SheetName
+    OneCell
+    NotMatch
+    NonEmpty
+    NoDiv
+    MatchFirstCellWorksheet
+    MatchFirstCellWorkbook
+    Is_WriteableRng
+    Is_FrmRng
+    ExpandedArea
+    Delimited
+    CheckMatch_Sheet
+    CellWrite
+    CB_Cell_Empty
+    MultiArea = MoreAreas
+    IsMerge = HasMergeCells
+    WorkSheet_Protect = SheetProtected
+    Selectiion_MultiArea = MoreAreas
+    MergedCell = HasMergeCells
+    MergeCells = HasMergeCells
+    IsMultiArea = MoreAreas
+    HasMergeCell = HasMergeCells
+    Formula = HasFormula
+    CellProtect = RangeProtected
 
 End Enum
 

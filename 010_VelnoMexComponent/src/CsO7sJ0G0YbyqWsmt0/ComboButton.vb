@@ -9,13 +9,11 @@ Imports System.Drawing.Design
 Imports System.Windows.Forms
 Imports System.Runtime.InteropServices
 
-Namespace Global.CsO7sJ0G0YbyqWsmt0
-
 ''' <summary>
 ''' A label used as a button with an optional drop-down menu. While no drop-down is set, focus and
 ''' mouse events go straight to Label.
 ''' </summary>
-Friend Class ComboButton
+Public Class HelpSpan
     Inherits Label
 
     Public baseTopColor As Color
@@ -38,8 +36,47 @@ Friend Class ComboButton
 
     Shared Sub New()
         ' For example, a 2 px 3D border gives 4.
-        ComboButton._splitButtonDefaultWidth = (SystemInformation.Border3DSize.Width * 2)
+        HelpSpan._splitButtonDefaultWidth = (SystemInformation.Border3DSize.Width * 2)
     End Sub
+
+    ''' <summary>
+    ''' 悬停变色（同 UseHoverColor）
+    ''' </summary>
+    Public Property Dynamic As Boolean
+        Get
+            Return UseHoverColor
+        End Get
+        Set(value As Boolean)
+            UseHoverColor = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' 下拉菜单（同 SplitMenuStrip）
+    ''' </summary>
+    Public Property SpanMenuStrip As ContextMenuStrip
+        Get
+            Return SplitMenuStrip
+        End Get
+        Set(value As ContextMenuStrip)
+            SplitMenuStrip = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' 菜单行高系数（同 ContextMenuStripRowHeigthFactor）
+    ''' </summary>
+    Public Property ItemHeightFactor As Double
+        Get
+            Return ContextMenuStripRowHeigthFactor
+        End Get
+        Set(value As Double)
+            ContextMenuStripRowHeigthFactor = value
+        End Set
+    End Property
+
+    Public Property ShowNet As Boolean
+    Public Property ParentLabel As Label
 
     Public Property UseHoverColor As Boolean
         Get
@@ -416,5 +453,3 @@ Friend Class ComboButton
 #End Region
 
 End Class
-
-End Namespace

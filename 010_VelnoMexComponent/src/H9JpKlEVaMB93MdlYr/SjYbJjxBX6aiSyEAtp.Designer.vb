@@ -1,7 +1,6 @@
 Imports VelnoMex.Component
-Namespace Global.H9JpKlEVaMB93MdlYr
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Class SjYbJjxBX6aiSyEAtp
+Partial Class HotKeyInput
     Inherits VelnoMex.Component.MyForm
 
     'Form 重写 Dispose，以清理组件列表。
@@ -25,7 +24,7 @@ Partial Class SjYbJjxBX6aiSyEAtp
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SjYbJjxBX6aiSyEAtp))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(HotKeyInput))
         Me.LvFun = New System.Windows.Forms.ListView()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.删除此项ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -236,4 +235,3 @@ Partial Class SjYbJjxBX6aiSyEAtp
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents lblFunName As System.Windows.Forms.Label
 End Class
-End Namespace

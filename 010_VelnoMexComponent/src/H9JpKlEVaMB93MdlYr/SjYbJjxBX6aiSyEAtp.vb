@@ -1,6 +1,5 @@
 Imports VelnoMex.Component
-Namespace Global.H9JpKlEVaMB93MdlYr
-Class SjYbJjxBX6aiSyEAtp
+Class HotKeyInput
     Property ActName As String = ""
     Property ActMethod As String = ""
     Public YqMiuhfFbI As New Dictionary(Of String, String)
@@ -208,4 +207,3 @@ Class SjYbJjxBX6aiSyEAtp
         End If
     End Sub
 End Class
-End Namespace

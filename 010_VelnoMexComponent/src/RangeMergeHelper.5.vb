@@ -6,7 +6,6 @@ Imports VelnoMex.Constant
 Imports System.Math
 Imports Aspose
 
-Namespace VelnoMex.Utils
     ''' <summary>
     ''' 工作表副本选区表达式的区域合并Helper方法
     ''' </summary>
@@ -133,4 +132,3 @@ Namespace VelnoMex.Utils
         End Function
 
     End Class
-End Namespace
