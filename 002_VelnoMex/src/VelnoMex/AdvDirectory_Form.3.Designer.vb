@@ -49,5 +49,19 @@ Partial Class AdvDirectory_Form
     Friend WithEvents PictureInfo9 As VelnoMex.Component.PictureInfo
     Friend WithEvents Label22 As System.Windows.Forms.Label
     Friend WithEvents Textbox_rng1 As VelnoMex.Component.Textbox_rng
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents CtlNum6 As VelnoMex.Component.CtlNum
+    Friend WithEvents Textbox_rng6 As VelnoMex.Component.Textbox_rng
+    Friend WithEvents targetText As VelnoMex.Component.Textbox_rng
+    Friend WithEvents sourceText As VelnoMex.Component.Textbox_rng
+    Friend WithEvents Textbox_rng5 As VelnoMex.Component.Textbox_rng
+    Friend WithEvents Textbox_rng3 As VelnoMex.Component.Textbox_rng
+    Friend WithEvents Textbox_rng2 As VelnoMex.Component.Textbox_rng
+    Friend WithEvents CtlNum4 As VelnoMex.Component.CtlNum
+    Friend WithEvents Textbox_rng4 As VelnoMex.Component.Textbox_rng
+    Friend WithEvents CtlNum5 As VelnoMex.Component.CtlNum
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
 End Class
 End Namespace

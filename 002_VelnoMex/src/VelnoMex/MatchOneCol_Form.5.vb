@@ -421,5 +421,28 @@ Partial Public Class MatchOneCol_Form
     End Sub
 
 
+
+    ''' <summary>
+    ''' The OK button of each tab. The range boxes are kept in step across the tabs, so tab 0's boxes
+    ''' hold them: multi-result mode, formula mode (type 1 VLOOKUP, type 2 INDEX/MATCH) or values.
+    ''' </summary>
+    Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click, btnOk1.Click, btnOk2.Click
+        Dim i As Integer = tabSingleFind.SelectedIndex
+        Dim tarCond As Range = txtRngCondDes.GetRange(), srcCond As Range = txtRngCondSource.GetRange()
+        Dim srcData As Range = txtRngData.GetRange(), tarWrite As Range = txtRngRlt.GetRange()
+        If tarCond Is Nothing OrElse srcCond Is Nothing OrElse srcData Is Nothing OrElse tarWrite Is Nothing Then
+            Task.ShowError(ResKey.FailedMsg, MsgBoxStyle.OkOnly, Text)
+            Exit Sub
+        End If
+        If {ckMulResult, ckMulResult1, ckMulResult2}(i).Checked Then
+            DoMatchMulOneRng(tarCond, srcCond, tarWrite, srcData, Text)
+        ElseIf {ckFormula, ckFormula1, ckFormula2}(i).Checked AndAlso {cmbFormula, cmbFormula1, cmbFormula2}(i).SelectedIndex = 0 Then
+            FillLookupFormula(tarCond, srcCond, tarWrite, srcData, srcCond.Worksheet.Name)
+        ElseIf {ckFormula, ckFormula1, ckFormula2}(i).Checked Then
+            Match1Col_Base(tarCond, srcCond, tarWrite, srcData, Text)
+        Else
+            SingleTestM(tarCond, srcCond, tarWrite, srcData, Text)
+        End If
+    End Sub
 End Class
 End Namespace

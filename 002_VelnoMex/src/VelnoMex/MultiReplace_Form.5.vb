@@ -379,5 +379,14 @@ Partial Public Class MultiReplace_Form
     End Sub
 
 
+    Private Sub ckFormula_CheckedChanged(sender As Object, e As EventArgs) Handles ckFormula.CheckedChanged
+        ' Value and Formula are never both on (see ckValue_CheckedChanged).
+        If Me.ckFormula.Checked Then Me.ckValue.Checked = False
+    End Sub
+
+    Private Sub ckDateTime_CheckedChanged(sender As Object, e As EventArgs) Handles ckDateTime.CheckedChanged
+        ' Font and date-time options are exclusive (see ckFont_CheckedChanged).
+        If Me.ckDateTime.Checked Then Me.ckFont.Checked = False
+    End Sub
 End Class
 End Namespace

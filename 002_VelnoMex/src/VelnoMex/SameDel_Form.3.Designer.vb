@@ -49,5 +49,23 @@ Partial Class SameDel_Form
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents cmbSave4 As System.Windows.Forms.ComboBox
     Friend WithEvents PictureInfo5 As VelnoMex.Component.PictureInfo
+    Friend WithEvents PanelCount4 As System.Windows.Forms.Panel
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents nudMax4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents nudMin4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents cmbCount4 As System.Windows.Forms.ComboBox
+    Friend WithEvents PanelSave5 As System.Windows.Forms.Panel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cmbSave5 As System.Windows.Forms.ComboBox
+    Friend WithEvents PictureInfo6 As VelnoMex.Component.PictureInfo
+    Friend WithEvents PanelCount5 As System.Windows.Forms.Panel
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents nudMax5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents nudMin5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents cmbCount5 As System.Windows.Forms.ComboBox
 End Class
 End Namespace

@@ -146,17 +146,17 @@ Partial Public Class TextReplace_Form
                     ' With an empty rule grid, the rules come from the original and new ranges
                     ' instead. They must pass the custom-tab checks first, or no preview is made.
                     If Me.dgReplace.Rows.Count = 0 Then
-                        If CheckInf_Custom(False) = False Then
+                        If getOrCheckInnerRng(False) = False Then
                             Exit Sub
                         End If
                         Dim rngSrc As Range = Me.tbRngOriginalCus.GetRange()
                         Dim rngDst As Range = Me.tbRngNewCus.GetRange()
 
-                        replaceRule = GetReplaceRule(rngSrc, rngDst, isContainFont)
+                        replaceRule = getFromRng(rngSrc, rngDst, isContainFont)
 
-                        FillReplaceRule(replaceRule, isContainFont)
+                        addReplaceRule(replaceRule, isContainFont)
                     Else
-                        replaceRule = GetReplaceRuleFromDG()
+                        replaceRule = GetReplaceRule()
                     End If
                     If replaceRule.Count <= 0 Then Exit Sub
                     Dim ws As Worksheet = GLB.xlApp.ActiveSheet
@@ -168,9 +168,9 @@ Partial Public Class TextReplace_Form
                     Dim dr As New MultiAreaDatar
                     dr.Read(rng)
                     If isContainFont Then
-                        ReplaceTxtAndFont(dr, replaceRule)
+                        replaceTextAndFont(dr, replaceRule)
                     Else
-                        ReplaceTxt(dr, replaceRule)
+                        replaceText(dr, replaceRule)
                         dr.Write(rng)
                     End If
                     ' Copying the cell puts the replaced text on the clipboard as RTF with its

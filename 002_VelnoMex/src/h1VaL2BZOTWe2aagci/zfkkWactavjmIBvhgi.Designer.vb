@@ -2,6 +2,21 @@ Namespace h1VaL2BZOTWe2aagci
 Partial Friend Class zfkkWactavjmIBvhgi
 
     Private Shared fTqUgjQolIA As Global.System.Globalization.CultureInfo
+    Private Shared resourceMan As Global.System.Resources.ResourceManager
+
+    ' The class's resource manager, read under both names.
+    Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+        Get
+            If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager(GetType(zfkkWactavjmIBvhgi))
+            Return resourceMan
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property hVDo0JJt1rp() As Global.System.Resources.ResourceManager
+        Get
+            Return ResourceManager
+        End Get
+    End Property
 
     Friend Shared ReadOnly Property TFgoVbex58S() As String
         Get

@@ -3,6 +3,7 @@ Imports System.Net.Http
 Imports System.Text
 Imports Newtonsoft.Json
 Imports VelnoMex.Utils
+Imports VelnoMex.AliAI.DeepSeekR1
 
 Namespace VelnoMex.AliAI.DeepSeekV3
     ''' <summary>
