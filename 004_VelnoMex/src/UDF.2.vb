@@ -79,15 +79,14 @@ Partial Public Class UDF
 
         ' Matches are counted from the top, so duplicates are told apart by their order.
         If nt > 0 Then
-            colIndex -= 1
-            For i As Integer = 0 To UBound(rows) '遍历数组每行
+            For i As Integer = 1 To UBound(rows) '遍历数组每行
                 a2_value_all = ""
                 If ic > 1 Then
                     For ii As Integer = 0 To ic - 1
-                        a2_value_all &= rows(i, ii)
+                        a2_value_all &= rows(i, ii + 1)
                     Next
                 Else
-                    a2_value_all = rows(i, 0)
+                    a2_value_all = rows(i, 1)
                 End If
                 If a2_value_all = a2_value Then
                     cni += 1
@@ -95,16 +94,15 @@ Partial Public Class UDF
                 End If
             Next
         ElseIf nt = -1 Then
-            colIndex -= 1
             Dim strRlt As String = ""
-            For i As Integer = 0 To UBound(rows) '遍历数组每行
+            For i As Integer = 1 To UBound(rows) '遍历数组每行
                 a2_value_all = ""
                 If ic > 1 Then
                     For ii As Integer = 0 To ic - 1
-                        a2_value_all &= rows(i, ii)
+                        a2_value_all &= rows(i, ii + 1)
                     Next
                 Else
-                    a2_value_all = rows(i, 0)
+                    a2_value_all = rows(i, 1)
                 End If
                 If a2_value_all = a2_value Then
                     strRlt &= "," & rows(i, colIndex)
@@ -113,16 +111,15 @@ Partial Public Class UDF
             ' Drops the comma added before the first match.
             Return Right(strRlt, Len(strRlt) - 1)
         Else
-            colIndex -= 1
             ' Searches from the bottom, so the last matching row wins.
-            For i As Integer = UBound(rows) To 0 Step -1 '遍历数组每行
+            For i As Integer = UBound(rows) To 1 Step -1 '遍历数组每行
                 a2_value_all = ""
                 If ic > 1 Then
                     For ii As Integer = 0 To ic - 1
-                        a2_value_all &= rows(i, ii)
+                        a2_value_all &= rows(i, ii + 1)
                     Next
                 Else
-                    a2_value_all = rows(i, 0)
+                    a2_value_all = rows(i, 1)
                 End If
                 If a2_value_all = a2_value Then
                     Return rows(i, colIndex)
