@@ -39,10 +39,9 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>The cells of the range, area by area, row by row; whole rows/columns stop at the used range.</summary>
         Friend Iterator Function CellRC() As IEnumerable(Of Integer())
-            Dim used = Ws.UsedArea()
             For Each a In AreaList
                 Dim b = a
-                If a.Rows * CLng(a.Cols) > 100000 AndAlso Not a.Intersect(used, b) Then Continue For
+                If a.Rows * CLng(a.Cols) > 100000 AndAlso Not a.Intersect(Ws.UsedArea(), b) Then Continue For
                 For r = b.R1 To b.R2
                     For c = b.C1 To b.C2
                         Yield {r, c}
@@ -140,6 +139,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>A scalar fills every cell; an array writes its block from the top-left cell (#N/A beyond its size, as Excel).</summary>
         Private Sub Fill(value As Object, write As Action(Of Integer, Integer, Object))
+            If TypeOf value Is RangeClass Then value = DirectCast(value, RangeClass).Value2
             Dim arr = TryCast(value, Array)
             For Each a In AreaList
                 For r = a.R1 To a.R2
@@ -201,6 +201,13 @@ Namespace Microsoft.Office.Interop.Excel
             If ColumnIndex IsNot Nothing Then
                 Dim c = If(TypeOf ColumnIndex Is String, XlAddr.ColIndex(CStr(ColumnIndex)), CInt(ColumnIndex))
                 Return Sub1(a.R1 + CInt(RowIndex) - 1, a.C1 + c - 1)
+            End If
+            If TypeOf RowIndex Is String AndAlso (ByRows OrElse ByColumns) Then
+                ' Rows("2:4"), Columns("B"), Columns("B:D"): whole rows/columns counted from this range.
+                Dim t = CStr(RowIndex)
+                If Not t.Contains(":") Then t = t & ":" & t
+                Dim w = Ws.RangeOf(t, Nothing).A0
+                Return New RangeClass(Ws, New Area(If(ByRows, a.R1 + w.R1 - 1, a.R1), If(ByColumns, a.C1 + w.C1 - 1, a.C1), If(ByRows, a.R1 + w.R2 - 1, a.R2), If(ByColumns, a.C1 + w.C2 - 1, a.C2))) With {.ByRows = ByRows, .ByColumns = ByColumns}
             End If
             Dim n = CInt(RowIndex) - 1
             If ByRows Then Return New RangeClass(Ws, New Area(a.R1 + n, a.C1, a.R1 + n, a.C2))
@@ -934,6 +941,8 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>Moves a block of cells (values, formulas as text, styles) by dr/dc; cleared is emptied first.</summary>
         Private Sub MoveBlock(src As Area, dr As Integer, dc As Integer, cleared As Area?)
             If cleared.HasValue Then Call New RangeClass(Ws, cleared.Value).Clear()
+            src.R2 = Math.Min(src.R2, Ws.Sh.LastRowNum + 1)
+            If src.R2 < src.R1 Then Return
             Dim rows = Enumerable.Range(src.R1, src.Rows), cols = Enumerable.Range(src.C1, src.Cols)
             If dr > 0 Then rows = rows.Reverse()
             If dc > 0 Then cols = cols.Reverse()
