@@ -9,7 +9,7 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly Books As New List(Of WorkbookClass)
         Friend ActiveBook As WorkbookClass
         ''' <summary>The range Copy put on the clipboard (Cut when CutCopyMode is xlCut); Nothing when none.</summary>
-        Friend ClipRange As RangeClass
+        Friend ClipRange As Impl.Range
         Private ReadOnly _workbooks As Workbooks
         Private ReadOnly _wsf As WorksheetFunction
         Private _cutCopy As XlCutCopyMode
@@ -32,15 +32,15 @@ Namespace Microsoft.Office.Interop.Excel
         Public Event WindowActivate As AppEvents_WindowActivateEventHandler Implements Application.WindowActivate
         Public Event SheetBeforeDoubleClick As AppEvents_SheetBeforeDoubleClickEventHandler Implements Application.SheetBeforeDoubleClick
 
-        Friend Sub OnSelectionChange(ws As WorksheetClass, target As RangeClass)
+        Friend Sub OnSelectionChange(ws As Impl.Worksheet, target As Impl.Range)
             If EnableEvents Then RaiseEvent SheetSelectionChange(ws, target)
             ws.RaiseSelectionChange(target)
             CommandBars.RaiseOnUpdate()
         End Sub
-        Friend Sub OnSheetChange(ws As WorksheetClass, target As RangeClass)
+        Friend Sub OnSheetChange(ws As Impl.Worksheet, target As Impl.Range)
             If EnableEvents Then RaiseEvent SheetChange(ws, target)
         End Sub
-        Friend Sub OnSheetActivate(ws As WorksheetClass, old As WorksheetClass)
+        Friend Sub OnSheetActivate(ws As Impl.Worksheet, old As Impl.Worksheet)
             If Not EnableEvents Then Return
             If old IsNot Nothing Then RaiseEvent SheetDeactivate(old)
             RaiseEvent SheetActivate(ws)
@@ -98,7 +98,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Return ActiveBook?.ActiveSheet
             End Get
         End Property
-        Private ReadOnly Property ActiveWs As WorksheetClass
+        Private ReadOnly Property ActiveWs As Impl.Worksheet
             Get
                 If ActiveBook Is Nothing Then Throw New Global.System.Runtime.InteropServices.COMException("No workbook is open.")
                 Return ActiveBook.ActiveWs
@@ -244,7 +244,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>Asks the user for a value; Type 8 returns the Range of the address typed. Returns False on cancel.</summary>
         Public Function InputBox(Prompt As String, Optional Title As Object = Nothing, Optional [Default] As Object = Nothing, Optional Left As Object = Nothing, Optional Top As Object = Nothing, Optional HelpFile As Object = Nothing, Optional HelpContextID As Object = Nothing, Optional Type As Object = Nothing) As Object Implements _Application.InputBox
-            Dim def = If([Default] Is Nothing, "", If(TypeOf [Default] Is RangeClass, DirectCast([Default], RangeClass).Address(False, False), CStr([Default])))
+            Dim def = If([Default] Is Nothing, "", If(TypeOf [Default] Is Impl.Range, DirectCast([Default], Impl.Range).Address(False, False), CStr([Default])))
             If InputBoxHandler IsNot Nothing Then
                 Dim answer = InputBoxHandler(Prompt, CStr(If(Title, "")), def)
                 If answer Is Nothing Then Return False
@@ -265,24 +265,24 @@ Namespace Microsoft.Office.Interop.Excel
         Public Shared Property InputBoxHandler As Func(Of String, String, String, String)
 
         Public Function Intersect(Arg1 As Range, Arg2 As Range, ParamArray Args() As Object) As Range Implements _Application.Intersect
-            Dim acc = DirectCast(Arg1, RangeClass)
+            Dim acc = DirectCast(Arg1, Impl.Range)
             For Each o In New Object() {Arg2}.Concat(Args)
                 If o Is Nothing OrElse acc Is Nothing Then Continue For
-                acc = acc.IntersectWith(DirectCast(o, RangeClass))
+                acc = acc.IntersectWith(DirectCast(o, Impl.Range))
             Next
             Return acc
         End Function
 
         Public Function Union(Arg1 As Range, Arg2 As Range, ParamArray Args() As Object) As Range Implements _Application.Union
-            Dim first = DirectCast(Arg1, RangeClass)
+            Dim first = DirectCast(Arg1, Impl.Range)
             Dim areas As New List(Of Area)(first.AreaList)
             For Each o In New Object() {Arg2}.Concat(Args)
                 If o Is Nothing Then Continue For
-                Dim r = DirectCast(o, RangeClass)
+                Dim r = DirectCast(o, Impl.Range)
                 If r.Ws IsNot first.Ws Then Throw New Global.System.Runtime.InteropServices.COMException("Method 'Union' of object '_Application' failed")
                 areas.AddRange(r.AreaList)
             Next
-            Return New RangeClass(first.Ws, areas)
+            Return New Impl.Range(first.Ws, areas)
         End Function
 
         ''' <summary>Converts references in a formula between A1 and R1C1 and sets their absolute/relative kind.</summary>
@@ -290,7 +290,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim toStyle = If(ToReferenceStyle Is Nothing, FromReferenceStyle, CType(CInt(ToReferenceStyle), XlReferenceStyle))
             Dim kind = If(ToAbsolute Is Nothing, XlReferenceType.xlAbsolute, CType(CInt(ToAbsolute), XlReferenceType))
             Dim baseR = 1, baseC = 1
-            If TypeOf RelativeTo Is RangeClass Then baseR = DirectCast(RelativeTo, RangeClass).Row : baseC = DirectCast(RelativeTo, RangeClass).Column
+            If TypeOf RelativeTo Is Impl.Range Then baseR = DirectCast(RelativeTo, Impl.Range).Row : baseC = DirectCast(RelativeTo, Impl.Range).Column
             Dim rowAbs = kind = XlReferenceType.xlAbsolute OrElse kind = XlReferenceType.xlAbsRowRelColumn
             Dim colAbs = kind = XlReferenceType.xlAbsolute OrElse kind = XlReferenceType.xlRelRowAbsColumn
             Dim pattern = If(FromReferenceStyle = XlReferenceStyle.xlR1C1, "R(\[-?\d+\]|\d+)?C(\[-?\d+\]|\d+)?", "(?<![A-Za-z_\d])\$?([A-Za-z]{1,3})\$?(\d+)(?![\d(])")

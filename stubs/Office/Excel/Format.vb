@@ -39,8 +39,8 @@ Namespace Microsoft.Office.Interop.Excel
     End Module
 
     Public Class Interior
-        Private ReadOnly _r As RangeClass
-        Friend Sub New(r As RangeClass)
+        Private ReadOnly _r As Impl.Range
+        Friend Sub New(r As Impl.Range)
             _r = r
         End Sub
         ''' <summary>Fill colour; 16777215 (white) when the cell has no fill, as Excel answers.</summary>
@@ -99,10 +99,10 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Font
-        Private ReadOnly _r As RangeClass
+        Private ReadOnly _r As Impl.Range
         Private ReadOnly _start, _len As Integer
         ''' <summary>start = 0: the cells' font; else characters start..start+len-1 of the first cell's text.</summary>
-        Friend Sub New(r As RangeClass, start As Integer, len As Integer)
+        Friend Sub New(r As Impl.Range, start As Integer, len As Integer)
             _r = r
             _start = start
             _len = len
@@ -248,9 +248,9 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Characters
-        Private ReadOnly _r As RangeClass
+        Private ReadOnly _r As Impl.Range
         Private ReadOnly _start, _len As Integer
-        Friend Sub New(r As RangeClass, start As Integer, len As Integer)
+        Friend Sub New(r As Impl.Range, start As Integer, len As Integer)
             _r = r
             _start = start
             _len = len
@@ -284,8 +284,8 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Borders
         Implements IEnumerable
-        Private ReadOnly _r As RangeClass
-        Friend Sub New(r As RangeClass)
+        Private ReadOnly _r As Impl.Range
+        Friend Sub New(r As Impl.Range)
             _r = r
         End Sub
         Default Public ReadOnly Property Item(Index As XlBordersIndex) As Border
@@ -339,11 +339,11 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>One border line kind of a range: edges apply to the outline cells only, insides to the cells within.</summary>
     Public Class Border
-        Private ReadOnly _r As RangeClass
+        Private ReadOnly _r As Impl.Range
         Private ReadOnly _which As XlBordersIndex()
         Private _weight As Integer = XlBorderWeight.xlThin
         Private _style As Integer = XlLineStyle.xlContinuous
-        Friend Sub New(r As RangeClass, which As XlBordersIndex())
+        Friend Sub New(r As Impl.Range, which As XlBordersIndex())
             _r = r
             _which = which
             Dim bs = SideOf(_r.FirstStyle(), which(0))
@@ -406,7 +406,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private Sub Draw(bs As BorderStyle, Optional bgr As Integer = -1)
             For Each a In _r.AreaList
                 For Each w In _which
-                    For Each p In New RangeClass(_r.Ws, a).CellRC().ToList()
+                    For Each p In New Impl.Range(_r.Ws, a).CellRC().ToList()
                         Dim r = p(0), c = p(1)
                         Dim sides As New List(Of String)
                         Select Case w
@@ -421,7 +421,7 @@ Namespace Microsoft.Office.Interop.Excel
                             Case Else : sides.Add(If(w = XlBordersIndex.xlDiagonalDown, "D", "U"))
                         End Select
                         If sides.Count = 0 Then Continue For
-                        Dim cell As New RangeClass(_r.Ws, New Area(r, c, r, c))
+                        Dim cell As New Impl.Range(_r.Ws, New Area(r, c, r, c))
                         Dim key = "b:" & String.Join("", sides) & ":" & CInt(bs) & ":" & bgr
                         cell.ApplyStyle(key, Sub(st)
                                                  For Each s In sides

@@ -40,7 +40,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ''' <summary>Evaluates a formula text (no leading =) as if it stood in a spare cell of the sheet.</summary>
-        Public Function Evaluate(ws As WorksheetClass, formula As String) As Object
+        Public Function Evaluate(ws As Impl.Worksheet, formula As String) As Object
             Dim r = ws.MaxRow, c = ws.MaxCol
             Dim rowExisted = ws.Sh.GetRow(r - 1) IsNot Nothing
             Dim ce = ws.GetCell(r, c, True)
@@ -125,7 +125,7 @@ Namespace Microsoft.Office.Interop.Excel
             Public Function Evaluate(args As ValueEval(), ec As OperationEvaluationContext) As ValueEval Implements FreeRefFunction.Evaluate
                 Dim wb = Current
                 Dim ws = If(wb Is Nothing, Nothing, wb.SheetByName(ec.GetWorkbook().GetSheetName(ec.SheetIndex)))
-                Dim caller As RangeClass = If(ws Is Nothing, Nothing, New RangeClass(ws, New Area(ec.RowIndex + 1, ec.ColumnIndex + 1, ec.RowIndex + 1, ec.ColumnIndex + 1)))
+                Dim caller As Impl.Range = If(ws Is Nothing, Nothing, New Impl.Range(ws, New Area(ec.RowIndex + 1, ec.ColumnIndex + 1, ec.RowIndex + 1, ec.ColumnIndex + 1)))
                 Dim a = args.Select(Function(v) ToObject(v, wb, ec)).ToArray()
                 Try
                     Return ToEval(_fn(caller, a))
@@ -142,10 +142,10 @@ Namespace Microsoft.Office.Interop.Excel
                 If ws Is Nothing Then Return Nothing
                 If TypeOf v Is RefEval Then
                     Dim re = DirectCast(v, RefEval)
-                    Return New RangeClass(ws, New Area(re.Row + 1, re.Column + 1, re.Row + 1, re.Column + 1))
+                    Return New Impl.Range(ws, New Area(re.Row + 1, re.Column + 1, re.Row + 1, re.Column + 1))
                 End If
                 Dim ae = DirectCast(v, AreaEval)
-                Return New RangeClass(ws, New Area(ae.FirstRow + 1, ae.FirstColumn + 1, ae.LastRow + 1, ae.LastColumn + 1))
+                Return New Impl.Range(ws, New Area(ae.FirstRow + 1, ae.FirstColumn + 1, ae.LastRow + 1, ae.LastColumn + 1))
             End If
             If TypeOf v Is NumberEval Then Return DirectCast(v, NumberEval).NumberValue
             If TypeOf v Is StringEval Then Return DirectCast(v, StringEval).StringValue
@@ -162,7 +162,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Dim arr = DirectCast(o, Array)
                 o = If(arr.Length = 0, Nothing, arr.GetValue(arr.GetLowerBound(0)))
             End If
-            If TypeOf o Is RangeClass Then o = DirectCast(o, RangeClass).Value2
+            If TypeOf o Is Impl.Range Then o = DirectCast(o, Impl.Range).Value2
             If o Is Nothing OrElse TypeOf o Is DBNull Then Return BlankEval.instance
             If XlAddr.IsErrorValue(o) Then Return ErrorEval.ValueOf(CInt(o) - XlAddr.ErrBase)
             If TypeOf o Is Boolean Then Return BoolEval.ValueOf(CBool(o))

@@ -1,6 +1,6 @@
 ' Stand-in for the four central interfaces of Microsoft.Office.Interop.Excel (Application, Workbook, Worksheet, Range),
 ' declared as COM interfaces with parameterized properties so that Visual Basic and C# callers use them unchanged
-' (C# indexed properties need ComImport). ApplicationClass, WorkbookClass, WorksheetClass and RangeClass implement them.
+' (C# indexed properties need ComImport). ApplicationClass, WorkbookClass, Impl.Worksheet and Impl.Range implement them.
 Imports System.Runtime.InteropServices
 
 Namespace Microsoft.Office.Interop.Excel
@@ -186,7 +186,7 @@ Namespace Microsoft.Office.Interop.Excel
         Function ChartObjects(Optional Index As Object = Nothing) As Object
     End Interface
 
-    <ComImport, Guid("000208D8-0000-0000-C000-000000000047"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), CoClass(GetType(WorksheetClass))>
+    <ComImport, Guid("000208D8-0000-0000-C000-000000000047"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), CoClass(GetType(Impl.Worksheet))>
     Public Interface Worksheet
         Inherits _Worksheet
         Event SelectionChange As DocEvents_SelectionChangeEventHandler

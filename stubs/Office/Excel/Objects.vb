@@ -38,7 +38,7 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Areas
         Inherits XlList(Of Range)
         Private ReadOnly _items As List(Of Range)
-        Friend Sub New(items As IEnumerable(Of RangeClass))
+        Friend Sub New(items As IEnumerable(Of Impl.Range))
             _items = items.Cast(Of Range)().ToList()
         End Sub
         Protected Overrides Function Items() As IList(Of Range)
@@ -47,15 +47,15 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Comment
-        Private ReadOnly _ws As WorksheetClass
+        Private ReadOnly _ws As Impl.Worksheet
         Private ReadOnly _cell As ICell
-        Friend Sub New(ws As WorksheetClass, cell As ICell)
+        Friend Sub New(ws As Impl.Worksheet, cell As ICell)
             _ws = ws
             _cell = cell
         End Sub
         Public ReadOnly Property Parent As Range
             Get
-                Return New RangeClass(_ws, New Area(_cell.RowIndex + 1, _cell.ColumnIndex + 1, _cell.RowIndex + 1, _cell.ColumnIndex + 1))
+                Return New Impl.Range(_ws, New Area(_cell.RowIndex + 1, _cell.ColumnIndex + 1, _cell.RowIndex + 1, _cell.ColumnIndex + 1))
             End Get
         End Property
         Public ReadOnly Property Author As String
@@ -103,8 +103,8 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Comments
         Inherits XlList(Of Comment)
-        Private ReadOnly _ws As WorksheetClass
-        Friend Sub New(ws As WorksheetClass)
+        Private ReadOnly _ws As Impl.Worksheet
+        Friend Sub New(ws As Impl.Worksheet)
             _ws = ws
         End Sub
         Protected Overrides Function Items() As IList(Of Comment)
@@ -119,15 +119,15 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Hyperlink
-        Private ReadOnly _ws As WorksheetClass
+        Private ReadOnly _ws As Impl.Worksheet
         Private ReadOnly _cell As ICell
-        Friend Sub New(ws As WorksheetClass, cell As ICell)
+        Friend Sub New(ws As Impl.Worksheet, cell As ICell)
             _ws = ws
             _cell = cell
         End Sub
         Public ReadOnly Property Parent As Range
             Get
-                Return New RangeClass(_ws, New Area(_cell.RowIndex + 1, _cell.ColumnIndex + 1, _cell.RowIndex + 1, _cell.ColumnIndex + 1))
+                Return New Impl.Range(_ws, New Area(_cell.RowIndex + 1, _cell.ColumnIndex + 1, _cell.RowIndex + 1, _cell.ColumnIndex + 1))
             End Get
         End Property
         Public ReadOnly Property Range As Range
@@ -184,9 +184,9 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Hyperlinks
         Inherits XlList(Of Hyperlink)
-        Private ReadOnly _ws As WorksheetClass
-        Private ReadOnly _r As RangeClass
-        Friend Sub New(ws As WorksheetClass, r As RangeClass)
+        Private ReadOnly _ws As Impl.Worksheet
+        Private ReadOnly _r As Impl.Range
+        Friend Sub New(ws As Impl.Worksheet, r As Impl.Range)
             _ws = ws
             _r = r
         End Sub
@@ -203,7 +203,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
         ''' <summary>Links the top-left cell of Anchor to Address (file/URL) or SubAddress (a place in the workbook).</summary>
         Public Function Add(Anchor As Object, Address As String, Optional SubAddress As Object = Nothing, Optional ScreenTip As Object = Nothing, Optional TextToDisplay As Object = Nothing) As Object
-            Dim r = DirectCast(Anchor, RangeClass)
+            Dim r = DirectCast(Anchor, Impl.Range)
             Dim ce = r.Ws.GetCell(r.Row, r.Column, True)
             Dim internal = String.IsNullOrEmpty(Address) AndAlso SubAddress IsNot Nothing
             Dim h = r.Ws.WB.Book.GetCreationHelper().CreateHyperlink(If(internal, HyperlinkType.Document, If(Address.Contains("://") OrElse Address.StartsWith("mailto:"), HyperlinkType.Url, HyperlinkType.File)))
@@ -212,7 +212,7 @@ Namespace Microsoft.Office.Interop.Excel
             ce.Hyperlink = h
             If TextToDisplay IsNot Nothing Then
                 r.WriteCell(r.Row, r.Column, CStr(TextToDisplay))
-            ElseIf RangeClass.IsBlank(ce) Then
+            ElseIf Impl.Range.IsBlank(ce) Then
                 ce.SetCellValue(If(internal, CStr(SubAddress), Address))
             End If
             Return New Hyperlink(r.Ws, ce)
@@ -247,7 +247,7 @@ Namespace Microsoft.Office.Interop.Excel
                 N.RefersToFormula = CStr(value).TrimStart("="c)
             End Set
         End Property
-        Public ReadOnly Property RefersToRange As RangeClass
+        Public ReadOnly Property RefersToRange As Impl.Range
             Get
                 Dim f = N.RefersToFormula
                 Dim sheet = ""
@@ -285,11 +285,11 @@ Namespace Microsoft.Office.Interop.Excel
         Protected Overrides Function ByName(name As String) As Name
             Return If(Find(name, Nothing), MyBase.ByName(name))
         End Function
-        Friend Function Find(text As String, ws As WorksheetClass) As Name
+        Friend Function Find(text As String, ws As Impl.Worksheet) As Name
             Dim n = _wb.Book.GetAllNames().FirstOrDefault(Function(x) String.Equals(x.NameName, text, StringComparison.OrdinalIgnoreCase))
             Return If(n Is Nothing, Nothing, New Name(_wb, n))
         End Function
-        Friend Function NameFor(r As RangeClass) As Name
+        Friend Function NameFor(r As Impl.Range) As Name
             Dim addr = r.Address()
             For Each n As Name In Me
                 Try
@@ -303,7 +303,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim existing = _wb.Book.GetName(CStr(Name))
             Dim n = If(existing, _wb.Book.CreateName())
             If existing Is Nothing Then n.NameName = CStr(Name)
-            Dim target = If(TypeOf RefersTo Is RangeClass, DirectCast(RefersTo, RangeClass).Address(External:=True).Replace("[" & _wb.Name & "]", ""), CStr(RefersTo))
+            Dim target = If(TypeOf RefersTo Is Impl.Range, DirectCast(RefersTo, Impl.Range).Address(External:=True).Replace("[" & _wb.Name & "]", ""), CStr(RefersTo))
             n.RefersToFormula = target.TrimStart("="c)
             Return New Name(_wb, n)
         End Function
@@ -385,10 +385,10 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>A drawing object of a sheet (picture, auto shape, text box, chart), placed in points from A1.</summary>
     Public Class Shape
-        Friend ReadOnly Ws As WorksheetClass
+        Friend ReadOnly Ws As Impl.Worksheet
         Friend Picture As IPicture
         Private Shared _nextId As Integer = 1
-        Friend Sub New(ws As WorksheetClass)
+        Friend Sub New(ws As Impl.Worksheet)
             Me.Ws = ws
             ID = _nextId
             _nextId += 1
@@ -447,7 +447,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If acc + w > x OrElse c >= Ws.MaxCol Then Exit Do
                 acc += w : c += 1
             Loop
-            Return New RangeClass(Ws, New Area(r, c, r, c))
+            Return New Impl.Range(Ws, New Area(r, c, r, c))
         End Function
         Public Sub Delete()
             Ws.ShapeList.Remove(Me)
@@ -494,8 +494,8 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Shapes
         Inherits XlList(Of Shape)
-        Private ReadOnly _ws As WorksheetClass
-        Friend Sub New(ws As WorksheetClass)
+        Private ReadOnly _ws As Impl.Worksheet
+        Friend Sub New(ws As Impl.Worksheet)
             _ws = ws
         End Sub
         Protected Overrides Function Items() As IList(Of Shape)
@@ -557,8 +557,8 @@ Namespace Microsoft.Office.Interop.Excel
     ''' <summary>The sheet's Pictures collection: its picture shapes.</summary>
     Public Class Pictures
         Inherits XlList(Of Shape)
-        Private ReadOnly _ws As WorksheetClass
-        Friend Sub New(ws As WorksheetClass)
+        Private ReadOnly _ws As Impl.Worksheet
+        Friend Sub New(ws As Impl.Worksheet)
             _ws = ws
         End Sub
         Protected Overrides Function Items() As IList(Of Shape)
@@ -668,7 +668,7 @@ Namespace Microsoft.Office.Interop.Excel
             _app = app
         End Sub
         Private Function Arg(o As Object) As String
-            If TypeOf o Is RangeClass Then Return DirectCast(o, RangeClass).Address(External:=True).Replace("[" & DirectCast(o, RangeClass).Ws.WB.Name & "]", "")
+            If TypeOf o Is Impl.Range Then Return DirectCast(o, Impl.Range).Address(External:=True).Replace("[" & DirectCast(o, Impl.Range).Ws.WB.Name & "]", "")
             If TypeOf o Is String Then Return """" & CStr(o).Replace("""", """""") & """"
             If TypeOf o Is Boolean Then Return If(CBool(o), "TRUE", "FALSE")
             If TypeOf o Is DateTime Then Return CDate(o).ToOADate().ToString(Globalization.CultureInfo.InvariantCulture)
@@ -754,7 +754,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return If(XlAddr.IsErrorValue(Arg1), Arg2, Arg1)
         End Function
         Public Function Transpose(Arg1 As Object) As Object
-            Dim a = If(TypeOf Arg1 Is RangeClass, TryCast(DirectCast(Arg1, RangeClass).Value2, Array), TryCast(Arg1, Array))
+            Dim a = If(TypeOf Arg1 Is Impl.Range, TryCast(DirectCast(Arg1, Impl.Range).Value2, Array), TryCast(Arg1, Array))
             If a Is Nothing Then Return Arg1
             If a.Rank = 1 Then
                 Dim t = Array.CreateInstance(GetType(Object), {a.Length, 1}, {1, 1})
@@ -774,7 +774,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function TextJoin(Arg1 As Object, Arg2 As Object, Arg3 As Object, ParamArray Args() As Object) As String
             Dim parts As New List(Of String)
             For Each o In {Arg3}.Concat(Args)
-                Dim vals = If(TypeOf o Is RangeClass, DirectCast(o, RangeClass).Cast(Of RangeClass)().Select(Function(c) CStr(c.Text)), If(TypeOf o Is Array, DirectCast(o, Array).Cast(Of Object)().Select(Function(x) CStr(x)), {CStr(o)}))
+                Dim vals = If(TypeOf o Is Impl.Range, DirectCast(o, Impl.Range).Cast(Of Impl.Range)().Select(Function(c) CStr(c.Text)), If(TypeOf o Is Array, DirectCast(o, Array).Cast(Of Object)().Select(Function(x) CStr(x)), {CStr(o)}))
                 parts.AddRange(vals.Where(Function(v) Not CBool(Arg2) OrElse v <> ""))
             Next
             Return String.Join(CStr(Arg1), parts)
@@ -783,7 +783,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return TextJoin("", False, Arg1, Args)
         End Function
         Public Function Unique(Arg1 As Object, Optional Arg2 As Object = Nothing, Optional Arg3 As Object = Nothing) As Object
-            Dim a = If(TypeOf Arg1 Is RangeClass, TryCast(DirectCast(Arg1, RangeClass).Value2, Array), TryCast(Arg1, Array))
+            Dim a = If(TypeOf Arg1 Is Impl.Range, TryCast(DirectCast(Arg1, Impl.Range).Value2, Array), TryCast(Arg1, Array))
             If a Is Nothing Then Return Arg1
             Dim rows As New List(Of Object())
             For i = a.GetLowerBound(0) To a.GetUpperBound(0)
@@ -832,14 +832,14 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class SortField
-        Friend Key As RangeClass
+        Friend Key As Impl.Range
         Friend Descending As Boolean
     End Class
 
     Public Class SortFields
         Friend ReadOnly List As New List(Of SortField)
         Public Function Add(Key As Range, Optional SortOn As Object = Nothing, Optional Order As Object = Nothing, Optional CustomOrder As Object = Nothing, Optional DataOption As Object = Nothing) As SortField
-            Dim f As New SortField With {.Key = DirectCast(Key, RangeClass), .Descending = Order IsNot Nothing AndAlso CInt(Order) = XlSortOrder.xlDescending}
+            Dim f As New SortField With {.Key = DirectCast(Key, Impl.Range), .Descending = Order IsNot Nothing AndAlso CInt(Order) = XlSortOrder.xlDescending}
             List.Add(f)
             Return f
         End Function
@@ -858,9 +858,9 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>A sheet's Sort object: SetRange, SortFields, Header, then Apply sorts the rows.</summary>
     Public Class Sort
-        Private ReadOnly _ws As WorksheetClass
-        Private _range As RangeClass
-        Friend Sub New(ws As WorksheetClass)
+        Private ReadOnly _ws As Impl.Worksheet
+        Private _range As Impl.Range
+        Friend Sub New(ws As Impl.Worksheet)
             _ws = ws
         End Sub
         Public ReadOnly Property SortFields As New SortFields
@@ -869,7 +869,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Orientation As XlSortOrientation = XlSortOrientation.xlSortColumns
         Public Property SortMethod As XlSortMethod = XlSortMethod.xlPinYin
         Public Sub SetRange(Rng As Range)
-            _range = DirectCast(Rng, RangeClass)
+            _range = DirectCast(Rng, Impl.Range)
         End Sub
         Public ReadOnly Property Rng As Range
             Get
@@ -883,12 +883,12 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class AutoFilter
-        Friend Sub New(r As RangeClass)
+        Friend Sub New(r As Impl.Range)
             Range = r
         End Sub
         Public ReadOnly Property Range As Range
         Public Sub ShowAllData()
-            DirectCast(Range, RangeClass).Ws.ShowAllData()
+            DirectCast(Range, Impl.Range).Ws.ShowAllData()
         End Sub
     End Class
 
@@ -960,6 +960,8 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class PageBreak
         Public Property Location As Range
+        ''' <summary>XlPageBreak: breaks made with Add are manual (-4135); automatic ones are -4105.</summary>
+        Public Property Type As Integer = -4135
         Public Sub Delete()
         End Sub
     End Class
@@ -988,10 +990,10 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>A bitmap of a range's cell texts and fills, for CopyPicture.</summary>
     Friend Module RangePicture
-        Public Function Render(r As RangeClass) As Global.System.Drawing.Bitmap
+        Public Function Render(r As Impl.Range) As Global.System.Drawing.Bitmap
             Dim a = r.AreaList(0)
-            Dim colW = Enumerable.Range(a.C1, Math.Min(a.Cols, 200)).Select(Function(c) Math.Max(1, CInt(CDbl(New RangeClass(r.Ws, New Area(a.R1, c, a.R1, c)).Width) * 96 / 72))).ToArray()
-            Dim rowH = Enumerable.Range(a.R1, Math.Min(a.Rows, 500)).Select(Function(rr) Math.Max(1, CInt(CDbl(New RangeClass(r.Ws, New Area(rr, a.C1, rr, a.C1)).RowHeight) * 96 / 72))).ToArray()
+            Dim colW = Enumerable.Range(a.C1, Math.Min(a.Cols, 200)).Select(Function(c) Math.Max(1, CInt(CDbl(New Impl.Range(r.Ws, New Area(a.R1, c, a.R1, c)).Width) * 96 / 72))).ToArray()
+            Dim rowH = Enumerable.Range(a.R1, Math.Min(a.Rows, 500)).Select(Function(rr) Math.Max(1, CInt(CDbl(New Impl.Range(r.Ws, New Area(rr, a.C1, rr, a.C1)).RowHeight) * 96 / 72))).ToArray()
             Dim bmp As New Global.System.Drawing.Bitmap(Math.Max(1, colW.Sum()), Math.Max(1, rowH.Sum()))
             Using g = Global.System.Drawing.Graphics.FromImage(bmp), f As New Global.System.Drawing.Font("Arial", 9)
                 g.Clear(Global.System.Drawing.Color.White)
@@ -999,7 +1001,7 @@ Namespace Microsoft.Office.Interop.Excel
                 For i = 0 To rowH.Length - 1
                     Dim x = 0
                     For j = 0 To colW.Length - 1
-                        Dim cell = New RangeClass(r.Ws, New Area(a.R1 + i, a.C1 + j, a.R1 + i, a.C1 + j))
+                        Dim cell = New Impl.Range(r.Ws, New Area(a.R1 + i, a.C1 + j, a.R1 + i, a.C1 + j))
                         Dim bg = CInt(cell.Interior.Color)
                         If bg <> 16777215 Then
                             Using b As New Global.System.Drawing.SolidBrush(Global.System.Drawing.Color.FromArgb(bg And &HFF, (bg >> 8) And &HFF, (bg >> 16) And &HFF))
@@ -1020,8 +1022,8 @@ End Namespace
 Namespace Microsoft.Office.Interop.Excel
     ''' <summary>Data validation of a range, kept in the NPOI sheet (lists, whole numbers, decimals, text length, custom).</summary>
     Public Class Validation
-        Private ReadOnly _r As RangeClass
-        Friend Sub New(r As RangeClass)
+        Private ReadOnly _r As Impl.Range
+        Friend Sub New(r As Impl.Range)
             _r = r
         End Sub
         Private Function Regions() As NPOI.SS.Util.CellRangeAddressList

@@ -3,22 +3,23 @@
 Imports System.Runtime.InteropServices
 Imports NPOI.SS.UserModel
 Imports NPOI.SS.Util
+Imports XL = Microsoft.Office.Interop.Excel
 
-Namespace Microsoft.Office.Interop.Excel
-    Public Class RangeClass
-        Implements Range
+Namespace Microsoft.Office.Interop.Excel.Impl
+    Public Class Range
+        Implements XL.Range
 
-        Friend ReadOnly Ws As WorksheetClass
+        Friend ReadOnly Ws As Worksheet
         Friend ReadOnly AreaList As List(Of Area)
         ''' <summary>Set on Rows/Columns collections: Count and Item then count rows or columns.</summary>
         Friend ByRows, ByColumns As Boolean
         Private Shared _lastFind As Object()
 
-        Friend Sub New(ws As WorksheetClass, a As Area)
+        Friend Sub New(ws As Worksheet, a As Area)
             Me.Ws = ws
             AreaList = New List(Of Area) From {a}
         End Sub
-        Friend Sub New(ws As WorksheetClass, areas As IEnumerable(Of Area))
+        Friend Sub New(ws As Worksheet, areas As IEnumerable(Of Area))
             Me.Ws = ws
             AreaList = areas.ToList()
         End Sub
@@ -52,8 +53,8 @@ Namespace Microsoft.Office.Interop.Excel
         Private Function Cell(Optional create As Boolean = False) As ICell
             Return Ws.GetCell(A0.R1, A0.C1, create)
         End Function
-        Private Function Sub1(r As Integer, c As Integer) As RangeClass
-            Return New RangeClass(Ws, New Area(r, c, r, c))
+        Private Function Sub1(r As Integer, c As Integer) As Range
+            Return New Range(Ws, New Area(r, c, r, c))
         End Function
 
         ' ---- value conversion ----
@@ -139,7 +140,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>A scalar fills every cell; an array writes its block from the top-left cell (#N/A beyond its size, as Excel).</summary>
         Private Sub Fill(value As Object, write As Action(Of Integer, Integer, Object))
-            If TypeOf value Is RangeClass Then value = DirectCast(value, RangeClass).Value2
+            If TypeOf value Is Range Then value = DirectCast(value, Range).Value2
             Dim arr = TryCast(value, Array)
             For Each a In AreaList
                 For r = a.R1 To a.R2
@@ -171,24 +172,24 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ' ---- identity ----
-        Public ReadOnly Property Application As Application Implements Range.Application
+        Public ReadOnly Property Application As Application Implements XL.Range.Application
             Get
                 Return Book.App
             End Get
         End Property
-        Public ReadOnly Property Parent As Object Implements Range.Parent
+        Public ReadOnly Property Parent As Object Implements XL.Range.Parent
             Get
                 Return Ws
             End Get
         End Property
-        Public ReadOnly Property Worksheet As Worksheet Implements Range.Worksheet
+        Public ReadOnly Property Worksheet As XL.Worksheet Implements XL.Range.Worksheet
             Get
                 Return Ws
             End Get
         End Property
 
         ''' <summary>Item(row, col) counts from the range's top-left cell (may go outside it); Item(n) runs row-wise, or over rows/columns for Rows/Columns.</summary>
-        Default Public Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Object Implements Range.Item
+        Default Public Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Object Implements XL.Range.Item
             Get
                 Return ItemRange(RowIndex, ColumnIndex)
             End Get
@@ -196,7 +197,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ItemRange(RowIndex, ColumnIndex).Value = value
             End Set
         End Property
-        Private Function ItemRange(RowIndex As Object, ColumnIndex As Object) As RangeClass
+        Private Function ItemRange(RowIndex As Object, ColumnIndex As Object) As Range
             Dim a = A0
             If ColumnIndex IsNot Nothing Then
                 Dim c = If(TypeOf ColumnIndex Is String, XlAddr.ColIndex(CStr(ColumnIndex)), CInt(ColumnIndex))
@@ -207,19 +208,19 @@ Namespace Microsoft.Office.Interop.Excel
                 Dim t = CStr(RowIndex)
                 If Not t.Contains(":") Then t = t & ":" & t
                 Dim w = Ws.RangeOf(t, Nothing).A0
-                Return New RangeClass(Ws, New Area(If(ByRows, a.R1 + w.R1 - 1, a.R1), If(ByColumns, a.C1 + w.C1 - 1, a.C1), If(ByRows, a.R1 + w.R2 - 1, a.R2), If(ByColumns, a.C1 + w.C2 - 1, a.C2))) With {.ByRows = ByRows, .ByColumns = ByColumns}
+                Return New Range(Ws, New Area(If(ByRows, a.R1 + w.R1 - 1, a.R1), If(ByColumns, a.C1 + w.C1 - 1, a.C1), If(ByRows, a.R1 + w.R2 - 1, a.R2), If(ByColumns, a.C1 + w.C2 - 1, a.C2))) With {.ByRows = ByRows, .ByColumns = ByColumns}
             End If
             Dim n = CInt(RowIndex) - 1
-            If ByRows Then Return New RangeClass(Ws, New Area(a.R1 + n, a.C1, a.R1 + n, a.C2))
-            If ByColumns Then Return New RangeClass(Ws, New Area(a.R1, a.C1 + n, a.R2, a.C1 + n))
+            If ByRows Then Return New Range(Ws, New Area(a.R1 + n, a.C1, a.R1 + n, a.C2))
+            If ByColumns Then Return New Range(Ws, New Area(a.R1, a.C1 + n, a.R2, a.C1 + n))
             Return Sub1(a.R1 + n \ a.Cols, a.C1 + n Mod a.Cols)
         End Function
 
-        Public ReadOnly Property Address(Optional RowAbsolute As Object = Nothing, Optional ColumnAbsolute As Object = Nothing, Optional ReferenceStyle As XlReferenceStyle = XlReferenceStyle.xlA1, Optional External As Object = Nothing, Optional RelativeTo As Object = Nothing) As String Implements Range.Address
+        Public ReadOnly Property Address(Optional RowAbsolute As Object = Nothing, Optional ColumnAbsolute As Object = Nothing, Optional ReferenceStyle As XlReferenceStyle = XlReferenceStyle.xlA1, Optional External As Object = Nothing, Optional RelativeTo As Object = Nothing) As String Implements XL.Range.Address
             Get
                 Dim ra = RowAbsolute Is Nothing OrElse CBool(RowAbsolute), ca = ColumnAbsolute Is Nothing OrElse CBool(ColumnAbsolute)
                 Dim baseR = 1, baseC = 1
-                If TypeOf RelativeTo Is RangeClass Then baseR = DirectCast(RelativeTo, RangeClass).Row : baseC = DirectCast(RelativeTo, RangeClass).Column
+                If TypeOf RelativeTo Is Range Then baseR = DirectCast(RelativeTo, Range).Row : baseC = DirectCast(RelativeTo, Range).Column
                 Dim parts As New List(Of String)
                 For Each a In AreaList
                     Dim wholeCols = a.R1 = 1 AndAlso a.R2 = Ws.MaxRow, wholeRows = a.C1 = 1 AndAlso a.C2 = Ws.MaxCol
@@ -243,68 +244,68 @@ Namespace Microsoft.Office.Interop.Excel
                 Return s
             End Get
         End Property
-        Public ReadOnly Property AddressLocal(Optional RowAbsolute As Object = Nothing, Optional ColumnAbsolute As Object = Nothing, Optional ReferenceStyle As XlReferenceStyle = XlReferenceStyle.xlA1, Optional External As Object = Nothing, Optional RelativeTo As Object = Nothing) As String Implements Range.AddressLocal
+        Public ReadOnly Property AddressLocal(Optional RowAbsolute As Object = Nothing, Optional ColumnAbsolute As Object = Nothing, Optional ReferenceStyle As XlReferenceStyle = XlReferenceStyle.xlA1, Optional External As Object = Nothing, Optional RelativeTo As Object = Nothing) As String Implements XL.Range.AddressLocal
             Get
                 Return Address(RowAbsolute, ColumnAbsolute, ReferenceStyle, External, RelativeTo)
             End Get
         End Property
 
         ' ---- sub-ranges ----
-        Public ReadOnly Property Cells As Range Implements Range.Cells
+        Public ReadOnly Property Cells As XL.Range Implements XL.Range.Cells
             Get
-                Return New RangeClass(Ws, AreaList)
+                Return New Range(Ws, AreaList)
             End Get
         End Property
-        Public ReadOnly Property Rows As Range Implements Range.Rows
+        Public ReadOnly Property Rows As XL.Range Implements XL.Range.Rows
             Get
-                Return New RangeClass(Ws, AreaList) With {.ByRows = True}
+                Return New Range(Ws, AreaList) With {.ByRows = True}
             End Get
         End Property
-        Public ReadOnly Property Columns As Range Implements Range.Columns
+        Public ReadOnly Property Columns As XL.Range Implements XL.Range.Columns
             Get
-                Return New RangeClass(Ws, AreaList) With {.ByColumns = True}
+                Return New Range(Ws, AreaList) With {.ByColumns = True}
             End Get
         End Property
-        Public ReadOnly Property EntireRow As Range Implements Range.EntireRow
+        Public ReadOnly Property EntireRow As XL.Range Implements XL.Range.EntireRow
             Get
-                Return New RangeClass(Ws, AreaList.Select(Function(a) New Area(a.R1, 1, a.R2, Ws.MaxCol))) With {.ByRows = True}
+                Return New Range(Ws, AreaList.Select(Function(a) New Area(a.R1, 1, a.R2, Ws.MaxCol))) With {.ByRows = True}
             End Get
         End Property
-        Public ReadOnly Property EntireColumn As Range Implements Range.EntireColumn
+        Public ReadOnly Property EntireColumn As XL.Range Implements XL.Range.EntireColumn
             Get
-                Return New RangeClass(Ws, AreaList.Select(Function(a) New Area(1, a.C1, Ws.MaxRow, a.C2))) With {.ByColumns = True}
+                Return New Range(Ws, AreaList.Select(Function(a) New Area(1, a.C1, Ws.MaxRow, a.C2))) With {.ByColumns = True}
             End Get
         End Property
-        Public ReadOnly Property Areas As Areas Implements Range.Areas
+        Public ReadOnly Property Areas As Areas Implements XL.Range.Areas
             Get
-                Return New Areas(AreaList.Select(Function(a) New RangeClass(Ws, a)))
+                Return New Areas(AreaList.Select(Function(a) New Range(Ws, a)))
             End Get
         End Property
-        Public ReadOnly Property Range(Cell1 As Object, Optional Cell2 As Object = Nothing) As Range Implements Range.Range
+        Public ReadOnly Property Range(Cell1 As Object, Optional Cell2 As Object = Nothing) As XL.Range Implements XL.Range.Range
             Get
                 ' Addresses count from this range's top-left cell.
                 Dim r = Ws.RangeOf(Cell1, Cell2)
-                Return New RangeClass(Ws, r.AreaList.Select(Function(a) New Area(a.R1 + A0.R1 - 1, a.C1 + A0.C1 - 1, a.R2 + A0.R1 - 1, a.C2 + A0.C1 - 1)))
+                Return New Range(Ws, r.AreaList.Select(Function(a) New Area(a.R1 + A0.R1 - 1, a.C1 + A0.C1 - 1, a.R2 + A0.R1 - 1, a.C2 + A0.C1 - 1)))
             End Get
         End Property
-        Public ReadOnly Property Resize(Optional RowSize As Object = Nothing, Optional ColumnSize As Object = Nothing) As Range Implements Range.Resize
+        Public ReadOnly Property Resize(Optional RowSize As Object = Nothing, Optional ColumnSize As Object = Nothing) As XL.Range Implements XL.Range.Resize
             Get
                 Dim a = A0
                 Dim rs = If(RowSize Is Nothing, a.Rows, CInt(RowSize)), cs = If(ColumnSize Is Nothing, a.Cols, CInt(ColumnSize))
                 If rs < 1 OrElse cs < 1 OrElse a.R1 + rs - 1 > Ws.MaxRow OrElse a.C1 + cs - 1 > Ws.MaxCol Then Throw New COMException("Application-defined or object-defined error")
-                Return New RangeClass(Ws, New Area(a.R1, a.C1, a.R1 + rs - 1, a.C1 + cs - 1))
+                Return New Range(Ws, New Area(a.R1, a.C1, a.R1 + rs - 1, a.C1 + cs - 1))
             End Get
         End Property
-        Public ReadOnly Property Offset(Optional RowOffset As Object = Nothing, Optional ColumnOffset As Object = Nothing) As Range Implements Range.Offset
+        Public ReadOnly Property Offset(Optional RowOffset As Object = Nothing, Optional ColumnOffset As Object = Nothing) As XL.Range Implements XL.Range.Offset
             Get
                 Dim dr = If(RowOffset Is Nothing, 0, CInt(RowOffset)), dc = If(ColumnOffset Is Nothing, 0, CInt(ColumnOffset))
                 Dim moved = AreaList.Select(Function(a) New Area(a.R1 + dr, a.C1 + dc, a.R2 + dr, a.C2 + dc)).ToList()
                 If moved.Any(Function(a) a.R1 < 1 OrElse a.C1 < 1 OrElse a.R2 > Ws.MaxRow OrElse a.C2 > Ws.MaxCol) Then Throw New COMException("Application-defined or object-defined error")
-                Return New RangeClass(Ws, moved)
+                Return New Range(Ws, moved)
             End Get
         End Property
         ''' <summary>Ctrl+arrow from the top-left cell: to the edge of the filled block, or to the next filled cell.</summary>
-        Public ReadOnly Property [End](Direction As XlDirection) As Range Implements Range.End
+        Public ReadOnly Property [End](Direction As XlDirection) As XL.Range Implements XL.Range.End
             Get
                 Dim dr = 0, dc = 0
                 Select Case Direction
@@ -338,7 +339,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return ce Is Nothing OrElse ce.CellType = CellType.Blank OrElse (ce.CellType = CellType.String AndAlso ce.StringCellValue = "")
         End Function
         ''' <summary>The block around the top-left cell bounded by empty rows and columns.</summary>
-        Public ReadOnly Property CurrentRegion As Range Implements Range.CurrentRegion
+        Public ReadOnly Property CurrentRegion As XL.Range Implements XL.Range.CurrentRegion
             Get
                 Dim a = New Area(A0.R1, A0.C1, A0.R1, A0.C1)
                 Dim grown = True
@@ -349,7 +350,7 @@ Namespace Microsoft.Office.Interop.Excel
                     If a.C1 > 1 AndAlso AnyFilled(Math.Max(1, a.R1 - 1), a.C1 - 1, a.R2 + 1, a.C1 - 1) Then a.C1 -= 1 : grown = True
                     If AnyFilled(Math.Max(1, a.R1 - 1), a.C2 + 1, a.R2 + 1, a.C2 + 1) Then a.C2 += 1 : grown = True
                 Loop
-                Return New RangeClass(Ws, a)
+                Return New Range(Ws, a)
             End Get
         End Property
         Private Function AnyFilled(r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As Boolean
@@ -360,12 +361,12 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             Return False
         End Function
-        Public ReadOnly Property CurrentArray As Range Implements Range.CurrentArray
+        Public ReadOnly Property CurrentArray As XL.Range Implements XL.Range.CurrentArray
             Get
                 Dim ce = Cell()
                 If ce Is Nothing OrElse Not ce.IsPartOfArrayFormulaGroup Then Throw New COMException("No array formula here.")
                 Dim g = ce.ArrayFormulaRange
-                Return New RangeClass(Ws, New Area(g.FirstRow + 1, g.FirstColumn + 1, g.LastRow + 1, g.LastColumn + 1))
+                Return New Range(Ws, New Area(g.FirstRow + 1, g.FirstColumn + 1, g.LastRow + 1, g.LastColumn + 1))
             End Get
         End Property
         Friend Function MergedAt(r As Integer, c As Integer) As Integer
@@ -375,54 +376,54 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             Return -1
         End Function
-        Public ReadOnly Property MergeArea As Range Implements Range.MergeArea
+        Public ReadOnly Property MergeArea As XL.Range Implements XL.Range.MergeArea
             Get
                 Dim i = MergedAt(A0.R1, A0.C1)
                 If i < 0 Then Return Sub1(A0.R1, A0.C1)
                 Dim m = Ws.Sh.GetMergedRegion(i)
-                Return New RangeClass(Ws, New Area(m.FirstRow + 1, m.FirstColumn + 1, m.LastRow + 1, m.LastColumn + 1))
+                Return New Range(Ws, New Area(m.FirstRow + 1, m.FirstColumn + 1, m.LastRow + 1, m.LastColumn + 1))
             End Get
         End Property
-        Public ReadOnly Property [Next] As Range Implements Range.Next
+        Public ReadOnly Property [Next] As XL.Range Implements XL.Range.Next
             Get
                 Return Sub1(A0.R1, A0.C1 + 1)
             End Get
         End Property
-        Public ReadOnly Property SpillingToRange As Range Implements Range.SpillingToRange
+        Public ReadOnly Property SpillingToRange As XL.Range Implements XL.Range.SpillingToRange
             Get
                 Return Nothing
             End Get
         End Property
-        Public ReadOnly Property SpillParent As Range Implements Range.SpillParent
+        Public ReadOnly Property SpillParent As XL.Range Implements XL.Range.SpillParent
             Get
                 Return Nothing
             End Get
         End Property
-        Public ReadOnly Property Count As Integer Implements Range.Count
+        Public ReadOnly Property Count As Integer Implements XL.Range.Count
             Get
                 Return CInt(Math.Min(Integer.MaxValue, CLng(CountLarge)))
             End Get
         End Property
-        Public ReadOnly Property CountLarge As Object Implements Range.CountLarge
+        Public ReadOnly Property CountLarge As Object Implements XL.Range.CountLarge
             Get
                 If ByRows Then Return CLng(AreaList.Sum(Function(a) a.Rows))
                 If ByColumns Then Return CLng(AreaList.Sum(Function(a) a.Cols))
                 Return AreaList.Sum(Function(a) a.Rows * CLng(a.Cols))
             End Get
         End Property
-        Public ReadOnly Property Row As Integer Implements Range.Row
+        Public ReadOnly Property Row As Integer Implements XL.Range.Row
             Get
                 Return A0.R1
             End Get
         End Property
-        Public ReadOnly Property Column As Integer Implements Range.Column
+        Public ReadOnly Property Column As Integer Implements XL.Range.Column
             Get
                 Return A0.C1
             End Get
         End Property
 
         ' ---- values ----
-        Public Property Value(Optional RangeValueDataType As Object = Nothing) As Object Implements Range.Value
+        Public Property Value(Optional RangeValueDataType As Object = Nothing) As Object Implements XL.Range.Value
             Get
                 Return Grid(Function(r, c) ReadCell(Ws.GetCell(r, c), False))
             End Get
@@ -430,7 +431,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Fill(v, AddressOf WriteCell)
             End Set
         End Property
-        Public Property Value2 As Object Implements Range.Value2
+        Public Property Value2 As Object Implements XL.Range.Value2
             Get
                 Return Grid(Function(r, c) ReadCell(Ws.GetCell(r, c), True))
             End Get
@@ -438,7 +439,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Fill(v, AddressOf WriteCell)
             End Set
         End Property
-        Public Property Formula As Object Implements Range.Formula
+        Public Property Formula As Object Implements XL.Range.Formula
             Get
                 Return Grid(Function(r, c) FormulaOf(Ws.GetCell(r, c)))
             End Get
@@ -452,7 +453,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim v = ReadCell(ce, True)
             Return If(v Is Nothing, "", If(TypeOf v Is Double, CDbl(v).ToString(Globalization.CultureInfo.InvariantCulture), If(TypeOf v Is Boolean, CStr(v).ToUpperInvariant(), If(XlAddr.IsErrorValue(v), XlAddr.ErrorText(CInt(v) - XlAddr.ErrBase), CStr(v)))))
         End Function
-        Public Property FormulaR1C1 As Object Implements Range.FormulaR1C1
+        Public Property FormulaR1C1 As Object Implements XL.Range.FormulaR1C1
             Get
                 Return Grid(Function(r, c) Book.App.ConvertFormula(FormulaOf(Ws.GetCell(r, c)), XlReferenceStyle.xlA1, XlReferenceStyle.xlR1C1, XlReferenceType.xlRelative, Sub1(r, c)))
             End Get
@@ -460,7 +461,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Fill(v, Sub(r, c, x) WriteCell(r, c, If(TypeOf x Is String, Book.App.ConvertFormula(x, XlReferenceStyle.xlR1C1, XlReferenceStyle.xlA1, XlReferenceType.xlRelative, Sub1(r, c)), x)))
             End Set
         End Property
-        Public Property FormulaArray As Object Implements Range.FormulaArray
+        Public Property FormulaArray As Object Implements XL.Range.FormulaArray
             Get
                 Return Formula
             End Get
@@ -471,7 +472,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
         ''' <summary>What the cell shows: the value in its number format.</summary>
-        Public ReadOnly Property Text As Object Implements Range.Text
+        Public ReadOnly Property Text As Object Implements XL.Range.Text
             Get
                 Dim ce = Cell()
                 If ce Is Nothing Then Return ""
@@ -487,7 +488,7 @@ Namespace Microsoft.Office.Interop.Excel
                 End Try
             End Get
         End Property
-        Public ReadOnly Property HasFormula As Object Implements Range.HasFormula
+        Public ReadOnly Property HasFormula As Object Implements XL.Range.HasFormula
             Get
                 Dim n = CellRC().Count(Function(p) Ws.GetCell(p(0), p(1))?.CellType = CellType.Formula)
                 If n = 0 Then Return False
@@ -495,13 +496,13 @@ Namespace Microsoft.Office.Interop.Excel
                 Return DBNull.Value
             End Get
         End Property
-        Public ReadOnly Property HasArray As Object Implements Range.HasArray
+        Public ReadOnly Property HasArray As Object Implements XL.Range.HasArray
             Get
                 Dim ce = Cell()
                 Return ce IsNot Nothing AndAlso ce.IsPartOfArrayFormulaGroup
             End Get
         End Property
-        Public ReadOnly Property HasSpill As Object Implements Range.HasSpill
+        Public ReadOnly Property HasSpill As Object Implements XL.Range.HasSpill
             Get
                 Return False
             End Get
@@ -520,7 +521,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim ce = Cell()
             Return If(ce Is Nothing, Book.Book.GetCellStyleAt(0), ce.CellStyle)
         End Function
-        Public Property NumberFormat As Object Implements Range.NumberFormat
+        Public Property NumberFormat As Object Implements XL.Range.NumberFormat
             Get
                 Dim f = FirstStyle().GetDataFormatString()
                 Return If(String.IsNullOrEmpty(f), "General", f)
@@ -531,7 +532,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ApplyStyle("nf:" & f, Sub(st) st.DataFormat = idx)
             End Set
         End Property
-        Public Property NumberFormatLocal As Object Implements Range.NumberFormatLocal
+        Public Property NumberFormatLocal As Object Implements XL.Range.NumberFormatLocal
             Get
                 Return NumberFormat
             End Get
@@ -539,27 +540,27 @@ Namespace Microsoft.Office.Interop.Excel
                 NumberFormat = v
             End Set
         End Property
-        Public ReadOnly Property Interior As Interior Implements Range.Interior
+        Public ReadOnly Property Interior As Interior Implements XL.Range.Interior
             Get
                 Return New Interior(Me)
             End Get
         End Property
-        Public ReadOnly Property Font As Font Implements Range.Font
+        Public ReadOnly Property Font As Font Implements XL.Range.Font
             Get
                 Return New Font(Me, 0, 0)
             End Get
         End Property
-        Public ReadOnly Property Borders As Borders Implements Range.Borders
+        Public ReadOnly Property Borders As Borders Implements XL.Range.Borders
             Get
                 Return New Borders(Me)
             End Get
         End Property
-        Public ReadOnly Property Characters(Optional Start As Object = Nothing, Optional Length As Object = Nothing) As Characters Implements Range.Characters
+        Public ReadOnly Property Characters(Optional Start As Object = Nothing, Optional Length As Object = Nothing) As Characters Implements XL.Range.Characters
             Get
                 Return New Characters(Me, If(Start Is Nothing, 1, CInt(Start)), If(Length Is Nothing, -1, CInt(Length)))
             End Get
         End Property
-        Public Property HorizontalAlignment As Object Implements Range.HorizontalAlignment
+        Public Property HorizontalAlignment As Object Implements XL.Range.HorizontalAlignment
             Get
                 Dim map = {XlHAlign.xlHAlignGeneral, XlHAlign.xlHAlignLeft, XlHAlign.xlHAlignCenter, XlHAlign.xlHAlignRight, XlHAlign.xlHAlignFill, XlHAlign.xlHAlignJustify, XlHAlign.xlHAlignCenterAcrossSelection, XlHAlign.xlHAlignDistributed}
                 Return CInt(map(CInt(FirstStyle().Alignment)))
@@ -579,7 +580,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ApplyStyle("ha:" & CInt(h), Sub(st) st.Alignment = h)
             End Set
         End Property
-        Public Property VerticalAlignment As Object Implements Range.VerticalAlignment
+        Public Property VerticalAlignment As Object Implements XL.Range.VerticalAlignment
             Get
                 Select Case FirstStyle().VerticalAlignment
                     Case NPOI.SS.UserModel.VerticalAlignment.Top : Return CInt(XlVAlign.xlVAlignTop)
@@ -600,7 +601,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ApplyStyle("va:" & CInt(h), Sub(st) st.VerticalAlignment = h)
             End Set
         End Property
-        Public Property WrapText As Object Implements Range.WrapText
+        Public Property WrapText As Object Implements XL.Range.WrapText
             Get
                 Return FirstStyle().WrapText
             End Get
@@ -609,7 +610,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ApplyStyle("wrap:" & b, Sub(st) st.WrapText = b)
             End Set
         End Property
-        Public Property ShrinkToFit As Object Implements Range.ShrinkToFit
+        Public Property ShrinkToFit As Object Implements XL.Range.ShrinkToFit
             Get
                 Return FirstStyle().ShrinkToFit
             End Get
@@ -618,7 +619,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ApplyStyle("shrink:" & b, Sub(st) st.ShrinkToFit = b)
             End Set
         End Property
-        Public Property Orientation As Object Implements Range.Orientation
+        Public Property Orientation As Object Implements XL.Range.Orientation
             Get
                 Return CInt(FirstStyle().Rotation)
             End Get
@@ -627,7 +628,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ApplyStyle("rot:" & d, Sub(st) st.Rotation = d)
             End Set
         End Property
-        Public Property Locked As Object Implements Range.Locked
+        Public Property Locked As Object Implements XL.Range.Locked
             Get
                 Return FirstStyle().IsLocked
             End Get
@@ -636,7 +637,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ApplyStyle("lock:" & b, Sub(st) st.IsLocked = b)
             End Set
         End Property
-        Public Property FormulaHidden As Object Implements Range.FormulaHidden
+        Public Property FormulaHidden As Object Implements XL.Range.FormulaHidden
             Get
                 Return FirstStyle().IsHidden
             End Get
@@ -645,7 +646,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ApplyStyle("fh:" & b, Sub(st) st.IsHidden = b)
             End Set
         End Property
-        Public Property Style As Object Implements Range.Style
+        Public Property Style As Object Implements XL.Range.Style
             Get
                 Return New Style With {.Name = "Normal"}
             End Get
@@ -655,7 +656,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ' ---- rows and columns ----
         ''' <summary>True when all rows (whole rows) or all columns (whole columns) of the range are hidden.</summary>
-        Public Property Hidden As Object Implements Range.Hidden
+        Public Property Hidden As Object Implements XL.Range.Hidden
             Get
                 Dim a = A0
                 If a.R1 = 1 AndAlso a.R2 = Ws.MaxRow Then
@@ -680,7 +681,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Book.Saved = False
             End Set
         End Property
-        Public Property RowHeight As Object Implements Range.RowHeight
+        Public Property RowHeight As Object Implements XL.Range.RowHeight
             Get
                 Dim row = Ws.Sh.GetRow(A0.R1 - 1)
                 Return CDbl(If(row Is Nothing, Ws.Sh.DefaultRowHeightInPoints, If(row.ZeroHeight, 0, row.HeightInPoints)))
@@ -696,7 +697,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
         ''' <summary>Width in characters of the default font, as Excel counts it.</summary>
-        Public Property ColumnWidth As Object Implements Range.ColumnWidth
+        Public Property ColumnWidth As Object Implements XL.Range.ColumnWidth
             Get
                 Return If(Ws.Sh.IsColumnHidden(A0.C1 - 1), 0.0, Ws.Sh.GetColumnWidth(A0.C1 - 1) / 256.0)
             End Get
@@ -708,27 +709,27 @@ Namespace Microsoft.Office.Interop.Excel
                 Next
             End Set
         End Property
-        Public ReadOnly Property Height As Object Implements Range.Height
+        Public ReadOnly Property Height As Object Implements XL.Range.Height
             Get
                 Return Enumerable.Range(A0.R1, Math.Min(A0.Rows, 100000)).Sum(Function(r) CDbl(Sub1(r, A0.C1).RowHeight))
             End Get
         End Property
-        Public ReadOnly Property Width As Object Implements Range.Width
+        Public ReadOnly Property Width As Object Implements XL.Range.Width
             Get
                 Return Enumerable.Range(A0.C1, A0.Cols).Sum(Function(c) CDbl(Sub1(A0.R1, c).ColumnWidth) * 7.5 + If(CDbl(Sub1(A0.R1, c).ColumnWidth) > 0, 3.75, 0))
             End Get
         End Property
-        Public ReadOnly Property Left As Object Implements Range.Left
+        Public ReadOnly Property Left As Object Implements XL.Range.Left
             Get
-                Return If(A0.C1 = 1, 0.0, CDbl(New RangeClass(Ws, New Area(A0.R1, 1, A0.R1, A0.C1 - 1)).Width))
+                Return If(A0.C1 = 1, 0.0, CDbl(New Range(Ws, New Area(A0.R1, 1, A0.R1, A0.C1 - 1)).Width))
             End Get
         End Property
-        Public ReadOnly Property Top As Object Implements Range.Top
+        Public ReadOnly Property Top As Object Implements XL.Range.Top
             Get
-                Return If(A0.R1 = 1, 0.0, CDbl(New RangeClass(Ws, New Area(1, A0.C1, A0.R1 - 1, A0.C1)).Height))
+                Return If(A0.R1 = 1, 0.0, CDbl(New Range(Ws, New Area(1, A0.C1, A0.R1 - 1, A0.C1)).Height))
             End Get
         End Property
-        Public Function AutoFit() As Object Implements Range.AutoFit
+        Public Function AutoFit() As Object Implements XL.Range.AutoFit
             For Each a In AreaList
                 If ByRows OrElse (a.C1 = 1 AndAlso a.C2 = Ws.MaxCol AndAlso Not ByColumns) Then
                     For r = a.R1 To Math.Min(a.R2, Ws.Sh.LastRowNum + 1)
@@ -745,7 +746,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ' ---- merging ----
-        Public Property MergeCells As Object Implements Range.MergeCells
+        Public Property MergeCells As Object Implements XL.Range.MergeCells
             Get
                 Dim i = MergedAt(A0.R1, A0.C1)
                 If i < 0 Then Return False
@@ -757,7 +758,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
         ''' <summary>Merges each area (each row of it when Across); the top-left value stays, the others are cleared.</summary>
-        Public Function Merge(Optional Across As Object = Nothing) As Object Implements Range.Merge
+        Public Function Merge(Optional Across As Object = Nothing) As Object Implements XL.Range.Merge
             UnMerge()
             For Each a In AreaList
                 Dim blocks = If(Across IsNot Nothing AndAlso CBool(Across), Enumerable.Range(a.R1, a.Rows).Select(Function(r) New Area(r, a.C1, r, a.C2)), {a})
@@ -774,7 +775,7 @@ Namespace Microsoft.Office.Interop.Excel
             Book.Changed()
             Return True
         End Function
-        Public Function UnMerge() As Object Implements Range.UnMerge
+        Public Function UnMerge() As Object Implements XL.Range.UnMerge
             For i = Ws.Sh.NumMergedRegions - 1 To 0 Step -1
                 Dim m = Ws.Sh.GetMergedRegion(i)
                 Dim ma As New Area(m.FirstRow + 1, m.FirstColumn + 1, m.LastRow + 1, m.LastColumn + 1), x As Area
@@ -784,7 +785,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ' ---- names, comments, links ----
-        Public Property Name As Object Implements Range.Name
+        Public Property Name As Object Implements XL.Range.Name
             Get
                 Return Book.Names.NameFor(Me)
             End Get
@@ -792,14 +793,14 @@ Namespace Microsoft.Office.Interop.Excel
                 Book.Names.Add(CStr(v), "=" & Address(External:=True))
             End Set
         End Property
-        Public Property ID As String = "" Implements Range.ID
-        Public ReadOnly Property Comment As Comment Implements Range.Comment
+        Public Property ID As String = "" Implements XL.Range.ID
+        Public ReadOnly Property Comment As Comment Implements XL.Range.Comment
             Get
                 Dim ce = Cell()
                 Return If(ce?.CellComment Is Nothing, Nothing, New Comment(Ws, ce))
             End Get
         End Property
-        Public Function AddComment(Optional Text As Object = Nothing) As Comment Implements Range.AddComment
+        Public Function AddComment(Optional Text As Object = Nothing) As Comment Implements XL.Range.AddComment
             Dim ce = Cell(True)
             If ce.CellComment IsNot Nothing Then Throw New COMException("Application-defined or object-defined error")
             Dim helper = Book.Book.GetCreationHelper()
@@ -812,30 +813,30 @@ Namespace Microsoft.Office.Interop.Excel
             ce.CellComment = cm
             Return New Comment(Ws, ce)
         End Function
-        Public ReadOnly Property Hyperlinks As Hyperlinks Implements Range.Hyperlinks
+        Public ReadOnly Property Hyperlinks As Hyperlinks Implements XL.Range.Hyperlinks
             Get
                 Return New Hyperlinks(Ws, Me)
             End Get
         End Property
-        Public ReadOnly Property ListObject As ListObject Implements Range.ListObject
+        Public ReadOnly Property ListObject As ListObject Implements XL.Range.ListObject
             Get
                 Return Nothing
             End Get
         End Property
-        Public ReadOnly Property PivotTable As PivotTable Implements Range.PivotTable
+        Public ReadOnly Property PivotTable As PivotTable Implements XL.Range.PivotTable
             Get
                 Throw New COMException("Unable to get the PivotTable property of the Range class")
             End Get
         End Property
 
-        Public ReadOnly Property Validation As Validation Implements Range.Validation
+        Public ReadOnly Property Validation As Validation Implements XL.Range.Validation
             Get
                 Return New Validation(Me)
             End Get
         End Property
 
         ' ---- actions ----
-        Public Function Activate() As Object Implements Range.Activate
+        Public Function Activate() As Object Implements XL.Range.Activate
             Dim sel = Ws.SelectionRange
             Dim x As Area
             If Ws.WB.ActiveWs Is Ws AndAlso sel IsNot Nothing AndAlso sel.AreaList.Any(Function(a) a.Intersect(New Area(A0.R1, A0.C1, A0.R1, A0.C1), x)) AndAlso A0.Rows = 1 AndAlso A0.Cols = 1 Then
@@ -844,17 +845,17 @@ Namespace Microsoft.Office.Interop.Excel
             End If
             Return [Select]()
         End Function
-        Public Function [Select]() As Object Implements Range.Select
+        Public Function [Select]() As Object Implements XL.Range.Select
             Ws.SetSelection(Me, Sub1(A0.R1, A0.C1))
             Return True
         End Function
-        Public Function Clear() As Object Implements Range.Clear
+        Public Function Clear() As Object Implements XL.Range.Clear
             ClearContents()
             ClearFormats()
             ClearComments()
             Return True
         End Function
-        Public Function ClearContents() As Object Implements Range.ClearContents
+        Public Function ClearContents() As Object Implements XL.Range.ClearContents
             For Each p In CellRC().ToList()
                 Dim ce = Ws.GetCell(p(0), p(1))
                 If ce IsNot Nothing Then
@@ -864,7 +865,7 @@ Namespace Microsoft.Office.Interop.Excel
             Ws.OnChange(Me)
             Return True
         End Function
-        Public Function ClearFormats() As Object Implements Range.ClearFormats
+        Public Function ClearFormats() As Object Implements XL.Range.ClearFormats
             Dim st0 = Book.Book.GetCellStyleAt(0)
             For Each p In CellRC().ToList()
                 Dim ce = Ws.GetCell(p(0), p(1))
@@ -873,23 +874,23 @@ Namespace Microsoft.Office.Interop.Excel
             Book.Changed()
             Return True
         End Function
-        Public Function ClearComments() As Object Implements Range.ClearComments
+        Public Function ClearComments() As Object Implements XL.Range.ClearComments
             For Each p In CellRC().ToList()
                 Dim ce = Ws.GetCell(p(0), p(1))
                 If ce?.CellComment IsNot Nothing Then ce.RemoveCellComment()
             Next
             Return True
         End Function
-        Public Function ClearNotes() As Object Implements Range.ClearNotes
+        Public Function ClearNotes() As Object Implements XL.Range.ClearNotes
             Return ClearComments()
         End Function
-        Public Function Calculate() As Object Implements Range.Calculate
+        Public Function Calculate() As Object Implements XL.Range.Calculate
             Book.Recalculate()
             Return True
         End Function
 
         ''' <summary>Deletes the cells and moves the rest up or left (whole rows/columns always so).</summary>
-        Public Function Delete(Optional Shift As Object = Nothing) As Object Implements Range.Delete
+        Public Function Delete(Optional Shift As Object = Nothing) As Object Implements XL.Range.Delete
             For Each a In AreaList.OrderByDescending(Function(x) x.R1).ThenByDescending(Function(x) x.C1)
                 Dim up = If(Shift Is Nothing, Not (a.R1 = 1 AndAlso a.R2 = Ws.MaxRow) AndAlso (a.C1 = 1 AndAlso a.C2 = Ws.MaxCol OrElse a.Cols >= a.Rows), CInt(Shift) = XlDeleteShiftDirection.xlShiftUp)
                 If a.C1 = 1 AndAlso a.C2 = Ws.MaxCol Then
@@ -905,7 +906,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ''' <summary>Inserts blank cells here and moves the cells down or right (whole rows/columns always so).</summary>
-        Public Function Insert(Optional Shift As Object = Nothing, Optional CopyOrigin As Object = Nothing) As Object Implements Range.Insert
+        Public Function Insert(Optional Shift As Object = Nothing, Optional CopyOrigin As Object = Nothing) As Object Implements XL.Range.Insert
             For Each a In AreaList
                 Dim down = If(Shift Is Nothing, Not (a.R1 = 1 AndAlso a.R2 = Ws.MaxRow) AndAlso (a.C1 = 1 AndAlso a.C2 = Ws.MaxCol OrElse a.Cols >= a.Rows), CInt(Shift) = XlInsertShiftDirection.xlShiftDown)
                 If a.C1 = 1 AndAlso a.C2 = Ws.MaxCol Then
@@ -940,7 +941,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
         ''' <summary>Moves a block of cells (values, formulas as text, styles) by dr/dc; cleared is emptied first.</summary>
         Private Sub MoveBlock(src As Area, dr As Integer, dc As Integer, cleared As Area?)
-            If cleared.HasValue Then Call New RangeClass(Ws, cleared.Value).Clear()
+            If cleared.HasValue Then Call New Range(Ws, cleared.Value).Clear()
             src.R2 = Math.Min(src.R2, Ws.Sh.LastRowNum + 1)
             If src.R2 < src.R1 Then Return
             Dim rows = Enumerable.Range(src.R1, src.Rows), cols = Enumerable.Range(src.C1, src.Cols)
@@ -953,7 +954,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Next
             Next
         End Sub
-        Friend Shared Sub CopyCell(src As ICell, dstWs As WorksheetClass, r As Integer, c As Integer, what As XlPasteType, Optional srcWs As WorksheetClass = Nothing)
+        Friend Shared Sub CopyCell(src As ICell, dstWs As Worksheet, r As Integer, c As Integer, what As XlPasteType, Optional srcWs As Worksheet = Nothing)
             If src Is Nothing Then
                 If what <> XlPasteType.xlPasteFormats Then dstWs.GetCell(r, c)?.SetBlank()
                 Return
@@ -964,7 +965,7 @@ Namespace Microsoft.Office.Interop.Excel
                     Case CellType.Formula
                         If what = XlPasteType.xlPasteValues OrElse what = XlPasteType.xlPasteValuesAndNumberFormats Then
                             Dim v = FormulaEval.CellResult(If(srcWs, dstWs).WB, src, True)
-                            Call New RangeClass(dstWs, New Area(r, c, r, c)).WriteCell(r, c, If(TypeOf v Is String, "'" & CStr(v), v))
+                            Call New Range(dstWs, New Area(r, c, r, c)).WriteCell(r, c, If(TypeOf v Is String, "'" & CStr(v), v))
                         Else
                             dst.SetCellFormula(FormulaEval.Shift(src.CellFormula, r - 1 - src.RowIndex, c - 1 - src.ColumnIndex))
                         End If
@@ -991,32 +992,32 @@ Namespace Microsoft.Office.Interop.Excel
                 dst.CellStyle = dstWs.WB.DeriveStyle(dst.CellStyle, "nf:" & f, Sub(st) st.DataFormat = dstWs.WB.Book.CreateDataFormat().GetFormat(f))
             End If
             If (what = XlPasteType.xlPasteAll OrElse what = XlPasteType.xlPasteComments) AndAlso src.CellComment IsNot Nothing AndAlso dst.CellComment Is Nothing Then
-                Call New RangeClass(dstWs, New Area(r, c, r, c)).AddComment(src.CellComment.String.String)
+                Call New Range(dstWs, New Area(r, c, r, c)).AddComment(src.CellComment.String.String)
             End If
         End Sub
 
         ''' <summary>Copies to Destination (its top-left cell), or puts the range on the clipboard for PasteSpecial.</summary>
-        Public Function Copy(Optional Destination As Object = Nothing) As Object Implements Range.Copy
+        Public Function Copy(Optional Destination As Object = Nothing) As Object Implements XL.Range.Copy
             If Destination Is Nothing Then
                 Book.App.ClipRange = Me
                 Book.App.CutCopyMode = XlCutCopyMode.xlCopy
                 Return True
             End If
-            PasteFrom(Me, DirectCast(Destination, RangeClass), XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone, False, False)
+            PasteFrom(Me, DirectCast(Destination, Range), XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone, False, False)
             Return True
         End Function
-        Public Function CopyPicture(Optional Appearance As XlPictureAppearance = XlPictureAppearance.xlScreen, Optional Format As XlCopyPictureFormat = XlCopyPictureFormat.xlPicture) As Object Implements Range.CopyPicture
+        Public Function CopyPicture(Optional Appearance As XlPictureAppearance = XlPictureAppearance.xlScreen, Optional Format As XlCopyPictureFormat = XlCopyPictureFormat.xlPicture) As Object Implements XL.Range.CopyPicture
             Dim img = RangePicture.Render(Me)
             System.Windows.Forms.Clipboard.SetImage(img)
             Return True
         End Function
-        Public Function PasteSpecial(Optional Paste As XlPasteType = XlPasteType.xlPasteAll, Optional Operation As XlPasteSpecialOperation = XlPasteSpecialOperation.xlPasteSpecialOperationNone, Optional SkipBlanks As Object = Nothing, Optional Transpose As Object = Nothing) As Object Implements Range.PasteSpecial
+        Public Function PasteSpecial(Optional Paste As XlPasteType = XlPasteType.xlPasteAll, Optional Operation As XlPasteSpecialOperation = XlPasteSpecialOperation.xlPasteSpecialOperationNone, Optional SkipBlanks As Object = Nothing, Optional Transpose As Object = Nothing) As Object Implements XL.Range.PasteSpecial
             Dim src = Book.App.ClipRange
             If src Is Nothing Then Throw New COMException("PasteSpecial method of Range class failed")
             PasteFrom(src, Me, Paste, Operation, SkipBlanks IsNot Nothing AndAlso CBool(SkipBlanks), Transpose IsNot Nothing AndAlso CBool(Transpose))
             Return True
         End Function
-        Private Shared Sub PasteFrom(src As RangeClass, dest As RangeClass, what As XlPasteType, op As XlPasteSpecialOperation, skipBlanks As Boolean, transpose As Boolean)
+        Private Shared Sub PasteFrom(src As Range, dest As Range, what As XlPasteType, op As XlPasteSpecialOperation, skipBlanks As Boolean, transpose As Boolean)
             Dim s = src.A0, d = dest.A0
             ' Read first, so a paste onto an overlapping block uses the old cells.
             Dim cells As New List(Of Tuple(Of Integer, Integer, ICell, Object))
@@ -1057,19 +1058,19 @@ Namespace Microsoft.Office.Interop.Excel
             dest.Ws.OnChange(dest)
         End Sub
 
-        Public Function Group(Optional Start As Object = Nothing, Optional [End] As Object = Nothing, Optional By As Object = Nothing, Optional Periods As Object = Nothing) As Object Implements Range.Group
+        Public Function Group(Optional Start As Object = Nothing, Optional [End] As Object = Nothing, Optional By As Object = Nothing, Optional Periods As Object = Nothing) As Object Implements XL.Range.Group
             For Each a In AreaList
                 If a.C1 = 1 AndAlso a.C2 = Ws.MaxCol Then Ws.Sh.GroupRow(a.R1 - 1, a.R2 - 1) Else Ws.Sh.GroupColumn(a.C1 - 1, a.C2 - 1)
             Next
             Return True
         End Function
-        Public Function Show() As Object Implements Range.Show
+        Public Function Show() As Object Implements XL.Range.Show
             Return Activate()
         End Function
 
         ''' <summary>Cells of one kind in the range (a single cell means the used range); an error when there are none.</summary>
-        Public Function SpecialCells(Type As XlCellType, Optional Value As Object = Nothing) As Range Implements Range.SpecialCells
-            Dim scope As RangeClass = If(Count = 1, DirectCast(Ws.UsedRange, RangeClass), Me)
+        Public Function SpecialCells(Type As XlCellType, Optional Value As Object = Nothing) As XL.Range Implements XL.Range.SpecialCells
+            Dim scope As Range = If(Count = 1, DirectCast(Ws.UsedRange, Range), Me)
             If Type = XlCellType.xlCellTypeLastCell Then
                 Dim u = Ws.UsedArea()
                 Return Sub1(u.R2, u.C2)
@@ -1094,7 +1095,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If ok Then AddCell(hits, r, c)
             Next
             If hits.Count = 0 Then Throw New COMException("No cells were found.")
-            Return New RangeClass(Ws, hits)
+            Return New Range(Ws, hits)
         End Function
         ''' <summary>Adds a cell, joining it to the area just left of it or above it when they line up.</summary>
         Private Shared Sub AddCell(hits As List(Of Area), r As Integer, c As Integer)
@@ -1119,7 +1120,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ''' <summary>Searches the range for What (text compare; * and ? wildcards) starting after After.</summary>
-        Public Function Find(What As Object, Optional After As Object = Nothing, Optional LookIn As Object = Nothing, Optional LookAt As Object = Nothing, Optional SearchOrder As Object = Nothing, Optional SearchDirection As XlSearchDirection = XlSearchDirection.xlNext, Optional MatchCase As Object = Nothing, Optional MatchByte As Object = Nothing, Optional SearchFormat As Object = Nothing) As Range Implements Range.Find
+        Public Function Find(What As Object, Optional After As Object = Nothing, Optional LookIn As Object = Nothing, Optional LookAt As Object = Nothing, Optional SearchOrder As Object = Nothing, Optional SearchDirection As XlSearchDirection = XlSearchDirection.xlNext, Optional MatchCase As Object = Nothing, Optional MatchByte As Object = Nothing, Optional SearchFormat As Object = Nothing) As XL.Range Implements XL.Range.Find
             _lastFind = {What, LookIn, LookAt, SearchOrder, SearchDirection, MatchCase}
             Dim whole = LookAt IsNot Nothing AndAlso CInt(LookAt) = XlLookAt.xlWhole
             Dim cs = MatchCase IsNot Nothing AndAlso CBool(MatchCase)
@@ -1131,7 +1132,7 @@ Namespace Microsoft.Office.Interop.Excel
             If SearchDirection = XlSearchDirection.xlPrevious Then list.Reverse()
             If list.Count = 0 Then Return Nothing
             Dim startAt = 0
-            Dim aft = TryCast(After, RangeClass)
+            Dim aft = TryCast(After, Range)
             If aft IsNot Nothing Then
                 Dim key = Function(p As Integer()) If(byCols, CLng(p(1)) * 10000000 + p(0), CLng(p(0)) * 100000 + p(1))
                 Dim ak = key({aft.Row, aft.Column})
@@ -1154,11 +1155,11 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             Return Nothing
         End Function
-        Public Function FindNext(Optional After As Object = Nothing) As Range Implements Range.FindNext
+        Public Function FindNext(Optional After As Object = Nothing) As XL.Range Implements XL.Range.FindNext
             If _lastFind Is Nothing Then Return Nothing
             Return Find(_lastFind(0), After, _lastFind(1), _lastFind(2), _lastFind(3), CType(_lastFind(4), XlSearchDirection), _lastFind(5))
         End Function
-        Public Function Replace(What As Object, Replacement As Object, Optional LookAt As Object = Nothing, Optional SearchOrder As Object = Nothing, Optional MatchCase As Object = Nothing, Optional MatchByte As Object = Nothing, Optional SearchFormat As Object = Nothing, Optional ReplaceFormat As Object = Nothing) As Boolean Implements Range.Replace
+        Public Function Replace(What As Object, Replacement As Object, Optional LookAt As Object = Nothing, Optional SearchOrder As Object = Nothing, Optional MatchCase As Object = Nothing, Optional MatchByte As Object = Nothing, Optional SearchFormat As Object = Nothing, Optional ReplaceFormat As Object = Nothing) As Boolean Implements XL.Range.Replace
             Dim whole = LookAt IsNot Nothing AndAlso CInt(LookAt) = XlLookAt.xlWhole
             Dim opts = If(MatchCase IsNot Nothing AndAlso CBool(MatchCase), System.Text.RegularExpressions.RegexOptions.None, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
             Dim pat = System.Text.RegularExpressions.Regex.Escape(CStr(What)).Replace("\*", ".*").Replace("\?", ".")
@@ -1175,13 +1176,13 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ''' <summary>Filters the rows below the header row on column Field; no Field toggles the filter off.</summary>
-        Public Function AutoFilter(Optional Field As Object = Nothing, Optional Criteria1 As Object = Nothing, Optional [Operator] As XlAutoFilterOperator = XlAutoFilterOperator.xlAnd, Optional Criteria2 As Object = Nothing, Optional VisibleDropDown As Object = Nothing) As Object Implements Range.AutoFilter
+        Public Function AutoFilter(Optional Field As Object = Nothing, Optional Criteria1 As Object = Nothing, Optional [Operator] As XlAutoFilterOperator = XlAutoFilterOperator.xlAnd, Optional Criteria2 As Object = Nothing, Optional VisibleDropDown As Object = Nothing) As Object Implements XL.Range.AutoFilter
             If Field Is Nothing Then
-                If Ws.AutoFilterRange IsNot Nothing Then Ws.AutoFilterMode = False Else Ws.AutoFilterRange = DirectCast(CurrentRegion, RangeClass)
+                If Ws.AutoFilterRange IsNot Nothing Then Ws.AutoFilterMode = False Else Ws.AutoFilterRange = DirectCast(CurrentRegion, Range)
                 Return True
             End If
-            Dim area = If(A0.Rows = 1, DirectCast(CurrentRegion, RangeClass).A0, A0)
-            Ws.AutoFilterRange = New RangeClass(Ws, area)
+            Dim area = If(A0.Rows = 1, DirectCast(CurrentRegion, Range).A0, A0)
+            Ws.AutoFilterRange = New Range(Ws, area)
             Dim col = area.C1 + CInt(Field) - 1
             Dim crit1 = If(TypeOf Criteria1 Is Array, DirectCast(Criteria1, Array).Cast(Of Object)().Select(Function(o) CStr(o)).ToList(), Nothing)
             For r = area.R1 + 1 To area.R2
@@ -1217,10 +1218,10 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ''' <summary>Sorts the rows of the range by up to three key columns (values: numbers before text).</summary>
-        Public Function Sort(Optional Key1 As Object = Nothing, Optional Order1 As XlSortOrder = XlSortOrder.xlAscending, Optional Key2 As Object = Nothing, Optional Type As Object = Nothing, Optional Order2 As XlSortOrder = XlSortOrder.xlAscending, Optional Key3 As Object = Nothing, Optional Order3 As XlSortOrder = XlSortOrder.xlAscending, Optional Header As XlYesNoGuess = XlYesNoGuess.xlNo) As Object Implements Range.Sort
+        Public Function Sort(Optional Key1 As Object = Nothing, Optional Order1 As XlSortOrder = XlSortOrder.xlAscending, Optional Key2 As Object = Nothing, Optional Type As Object = Nothing, Optional Order2 As XlSortOrder = XlSortOrder.xlAscending, Optional Key3 As Object = Nothing, Optional Order3 As XlSortOrder = XlSortOrder.xlAscending, Optional Header As XlYesNoGuess = XlYesNoGuess.xlNo) As Object Implements XL.Range.Sort
             Dim keys As New List(Of Tuple(Of Integer, Boolean))
             For Each k In {Tuple.Create(Key1, Order1), Tuple.Create(Key2, Order2), Tuple.Create(Key3, Order3)}
-                If k.Item1 IsNot Nothing Then keys.Add(Tuple.Create(DirectCast(k.Item1, RangeClass).Column, k.Item2 = XlSortOrder.xlDescending))
+                If k.Item1 IsNot Nothing Then keys.Add(Tuple.Create(DirectCast(k.Item1, Range).Column, k.Item2 = XlSortOrder.xlDescending))
             Next
             SortRows(A0, keys, Header = XlYesNoGuess.xlYes)
             Return True
@@ -1250,7 +1251,7 @@ Namespace Microsoft.Office.Interop.Excel
                        End Function)
             ' Stage through a scratch sheet so no cell is overwritten before it is read.
             Dim tmpBook As New NPOI.XSSF.UserModel.XSSFWorkbook()
-            Dim tmpWs As New WorksheetClass(New WorkbookClass(Book.App, tmpBook, ""), tmpBook.CreateSheet("s"))
+            Dim tmpWs As New Worksheet(New WorkbookClass(Book.App, tmpBook, ""), tmpBook.CreateSheet("s"))
             For i = 0 To rows.Count - 1
                 For c = 0 To a.Cols - 1
                     If rows(i)(c) IsNot Nothing Then
@@ -1282,7 +1283,7 @@ Namespace Microsoft.Office.Interop.Excel
             Ws.OnChange(Me)
         End Sub
 
-        Friend Function IntersectWith(o As RangeClass) As RangeClass
+        Friend Function IntersectWith(o As Range) As Range
             If o.Ws IsNot Ws Then Return Nothing
             Dim res As New List(Of Area)
             For Each a In AreaList
@@ -1291,12 +1292,12 @@ Namespace Microsoft.Office.Interop.Excel
                     If a.Intersect(b, x) Then res.Add(x)
                 Next
             Next
-            Return If(res.Count = 0, Nothing, New RangeClass(Ws, res))
+            Return If(res.Count = 0, Nothing, New Range(Ws, res))
         End Function
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            If ByRows Then Return AreaList.SelectMany(Function(a) Enumerable.Range(a.R1, a.Rows).Select(Function(r) New RangeClass(Ws, New Area(r, a.C1, r, a.C2)))).GetEnumerator()
-            If ByColumns Then Return AreaList.SelectMany(Function(a) Enumerable.Range(a.C1, a.Cols).Select(Function(c) New RangeClass(Ws, New Area(a.R1, c, a.R2, c)))).GetEnumerator()
+            If ByRows Then Return AreaList.SelectMany(Function(a) Enumerable.Range(a.R1, a.Rows).Select(Function(r) New Range(Ws, New Area(r, a.C1, r, a.C2)))).GetEnumerator()
+            If ByColumns Then Return AreaList.SelectMany(Function(a) Enumerable.Range(a.C1, a.Cols).Select(Function(c) New Range(Ws, New Area(a.R1, c, a.R2, c)))).GetEnumerator()
             Return CellRC().Select(Function(p) Sub1(p(0), p(1))).GetEnumerator()
         End Function
 

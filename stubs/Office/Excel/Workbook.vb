@@ -99,8 +99,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         Friend ReadOnly App As ApplicationClass
         Friend Book As IWorkbook
-        Friend ReadOnly SheetList As New List(Of WorksheetClass)
-        Friend ActiveWs As WorksheetClass
+        Friend ReadOnly SheetList As New List(Of Impl.Worksheet)
+        Friend ActiveWs As Impl.Worksheet
         Friend NewName As String = ""
         Friend IsReadOnly As Boolean
         Private _fullName As String
@@ -119,7 +119,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub New()
             Me.New(New ApplicationClass(), New XSSFWorkbook(), "")
             Book.CreateSheet("Sheet1")
-            SheetList.Add(New WorksheetClass(Me, Book.GetSheetAt(0)))
+            SheetList.Add(New Impl.Worksheet(Me, Book.GetSheetAt(0)))
             ActiveWs = SheetList(0)
         End Sub
 
@@ -132,7 +132,7 @@ Namespace Microsoft.Office.Interop.Excel
             _names = New Names(Me)
             UdfRegistry.Attach(book)
             For i = 0 To book.NumberOfSheets - 1
-                SheetList.Add(New WorksheetClass(Me, book.GetSheetAt(i)))
+                SheetList.Add(New Impl.Worksheet(Me, book.GetSheetAt(i)))
             Next
             ActiveWs = If(SheetList.Count > 0, SheetList(Math.Min(Math.Max(book.ActiveSheetIndex, 0), SheetList.Count - 1)), Nothing)
         End Sub
@@ -203,7 +203,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return f
         End Function
 
-        Friend Function SheetByName(name As String) As WorksheetClass
+        Friend Function SheetByName(name As String) As Impl.Worksheet
             Return SheetList.Find(Function(s) String.Equals(s.Name, name, StringComparison.OrdinalIgnoreCase))
         End Function
 
@@ -393,7 +393,7 @@ Namespace Microsoft.Office.Interop.Excel
             ProtectStructure = False
         End Sub
 
-        Friend Sub RaiseSheetSelectionChange(ws As WorksheetClass, target As RangeClass)
+        Friend Sub RaiseSheetSelectionChange(ws As Impl.Worksheet, target As Impl.Range)
             RaiseEvent SheetSelectionChange(ws, target)
         End Sub
     End Class
@@ -411,7 +411,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Default Public ReadOnly Property Item(Index As Object) As Object
             Get
-                Dim ws As WorksheetClass
+                Dim ws As Impl.Worksheet
                 If TypeOf Index Is String Then
                     ws = _wb.SheetByName(CStr(Index))
                 Else
@@ -436,13 +436,13 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Add(Optional Before As Object = Nothing, Optional After As Object = Nothing, Optional Count As Object = Nothing, Optional Type As Object = Nothing) As Object
             Dim pos As Integer
             If Before IsNot Nothing Then
-                pos = _wb.SheetList.IndexOf(DirectCast(Before, WorksheetClass))
+                pos = _wb.SheetList.IndexOf(DirectCast(Before, Impl.Worksheet))
             ElseIf After IsNot Nothing Then
-                pos = _wb.SheetList.IndexOf(DirectCast(After, WorksheetClass)) + 1
+                pos = _wb.SheetList.IndexOf(DirectCast(After, Impl.Worksheet)) + 1
             Else
                 pos = Math.Max(0, _wb.SheetList.IndexOf(_wb.ActiveWs))
             End If
-            Dim ws As WorksheetClass = Nothing
+            Dim ws As Impl.Worksheet = Nothing
             For k = 1 To If(Count Is Nothing, 1, CInt(Count))
                 Dim n = 1
                 Do While _wb.Book.GetSheet("Sheet" & n) IsNot Nothing
@@ -450,7 +450,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Loop
                 Dim sh = _wb.Book.CreateSheet("Sheet" & n)
                 _wb.Book.SetSheetOrder(sh.SheetName, pos)
-                ws = New WorksheetClass(_wb, sh)
+                ws = New Impl.Worksheet(_wb, sh)
                 _wb.SheetList.Insert(pos, ws)
             Next
             _wb.Changed()
@@ -518,7 +518,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>The rows and columns a grid of about 40 rows by 15 columns shows from ScrollRow/ScrollColumn.</summary>
         Public ReadOnly Property VisibleRange As Range
             Get
-                Return New RangeClass(_wb.ActiveWs, New Area(ScrollRow, ScrollColumn, ScrollRow + 39, ScrollColumn + 14))
+                Return New Impl.Range(_wb.ActiveWs, New Area(ScrollRow, ScrollColumn, ScrollRow + 39, ScrollColumn + 14))
             End Get
         End Property
         Public Property ScrollRow As Integer = 1

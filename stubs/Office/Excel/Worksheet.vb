@@ -2,19 +2,20 @@
 Imports NPOI.SS.UserModel
 Imports NPOI.SS.Util
 Imports NPOI.XSSF.UserModel
+Imports XL = Microsoft.Office.Interop.Excel
 
-Namespace Microsoft.Office.Interop.Excel
-    Public Class WorksheetClass
-        Implements Worksheet
+Namespace Microsoft.Office.Interop.Excel.Impl
+    Public Class Worksheet
+        Implements XL.Worksheet
 
         Friend ReadOnly WB As WorkbookClass
         Friend Sh As ISheet
-        Friend SelectionRange As RangeClass
-        Friend ActiveCellRange As RangeClass
+        Friend SelectionRange As Range
+        Friend ActiveCellRange As Range
         Private _protectPassword As String
 
-        Public Event SelectionChange As DocEvents_SelectionChangeEventHandler Implements Worksheet.SelectionChange
-        Public Event Change As DocEvents_ChangeEventHandler Implements Worksheet.Change
+        Public Event SelectionChange As DocEvents_SelectionChangeEventHandler Implements XL.Worksheet.SelectionChange
+        Public Event Change As DocEvents_ChangeEventHandler Implements XL.Worksheet.Change
 
         Public Sub New()
             Me.New(New WorkbookClass(), Nothing)
@@ -23,7 +24,7 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(wb As WorkbookClass, sh As ISheet)
             Me.WB = wb
             Me.Sh = If(sh, wb.Book.GetSheetAt(0))
-            SelectionRange = New RangeClass(Me, New Area(1, 1, 1, 1))
+            SelectionRange = New Range(Me, New Area(1, 1, 1, 1))
             ActiveCellRange = SelectionRange
         End Sub
 
@@ -71,7 +72,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return New Area(r1, c1, r2, c2)
         End Function
 
-        Friend Sub SetSelection(sel As RangeClass, active As RangeClass)
+        Friend Sub SetSelection(sel As Range, active As Range)
             SelectionRange = sel
             ActiveCellRange = active
             If WB.ActiveWs IsNot Me Then Activate()
@@ -91,8 +92,8 @@ Namespace Microsoft.Office.Interop.Excel
                         Dim p = TryCast(s, XSSFPicture)
                         If p Is Nothing Then Continue For
                         Dim an = p.ClientAnchor
-                        Dim tl = New RangeClass(Me, New Area(an.Row1 + 1, an.Col1 + 1, an.Row1 + 1, an.Col1 + 1))
-                        Dim br = New RangeClass(Me, New Area(an.Row2 + 1, an.Col2 + 1, an.Row2 + 1, an.Col2 + 1))
+                        Dim tl = New Range(Me, New Area(an.Row1 + 1, an.Col1 + 1, an.Row1 + 1, an.Col1 + 1))
+                        Dim br = New Range(Me, New Area(an.Row2 + 1, an.Col2 + 1, an.Row2 + 1, an.Col2 + 1))
                         Dim shp As New Shape(Me) With {.Type = Microsoft.Office.Core.MsoShapeType.msoPicture, .Picture = p, .Name = If(p.Name, "Picture"),
                             .Left = CDbl(tl.Left), .Top = CDbl(tl.Top), .Width = Math.Max(1, CDbl(br.Left) - CDbl(tl.Left)), .Height = Math.Max(1, CDbl(br.Top) - CDbl(tl.Top))}
                         _shapes.Add(shp)
@@ -102,11 +103,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Friend Sub RaiseSelectionChange(target As RangeClass)
+        Friend Sub RaiseSelectionChange(target As Range)
             RaiseEvent SelectionChange(target)
         End Sub
 
-        Friend Sub OnChange(target As RangeClass)
+        Friend Sub OnChange(target As Range)
             WB.Changed()
             RaiseEvent Change(target)
             WB.App.OnSheetChange(Me, target)
@@ -156,38 +157,38 @@ Namespace Microsoft.Office.Interop.Excel
                 WB.Book.SetSheetHidden(WB.Book.GetSheetIndex(Sh), v)
             End Set
         End Property
-        Public ReadOnly Property Cells As Range Implements _Worksheet.Cells
+        Public ReadOnly Property Cells As XL.Range Implements _Worksheet.Cells
             Get
-                Return New RangeClass(Me, New Area(1, 1, MaxRow, MaxCol))
+                Return New Range(Me, New Area(1, 1, MaxRow, MaxCol))
             End Get
         End Property
-        Public ReadOnly Property Rows As Range Implements _Worksheet.Rows
+        Public ReadOnly Property Rows As XL.Range Implements _Worksheet.Rows
             Get
-                Return New RangeClass(Me, New Area(1, 1, MaxRow, MaxCol)) With {.ByRows = True}
+                Return New Range(Me, New Area(1, 1, MaxRow, MaxCol)) With {.ByRows = True}
             End Get
         End Property
-        Public ReadOnly Property Columns As Range Implements _Worksheet.Columns
+        Public ReadOnly Property Columns As XL.Range Implements _Worksheet.Columns
             Get
-                Return New RangeClass(Me, New Area(1, 1, MaxRow, MaxCol)) With {.ByColumns = True}
+                Return New Range(Me, New Area(1, 1, MaxRow, MaxCol)) With {.ByColumns = True}
             End Get
         End Property
-        Public ReadOnly Property Range(Cell1 As Object, Optional Cell2 As Object = Nothing) As Range Implements _Worksheet.Range
+        Public ReadOnly Property Range(Cell1 As Object, Optional Cell2 As Object = Nothing) As XL.Range Implements _Worksheet.Range
             Get
                 Return RangeOf(Cell1, Cell2)
             End Get
         End Property
 
         ''' <summary>Range(text) or Range(cell1, cell2): the smallest block holding both.</summary>
-        Friend Function RangeOf(Cell1 As Object, Cell2 As Object) As RangeClass
+        Friend Function RangeOf(Cell1 As Object, Cell2 As Object) As Range
             Dim a = ToRange(Cell1)
             If Cell2 Is Nothing Then Return a
             Dim b = ToRange(Cell2)
             Dim x = a.Bounds(), y = b.Bounds()
-            Return New RangeClass(Me, New Area(Math.Min(x.R1, y.R1), Math.Min(x.C1, y.C1), Math.Max(x.R2, y.R2), Math.Max(x.C2, y.C2)))
+            Return New Range(Me, New Area(Math.Min(x.R1, y.R1), Math.Min(x.C1, y.C1), Math.Max(x.R2, y.R2), Math.Max(x.C2, y.C2)))
         End Function
 
-        Private Function ToRange(o As Object) As RangeClass
-            If TypeOf o Is RangeClass Then Return DirectCast(o, RangeClass)
+        Private Function ToRange(o As Object) As Range
+            If TypeOf o Is Range Then Return DirectCast(o, Range)
             Dim text = CStr(o).Trim()
             Dim areas As New List(Of Area)
             Dim target = Me
@@ -207,12 +208,12 @@ Namespace Microsoft.Office.Interop.Excel
                 target = r.Ws
                 areas.AddRange(r.AreaList)
             Next
-            Return New RangeClass(target, areas)
+            Return New Range(target, areas)
         End Function
 
-        Public ReadOnly Property UsedRange As Range Implements _Worksheet.UsedRange
+        Public ReadOnly Property UsedRange As XL.Range Implements _Worksheet.UsedRange
             Get
-                Return New RangeClass(Me, UsedArea())
+                Return New Range(Me, UsedArea())
             End Get
         End Property
         Public ReadOnly Property Names As Names Implements _Worksheet.Names
@@ -241,7 +242,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Return If(AutoFilterRange Is Nothing, Nothing, New AutoFilter(AutoFilterRange))
             End Get
         End Property
-        Friend AutoFilterRange As RangeClass
+        Friend AutoFilterRange As Range
         Public ReadOnly Property Sort As Sort Implements _Worksheet.Sort
             Get
                 If _sort Is Nothing Then _sort = New Sort(Me)
@@ -311,7 +312,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
         ''' <summary>Copies the sheet into this or another workbook, before or after a sheet (a new workbook when neither).</summary>
         Public Sub Copy(Optional Before As Object = Nothing, Optional After As Object = Nothing) Implements _Worksheet.Copy
-            Dim anchor = DirectCast(If(Before, After), WorksheetClass)
+            Dim anchor = DirectCast(If(Before, After), Worksheet)
             Dim target = If(anchor Is Nothing, DirectCast(WB.App.Workbooks.Add(), WorkbookClass), anchor.WB)
             Dim baseName = Name, n = 2, newName = Name
             Do While target.SheetByName(newName) IsNot Nothing
@@ -324,10 +325,10 @@ Namespace Microsoft.Office.Interop.Excel
                 WB.Book.SetSheetName(WB.Book.GetSheetIndex(sh), newName)
             Else
                 sh = target.Book.CreateSheet(newName)
-                Dim ws As New WorksheetClass(target, sh)
+                Dim ws As New Worksheet(target, sh)
                 UsedRange.Copy(ws.Range("A1"))
             End If
-            Dim copy = New WorksheetClass(target, sh)
+            Dim copy = New Worksheet(target, sh)
             Dim pos = If(anchor Is Nothing, target.SheetList.Count, target.SheetList.IndexOf(anchor) + If(Before Is Nothing, 1, 0))
             If anchor Is Nothing AndAlso target.SheetList.Count = 1 Then
                 ' The new workbook's blank sheet gives way to the copy.
@@ -341,7 +342,7 @@ Namespace Microsoft.Office.Interop.Excel
             copy.Activate()
         End Sub
         Public Sub Move(Optional Before As Object = Nothing, Optional After As Object = Nothing) Implements _Worksheet.Move
-            Dim anchor = DirectCast(If(Before, After), WorksheetClass)
+            Dim anchor = DirectCast(If(Before, After), Worksheet)
             If anchor Is Nothing OrElse anchor.WB IsNot WB Then
                 Copy(Before, After)
                 Delete()
@@ -353,7 +354,7 @@ Namespace Microsoft.Office.Interop.Excel
             WB.Book.SetSheetOrder(Sh.SheetName, pos)
         End Sub
         Public Sub Paste(Optional Destination As Object = Nothing, Optional Link As Object = Nothing) Implements _Worksheet.Paste
-            Dim dest = If(TryCast(Destination, RangeClass), SelectionRange)
+            Dim dest = If(TryCast(Destination, Range), SelectionRange)
             dest.PasteSpecial()
         End Sub
         Public Sub PasteSpecial(Optional Format As Object = Nothing, Optional Link As Object = Nothing, Optional DisplayAsIcon As Object = Nothing, Optional IconFileName As Object = Nothing, Optional IconIndex As Object = Nothing, Optional IconLabel As Object = Nothing, Optional NoHTMLFormatting As Object = Nothing) Implements _Worksheet.PasteSpecial
