@@ -49,6 +49,7 @@ Public Class MainForm
         AddHandler host.App.SheetActivate, Sub(sh) ShowSheet()
         AddHandler host.App.WorkbookActivate, Sub(wb) ShowSheet()
         AddHandler CustomTaskPaneCollection.PaneAdded, AddressOf PaneAdded
+        Excel.Window.CellFromPoint = AddressOf CellFromPoint
         AddHandler CustomTaskPaneCollection.PaneRemoved, AddressOf PaneRemoved
     End Sub
 
@@ -140,6 +141,14 @@ Public Class MainForm
         Catch
         End Try
     End Sub
+
+    ''' <summary>The cell under a screen point, for ActiveWindow.RangeFromPoint.</summary>
+    Private Function CellFromPoint(x As Integer, y As Integer) As Object
+        Dim p = _grid.PointToClient(New Drawing.Point(x, y))
+        Dim h = _grid.HitTest(p.X, p.Y)
+        If Sheet Is Nothing OrElse h.RowIndex < 0 OrElse h.ColumnIndex < 0 Then Return Nothing
+        Return Sheet.Cells(h.RowIndex + 1, h.ColumnIndex + 1)
+    End Function
 
     Private Sub Grid_CellValuePushed(sender As Object, e As DataGridViewCellValueEventArgs)
         Sheet.Cells(e.RowIndex + 1, e.ColumnIndex + 1).Formula = If(e.Value, "")
