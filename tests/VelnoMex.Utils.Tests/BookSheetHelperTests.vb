@@ -1,0 +1,35 @@
+Imports VelnoMex.Constant
+Imports VelnoMex.Utils
+Imports Xunit
+Imports Excel = Microsoft.Office.Interop.Excel
+
+' The workbook and sheet look-ups the tools rest on, against the stand-in Excel.
+Public Class BookSheetHelperTests
+    <Fact>
+    Public Sub NewSheetName_IsCleaned_Shortened_AndMadeFree()
+        Dim app As New Excel.Application
+        Dim wb = app.Workbooks.Add()
+        Dim ws As Excel.Worksheet = wb.Worksheets(1)
+        ws.Name = "Data"
+        Dim longName As String = New String("x"c, 31)
+        wb.Worksheets.Add().Name = longName
+
+        Assert.Equal("data(1)", WorkSheetHelper.GetNearlyValidWsName(wb, "data"))
+        Assert.Equal("Plan", WorkSheetHelper.GetNearlyValidWsName(wb, "P[l]a/n"))
+        Assert.Equal(New String("x"c, 28) & "(1)", WorkSheetHelper.GetNearlyValidWsName(wb, longName & "yy"))
+        Assert.Same(ws, WorkSheetHelper.GetWs(wb, "DATA"))
+    End Sub
+
+    <Fact>
+    Public Sub OpenWorkbook_IsFoundByFullName_ThroughGlbXlApp()
+        Dim app As New Excel.Application
+        GLB.xlApp = app
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "utils-test-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim wb = app.Workbooks.Add()
+        wb.SaveAs(path)
+        app.Workbooks.Add()
+
+        Assert.Same(wb, WorkBookHelper.GetTargetWbFullName(path))
+        Assert.Null(WorkBookHelper.GetTargetWbFullName(path & ".other"))
+    End Sub
+End Class
