@@ -13,5 +13,15 @@ Public Class RegexHelper
         If String.IsNullOrEmpty(txt) Then Return ""
         Return Regex.Match(txt, pattern).Value
     End Function
+
+    ''' <summary>Every run of text matching pattern, in order: ("5,7,9", ",") gives two.</summary>
+    Public Shared Function RegexGetLst(txt As String, pattern As String) As List(Of String)
+        Dim lst As New List(Of String)
+        If String.IsNullOrEmpty(txt) Then Return lst
+        For Each m As Match In Regex.Matches(txt, pattern)
+            lst.Add(m.Value)
+        Next
+        Return lst
+    End Function
 End Class
 End Namespace
