@@ -196,6 +196,7 @@ Public Class AppSettingHelper
                 Dim json = OpenJsonObject(PathToUse)
                 SetValue(json, k, v)
                 CloseJsonObject(PathToUse, json)
+                ret = True
             End If
         Catch ex As Exception
             Log.Err($"Failed to SetValue：{ex.Message}")

@@ -141,9 +141,9 @@ Public Class FunctionHotKeyManager
         vals = str.Split(System.Environment.NewLine)
 
         For Each txtLine As String In vals
-            ' Pieces can still carry the LF of a CRLF pair. Stripping it and skipping blanks
+            ' Pieces can still carry the CR or LF of a CRLF pair. Stripping them and skipping blanks
             ' drops empty lines such as the one after the last CRLF.
-            Dim v As String = txtLine.Replace(ControlChars.Lf, "").Replace(ControlChars.NewLine, "")
+            Dim v As String = txtLine.Replace(ControlChars.Lf, "").Replace(ControlChars.Cr, "")
             If String.IsNullOrEmpty(v) Then
                 Continue For
             End If

@@ -1,0 +1,111 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports VelnoMex.Component
+Imports VelnoMex.Constant
+Imports Excel = Microsoft.Office.Interop.Excel
+
+Public Class ComponentTests
+
+    <Fact>
+    Public Sub TaskRunsWithProgressReportAndUndo()
+        Dim ws = NewSheet()
+        Dim rng = ws.Range("A1:B2")
+        rng.Value = New Object(,) {{1, 2}, {3, 4}}
+        Backup.WriteSetting_EnableUndo(True)
+        Backup.Backup_Init()
+
+        Assert.True(Task.Prepare("double", Nothing, "", "btnDouble"))
+        Assert.True(Backup.Backup_RngValue(rng))
+        Task.Start(AppFastType.None, False, 4, False, True)
+        For Each c As Excel.Range In rng.Cells
+            c.Value = c.Value * 2
+            Task.AddDealCount()
+        Next
+        Task.AddWarning("over limit", ws.Range("B2"))
+        Assert.Equal(4L, Task.GetDealCount())
+
+        ' A warning makes the report dialog open; note what it shows and close it.
+        Dim shown As Report_Form = Nothing
+        Dim closer As EventHandler = Sub(s, e)
+                                         For Each f As Form In Application.OpenForms
+                                             If TypeOf f Is Report_Form Then shown = f : f.Close()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, closer
+        Task.ShowReport()
+        RemoveHandler Application.Idle, closer
+        Assert.NotNull(shown)
+        Assert.False(Task.IsRunning)
+        Assert.Equal(8.0, CDbl(ws.Range("B2").Value))
+
+        Backup.undo_proc()
+        Assert.Equal(4.0, CDbl(ws.Range("B2").Value))
+        Assert.Equal(1.0, CDbl(ws.Range("A1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreKeptInTheAddinJsonFile()
+        NewSheet()
+        Assert.True(AppSettingHelper.SetValue("VelnoMex", "SystemHotKey-Find", "KeyText", "Ctrl+Shift+F"))
+        Assert.Equal("Ctrl+Shift+F", AppSettingHelper.GetValue("VelnoMex", "SystemHotKey-Find", "KeyText", ""))
+        Assert.Equal("none", AppSettingHelper.GetValue("VelnoMex", "SystemHotKey-Gone", "KeyText", "none"))
+        Dim json = IO.File.ReadAllText(IO.Path.Combine(GLB.AppPath, "AppSettings.json"))
+        Assert.Contains("Ctrl+Shift+F", json)
+    End Sub
+
+    <Fact>
+    Public Sub FunctionHotKeysFromTheConfigFileAreRegistered()
+        NewSheet()
+        ' Written where the manager reads it (the code's own path expression).
+        IO.File.WriteAllText(IO.Path.Combine(GLB.AppPath, "Config\FunctionHotKey.txt"), "btnFind,act_find,Ctrl+Q,查找" & vbCrLf)
+        HotKeyManager.Init()
+        Dim hk = HotKeyManager.GetHotKey("查找")
+        Assert.NotNull(hk)
+        Assert.True(hk.kc.isControl)
+        Assert.Equal(CLng(Keys.Q), hk.kc.nkey)
+        Assert.True(HotKeyManager.IsHotKeyEnable("查找"))
+        Assert.False(HotKeyManager.IsSystemHotKey("查找"))
+        Assert.Equal("Ctrl+Q", KeyCombine.ToText(hk.kc))
+    End Sub
+
+    <Fact>
+    Public Sub ToolsAreRefusedAndTheRegistrationDialogKeepsRefusing()
+        NewSheet()
+        Assert.False(VIP.IsToolsPermitAvaible())
+        VIP.ShowRegDlg("btnTool", False)
+        Dim dlg = Application.OpenForms.OfType(Of VIPReg_Form)().Single()
+        Dim reg = dlg.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().First()
+        reg.PerformClick()
+        Assert.True(dlg.Visible)
+        Assert.NotEqual(DialogResult.OK, dlg.DialogResult)
+        dlg.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RangeHelpersReadWriteMergeAndBuildAddresses()
+        Dim ws = NewSheet()
+        ws.Range("A1:C2").Value = New Object(,) {{1, 2, 3}, {4, 5, 6}}
+
+        Dim single1 As New SingleAreaDatar()
+        Assert.True(single1.Read(ws.Range("A1:B2")))
+        Assert.Equal(2, single1.rows)
+        Assert.True(single1.Write(ws.Range("E1")))
+        Assert.Equal(5.0, CDbl(ws.Range("F2").Value))
+
+        ' Two areas are written to a new place with the gap between them left alone.
+        Dim multi As New MultiAreaDatar()
+        Assert.True(multi.Read(ws.Range("A1:A2,C1:C2")))
+        ws.Range("B5").Value = "keep"
+        Assert.True(multi.Write(ws.Range("A5")))
+        Assert.Equal(4.0, CDbl(ws.Range("A6").Value))
+        Assert.Equal(6.0, CDbl(ws.Range("C6").Value))
+        Assert.Equal("keep", ws.Range("B5").Value)
+
+        Dim lst As New List(Of Excel.Range) From {ws.Range("A1:B2"), ws.Range("B2:C3")}
+        Assert.Equal("$B$2", RangeMergeHelper.IntersectRange(lst).Address)
+        Assert.Equal(7, RangeMergeHelper.NoRepeatRange(lst, MergeRangeStyle.Union).Cells.Count)
+
+        Assert.Equal("AB", RangeHelper.IntToLetter(28))
+        Assert.Equal("C5", RangeHelper.GenerateCellAddress(3, 5))
+    End Sub
+End Class
