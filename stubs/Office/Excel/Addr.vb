@@ -111,6 +111,14 @@ Namespace Microsoft.Office.Interop.Excel
             Return "'" & name.Replace("'", "''") & "'"
         End Function
 
+        ''' <summary>An optional argument left out: Nothing, or Missing as C# and late callers pass it.</summary>
+        Public Function IsNone(o As Object) As Boolean
+            Return o Is Nothing OrElse TypeOf o Is Global.System.Reflection.Missing
+        End Function
+        Public Function NoneToNull(o As Object) As Object
+            Return If(IsNone(o), Nothing, o)
+        End Function
+
         ' Excel hands error values to .NET as Integer HRESULTs (&H800A0000 + 2000 + NPOI's error code).
         Public Const ErrBase As Integer = -2146826288
         Public Function ErrorValue(code As Integer) As Integer

@@ -244,17 +244,17 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>Asks the user for a value; Type 8 returns the Range of the address typed. Returns False on cancel.</summary>
         Public Function InputBox(Prompt As String, Optional Title As Object = Nothing, Optional [Default] As Object = Nothing, Optional Left As Object = Nothing, Optional Top As Object = Nothing, Optional HelpFile As Object = Nothing, Optional HelpContextID As Object = Nothing, Optional Type As Object = Nothing) As Object Implements _Application.InputBox
-            Dim def = If([Default] Is Nothing, "", If(TypeOf [Default] Is Impl.Range, DirectCast([Default], Impl.Range).Address(False, False), CStr([Default])))
+            Dim def = If(IsNone([Default]), "", If(TypeOf [Default] Is Impl.Range, DirectCast([Default], Impl.Range).Address(False, False), CStr([Default])))
             If InputBoxHandler IsNot Nothing Then
-                Dim answer = InputBoxHandler(Prompt, CStr(If(Title, "")), def)
+                Dim answer = InputBoxHandler(Prompt, CStr(If(NoneToNull(Title), "")), def)
                 If answer Is Nothing Then Return False
                 def = answer
             Else
-                Dim text = Microsoft.VisualBasic.Interaction.InputBox(Prompt, CStr(If(Title, "Input")), def)
+                Dim text = Microsoft.VisualBasic.Interaction.InputBox(Prompt, CStr(If(NoneToNull(Title), "Input")), def)
                 If text = "" Then Return False
                 def = text
             End If
-            Select Case If(Type Is Nothing, 2, CInt(Type))
+            Select Case If(IsNone(Type), 2, CInt(Type))
                 Case 8 : Return ActiveWs.Range(def)
                 Case 1 : Return CDbl(def)
                 Case 4 : Return CBool(def)
@@ -287,8 +287,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>Converts references in a formula between A1 and R1C1 and sets their absolute/relative kind.</summary>
         Public Function ConvertFormula(Formula As Object, FromReferenceStyle As XlReferenceStyle, Optional ToReferenceStyle As Object = Nothing, Optional ToAbsolute As Object = Nothing, Optional RelativeTo As Object = Nothing) As Object Implements _Application.ConvertFormula
-            Dim toStyle = If(ToReferenceStyle Is Nothing, FromReferenceStyle, CType(CInt(ToReferenceStyle), XlReferenceStyle))
-            Dim kind = If(ToAbsolute Is Nothing, XlReferenceType.xlAbsolute, CType(CInt(ToAbsolute), XlReferenceType))
+            Dim toStyle = If(IsNone(ToReferenceStyle), FromReferenceStyle, CType(CInt(ToReferenceStyle), XlReferenceStyle))
+            Dim kind = If(IsNone(ToAbsolute), XlReferenceType.xlAbsolute, CType(CInt(ToAbsolute), XlReferenceType))
             Dim baseR = 1, baseC = 1
             If TypeOf RelativeTo Is Impl.Range Then baseR = DirectCast(RelativeTo, Impl.Range).Row : baseC = DirectCast(RelativeTo, Impl.Range).Column
             Dim rowAbs = kind = XlReferenceType.xlAbsolute OrElse kind = XlReferenceType.xlAbsRowRelColumn

@@ -75,11 +75,11 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Text(Optional NewText As Object = Nothing, Optional Start As Object = Nothing, Optional Overwrite As Object = Nothing) As String
             Dim cm = _cell.CellComment
             Dim cur = If(cm.String?.String, "")
-            If NewText IsNot Nothing Then
+            If Not IsNone(NewText) Then
                 Dim t = CStr(NewText)
-                If Start IsNot Nothing Then
+                If Not IsNone(Start) Then
                     Dim s = Math.Min(CInt(Start) - 1, cur.Length)
-                    t = cur.Substring(0, s) & t & If(Overwrite Is Nothing OrElse CBool(Overwrite), "", cur.Substring(s))
+                    t = cur.Substring(0, s) & t & If(IsNone(Overwrite) OrElse CBool(Overwrite), "", cur.Substring(s))
                 End If
                 cm.String = _ws.WB.Book.GetCreationHelper().CreateRichTextString(t)
                 cur = t
@@ -205,12 +205,12 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Add(Anchor As Object, Address As String, Optional SubAddress As Object = Nothing, Optional ScreenTip As Object = Nothing, Optional TextToDisplay As Object = Nothing) As Object
             Dim r = DirectCast(Anchor, Impl.Range)
             Dim ce = r.Ws.GetCell(r.Row, r.Column, True)
-            Dim internal = String.IsNullOrEmpty(Address) AndAlso SubAddress IsNot Nothing
+            Dim internal = String.IsNullOrEmpty(Address) AndAlso Not IsNone(SubAddress)
             Dim h = r.Ws.WB.Book.GetCreationHelper().CreateHyperlink(If(internal, HyperlinkType.Document, If(Address.Contains("://") OrElse Address.StartsWith("mailto:"), HyperlinkType.Url, HyperlinkType.File)))
-            h.Address = If(internal, CStr(SubAddress), Address & If(SubAddress Is Nothing OrElse CStr(SubAddress) = "", "", "#" & CStr(SubAddress)))
-            If ScreenTip IsNot Nothing Then h.Label = CStr(ScreenTip)
+            h.Address = If(internal, CStr(SubAddress), Address & If(IsNone(SubAddress) OrElse CStr(SubAddress) = "", "", "#" & CStr(SubAddress)))
+            If Not IsNone(ScreenTip) Then h.Label = CStr(ScreenTip)
             ce.Hyperlink = h
-            If TextToDisplay IsNot Nothing Then
+            If Not IsNone(TextToDisplay) Then
                 r.WriteCell(r.Row, r.Column, CStr(TextToDisplay))
             ElseIf Impl.Range.IsBlank(ce) Then
                 ce.SetCellValue(If(internal, CStr(SubAddress), Address))
@@ -545,8 +545,8 @@ Namespace Microsoft.Office.Interop.Excel
             Return NewShape(MsoShapeType.msoLine, "Line", Math.Min(BeginX, EndX), Math.Min(BeginY, EndY), Math.Abs(EndX - BeginX), Math.Abs(EndY - BeginY))
         End Function
         Public Function AddChart2(Optional Style As Object = Nothing, Optional XlChartType As Object = Nothing, Optional Left As Object = Nothing, Optional Top As Object = Nothing, Optional Width As Object = Nothing, Optional Height As Object = Nothing, Optional NewLayout As Object = Nothing) As Shape
-            Dim s = NewShape(MsoShapeType.msoChart, "Chart", If(Left Is Nothing, 100, CDbl(Left)), If(Top Is Nothing, 20, CDbl(Top)), If(Width Is Nothing, 360, CDbl(Width)), If(Height Is Nothing, 216, CDbl(Height)))
-            s.Chart = New Chart With {.ChartType = If(XlChartType Is Nothing, Excel.XlChartType.xlColumnClustered, CType(CInt(XlChartType), XlChartType))}
+            Dim s = NewShape(MsoShapeType.msoChart, "Chart", If(IsNone(Left), 100, CDbl(Left)), If(IsNone(Top), 20, CDbl(Top)), If(IsNone(Width), 360, CDbl(Width)), If(IsNone(Height), 216, CDbl(Height)))
+            s.Chart = New Chart With {.ChartType = If(IsNone(XlChartType), Excel.XlChartType.xlColumnClustered, CType(CInt(XlChartType), XlChartType))}
             Return s
         End Function
         Public Function AddChart(Optional Type As Object = Nothing, Optional Left As Object = Nothing, Optional Top As Object = Nothing, Optional Width As Object = Nothing, Optional Height As Object = Nothing) As Shape
@@ -581,7 +581,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Legend As New Legend
         Private ReadOnly _series As New SeriesCollection
         Public Function SeriesCollection(Optional Index As Object = Nothing) As Object
-            If Index Is Nothing Then Return _series
+            If IsNone(Index) Then Return _series
             Return _series(Index)
         End Function
         Public Function FullSeriesCollection(Optional Index As Object = Nothing) As Object
@@ -647,7 +647,7 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Legend
         Private ReadOnly _entries As New List(Of LegendEntry)
         Public Function LegendEntries(Optional Index As Object = Nothing) As Object
-            If Index Is Nothing Then Return _entries
+            If IsNone(Index) Then Return _entries
             Do While _entries.Count < CInt(Index)
                 _entries.Add(New LegendEntry)
             Loop
@@ -839,7 +839,7 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class SortFields
         Friend ReadOnly List As New List(Of SortField)
         Public Function Add(Key As Range, Optional SortOn As Object = Nothing, Optional Order As Object = Nothing, Optional CustomOrder As Object = Nothing, Optional DataOption As Object = Nothing) As SortField
-            Dim f As New SortField With {.Key = DirectCast(Key, Impl.Range), .Descending = Order IsNot Nothing AndAlso CInt(Order) = XlSortOrder.xlDescending}
+            Dim f As New SortField With {.Key = DirectCast(Key, Impl.Range), .Descending = Not IsNone(Order) AndAlso CInt(Order) = XlSortOrder.xlDescending}
             List.Add(f)
             Return f
         End Function
@@ -1036,8 +1036,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Add(Type As XlDVType, Optional AlertStyle As Object = Nothing, Optional [Operator] As Object = Nothing, Optional Formula1 As Object = Nothing, Optional Formula2 As Object = Nothing)
             Delete()
             Dim helper = _r.Ws.Sh.GetDataValidationHelper()
-            Dim f1 = CStr(If(Formula1, "")).TrimStart("="c), f2 = CStr(If(Formula2, "")).TrimStart("="c)
-            Dim op = If([Operator] Is Nothing, OperatorType.BETWEEN, CInt([Operator]) - 1)
+            Dim f1 = CStr(If(NoneToNull(Formula1), "")).TrimStart("="c), f2 = CStr(If(NoneToNull(Formula2), "")).TrimStart("="c)
+            Dim op = If(IsNone([Operator]), OperatorType.BETWEEN, CInt([Operator]) - 1)
             Dim c As IDataValidationConstraint
             Select Case Type
                 Case XlDVType.xlValidateList
@@ -1048,7 +1048,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Case Else : c = helper.CreateCustomConstraint(f1)
             End Select
             Dim dv = helper.CreateValidation(c, Regions())
-            dv.ErrorStyle = If(AlertStyle Is Nothing, 0, CInt(AlertStyle) - 1)
+            dv.ErrorStyle = If(IsNone(AlertStyle), 0, CInt(AlertStyle) - 1)
             dv.ShowErrorBox = True
             _r.Ws.Sh.AddValidationData(dv)
         End Sub

@@ -199,7 +199,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Property
         Private Function ItemRange(RowIndex As Object, ColumnIndex As Object) As Range
             Dim a = A0
-            If ColumnIndex IsNot Nothing Then
+            If Not IsNone(ColumnIndex) Then
                 Dim c = If(TypeOf ColumnIndex Is String, XlAddr.ColIndex(CStr(ColumnIndex)), CInt(ColumnIndex))
                 Return Sub1(a.R1 + CInt(RowIndex) - 1, a.C1 + c - 1)
             End If
@@ -218,7 +218,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
 
         Public ReadOnly Property Address(Optional RowAbsolute As Object = Nothing, Optional ColumnAbsolute As Object = Nothing, Optional ReferenceStyle As XlReferenceStyle = XlReferenceStyle.xlA1, Optional External As Object = Nothing, Optional RelativeTo As Object = Nothing) As String Implements XL.Range.Address
             Get
-                Dim ra = RowAbsolute Is Nothing OrElse CBool(RowAbsolute), ca = ColumnAbsolute Is Nothing OrElse CBool(ColumnAbsolute)
+                Dim ra = IsNone(RowAbsolute) OrElse CBool(RowAbsolute), ca = IsNone(ColumnAbsolute) OrElse CBool(ColumnAbsolute)
                 Dim baseR = 1, baseC = 1
                 If TypeOf RelativeTo Is Range Then baseR = DirectCast(RelativeTo, Range).Row : baseC = DirectCast(RelativeTo, Range).Column
                 Dim parts As New List(Of String)
@@ -237,7 +237,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                     End If
                 Next
                 Dim s = String.Join(",", parts)
-                If External IsNot Nothing AndAlso CBool(External) Then
+                If Not IsNone(External) AndAlso CBool(External) Then
                     Dim sheet = "[" & Book.Name & "]" & Ws.Name
                     s = If(System.Text.RegularExpressions.Regex.IsMatch(sheet, "^[\[\]\w\.]+$"), sheet, "'" & sheet.Replace("'", "''") & "'") & "!" & s
                 End If
@@ -291,14 +291,14 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Public ReadOnly Property Resize(Optional RowSize As Object = Nothing, Optional ColumnSize As Object = Nothing) As XL.Range Implements XL.Range.Resize
             Get
                 Dim a = A0
-                Dim rs = If(RowSize Is Nothing, a.Rows, CInt(RowSize)), cs = If(ColumnSize Is Nothing, a.Cols, CInt(ColumnSize))
+                Dim rs = If(IsNone(RowSize), a.Rows, CInt(RowSize)), cs = If(IsNone(ColumnSize), a.Cols, CInt(ColumnSize))
                 If rs < 1 OrElse cs < 1 OrElse a.R1 + rs - 1 > Ws.MaxRow OrElse a.C1 + cs - 1 > Ws.MaxCol Then Throw New COMException("Application-defined or object-defined error")
                 Return New Range(Ws, New Area(a.R1, a.C1, a.R1 + rs - 1, a.C1 + cs - 1))
             End Get
         End Property
         Public ReadOnly Property Offset(Optional RowOffset As Object = Nothing, Optional ColumnOffset As Object = Nothing) As XL.Range Implements XL.Range.Offset
             Get
-                Dim dr = If(RowOffset Is Nothing, 0, CInt(RowOffset)), dc = If(ColumnOffset Is Nothing, 0, CInt(ColumnOffset))
+                Dim dr = If(IsNone(RowOffset), 0, CInt(RowOffset)), dc = If(IsNone(ColumnOffset), 0, CInt(ColumnOffset))
                 Dim moved = AreaList.Select(Function(a) New Area(a.R1 + dr, a.C1 + dc, a.R2 + dr, a.C2 + dc)).ToList()
                 If moved.Any(Function(a) a.R1 < 1 OrElse a.C1 < 1 OrElse a.R2 > Ws.MaxRow OrElse a.C2 > Ws.MaxCol) Then Throw New COMException("Application-defined or object-defined error")
                 Return New Range(Ws, moved)
@@ -557,7 +557,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Property
         Public ReadOnly Property Characters(Optional Start As Object = Nothing, Optional Length As Object = Nothing) As Characters Implements XL.Range.Characters
             Get
-                Return New Characters(Me, If(Start Is Nothing, 1, CInt(Start)), If(Length Is Nothing, -1, CInt(Length)))
+                Return New Characters(Me, If(IsNone(Start), 1, CInt(Start)), If(IsNone(Length), -1, CInt(Length)))
             End Get
         End Property
         Public Property HorizontalAlignment As Object Implements XL.Range.HorizontalAlignment
@@ -761,7 +761,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Public Function Merge(Optional Across As Object = Nothing) As Object Implements XL.Range.Merge
             UnMerge()
             For Each a In AreaList
-                Dim blocks = If(Across IsNot Nothing AndAlso CBool(Across), Enumerable.Range(a.R1, a.Rows).Select(Function(r) New Area(r, a.C1, r, a.C2)), {a})
+                Dim blocks = If(Not IsNone(Across) AndAlso CBool(Across), Enumerable.Range(a.R1, a.Rows).Select(Function(r) New Area(r, a.C1, r, a.C2)), {a})
                 For Each b In blocks
                     If b.Rows * b.Cols < 2 Then Continue For
                     For r = b.R1 To b.R2
@@ -808,7 +808,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             anchor.Col1 = ce.ColumnIndex + 1 : anchor.Col2 = ce.ColumnIndex + 4
             anchor.Row1 = ce.RowIndex : anchor.Row2 = ce.RowIndex + 4
             Dim cm = Ws.Sh.CreateDrawingPatriarch().CreateCellComment(anchor)
-            cm.String = helper.CreateRichTextString(CStr(If(Text, "")))
+            cm.String = helper.CreateRichTextString(CStr(If(NoneToNull(Text), "")))
             cm.Author = Book.App.UserName
             ce.CellComment = cm
             Return New Comment(Ws, ce)
@@ -892,7 +892,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         ''' <summary>Deletes the cells and moves the rest up or left (whole rows/columns always so).</summary>
         Public Function Delete(Optional Shift As Object = Nothing) As Object Implements XL.Range.Delete
             For Each a In AreaList.OrderByDescending(Function(x) x.R1).ThenByDescending(Function(x) x.C1)
-                Dim up = If(Shift Is Nothing, Not (a.R1 = 1 AndAlso a.R2 = Ws.MaxRow) AndAlso (a.C1 = 1 AndAlso a.C2 = Ws.MaxCol OrElse a.Cols >= a.Rows), CInt(Shift) = XlDeleteShiftDirection.xlShiftUp)
+                Dim up = If(IsNone(Shift), Not (a.R1 = 1 AndAlso a.R2 = Ws.MaxRow) AndAlso (a.C1 = 1 AndAlso a.C2 = Ws.MaxCol OrElse a.Cols >= a.Rows), CInt(Shift) = XlDeleteShiftDirection.xlShiftUp)
                 If a.C1 = 1 AndAlso a.C2 = Ws.MaxCol Then
                     ShiftRows(a.R1, -a.Rows)
                 ElseIf up Then
@@ -908,7 +908,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         ''' <summary>Inserts blank cells here and moves the cells down or right (whole rows/columns always so).</summary>
         Public Function Insert(Optional Shift As Object = Nothing, Optional CopyOrigin As Object = Nothing) As Object Implements XL.Range.Insert
             For Each a In AreaList
-                Dim down = If(Shift Is Nothing, Not (a.R1 = 1 AndAlso a.R2 = Ws.MaxRow) AndAlso (a.C1 = 1 AndAlso a.C2 = Ws.MaxCol OrElse a.Cols >= a.Rows), CInt(Shift) = XlInsertShiftDirection.xlShiftDown)
+                Dim down = If(IsNone(Shift), Not (a.R1 = 1 AndAlso a.R2 = Ws.MaxRow) AndAlso (a.C1 = 1 AndAlso a.C2 = Ws.MaxCol OrElse a.Cols >= a.Rows), CInt(Shift) = XlInsertShiftDirection.xlShiftDown)
                 If a.C1 = 1 AndAlso a.C2 = Ws.MaxCol Then
                     ShiftRows(a.R1, a.Rows)
                 ElseIf down Then
@@ -998,7 +998,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
 
         ''' <summary>Copies to Destination (its top-left cell), or puts the range on the clipboard for PasteSpecial.</summary>
         Public Function Copy(Optional Destination As Object = Nothing) As Object Implements XL.Range.Copy
-            If Destination Is Nothing Then
+            If IsNone(Destination) Then
                 Book.App.ClipRange = Me
                 Book.App.CutCopyMode = XlCutCopyMode.xlCopy
                 Return True
@@ -1014,7 +1014,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Public Function PasteSpecial(Optional Paste As XlPasteType = XlPasteType.xlPasteAll, Optional Operation As XlPasteSpecialOperation = XlPasteSpecialOperation.xlPasteSpecialOperationNone, Optional SkipBlanks As Object = Nothing, Optional Transpose As Object = Nothing) As Object Implements XL.Range.PasteSpecial
             Dim src = Book.App.ClipRange
             If src Is Nothing Then Throw New COMException("PasteSpecial method of Range class failed")
-            PasteFrom(src, Me, Paste, Operation, SkipBlanks IsNot Nothing AndAlso CBool(SkipBlanks), Transpose IsNot Nothing AndAlso CBool(Transpose))
+            PasteFrom(src, Me, Paste, Operation, Not IsNone(SkipBlanks) AndAlso CBool(SkipBlanks), Not IsNone(Transpose) AndAlso CBool(Transpose))
             Return True
         End Function
         Private Shared Sub PasteFrom(src As Range, dest As Range, what As XlPasteType, op As XlPasteSpecialOperation, skipBlanks As Boolean, transpose As Boolean)
@@ -1075,7 +1075,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                 Dim u = Ws.UsedArea()
                 Return Sub1(u.R2, u.C2)
             End If
-            Dim kinds = If(Value Is Nothing, 23, CInt(Value))
+            Dim kinds = If(IsNone(Value), 23, CInt(Value))
             Dim hits As New List(Of Area)
             For Each p In scope.CellRC()
                 Dim r = p(0), c = p(1)
@@ -1122,11 +1122,11 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         ''' <summary>Searches the range for What (text compare; * and ? wildcards) starting after After.</summary>
         Public Function Find(What As Object, Optional After As Object = Nothing, Optional LookIn As Object = Nothing, Optional LookAt As Object = Nothing, Optional SearchOrder As Object = Nothing, Optional SearchDirection As XlSearchDirection = XlSearchDirection.xlNext, Optional MatchCase As Object = Nothing, Optional MatchByte As Object = Nothing, Optional SearchFormat As Object = Nothing) As XL.Range Implements XL.Range.Find
             _lastFind = {What, LookIn, LookAt, SearchOrder, SearchDirection, MatchCase}
-            Dim whole = LookAt IsNot Nothing AndAlso CInt(LookAt) = XlLookAt.xlWhole
-            Dim cs = MatchCase IsNot Nothing AndAlso CBool(MatchCase)
+            Dim whole = Not IsNone(LookAt) AndAlso CInt(LookAt) = XlLookAt.xlWhole
+            Dim cs = Not IsNone(MatchCase) AndAlso CBool(MatchCase)
             Dim pattern = "^" & If(whole, "", ".*") & System.Text.RegularExpressions.Regex.Escape(CStr(What)).Replace("\*", ".*").Replace("\?", ".").Replace("~\.\*", "\*") & If(whole, "", ".*") & "$"
             Dim rx As New System.Text.RegularExpressions.Regex(pattern, If(cs, System.Text.RegularExpressions.RegexOptions.Singleline, System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Singleline))
-            Dim byCols = SearchOrder IsNot Nothing AndAlso CInt(SearchOrder) = XlSearchOrder.xlByColumns
+            Dim byCols = Not IsNone(SearchOrder) AndAlso CInt(SearchOrder) = XlSearchOrder.xlByColumns
             Dim list = CellRC().Where(Function(p) Not IsBlank(Ws.GetCell(p(0), p(1))) OrElse CStr(What) = "").ToList()
             If byCols Then list = list.OrderBy(Function(p) p(1)).ThenBy(Function(p) p(0)).ToList()
             If SearchDirection = XlSearchDirection.xlPrevious Then list.Reverse()
@@ -1143,10 +1143,10 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                 Dim p = list((startAt + k) Mod list.Count)
                 Dim ce = Ws.GetCell(p(0), p(1))
                 Dim text As String
-                If LookIn IsNot Nothing AndAlso CInt(LookIn) = XlFindLookIn.xlComments Then
+                If Not IsNone(LookIn) AndAlso CInt(LookIn) = XlFindLookIn.xlComments Then
                     text = If(ce?.CellComment?.String?.String, "")
                     If text = "" Then Continue For
-                ElseIf LookIn IsNot Nothing AndAlso CInt(LookIn) = XlFindLookIn.xlValues Then
+                ElseIf Not IsNone(LookIn) AndAlso CInt(LookIn) = XlFindLookIn.xlValues Then
                     text = CStr(Sub1(p(0), p(1)).Text)
                 Else
                     text = CStr(FormulaOf(ce))
@@ -1160,8 +1160,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Return Find(_lastFind(0), After, _lastFind(1), _lastFind(2), _lastFind(3), CType(_lastFind(4), XlSearchDirection), _lastFind(5))
         End Function
         Public Function Replace(What As Object, Replacement As Object, Optional LookAt As Object = Nothing, Optional SearchOrder As Object = Nothing, Optional MatchCase As Object = Nothing, Optional MatchByte As Object = Nothing, Optional SearchFormat As Object = Nothing, Optional ReplaceFormat As Object = Nothing) As Boolean Implements XL.Range.Replace
-            Dim whole = LookAt IsNot Nothing AndAlso CInt(LookAt) = XlLookAt.xlWhole
-            Dim opts = If(MatchCase IsNot Nothing AndAlso CBool(MatchCase), System.Text.RegularExpressions.RegexOptions.None, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            Dim whole = Not IsNone(LookAt) AndAlso CInt(LookAt) = XlLookAt.xlWhole
+            Dim opts = If(Not IsNone(MatchCase) AndAlso CBool(MatchCase), System.Text.RegularExpressions.RegexOptions.None, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
             Dim pat = System.Text.RegularExpressions.Regex.Escape(CStr(What)).Replace("\*", ".*").Replace("\?", ".")
             If whole Then pat = "^" & pat & "$"
             For Each p In CellRC().ToList()
@@ -1177,7 +1177,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
 
         ''' <summary>Filters the rows below the header row on column Field; no Field toggles the filter off.</summary>
         Public Function AutoFilter(Optional Field As Object = Nothing, Optional Criteria1 As Object = Nothing, Optional [Operator] As XlAutoFilterOperator = XlAutoFilterOperator.xlAnd, Optional Criteria2 As Object = Nothing, Optional VisibleDropDown As Object = Nothing) As Object Implements XL.Range.AutoFilter
-            If Field Is Nothing Then
+            If IsNone(Field) Then
                 If Ws.AutoFilterRange IsNot Nothing Then Ws.AutoFilterMode = False Else Ws.AutoFilterRange = DirectCast(CurrentRegion, Range)
                 Return True
             End If
@@ -1188,13 +1188,13 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             For r = area.R1 + 1 To area.R2
                 Dim text = CStr(Sub1(r, col).Text)
                 Dim keep As Boolean
-                If Criteria1 Is Nothing Then
+                If IsNone(Criteria1) Then
                     keep = True
                 ElseIf crit1 IsNot Nothing Then
                     keep = crit1.Contains(text)
                 Else
-                    Dim k1 = Matches(text, CStr(Criteria1)), k2 = Criteria2 Is Nothing OrElse Matches(text, CStr(Criteria2))
-                    keep = If([Operator] = XlAutoFilterOperator.xlOr AndAlso Criteria2 IsNot Nothing, k1 OrElse Matches(text, CStr(Criteria2)), k1 AndAlso k2)
+                    Dim k1 = Matches(text, CStr(Criteria1)), k2 = IsNone(Criteria2) OrElse Matches(text, CStr(Criteria2))
+                    keep = If([Operator] = XlAutoFilterOperator.xlOr AndAlso Not IsNone(Criteria2), k1 OrElse Matches(text, CStr(Criteria2)), k1 AndAlso k2)
                 End If
                 Dim row = If(Ws.Sh.GetRow(r - 1), Ws.Sh.CreateRow(r - 1))
                 row.ZeroHeight = Not keep

@@ -58,7 +58,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Return already
             End If
             If Not File.Exists(full) Then Throw New Global.System.Runtime.InteropServices.COMException("'" & Filename & "' could not be found.")
-            Dim wb As New WorkbookClass(_app, LoadBook(full), full) With {.IsReadOnly = [ReadOnly] IsNot Nothing AndAlso CBool([ReadOnly])}
+            Dim wb As New WorkbookClass(_app, LoadBook(full), full) With {.IsReadOnly = Not IsNone([ReadOnly]) AndAlso CBool([ReadOnly])}
             _app.Books.Add(wb)
             _app.OnWorkbookOpened(wb, False)
             Return wb
@@ -299,7 +299,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>Writes the workbook; the format follows FileFormat, else the extension (.xls = Excel 97-2003).</summary>
         Public Sub SaveAs(Optional Filename As Object = Nothing, Optional FileFormat As Object = Nothing, Optional Password As Object = Nothing, Optional WriteResPassword As Object = Nothing, Optional ReadOnlyRecommended As Object = Nothing, Optional CreateBackup As Object = Nothing, Optional AccessMode As XlSaveAsAccessMode = XlSaveAsAccessMode.xlNoChange, Optional ConflictResolution As Object = Nothing, Optional AddToMru As Object = Nothing, Optional TextCodepage As Object = Nothing, Optional TextVisualLayout As Object = Nothing, Optional Local As Object = Nothing) Implements _Workbook.SaveAs
             Dim full = System.IO.Path.GetFullPath(CStr(Filename))
-            Dim wantXls = If(FileFormat IsNot Nothing, CInt(FileFormat) = XlFileFormat.xlExcel8 OrElse CInt(FileFormat) = XlFileFormat.xlWorkbookNormal, full.EndsWith(".xls", StringComparison.OrdinalIgnoreCase))
+            Dim wantXls = If(Not IsNone(FileFormat), CInt(FileFormat) = XlFileFormat.xlExcel8 OrElse CInt(FileFormat) = XlFileFormat.xlWorkbookNormal, full.EndsWith(".xls", StringComparison.OrdinalIgnoreCase))
             If System.IO.Path.GetExtension(full) = "" Then full &= If(wantXls, ".xls", ".xlsx")
             If App.OnBeforeSave(Me, True) Then Return
             If wantXls = IsXlsx Then Convert(wantXls)
@@ -374,8 +374,8 @@ Namespace Microsoft.Office.Interop.Excel
             Dim cancel = False
             RaiseEvent BeforeClose(cancel)
             If cancel Then Return
-            If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) Then
-                If Filename IsNot Nothing Then SaveAs(Filename) Else Save()
+            If Not IsNone(SaveChanges) AndAlso CBool(SaveChanges) Then
+                If Not IsNone(Filename) Then SaveAs(Filename) Else Save()
             End If
             Dim i = App.Books.IndexOf(Me)
             App.Books.Remove(Me)
@@ -384,12 +384,12 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Sub Protect(Optional Password As Object = Nothing, Optional [Structure] As Object = Nothing, Optional Windows As Object = Nothing) Implements _Workbook.Protect
-            ProtectStructure = [Structure] Is Nothing OrElse CBool([Structure])
-            Me.Password = CStr(If(Password, ""))
+            ProtectStructure = IsNone([Structure]) OrElse CBool([Structure])
+            Me.Password = CStr(If(NoneToNull(Password), ""))
         End Sub
 
         Public Sub Unprotect(Optional Password As Object = Nothing) Implements _Workbook.Unprotect
-            If Me.Password <> "" AndAlso CStr(If(Password, "")) <> Me.Password Then Throw New Global.System.Runtime.InteropServices.COMException("The password you supplied is not correct.")
+            If Me.Password <> "" AndAlso CStr(If(NoneToNull(Password), "")) <> Me.Password Then Throw New Global.System.Runtime.InteropServices.COMException("The password you supplied is not correct.")
             ProtectStructure = False
         End Sub
 
@@ -435,15 +435,15 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>Adds Count new sheets before Before, after After, or before the active sheet; returns the last one added.</summary>
         Public Function Add(Optional Before As Object = Nothing, Optional After As Object = Nothing, Optional Count As Object = Nothing, Optional Type As Object = Nothing) As Object
             Dim pos As Integer
-            If Before IsNot Nothing Then
+            If Not IsNone(Before) Then
                 pos = _wb.SheetList.IndexOf(DirectCast(Before, Impl.Worksheet))
-            ElseIf After IsNot Nothing Then
+            ElseIf Not IsNone(After) Then
                 pos = _wb.SheetList.IndexOf(DirectCast(After, Impl.Worksheet)) + 1
             Else
                 pos = Math.Max(0, _wb.SheetList.IndexOf(_wb.ActiveWs))
             End If
             Dim ws As Impl.Worksheet = Nothing
-            For k = 1 To If(Count Is Nothing, 1, CInt(Count))
+            For k = 1 To If(IsNone(Count), 1, CInt(Count))
                 Dim n = 1
                 Do While _wb.Book.GetSheet("Sheet" & n) IsNot Nothing
                     n += 1

@@ -181,7 +181,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         ''' <summary>Range(text) or Range(cell1, cell2): the smallest block holding both.</summary>
         Friend Function RangeOf(Cell1 As Object, Cell2 As Object) As Range
             Dim a = ToRange(Cell1)
-            If Cell2 Is Nothing Then Return a
+            If IsNone(Cell2) Then Return a
             Dim b = ToRange(Cell2)
             Dim x = a.Bounds(), y = b.Bounds()
             Return New Range(Me, New Area(Math.Min(x.R1, y.R1), Math.Min(x.C1, y.C1), Math.Max(x.R2, y.R2), Math.Max(x.C2, y.C2)))
@@ -312,7 +312,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Sub
         ''' <summary>Copies the sheet into this or another workbook, before or after a sheet (a new workbook when neither).</summary>
         Public Sub Copy(Optional Before As Object = Nothing, Optional After As Object = Nothing) Implements _Worksheet.Copy
-            Dim anchor = DirectCast(If(Before, After), Worksheet)
+            Dim anchor = DirectCast(If(NoneToNull(Before), NoneToNull(After)), Worksheet)
             Dim target = If(anchor Is Nothing, DirectCast(WB.App.Workbooks.Add(), WorkbookClass), anchor.WB)
             Dim baseName = Name, n = 2, newName = Name
             Do While target.SheetByName(newName) IsNot Nothing
@@ -329,7 +329,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                 UsedRange.Copy(ws.Range("A1"))
             End If
             Dim copy = New Worksheet(target, sh)
-            Dim pos = If(anchor Is Nothing, target.SheetList.Count, target.SheetList.IndexOf(anchor) + If(Before Is Nothing, 1, 0))
+            Dim pos = If(anchor Is Nothing, target.SheetList.Count, target.SheetList.IndexOf(anchor) + If(IsNone(Before), 1, 0))
             If anchor Is Nothing AndAlso target.SheetList.Count = 1 Then
                 ' The new workbook's blank sheet gives way to the copy.
                 target.Book.RemoveSheetAt(0)
@@ -342,14 +342,14 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             copy.Activate()
         End Sub
         Public Sub Move(Optional Before As Object = Nothing, Optional After As Object = Nothing) Implements _Worksheet.Move
-            Dim anchor = DirectCast(If(Before, After), Worksheet)
+            Dim anchor = DirectCast(If(NoneToNull(Before), NoneToNull(After)), Worksheet)
             If anchor Is Nothing OrElse anchor.WB IsNot WB Then
                 Copy(Before, After)
                 Delete()
                 Return
             End If
             WB.SheetList.Remove(Me)
-            Dim pos = WB.SheetList.IndexOf(anchor) + If(Before Is Nothing, 1, 0)
+            Dim pos = WB.SheetList.IndexOf(anchor) + If(IsNone(Before), 1, 0)
             WB.SheetList.Insert(pos, Me)
             WB.Book.SetSheetOrder(Sh.SheetName, pos)
         End Sub
@@ -361,11 +361,11 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Paste()
         End Sub
         Public Sub Protect(Optional Password As Object = Nothing, Optional DrawingObjects As Object = Nothing, Optional Contents As Object = Nothing, Optional Scenarios As Object = Nothing, Optional UserInterfaceOnly As Object = Nothing, Optional AllowFormattingCells As Object = Nothing, Optional AllowFormattingColumns As Object = Nothing, Optional AllowFormattingRows As Object = Nothing, Optional AllowInsertingColumns As Object = Nothing, Optional AllowInsertingRows As Object = Nothing, Optional AllowInsertingHyperlinks As Object = Nothing, Optional AllowDeletingColumns As Object = Nothing, Optional AllowDeletingRows As Object = Nothing, Optional AllowSorting As Object = Nothing, Optional AllowFiltering As Object = Nothing, Optional AllowUsingPivotTables As Object = Nothing) Implements _Worksheet.Protect
-            _protectPassword = CStr(If(Password, ""))
+            _protectPassword = CStr(If(NoneToNull(Password), ""))
             Sh.ProtectSheet(If(_protectPassword = "", Nothing, _protectPassword))
         End Sub
         Public Sub Unprotect(Optional Password As Object = Nothing) Implements _Worksheet.Unprotect
-            If Not String.IsNullOrEmpty(_protectPassword) AndAlso CStr(If(Password, "")) <> _protectPassword Then Throw New Global.System.Runtime.InteropServices.COMException("The password you supplied is not correct.")
+            If Not String.IsNullOrEmpty(_protectPassword) AndAlso CStr(If(NoneToNull(Password), "")) <> _protectPassword Then Throw New Global.System.Runtime.InteropServices.COMException("The password you supplied is not correct.")
             Sh.ProtectSheet(Nothing)
         End Sub
         Public Sub ShowAllData() Implements _Worksheet.ShowAllData
@@ -389,12 +389,12 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Function
         Public Function PivotTables(Optional Index As Object = Nothing) As Object Implements _Worksheet.PivotTables
             Dim p As New PivotTables
-            If Index Is Nothing Then Return p
+            If IsNone(Index) Then Return p
             Return p(Index)
         End Function
         Public Function Pictures(Optional Index As Object = Nothing) As Object Implements _Worksheet.Pictures
             Dim p As New Pictures(Me)
-            If Index Is Nothing Then Return p
+            If IsNone(Index) Then Return p
             Return p.Item(Index)
         End Function
         Public Function ChartObjects(Optional Index As Object = Nothing) As Object Implements _Worksheet.ChartObjects
