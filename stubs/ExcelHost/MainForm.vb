@@ -47,7 +47,12 @@ Public Class MainForm
         AddHandler host.App.SheetSelectionChange, AddressOf App_SheetSelectionChange
         AddHandler host.App.SheetChange, Sub(sh, target) _grid.Invalidate()
         AddHandler host.App.SheetActivate, Sub(sh) ShowSheet()
-        AddHandler host.App.WorkbookActivate, Sub(wb) ShowSheet()
+        AddHandler host.App.WorkbookActivate, Sub(wb)
+                                                  ShowSheet()
+                                                  For Each pane In _panes.Keys.ToList()
+                                                      LayoutPane(pane)
+                                                  Next
+                                              End Sub
         AddHandler CustomTaskPaneCollection.PaneAdded, AddressOf PaneAdded
         Excel.Window.CellFromPoint = AddressOf CellFromPoint
         AddHandler CustomTaskPaneCollection.PaneRemoved, AddressOf PaneRemoved
@@ -423,7 +428,8 @@ Public Class MainForm
         End Select
         p.Width = pane.Width
         p.Height = pane.Height
-        p.Visible = pane.Visible
+        ' A pane belongs to the window it was added for, as in Excel; one added without a window shows always.
+        p.Visible = pane.Visible AndAlso (pane.Window Is Nothing OrElse pane.Window Is _host.App.ActiveWindow)
     End Sub
 
     Private Shared Function ColName(c As Integer) As String
