@@ -511,6 +511,20 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         ' ---- formats ----
         ''' <summary>Gives each cell of the range (created where missing) a style changed by modify.</summary>
         Friend Sub ApplyStyle(key As String, modify As Action(Of ICellStyle))
+            ' Whole columns/rows also get the style as their default, so cells filled later show it.
+            Dim st0 = Book.Book.GetCellStyleAt(0)
+            For Each a In AreaList
+                If a.R1 = 1 AndAlso a.R2 = Ws.MaxRow AndAlso a.Cols <= 1000 Then
+                    For c = a.C1 To a.C2
+                        Ws.Sh.SetDefaultColumnStyle(c - 1, Book.DeriveStyle(If(Ws.Sh.GetColumnStyle(c - 1), st0), key, modify))
+                    Next
+                ElseIf a.C1 = 1 AndAlso a.C2 = Ws.MaxCol AndAlso a.Rows <= 10000 Then
+                    For r = a.R1 To a.R2
+                        Dim row = If(Ws.Sh.GetRow(r - 1), Ws.Sh.CreateRow(r - 1))
+                        row.RowStyle = Book.DeriveStyle(If(row.RowStyle, st0), key, modify)
+                    Next
+                End If
+            Next
             For Each p In CellRC().ToList()
                 Dim ce = Ws.GetCell(p(0), p(1), True)
                 ce.CellStyle = Book.DeriveStyle(ce.CellStyle, key, modify)
