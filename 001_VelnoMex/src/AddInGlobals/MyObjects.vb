@@ -5,12 +5,37 @@ Namespace AddInGlobals
 ''' Module members are shared across the whole add-in.
 ''' </summary>
 Module AddInState
-    Public _ribbonUI As Microsoft.Office.Core.IRibbonUI
+    ''' <summary>
+    ''' The ribbon, kept in the suite's shared state (GLB) so the other parts see the same one.
+    ''' </summary>
+    Public Property _ribbonUI As Microsoft.Office.Core.IRibbonUI
+        Get
+            Return GLB.xlRibbonUI
+        End Get
+        Set(value As Microsoft.Office.Core.IRibbonUI)
+            GLB.xlRibbonUI = value
+        End Set
+    End Property
     ''' <summary>
     ''' GetSheet enumerates open workbooks through this field.
     ''' </summary>
-    Public _excelApp As Microsoft.Office.Interop.Excel.Application
-    Public SettingValueOne As String
+    Public Property _excelApp As Microsoft.Office.Interop.Excel.Application
+        Get
+            Return GLB.xlApp
+        End Get
+        Set(value As Microsoft.Office.Interop.Excel.Application)
+            GLB.xlApp = value
+        End Set
+    End Property
+    ''' <summary>The install folder (GLB.AppPath).</summary>
+    Public Property SettingValueOne As String
+        Get
+            Return GLB.AppPath
+        End Get
+        Set(value As String)
+            GLB.AppPath = value
+        End Set
+    End Property
     Public SettingValueTwo As String
     Public SettingValueThree As String
     Public SettingValueFour As String
@@ -23,6 +48,11 @@ End Module
 
 End Namespace
 Namespace VelnoMex
+Public Enum LanType
+    ZH = 0
+    EN = 1
+End Enum
+
 Public Class Lan
     Public CurrentLanguage As LanType = LanType.ZH
     Public Function InitCulture()

@@ -93,7 +93,7 @@ Namespace ClipboardExport
                     Dim cell As Microsoft.Office.Interop.Excel.Range = currentRange.Cells(i, j)
                     ' Address(0, 0) gives a relative A1 address without $ signs, so for a
                     ' selection of B3 on a sheet named Data the result is "=Data!B3".
-                    Dim formula As String = "=" & IIf(sheetName = "", "", sheetName) & "!" & cell.Address(0, 0, Microsoft.Office.Interop.Excel.XlReferenceStyle.xlA1) & ""
+                    Dim formula As String = "=" & IIf(sheetName = "", "", sheetName & "!") & cell.Address(0, 0, Microsoft.Office.Interop.Excel.XlReferenceStyle.xlA1) & ""
                     If rowText = "" Then
                         rowText = formula
                     Else

@@ -283,7 +283,7 @@ NextCell:
 
         Public Sub ShowOppositeForm()
 
-            Dim myFrm As New Opposite_Form
+            Dim myFrm As Object = FinAuditInstance("Opposite_Form")
             myFrm.Show()
 
         End Sub
@@ -867,7 +867,7 @@ NextCell:
             Dim thisWb As Workbook
             thisWb = AddInState._excelApp.ActiveWorkbook
 
-            Dim mySorter As New SortWorksheet(thisWb)
+            Dim mySorter As Object = FinAuditInstance("Audit.SortWorksheet", thisWb)
 
             mySorter.ReadVisibleSheet()
             mySorter.SortBySmart()
@@ -933,7 +933,7 @@ NextCell:
 #Region "创建索引_按选定工作表"
 
         Public Sub ShowCellMapForm()
-            Dim myform As New CellMap_Form
+            Dim myform As Object = FinAuditInstance("CellMap_Form")
             myform.Show()
         End Sub
 
@@ -944,11 +944,11 @@ NextCell:
         Public Sub ShowSheetUnhideForm()
             On Error Resume Next
 
-            Dim myForm As SheetUnHide_Form
+            Dim myForm As Object
             Dim thiswb As Workbook
             thiswb = AddInState._excelApp.ActiveWorkbook
             If thiswb Is Nothing Then Exit Sub
-            myForm = New SheetUnHide_Form()
+            myForm = FinAuditInstance("SheetUnHide_Form")
 
             myForm.Show()
 
@@ -1146,7 +1146,7 @@ NextCell:
         Public Sub ShowWsCompForm()
             On Error Resume Next
 
-            Dim myform As New WsComp_Form
+            Dim myform As Object = FinAuditInstance("WsComp_Form")
             myform.Show()
         End Sub
 
@@ -1201,8 +1201,8 @@ NextCell:
         Public Sub ShowDisparityForm()
             On Error Resume Next
 
-            Dim myForm As Disparity_Form
-            myForm = New Disparity_Form()
+            Dim myForm As Object
+            myForm = FinAuditInstance("Disparity_Form")
             myForm.Show()
         End Sub
 
@@ -1699,8 +1699,8 @@ objerror:
 
 #Region "提取文件_提取文件"
         Public Sub ShowExtractFileForm()
-            Dim myform As ExtractFile_Form
-            myform = New ExtractFile_Form()
+            Dim myform As Object
+            myform = FinAuditInstance("ExtractFile_Form")
             myform.Show()
         End Sub
 
@@ -1708,8 +1708,8 @@ objerror:
 
 #Region "提取文件_提取工作表"
         Public Sub ShowExtractSheetForm()
-            Dim myform As ExtractSheet_Form
-            myform = New ExtractSheet_Form()
+            Dim myform As Object
+            myform = FinAuditInstance("ExtractSheet_Form")
             myform.Show()
         End Sub
 
@@ -1717,8 +1717,8 @@ objerror:
 
 #Region "提取文件_提取工作表区域"
         Public Sub ShowExtractRangeForm()
-            Dim myform As ExtractRange_Form
-            myform = New ExtractRange_Form
+            Dim myform As Object
+            myform = FinAuditInstance("ExtractRange_Form")
             myform.Show()
         End Sub
 

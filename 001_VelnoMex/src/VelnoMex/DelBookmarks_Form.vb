@@ -4,6 +4,8 @@ Imports System.Windows.Forms
 
 Namespace VelnoMex
 Public Class DelBookmarks_Form
+    ''' <summary>Prefix of the bookmarks the Word tools fill (see GenWord_Form), the ones deleted here.</summary>
+    Private Const g_pre_compare_tag As String = "BM4T"
 
 
     Public Delegate Sub ShowProgressDel(ByVal isCloseForm As Boolean, ByVal msg As String, ByVal progressV As Integer)

@@ -26,7 +26,7 @@ Partial Class GenWord_Form
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(GenWord_Form))
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.PictureInfo1 = New VelnoMex.PictureInfo()
+        Me.PictureInfo1 = New VelnoMex.Component.PictureInfo()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.LinkLabel2 = New System.Windows.Forms.LinkLabel()
         Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
@@ -56,7 +56,7 @@ Partial Class GenWord_Form
         Me.Column2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
-        Me.PictureInfo2 = New VelnoMex.PictureInfo()
+        Me.PictureInfo2 = New VelnoMex.Component.PictureInfo()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.ckDelBlank = New System.Windows.Forms.CheckBox()
@@ -600,7 +600,7 @@ Partial Class GenWord_Form
     Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
     Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
-    Friend WithEvents PictureInfo1 As VelnoMex.PictureInfo
+    Friend WithEvents PictureInfo1 As VelnoMex.Component.PictureInfo
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
@@ -615,7 +615,7 @@ Partial Class GenWord_Form
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
-    Friend WithEvents PictureInfo2 As VelnoMex.PictureInfo
+    Friend WithEvents PictureInfo2 As VelnoMex.Component.PictureInfo
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents NBCol As System.Windows.Forms.NumericUpDown

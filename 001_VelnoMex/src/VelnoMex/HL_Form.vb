@@ -90,7 +90,7 @@ L0:
         If Err.Number = 32755 Then
             Exit Sub
         End If
-        ExcelHelper.ShowMsg("处理颜色失败:" & Err.Description)
+        Dialogs.MessageDialogs.ShowMsg("处理颜色失败:" & Err.Description)
     End Sub
 
     Private Sub Text1_Click(sender As Object, e As System.EventArgs)

@@ -1,6 +1,8 @@
 Imports Microsoft.Win32
 Namespace VelnoMex
 Public Class RegistryHelper
+    ''' <summary>VB settings application name of the add-in's general settings.</summary>
+    Private Const App_Registry_Key As String = "VelnoMex"
     Public Shared Function getRegistry(ByVal strKey As String) As String
         On Error Resume Next
         Dim s As String = ""

@@ -23,7 +23,7 @@ Namespace VelnoMex
     Public NotInheritable Class ThisAddIn
         Inherits Microsoft.Office.Tools.AddInBase
 
-        Friend WithEvents CustomTaskPanes As Microsoft.Office.Tools.CustomTaskPaneCollection
+        Public WithEvents CustomTaskPanes As Microsoft.Office.Tools.CustomTaskPaneCollection
 
         Friend WithEvents VstoSmartTags As Microsoft.Office.Tools.SmartTagCollection
 
@@ -31,6 +31,14 @@ Namespace VelnoMex
         Friend WithEvents Application As Excel.Application
 
         Private utilities As AddInUtilities
+
+        <DebuggerNonUserCode()>
+        <GeneratedCode("Microsoft.VisualStudio.Tools.Office.ProgrammingModel.dll", "10.0.0.0")>
+        <EditorBrowsable(EditorBrowsableState.Never)>
+        Public Sub New(ByVal factory As Global.Microsoft.Office.Tools.Excel.ApplicationFactory, ByVal serviceProvider As Global.System.IServiceProvider)
+            MyBase.New(factory, serviceProvider, "AddIn", "ThisAddIn")
+            HostServices.SetApplicationFactory(factory)
+        End Sub
 
         <DebuggerNonUserCode()>
         <GeneratedCode("Microsoft.VisualStudio.Tools.Office.ProgrammingModel.dll", "10.0.0.0")>
@@ -170,6 +178,7 @@ Namespace VelnoMex
             AddInState._excelApp = Application
             ' The AppDomain base directory is the add-in's install folder.
             AddInState.SettingValueOne = AppDomain.CurrentDomain.BaseDirectory
+            GLB.Addin = Me
             BackupManager.Initialize()
             ComponentInitializer.Initialize()
             InputListService.Initialize()

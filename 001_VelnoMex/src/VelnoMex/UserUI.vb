@@ -23,6 +23,7 @@ Namespace VelnoMex
 <System.Runtime.InteropServices.ComVisible(True)>
 Public Class UserUI
     Implements Office.IRibbonExtensibility
+    Implements IUserUIContext
 
     Dim Ribbon As Microsoft.Office.Core.IRibbonUI
 
@@ -36,6 +37,9 @@ Public Class UserUI
         MessageDialogs.DebugPrint("CustomUI=" & basePath)
         Dim s As String = UiXmlProvider.ReadEmbedXml()
         s = WpsHelper.EditUI(s)
+        ' The rest of the suite reads the ribbon and its XML from the shared state.
+        GLB.UserUI = Me
+        GLB.RibbonXml = s
         Return s
     End Function
 
@@ -127,6 +131,55 @@ Public Class UserUI
 
 
 #End Region
+
+    ''' <summary>
+    ''' Runs the callback named onAction for the control controlID, as a click on it would; the
+    ''' control's tag is taken from the ribbon XML. Hotkeys and the function search come in here.
+    ''' </summary>
+    Public Sub ClikControl(controlID As String, onAction As String) Implements IUserUIContext.ClikControl
+        Dim tag As String = ""
+        Dim xml As New System.Xml.XmlDocument
+        xml.LoadXml(GLB.RibbonXml)
+        For Each node As System.Xml.XmlElement In xml.GetElementsByTagName("*")
+            If node.GetAttribute("id") = controlID Then tag = node.GetAttribute("tag")
+        Next
+        Dim control As New ClickedControl(controlID, tag)
+        Dim callback As System.Reflection.MethodInfo = Me.GetType().GetMethod(onAction)
+        If callback.GetParameters().Length = 2 Then
+            callback.Invoke(Me, New Object() {control, True})
+        Else
+            callback.Invoke(Me, New Object() {control})
+        End If
+    End Sub
+
+    Private Class ClickedControl
+        Implements Office.IRibbonControl
+        Private ReadOnly _id As String
+        Private ReadOnly _tag As String
+
+        Public Sub New(ByVal id As String, ByVal tag As String)
+            _id = id
+            _tag = tag
+        End Sub
+
+        Public ReadOnly Property Id As String Implements Office.IRibbonControl.Id
+            Get
+                Return _id
+            End Get
+        End Property
+
+        Public ReadOnly Property Tag As String Implements Office.IRibbonControl.Tag
+            Get
+                Return _tag
+            End Get
+        End Property
+
+        Public ReadOnly Property Context As Object Implements Office.IRibbonControl.Context
+            Get
+                Return GLB.xlApp
+            End Get
+        End Property
+    End Class
 
     Public Sub btn_Help_act(ByVal control As Office.IRibbonControl)
         On Error Resume Next
@@ -287,7 +340,7 @@ Public Class UserUI
         Select Case control.Id
             Case "btnTemplateFill"
                 ' Shown modeless, so the click returns at once and several forms can be open.
-                Dim frm As New TemplateFill_Form
+                Dim frm As New TemplateFill_FormV2
                 frm.Show()
             Case "btnTemplateExtract"
                 Dim frm As New TemplateExtract_Form

@@ -15,7 +15,7 @@ Module BackupManager
     Dim _backupWorkbookPath As String
     Dim _backupSheetName As String
     Dim _hasBackup As Boolean
-    Dim _backupType As VelnoMex.BakType = VelnoMex.BakType.File
+    Dim _backupType As VelnoMex.Component.BakType = VelnoMex.Component.BakType.File
     Dim _backupFilePath As String
     Dim _backupAddress As String
     Dim _backupCellCount As Long
@@ -88,7 +88,7 @@ Module BackupManager
         If b.Path = "" Then '未保存过的xlsx文件
             If _askForUnsavedWorkbook = False Then GoTo out1
             Dim mm As New VelnoMex.CustomMessageBox
-            If mm.ShowDlg("当前工作簿尚未保存为文件，请选择后续操作：", "保存为文件并继续", "取消", "不再弹出对话框此选项自动选择本选项----在完成对话框中修改") = Windows.Forms.DialogResult.OK Then
+            If mm.ShowDlg("当前工作簿尚未保存为文件，请选择后续操作：", "保存为文件并继续", "取消", "不再弹出对话框此选项自动选择本选项----在完成对话框中修改") = System.Windows.Forms.DialogResult.OK Then
                 ' 1 saves and goes on, 2 cancels, and 3 stops asking for the rest of the session.
                 ' The choice is held in memory only.
                 Select Case mm.m_Select
@@ -96,7 +96,7 @@ Module BackupManager
                         Dim sfile As String = ""
                         Dim dlg As New SaveFileDialog()
                         dlg.Filter = "Excel 工作簿(*.XLSX)|*.XLSX"
-                        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                             sfile = dlg.FileName
                         End If
                         If sfile <> "" Then
@@ -124,7 +124,7 @@ Module BackupManager
         _backupSheetName = ws.Name
         _backupFilePath = sNewPath
 
-        _backupType = VelnoMex.BakType.File
+        _backupType = VelnoMex.Component.BakType.File
         _hasBackup = True
         Return True
 out1:
@@ -161,7 +161,7 @@ out1:
         _backupWorkbookPath = wb.Path
         _backupSheetName = ws.Name
         _backupAddress = b.Address
-        _backupType = VelnoMex.BakType.RngValue
+        _backupType = VelnoMex.Component.BakType.RngValue
         _hasBackup = True
         Return True
 out1:
@@ -206,7 +206,7 @@ out1:
         _backupWorkbookPath = wb.Path
         _backupSheetName = ws.Name
         _backupAddress = b.Address
-        _backupType = VelnoMex.BakType.RngFmt
+        _backupType = VelnoMex.Component.BakType.RngFmt
         _hasBackup = True
         ResumeAppState()
         Return True
@@ -256,7 +256,7 @@ out1:
         _backupSheetName = ws.Name
         _backupAddress = b.Address
         AddInState._excelApp.DisplayAlerts = True
-        _backupType = VelnoMex.BakType.Rng
+        _backupType = VelnoMex.Component.BakType.Rng
         _hasBackup = True
         Return True
 out1:
@@ -307,14 +307,14 @@ out1:
     Public Sub Restore()
         On Error Resume Next
         If _hasBackup = False Then Exit Sub
-        If _backupType = VelnoMex.BakType.File Then
+        If _backupType = VelnoMex.Component.BakType.File Then
 
             RestoreFile()
-        ElseIf _backupType = VelnoMex.BakType.RngValue Then
+        ElseIf _backupType = VelnoMex.Component.BakType.RngValue Then
             RestoreRangeValue()
-        ElseIf _backupType = VelnoMex.BakType.RngFmt Then
+        ElseIf _backupType = VelnoMex.Component.BakType.RngFmt Then
             RestoreRangeFormat()
-        ElseIf _backupType = VelnoMex.BakType.Rng Then
+        ElseIf _backupType = VelnoMex.Component.BakType.Rng Then
             RestoreRange()
         End If
     End Sub
