@@ -188,7 +188,7 @@ Public Class VIP
     End Function
 
     Public Shared Function IsVIP() As Boolean
-        Return VipRegHelper.g_isReg = False
+        Return VipRegHelper.g_isReg
     End Function
 
     Public Shared Sub ShowRegDlg(Optional ctrlId As String = "btnId", Optional isAddOpear As Boolean = True)

@@ -45,6 +45,9 @@ Public Class VipGolden
     Public Shared Function GetAppCodeAndCost_PhoneTwo(ByVal remainGolden As Double, ByVal costGolden As Double, ByVal count As Integer, ByRef rlt As String) As Boolean
         Return _GetAppCodeAndCost("phonebj", "手机归属地查询", remainGolden, costGolden, count, rlt)
     End Function
+    Public Shared Function GetAppCodeAndCost_AliyunMail(ByVal remainGolden As Double, ByVal costGolden As Double, ByVal count As Integer, ByRef rlt As String) As Boolean
+        Return _GetAppCodeAndCost("aliyunmail", "邮件推送", remainGolden, costGolden, count, rlt)
+    End Function
     Public Shared Function GetAppCodeAndCost_VATInvoice(ByVal remainGolden As Double, ByVal costGolden As Double, ByVal count As Integer, ByRef rlt As String) As Boolean
         Return _GetAppCodeAndCost("vatinvoice", "发票真伪查询", remainGolden, costGolden, count, rlt)
     End Function

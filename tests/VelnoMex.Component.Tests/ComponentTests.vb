@@ -72,6 +72,7 @@ Public Class ComponentTests
     Public Sub ToolsAreRefusedAndTheRegistrationDialogKeepsRefusing()
         NewSheet()
         Assert.False(VIP.IsToolsPermitAvaible())
+        Assert.False(VIP.IsVIP())
         VIP.ShowRegDlg("btnTool", False)
         Dim dlg = Application.OpenForms.OfType(Of VIPReg_Form)().Single()
         Dim reg = dlg.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().First()
