@@ -2,6 +2,7 @@ Imports Microsoft.Office.Interop.Excel
 
 Namespace VelnoMex
 Public Class RangeHelper
+    Inherits VelnoMex.Component.RangeHelper
     Private Shared Function GetMaxAreaByUsedMaxRowCol(ByVal all As Range) As Range
         On Error Resume Next
         Dim shtCurr As Worksheet = all.Worksheet

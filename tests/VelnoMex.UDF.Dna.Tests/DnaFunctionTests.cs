@@ -1,0 +1,122 @@
+using System;
+using System.IO;
+using ExcelDna.Integration;
+using Microsoft.Office.Interop.Excel;
+using Xunit;
+
+/// <summary>The Excel-DNA add-in's FF.* functions, loaded from its .dna file and evaluated in cells of the Excel stand-in.</summary>
+public class DnaFunctionTests
+{
+    static readonly ApplicationClass app = Load();
+
+    static ApplicationClass Load()
+    {
+        var a = new ApplicationClass();
+        XllLoader.Load(a, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelnoMex.UDF.Dna.dna"));
+        return a;
+    }
+
+    static Worksheet NewSheet()
+    {
+        return (Worksheet)app.Workbooks.Add().Worksheets[1];
+    }
+
+    static object Eval(Worksheet ws, string formula)
+    {
+        Range c = ws.Range["H1"];
+        c.Formula = formula;
+        return c.Value2;
+    }
+
+    [Fact]
+    public void Lookup_NthMatch()
+    {
+        var ws = NewSheet();
+        ws.Range["A1:B4"].Value2 = new object[,] { { "a", 1 }, { "b", 2 }, { "a", 3 }, { "c", 4 } };
+        Assert.Equal(3.0, Eval(ws, "=FF.MLookup(\"a\",A1:B4,2,2)"));
+    }
+
+    [Fact]
+    public void Math_BaseAndBankersRounding()
+    {
+        var ws = NewSheet();
+        Assert.Equal("11111111", Eval(ws, "=FF.Base(\"FF\",16,2)"));
+        Assert.Equal(2.0, Eval(ws, "=FF.RoundBank(2.5,0)"));
+    }
+
+    [Fact]
+    public void Colour_BackgroundOfCell()
+    {
+        var ws = NewSheet();
+        ws.Range["A1"].Interior.Color = 255;
+        Assert.Equal(255.0, Convert.ToDouble(Eval(ws, "=FF.BgColor(A1)")));
+    }
+
+    [Fact]
+    public void CellInfo_FormulaAndComment()
+    {
+        var ws = NewSheet();
+        ws.Range["C1"].Formula = "=1+1";
+        ws.Range["C1"].AddComment("note");
+        Assert.Equal("=1+1", Eval(ws, "=FF.Formula(C1)"));
+        Assert.Equal("note", Eval(ws, "=FF.Comment(C1)"));
+    }
+
+    [Fact]
+    public void Chinese_MoneyBothWaysLunarDateCodesStrokes()
+    {
+        var ws = NewSheet();
+        Assert.Equal("壹拾贰元伍角", Eval(ws, "=FF.ZhMoney(12.5)"));
+        Assert.Equal(12.5, Convert.ToDouble(Eval(ws, "=FF.ZhMoneyToNum(\"壹拾贰元伍角\")")));
+        Assert.Equal("甲辰年正月初一", Eval(ws, "=FF.ZhLunarDate(\"2024-02-10\")"));
+        Assert.Equal("zg", Eval(ws, "=FF.ZhPinYin(\"中国\",TRUE)"));
+        Assert.Equal(12.0, Convert.ToDouble(Eval(ws, "=FF.ZhBiHua(\"中国\")")));
+    }
+
+    [Fact]
+    public void Text_SplitJoinCutDeleteInsertMatchRegex()
+    {
+        var ws = NewSheet();
+        ws.Range["A1:B3"].Value2 = new object[,] { { "x", "apple" }, { null, "banana" }, { "y", "cherry" } };
+        Assert.Equal("c", Eval(ws, "=FF.TextSplit(\"a-b,c\",-1,\"-\",\",\")"));
+        Assert.Equal("x,y", Eval(ws, "=FF.TextJoin(A1:A3,\",\",TRUE,TRUE,FALSE,TRUE)"));
+        Assert.Equal("[b]", Eval(ws, "=FF.TextCut(\"a[b]c\",1,\"[\",1,\"]\")"));
+        Assert.Equal("aef", Eval(ws, "=FF.TextDel(\"abcdef\",2,\"\",4,\"\")"));
+        Assert.Equal("ab-c", Eval(ws, "=FF.TextInsert(\"abc\",1,\"b\",\"-\")"));
+        Assert.Equal("apple", Eval(ws, "=FF.TextMatch(\"appel\",B1:B3)"));
+        Assert.Equal("1|22", Eval(ws, "=FF.Regexp(\"a1b22\",\"\\d+\",3,\"\",0,\"|\")"));
+    }
+
+    [Fact]
+    public void Evaluate_Expression()
+    {
+        Assert.Equal(7.0, Convert.ToDouble(Eval(NewSheet(), "=FF.EvaluateExp(\"1+2*3\")")));
+    }
+
+    [Fact]
+    public void Files_CombineAndExists()
+    {
+        var ws = NewSheet();
+        string dir = Path.GetTempPath().TrimEnd('/', '\\');
+        string file = Path.Combine(dir, "udf_dna_test.txt");
+        File.WriteAllText(file, "x");
+        Assert.Equal(file, Eval(ws, $"=FF.PathCombine(\"{dir}\",\"udf_dna_test.txt\")"));
+        Assert.Equal(true, Eval(ws, $"=FF.FileExists(\"{file}\")"));
+    }
+
+    [Fact]
+    public void Barcode_PictureOverOutputCell()
+    {
+        var ws = NewSheet();
+        ws.Range["A1"].Value2 = "hello";
+        Assert.Equal("OK", Eval(ws, "=FF.QRCodeZXing(A1,E1,0,100,100)"));
+        Assert.Equal(1, ws.Shapes.Count);
+    }
+
+    [Fact]
+    public void AI_WithoutSignInAnswersNotLoggedIn()
+    {
+        NewMem.LoginHelper.Logout();
+        Assert.Equal("出错了: 未登录", Eval(NewSheet(), "=FF.AITranslate(\"hello\",\"English\")"));
+    }
+}
