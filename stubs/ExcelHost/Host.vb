@@ -20,12 +20,15 @@ Public Class Host
     Public Function LoadAddIn(path As String) As AddInBase
         Dim asm = Assembly.LoadFrom(path)
         Dim types As Type()
+        Dim loadErrors = ""
         Try
             types = asm.GetTypes()
         Catch ex As ReflectionTypeLoadException
             types = ex.Types.Where(Function(t) t IsNot Nothing).ToArray()
+            loadErrors = String.Join("; ", ex.LoaderExceptions.Select(Function(e) e.Message).Distinct().Take(5))
         End Try
-        Dim startType = types.First(Function(x) x.GetCustomAttributes(GetType(Microsoft.VisualStudio.Tools.Applications.Runtime.StartupObjectAttribute), False).Length > 0)
+        Dim startType = types.FirstOrDefault(Function(x) x.GetCustomAttributes(GetType(Microsoft.VisualStudio.Tools.Applications.Runtime.StartupObjectAttribute), False).Length > 0)
+        If startType Is Nothing Then Throw New TypeLoadException("No class marked StartupObject in " & path & ". " & loadErrors)
         AddInBase.HostApplication = App
         Dim factory As New Microsoft.Office.Tools.Excel.ApplicationFactory()
         Dim ctor = startType.GetConstructor(BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(Microsoft.Office.Tools.Excel.ApplicationFactory), GetType(IServiceProvider)}, Nothing)
