@@ -1,7 +1,7 @@
 Imports System.Globalization
 Imports System.Threading
 
-Public Class Language
+Partial Public Class Language
     Private Shared _Lan As LanguageType = LanguageType.none
 
     ''' <summary>

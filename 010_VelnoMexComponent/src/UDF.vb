@@ -15,7 +15,7 @@ Public Class UDF
                 Return True
             End If
             For Each iAddIn As Microsoft.Office.Interop.Excel.AddIn In xlApp.AddIns
-                If iAddIn.progID = "VelnoMex.Fun" Then
+                If iAddIn.progID = "VelnoMex.UDF" Then
                     If Not iAddIn.Installed Then
                         ' A registered but unchecked add-in only needs switching on, not adding a
                         ' second time.
@@ -27,7 +27,7 @@ Public Class UDF
             Next
             ' Not yet registered, so it is added by ProgID. This throws if that COM server is not
             ' installed.
-            Dim lastAD = xlApp.AddIns.Add("VelnoMex.Fun")
+            Dim lastAD = xlApp.AddIns.Add("VelnoMex.UDF")
             lastAD.Installed = True
             IsFunComInstalled = True
             Return True

@@ -126,6 +126,8 @@ Public Enum CheckCond
     CheckMatch_Sheet
     CellWrite
     CB_Cell_Empty
+    二维码
+    字符串带换行字符
     MultiArea = MoreAreas
     IsMerge = HasMergeCells
     WorkSheet_Protect = SheetProtected
