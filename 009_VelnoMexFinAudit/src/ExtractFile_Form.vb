@@ -1,7 +1,7 @@
 Imports Microsoft.Office.Interop
 Imports VelnoMex.Utils
 Imports VelnoMex.Utils.CommHelper
-Imports VelnoMex.Utils.RangeHelper
+Imports VelnoMex.Component.RangeHelper
 Imports VelnoMex.Constant
 Imports VelnoMex.Constant.GLB
 

@@ -49,7 +49,7 @@ Public Class Fin_ClrZero_Form
     Private Sub Get_Rlt(ByVal inRange As Excel.Range, ByVal isBefore As Boolean, ByVal isAfter As Boolean, ByVal isClrCount As Boolean)
         '函数：返回区域除去前、后导0的值
         Dim z As Integer = 0
-        Dim outAR As New Utils.UnUseExcelDatar
+        Dim outAR As New Component.UnUseExcelDatar
         outAR.ReadRange(inRange)
         Dim ElementValue As String = Nothing
 

@@ -76,7 +76,7 @@ Public Class Fin_DataFraudDetection_Form
             ' One header row plus nine digit rows, five columns wide, is backed up before any
             ' write.
             Dim resultRng As Excel.Range = outRng.Resize(10, 5)
-            Backup.Rng(resultRng)
+            Backup.Backup_Rng(resultRng)
             Dim headers(4) As String
             headers(0) = "首位数字"
             headers(1) = "出现次数"
@@ -134,7 +134,7 @@ Public Class Fin_DataFraudDetection_Form
             resultRng.Columns(4).NumberFormat = "0.00%"
             resultRng.Columns(5).NumberFormat = "General"
 
-            Backup.DoOK(Me.Text)
+            Backup.Backup_DoOK(Me.Text)
         Catch ex As Exception
             UserTask.AddError(ex.Message)
             Utils.Log.Err(ex.ToString())

@@ -103,7 +103,7 @@ Partial Public Class Fin_SubTotal_Form
             i += 1
             total_key = ""
 
-            For Each col In bycols
+            For Each col As Integer In bycols
                 Dim t As String = newws.Cells(i, col).value
                 If t Is Nothing Then t = ""
                 ' The key joins the group columns with "|", e.g. "A" and "B" give "|A|B"; an empty
@@ -226,6 +226,72 @@ Partial Public Class Fin_SubTotal_Form
         ' Clip to the used range so that whole-row selections copy only used cells.
         tar = GLB.xlApp.Intersect(tar, tar.Worksheet.UsedRange)
         tar.Copy(ws.Cells(i, ws.UsedRange.Column))
+    End Sub
+
+    ''' <summary>
+    ''' The page being totalled starts at pageFirstRow; btnProc1_Click sets it and the header and
+    ''' tail sizes, and AddTotalPageRow moves it past the rows it inserts.
+    ''' </summary>
+    Private pageFirstRow As Integer, pageHeadRows As Integer, pageTailRows As Integer
+
+    Private Sub btnProc1_Click(sender As Object, e As EventArgs) Handles btnProc1.Click
+        Dim ws As Worksheet = GLB.xlApp.ActiveSheet
+        Dim sRow As Integer = nbMinR1.Value
+        Dim eRow As Integer = nbMaxR1.Value
+        Dim xRow As Integer = nbFRow1.Value
+        If eRow < sRow Then CommHelper.MSGTT("请输入有效的处理行数", MsgBoxStyle.OkOnly, "calvevo") : Exit Sub
+        If sRow <= xRow Then CommHelper.MSGTT("标题行要小于处理区域", MsgBoxStyle.OkOnly, "calvevo") : Exit Sub
+        Dim tar As Range = ws.Range(ws.Cells(sRow, ws.UsedRange.Column), ws.Cells(eRow, ws.UsedRange.Column + ws.UsedRange.Columns.Count - 1))
+        tar = GLB.xlApp.Intersect(ws.UsedRange, tar)
+        If tar Is Nothing Then CommHelper.MSGTT("请选择有效的数据处理区域", MsgBoxStyle.OkOnly, "calvevo") : Exit Sub
+        If ckTotal1.Checked And txtTotal1.Text = "" Then CommHelper.MSGTT("请输入合计显示文本", MsgBoxStyle.OkOnly, "calvevo") : Exit Sub
+        Dim tarTitle As Range = If(ckTitle.Checked, Textbox_rng1.GetRange(), Nothing)
+        Dim tarTail As Range = If(ckTail.Checked, Textbox_rng2.GetRange(), Nothing)
+        pageHeadRows = If(tarTitle Is Nothing, 0, tarTitle.Rows.Count)
+        pageTailRows = If(tarTail Is Nothing, 0, tarTail.Rows.Count)
+        pageFirstRow = pageHeadRows + 1
+        subtotalbykeyPage(ws, tar, sRow, eRow, CInt(nbPageRow.Value), tarTitle, tarTail)
+    End Sub
+
+    ''' <summary>
+    ''' Inserts joinR rows at row i: the page subtotal over pageFirstRow..i-1 and, when joinR is 2,
+    ''' the group's running total over addrGroup (the row spans of the group's pages, e.g.
+    ''' "2:11,15:18"). SUBTOTAL skips the other subtotals inside those spans.
+    ''' </summary>
+    Private Sub AddTotalPageRow(ByVal ws As Worksheet, ByVal i As Integer, ByVal pageR As Integer, ByVal dicsum As Dictionary(Of Integer, Integer),
+                                ByRef addrGroup As String, ByVal joinR As Integer, Optional ByVal dType As Integer = 1)
+        Dim beginCol As Integer = ws.UsedRange.Column
+        Dim endCol As Integer = ws.UsedRange.Column + ws.UsedRange.Columns.Count - 1
+        Dim br As Integer = pageFirstRow
+        addrGroup = If(addrGroup = "", "", addrGroup & ",") & br & ":" & (i - 1)
+        ws.Range(ws.Cells(i, beginCol), ws.Cells(i + joinR - 1, endCol)).EntireRow.Insert(XlInsertShiftDirection.xlShiftDown)
+        Dim txtSub As String = If(ckShowTxt1.Checked, txtSubTotal1.Text, "本页小计：")
+        For r As Integer = 0 To joinR - 1
+            Dim row As Integer = i + r
+            If ckStyle1.Checked Then
+                With ws.Range(ws.Cells(row, beginCol), ws.Cells(row, endCol))
+                    .Interior.Color = ColorTranslator.ToOle(lblBkColor1.BackColor)
+                    .Font.Color = ColorTranslator.ToOle(lblColor1.BackColor) : .Font.Bold = ckBold1.Checked : .Font.Italic = ckLean1.Checked
+                End With
+            End If
+            Dim txt As String = If(r = 0, txtSub, txtTotal1.Text)
+            For Each u In dicsum.Keys
+                Dim colAdr As String = ws.Cells(1, u).Address(False, False).TrimEnd("0123456789".ToCharArray())
+                Dim adr As String = If(r = 0, colAdr & br & ":" & colAdr & (i - 1),
+                                       String.Join(",", addrGroup.Split(","c).Select(Function(a) colAdr & a.Replace(":", ":" & colAdr))))
+                Select Case dicsum.Item(u)
+                    Case 0 : ws.Cells(row, u).value = txt
+                    Case 1 : ws.Cells(row, u).value = ws.Cells(i - 1, u).value
+                    Case 2 : ws.Cells(row, u).Formula = "=SUBTOTAL(9," & adr & ")"
+                    Case 3 : ws.Cells(row, u).Formula = "=SUBTOTAL(3," & adr & ")"
+                    Case 4 : ws.Cells(row, u).Formula = "=SUBTOTAL(4," & adr & ")"
+                    Case 5 : ws.Cells(row, u).Formula = "=SUBTOTAL(5," & adr & ")"
+                    Case 6 : ws.Cells(row, u).Formula = "=SUBTOTAL(1," & adr & ")"
+                    Case 7 : ws.Cells(row, u).value = ws.Cells(i - 1, u).value & txt
+                End Select
+            Next
+        Next
+        pageFirstRow = i + joinR + pageTailRows + pageHeadRows
     End Sub
 
 End Class

@@ -3,7 +3,7 @@ Imports VelnoMex.Utils
 Partial Public Class Fin_SubTotal_Form
     Inherits VelnoMex.Component.MyForm
 
-    Private Sub Fin_SubTotal_Form_Load(sender As Object, e As EventArgs)
+    Private Sub Fin_SubTotal_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         TabControl1.SelectedIndex = 0
         Panel3.Visible = False
         ' Places Panel4 so that its bottom edge sits at the vertical middle of GroupBox1.

@@ -102,7 +102,7 @@ Public Class Fin_ZheHe_Form
         End If
 
         Dim arr(,) As Object = Nothing
-        Utils.UnUseExcelHelper.ReadRange(all, arr)
+        Component.UnUseExcelHelper.ReadRange(all, arr)
         ' R and C are used directly as Cells offsets from the range's top-left cell.
         For R = 1 To UBound(arr, 1)
             For C = 1 To UBound(arr, 2)
@@ -122,7 +122,7 @@ Public Class Fin_ZheHe_Form
         Dim R As Long
         Dim C As Long
         Dim arr(,) As Object = Nothing
-        Utils.UnUseExcelHelper.ReadRange(all, arr)
+        Component.UnUseExcelHelper.ReadRange(all, arr)
         For R = 1 To UBound(arr, 1)
             For C = 1 To UBound(arr, 2)
                 If arr(R, C) Is Nothing Then Continue For

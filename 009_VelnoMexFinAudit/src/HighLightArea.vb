@@ -1,5 +1,5 @@
 Imports System.Drawing
-Imports VelnoMex.Utils.RangeHelper
+Imports VelnoMex.Component.RangeHelper
 Imports VelnoMex.Utils.CommHelper
 Imports VelnoMex.Component
 Imports VelnoMex.Utils
@@ -11,7 +11,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ''' kept in the "Audit/HLA" settings.
 ''' </summary>
 Public Class HighLightArea
-    Public Const FunName As String = "高亮标记"
+    Public Const FunName As String = "高亮选区"
     Public Shared idEnableKc As Boolean = False
     Public Shared hlKc As New KeyCombine
     ''' <summary>

@@ -42,7 +42,7 @@ Module MainFun
         ws.Range("A1").PasteSpecial(XlPasteType.xlPasteValues, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
         Dim cpysheet As Range = GLB.xlApp.Selection
         Dim dataArr(,) As Object = Nothing
-        ReadRange(cpysheet, dataArr)
+        UnUseExcelHelper.ReadRange(cpysheet, dataArr)
 
         Dim csrow As Long = cpysheet.Rows.Count
         Dim cscol As Long = cpysheet.Columns.Count

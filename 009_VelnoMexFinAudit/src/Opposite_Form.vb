@@ -219,7 +219,7 @@ Public Class Opposite_Form
         ' This gives every row on the new sheet one uniform height, taken from the result column's
         ' first data row.
         newWs.Rows.RowHeight = oppRng.RowHeight
-        Utils.RangeHelper.CopyColWidth(ws.UsedRange, newWs.Range(ws.UsedRange.Cells(1, 1).Address))
+        Component.RangeHelper.CopyColWidth(ws.UsedRange, newWs.Range(ws.UsedRange.Cells(1, 1).Address))
 
         Dim tpz As New AuPzExact
         tpz.pz = ""
@@ -518,7 +518,7 @@ Public Class Opposite_Form
 
         ws.UsedRange.Copy(newWs.Range(ws.UsedRange.Cells(1, 1).Address))
         newWs.Rows.RowHeight = oppRng.RowHeight
-        Utils.RangeHelper.CopyColWidth(ws.UsedRange, newWs.Range(ws.UsedRange.Cells(1, 1).Address))
+        Component.RangeHelper.CopyColWidth(ws.UsedRange, newWs.Range(ws.UsedRange.Cells(1, 1).Address))
 
         Dim tpz As New AuPzTwoColExact
         tpz.pz = ""

@@ -12,7 +12,7 @@ Imports Microsoft.Office.Interop.Excel
 ''' </summary>
 Public Class PasteNumFmt
 
-    Public Shared FunName As String = "只粘贴值和数值格式"
+    Public Shared FunName As String = "粘贴值与格式"
     Public Shared isEnablePaste As Boolean = False
     Public Shared pasteKc As New KeyCombine
     Public Shared Sub Init()
@@ -83,7 +83,7 @@ Public Class PasteNumFmt
             Dim rng As Range = GLB.xlApp.Selection
             If rng Is Nothing Then Return False
 
-            rng.PasteSpecial(Type:=XlPasteType.xlPasteValuesAndNumberFormats, Operation:=XlPasteSpecialOperation.xlPasteSpecialOperationNone)
+            rng.PasteSpecial(Paste:=XlPasteType.xlPasteValuesAndNumberFormats, Operation:=XlPasteSpecialOperation.xlPasteSpecialOperationNone)
         Else
 
         End If

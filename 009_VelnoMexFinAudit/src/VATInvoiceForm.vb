@@ -271,8 +271,8 @@ Public Class VATInvoiceForm
         '预处理数据 因为增值税发票可能包含多个明细行
         For Each inv As Invoice.ResultModel In invoiceList
             If inv Is Nothing Then Continue For
-            ' curRow starts at 1 for the header row and gains one row per line item.
-            curRow += inv.data.commodityName?.Count
+            ' curRow starts at 1 for the header row and gains one row per line item, at least one per invoice.
+            curRow += Math.Max(1, If(inv.data.commodityName?.Count, 0))
         Next
 
         ' Rows 0..curRow by columns 0..43. For example, invoices with 3 and 2 line items give
@@ -344,7 +344,7 @@ Public Class VATInvoiceForm
                 data(curRow + 1, 8) = inv.data.sellerBank    ' 销方开户行及账号
                 data(curRow + 1, 9) = inv.data.sellerAddress   ' 销方地址电话
                 data(curRow + 1, 10) = inv.data.remarks    ' 备注
-                data(curRow + 1, 11) = inv.data.machineCode    ' 机打号码（增值税卷票专有）
+                data(curRow + 1, 11) = inv.data.machineNum    ' 机打号码（增值税卷票专有）
                 data(curRow + 1, 12) = inv.data.agent    ' 是否代开
                 data(curRow + 1, 13) = inv.data.city    ' 市
                 data(curRow + 1, 14) = inv.data.province    ' 省
@@ -384,6 +384,8 @@ Public Class VATInvoiceForm
                     data(curRow, 42) = inv.data.commodityEndDate(idx - 1)?.word      ' 通行日期止（通行费增值税）
                     data(curRow, 43) = inv.data.commodityVehicleType(idx - 1)?.word     '通行类型（通行费增值税）
                 Next
+                ' An invoice without line items still takes its own row.
+                If If(inv.data.commodityName?.Count, 0) = 0 Then curRow += 1
             End If
         Next
         Dim rng0 As Excel.Range = ws.Range("A1")

@@ -1,5 +1,4 @@
-Namespace VelnoMex
-Public Class MyWizard
+Public Class AuditWizard
     Private mPanels As New List(Of System.Windows.Forms.Panel)
     Private mTitles As New List(Of String)
     ''' <summary>
@@ -180,4 +179,3 @@ Public Class MyWizard
     Public Event Page8_Next As Page8_NextEventHandler
 #End Region
 End Class
-End Namespace

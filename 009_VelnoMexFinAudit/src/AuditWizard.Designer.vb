@@ -1,6 +1,5 @@
-Namespace VelnoMex
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class MyWizard
+Partial Class AuditWizard
     Inherits System.Windows.Forms.UserControl
 
     'UserControl 重写 Dispose，以清理组件列表。
@@ -23,7 +22,7 @@ Partial Class MyWizard
     '不要使用代码编辑器修改它。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MyWizard))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AuditWizard))
         Me.P_CTL = New System.Windows.Forms.Panel()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.btnCancel = New System.Windows.Forms.Button()
@@ -101,12 +100,12 @@ Partial Class MyWizard
         resources.ApplyResources(Me.lblTitle, "lblTitle")
         Me.lblTitle.Name = "lblTitle"
         '
-        'MyWizard
+        'AuditWizard
         '
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.P_Main)
         Me.Controls.Add(Me.P_CTL)
-        Me.Name = "MyWizard"
+        Me.Name = "AuditWizard"
         resources.ApplyResources(Me, "$this")
         Me.P_CTL.ResumeLayout(False)
         Me.Panel1.ResumeLayout(False)
@@ -126,4 +125,3 @@ Partial Class MyWizard
     Friend WithEvents P_Main As System.Windows.Forms.Panel
 
 End Class
-End Namespace
