@@ -55,6 +55,12 @@ Public Class MainForm
                                               End Sub
         AddHandler CustomTaskPaneCollection.PaneAdded, AddressOf PaneAdded
         Excel.Window.CellFromPoint = AddressOf CellFromPoint
+        ' Application.StatusBar text shows in the status strip, as in Excel's status bar.
+        Dim statusTimer As New Timer With {.Interval = 500, .Enabled = True}
+        AddHandler statusTimer.Tick, Sub()
+                                         Dim t = TryCast(host.App.StatusBar, String)
+                                         If t IsNot Nothing AndAlso t <> _statusText.Text Then _statusText.Text = t
+                                     End Sub
         AddHandler CustomTaskPaneCollection.PaneRemoved, AddressOf PaneRemoved
     End Sub
 
