@@ -56,6 +56,13 @@ Namespace Global.Mf3MtZm5eOsMLATkrJ
         Friend Shared Function fFuPdULTPO(id As Integer) As String
             Return VelnoMex.Component.HiddenStringTables.Lookup("fFuPdULTPO", id)
         End Function
+
+        ''' <summary>
+        ''' 名称的字节转换表：不在源码中，结果为空
+        ''' </summary>
+        Friend Shared Function Ks5PIGj9iA(data As Byte()) As Byte()
+            Return System.Text.Encoding.UTF8.GetBytes(VelnoMex.Component.HiddenStringTables.Lookup("Ks5PIGj9iA", Convert.ToBase64String(data)))
+        End Function
     End Class
 End Namespace
 
