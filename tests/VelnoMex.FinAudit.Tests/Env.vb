@@ -1,0 +1,72 @@
+Imports System.Windows.Forms
+Imports Microsoft.Office.Core
+Imports VelnoMex.Constant
+Imports Excel = Microsoft.Office.Interop.Excel
+
+' The plug-in's state is shared (GLB, settings), so the tests run one after another.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+Module Env
+    Private _ready As Boolean
+
+    ''' <summary>An add-in folder of its own and an Excel with one new workbook.</summary>
+    Function NewSheet() As Excel.Worksheet
+        If Not _ready Then
+            GLB.AppPath = IO.Path.Combine(IO.Path.GetTempPath(), "vmx-finaudit-" & Guid.NewGuid().ToString("N"))
+            IO.Directory.CreateDirectory(IO.Path.Combine(GLB.AppPath, "Config"))
+            GLB.xlApp = New Excel.Application
+            _ready = True
+        End If
+        Excel.ApplicationClass.InputBoxHandler = Nothing
+        Return GLB.xlApp.Workbooks.Add().Worksheets(1)
+    End Function
+
+    ''' <summary>Runs act; message boxes and dialogs it opens are closed as soon as they show.</summary>
+    Sub Dismissing(act As Action)
+        Dim closer As EventHandler = Sub(s, e)
+                                         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                             If f.Modal OrElse f.GetType().Name.Contains("MessageBox") OrElse f.GetType().Name = "VIPReg_Form" Then f.Close()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, closer
+        Try
+            act()
+        Finally
+            RemoveHandler Application.Idle, closer
+        End Try
+    End Sub
+
+    ''' <summary>Answers Excel's InputBox with the given address.</summary>
+    Sub AnswerInputBox(address As String)
+        Excel.ApplicationClass.InputBoxHandler = Function(p, t, d) address
+    End Sub
+
+    ''' <summary>A form's control by its designer name (the controls are Friend).</summary>
+    Function Ctl(Of T)(form As Object, name As String) As T
+        Return CType(form.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(form), T)
+    End Function
+
+    ''' <summary>Calls a routine of one of the plug-in's modules (Finance, MainFun, NumFormat are Friend).</summary>
+    Function Run(moduleName As String, method As String, ParamArray args() As Object) As Object
+        Dim t = GetType(VelnoMex.FinAudit.Main).Assembly.GetType("VelnoMex.FinAudit." & moduleName, True)
+        Return t.GetMethod(method, Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, args)
+    End Function
+
+    Sub Click(form As Object, name As String)
+        Ctl(Of Button)(form, name).PerformClick()
+    End Sub
+
+    Function Values(r As Excel.Range) As Object(,)
+        Return DirectCast(r.Value, Object(,))
+    End Function
+End Module
+
+Public Class Ctl
+    Implements IRibbonControl
+    Public Sub New(id As String)
+        Me.Id = id
+    End Sub
+    Public ReadOnly Property Id As String Implements IRibbonControl.Id
+    Public ReadOnly Property Tag As String = "" Implements IRibbonControl.Tag
+    Public ReadOnly Property Context As Object Implements IRibbonControl.Context
+End Class
