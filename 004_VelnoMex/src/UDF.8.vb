@@ -55,7 +55,7 @@ Partial Public Class UDF
         End If
 
         Dim shp As Excel.Shape
-        Dim ws As Excel.Worksheet = outRange.Worksheet.Parent.ActiveSheet
+        Dim ws As Excel.Worksheet = outRange.Worksheet
         Dim dirPath, tmpPath As String
         Dim img As System.Drawing.Image
         Dim codeWidth, codeHeight As Integer

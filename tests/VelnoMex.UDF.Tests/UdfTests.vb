@@ -91,8 +91,10 @@ Public Class UdfTests
     End Sub
 
     <Fact>
-    Public Sub Barcode_PictureOverOutputCell()
+    Public Sub Barcode_PictureReplacedOnItsOwnSheet()
         Dim ws = NewSheet()
+        CType(ws.Parent, Workbook).Worksheets.Add()
+        Assert.Equal("", udf.QRCodeZXing("hello", ws.Range("E1"), 0))
         Assert.Equal("", udf.QRCodeZXing("hello", ws.Range("E1"), 0))
         Assert.Equal(1, ws.Shapes.Count)
     End Sub
