@@ -1,5 +1,5 @@
 Imports Microsoft.Win32
-Namespace VelnoMex
+Namespace Global.VelnoMex
 Public Class RegistryHelper
     ''' <summary>VB settings application name of the add-in's general settings.</summary>
     Private Const App_Registry_Key As String = "VelnoMex"

@@ -9,8 +9,6 @@ Imports VelnoMex.Constant
 Imports VelnoMex.Component
 Imports VelnoMex.Utils
 
-Namespace VelnoMex
-
 Public Class VBAExcuter
 
     Private Shared FirstExec As Boolean = True
@@ -113,5 +111,3 @@ Public Class VBAExcuter
     End Function
 
 End Class
-
-End Namespace
