@@ -14,6 +14,8 @@ Public Class Host
 
     Public Sub New(Optional app As Excel.ApplicationClass = Nothing)
         Me.App = If(app, New Excel.ApplicationClass())
+        ' As Excel: an automation add-in installed through Application.AddIns offers its functions to formulas.
+        Excel.AutomationAddIns.Attach(Me.App)
     End Sub
 
     ''' <summary>Loads the add-in assembly, creates the class marked StartupObject and starts it as Excel does.</summary>

@@ -311,6 +311,43 @@ Namespace Microsoft.Office.Interop.Excel
             Return CInt(t)
         End Function
 
+        ' Worksheet functions answered by the Application itself (late-bound Application.Index(...) and the like): as
+        ' WorksheetFunction, but a failing call returns an error value instead of raising.
+        Private Function Wsf(f As Func(Of Object)) As Object
+            Try
+                Return f()
+            Catch ex As Exception
+                Return XlAddr.ErrorValue(42)
+            End Try
+        End Function
+        Public Function Index(Arg1 As Object, Arg2 As Object, Optional Arg3 As Object = Nothing, Optional Arg4 As Object = Nothing) As Object
+            Return Wsf(Function() _wsf.Index(Arg1, CDbl(Arg2), Arg3, Arg4))
+        End Function
+        Public Function RoundUp(Arg1 As Object, Arg2 As Object) As Object
+            Return Wsf(Function() _wsf.RoundUp(CDbl(Arg1), CDbl(Arg2)))
+        End Function
+        Public Function Round(Arg1 As Object, Arg2 As Object) As Object
+            Return Wsf(Function() _wsf.Round(CDbl(Arg1), CDbl(Arg2)))
+        End Function
+        Public Function Match(Arg1 As Object, Arg2 As Object, Optional Arg3 As Object = Nothing) As Object
+            Return Wsf(Function() _wsf.Match(Arg1, Arg2, Arg3))
+        End Function
+        Public Function VLookup(Arg1 As Object, Arg2 As Object, Arg3 As Object, Optional Arg4 As Object = Nothing) As Object
+            Return Wsf(Function() _wsf.VLookup(Arg1, Arg2, Arg3, Arg4))
+        End Function
+        Public Function Transpose(Arg1 As Object) As Object
+            Return Wsf(Function() _wsf.Transpose(Arg1))
+        End Function
+        Public Function Sum(Arg1 As Object, ParamArray Args() As Object) As Object
+            Return Wsf(Function() _wsf.Sum(Arg1, Args))
+        End Function
+        Public Function Max(Arg1 As Object, ParamArray Args() As Object) As Object
+            Return Wsf(Function() _wsf.Max(Arg1, Args))
+        End Function
+        Public Function Min(Arg1 As Object, ParamArray Args() As Object) As Object
+            Return Wsf(Function() _wsf.Min(Arg1, Args))
+        End Function
+
         Public Sub OnUndo(Text As String, Procedure As String) Implements _Application.OnUndo
         End Sub
     End Class

@@ -741,8 +741,31 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Match(Arg1 As Object, Arg2 As Object, Optional Arg3 As Object = Nothing) As Double
             Return CDbl(Call1("MATCH", Arg1, Arg2, Arg3))
         End Function
+        ''' <summary>INDEX of a range (a cell of it) or an array: row 0 or a left-out column gives the whole column/row as an array.</summary>
         Public Function Index(Arg1 As Object, Arg2 As Double, Optional Arg3 As Object = Nothing, Optional Arg4 As Object = Nothing) As Object
-            Return Call1("INDEX", Arg1, Arg2, Arg3, Arg4)
+            Dim r = CInt(Arg2), c = If(IsNone(Arg3), -1, CInt(Arg3))
+            If TypeOf Arg1 Is Impl.Range Then
+                Dim rng = DirectCast(Arg1, Impl.Range)
+                If r > 0 AndAlso c > 0 Then Return rng.Cells(r, c)
+                If rng.Rows.Count = 1 AndAlso c < 0 Then Return rng.Cells(1, r)
+                If rng.Columns.Count = 1 AndAlso c < 0 Then Return rng.Cells(r, 1)
+                Arg1 = rng.Value2
+            End If
+            Dim a = TryCast(Arg1, Array)
+            If a Is Nothing Then Return Arg1
+            If a.Rank = 1 Then Return a.GetValue(a.GetLowerBound(0) + If(c > 0, c, r) - 1)
+            Dim r0 = a.GetLowerBound(0), c0 = a.GetLowerBound(1), nr = a.GetLength(0), nc = a.GetLength(1)
+            If c < 0 AndAlso (nr = 1 OrElse nc = 1) Then Return If(nr = 1, a.GetValue(r0, c0 + r - 1), a.GetValue(r0 + r - 1, c0))
+            If r > 0 AndAlso c > 0 Then Return a.GetValue(r0 + r - 1, c0 + c - 1)
+            ' A whole row (column 0 or left out) or a whole column (row 0), as a 1-based 2-D array.
+            Dim rows = If(r > 0, 1, nr), cols = If(c > 0, 1, nc)
+            Dim res = Array.CreateInstance(GetType(Object), {rows, cols}, {1, 1})
+            For i = 0 To rows - 1
+                For j = 0 To cols - 1
+                    res.SetValue(a.GetValue(r0 + If(r > 0, r - 1, i), c0 + If(c > 0, c - 1, j)), i + 1, j + 1)
+                Next
+            Next
+            Return res
         End Function
         Public Function VLookup(Arg1 As Object, Arg2 As Object, Arg3 As Object, Optional Arg4 As Object = Nothing) As Object
             Return Call1("VLOOKUP", Arg1, Arg2, Arg3, Arg4)
