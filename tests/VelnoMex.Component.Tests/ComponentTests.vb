@@ -109,4 +109,23 @@ Public Class ComponentTests
         Assert.Equal("AB", RangeHelper.IntToLetter(28))
         Assert.Equal("C5", RangeHelper.GenerateCellAddress(3, 5))
     End Sub
+    Private Class RibbonButton
+        Implements Microsoft.Office.Core.IRibbonControl
+        Public ReadOnly Property Id As String Implements Microsoft.Office.Core.IRibbonControl.Id
+        Public ReadOnly Property Context As Object Implements Microsoft.Office.Core.IRibbonControl.Context
+        Public ReadOnly Property Tag As String Implements Microsoft.Office.Core.IRibbonControl.Tag
+        Sub New(id As String)
+            Me.Id = id
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub WpsRibbonGetsItsImagesFromTheOfficeIconSet()
+        Dim xml = "<customUI><ribbon><tabs><tab id=""t""><group id=""g""><button id=""btnNew"" image=""FileNew"" onAction=""a""/></group></tab></tabs></ribbon></customUI>"
+        Dim edited As String = WpsHelper.EditUI(xml)
+        Assert.Contains("imageMso=""Sum""", edited)
+        Assert.DoesNotContain("image=""FileNew""", edited)
+        Assert.NotNull(WpsHelper.getMsoImage(New RibbonButton("btnNew")))
+        Assert.Null(WpsHelper.getMsoImage(New RibbonButton("btnOther")))
+    End Sub
 End Class
