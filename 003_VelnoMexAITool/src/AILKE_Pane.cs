@@ -5,7 +5,6 @@ using Markdig;
 using Microsoft.Web.WebView2.Core;
 using Newtonsoft.Json;
 using Newtonsoft.Json.Linq;
-using NewMem.Protocol;
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -15,9 +14,7 @@ using System.Text.RegularExpressions;
 using System.Windows.Forms;
 using TencentAI;
 using WebApi.AIComponent.TencentAI.Lke;
-using WebApi.AIComponent.TencentAI.UserCert;
-using WebApi.Model.Tools;
-using WebApi.v2.Model.Response.AIL;
+using VelnoMex.AI.Toolkit;
 using WebApi.v3.Model;
 
 namespace VelnoMex.AITool
@@ -167,7 +164,7 @@ namespace VelnoMex.AITool
                 txtHtml = DealFunctions(txtHtml);
             }
             //由于后面js不是即时执行，所以VBA的那部分代码会丢失。
-            var item = new { id = msgId, err = type, text = txtHtml };
+            var item = new { id = msgId, type = type, text = txtHtml };
             string json = JsonConvert.SerializeObject(item, Formatting.Indented);
             //postmessage+数据
             webView.CoreWebView2.PostWebMessageAsString(json);
@@ -179,7 +176,7 @@ namespace VelnoMex.AITool
         }
         private void PostDoneStatusToWeb()
         {
-            var item = new { id = "status", err = "done" };
+            var item = new { type = "status", text = "done" };
             string json = JsonConvert.SerializeObject(item, Formatting.Indented);
             //postmessage+数据
             webView.CoreWebView2.PostWebMessageAsString(json);

@@ -172,7 +172,8 @@ namespace VelnoMex.AITool
         /// </summary>
         public static void TglBtn_Action(IRibbonControl control, bool pressed)
         {
-            AILKEMag.Click(pressed);
+            if (control.Id == "tglBtn_AIChat")
+                AILKEMag.Click(pressed);
         }
 
 
@@ -250,7 +251,7 @@ namespace VelnoMex.AITool
         /// </summary>
         public static bool GetVisible_Action(IRibbonControl control)
         {
-            bool visible_Result = false;
+            bool visible_Result = true;
 
             return visible_Result;
         }

@@ -190,12 +190,12 @@ namespace VelnoMex.AITool
 
                 // Backup.RngValue gets the range while it still holds the old formula. Backup.DoOK
                 // runs only after the assignment succeeds, and an exception there skips it.
-                Backup.RngValue(range);
+                Backup.Backup_RngValue(range);
                 // 将输入的公式写入该单元格
                     Scintilla1.Text = output.ToString();
                 range.Formula = output.ToString();
 
-                Backup.DoOK("撤销上一步操作");
+                Backup.Backup_DoOK("撤销上一步操作");
             }
             catch (Exception ex)
             {
@@ -277,6 +277,14 @@ namespace VelnoMex.AITool
         /// <summary>
         /// 订阅必要的事件
         /// </summary>
+        /// <summary>Follows the active cell from the pane's first showing until it is disposed.</summary>
+        private void FormulaEditor_Pane_Load(object sender, EventArgs e)
+        {
+            GLB.xlApp.SheetSelectionChange += SelectionChange;
+            Disposed += (s, a) => GLB.xlApp.SheetSelectionChange -= SelectionChange;
+            SelectionChange(null, null);
+        }
+
         private void SubscribeToEvents()
         {
             // Analysis.Click is wired in the designer, so adding it here would run Analysis_Click

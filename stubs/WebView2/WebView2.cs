@@ -83,6 +83,9 @@ namespace Microsoft.Web.WebView2.Core
         public Task<string> ExecuteScriptAsync(string javaScript) { ExecutedScripts.Add(javaScript); return Task.FromResult("null"); }
         public void PostWebMessageAsString(string webMessageAsString) => PostedMessages.Add(webMessageAsString);
         public void PostWebMessageAsJson(string webMessageAsJson) => PostedMessages.Add(webMessageAsJson);
+        /// <summary>Objects handed to the page's script as chrome.webview.hostObjects.&lt;name&gt;.</summary>
+        public Dictionary<string, object> HostObjects { get; } = new Dictionary<string, object>();
+        public void AddHostObjectToScript(string name, object rawObject) => HostObjects[name] = rawObject;
 
         /// <summary>The page's side: window.chrome.webview.postMessage(message).</summary>
         public void PostFromPage(string message) => WebMessageReceived?.Invoke(this, new CoreWebView2WebMessageReceivedEventArgs(Source, message));

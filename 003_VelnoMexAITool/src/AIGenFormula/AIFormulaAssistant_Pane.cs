@@ -17,9 +17,8 @@ using VelnoMex.Constant;
 using VelnoMex.Utils;
 using NewMem;
 using WebApi.AIComponent.AliAI.App;
-using WebApi.v3.Controller;
+using VelnoMex.AI.Toolkit;
 using WebApi.v3.Model;
-using WinFormsView;
 
 namespace VelnoMex.AITool.AIGenFormula
 {

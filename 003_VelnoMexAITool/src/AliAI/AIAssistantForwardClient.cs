@@ -20,7 +20,7 @@ namespace AliAI
     public class AIAssistantForwardClient
     {
         public delegate void ReplyMsg(string evt, string data);
-        private const string sseUrl = "https://api.aiservice.example/v3/AIFormula/Completion";
+        private static readonly string sseUrl = VelnoMex.AI.Toolkit.V3Api.Url("/v3/AIFormula/Completion");
 
         public event ReplyMsg RecvReplyMsg;
 

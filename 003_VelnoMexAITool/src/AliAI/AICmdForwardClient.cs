@@ -20,7 +20,7 @@ namespace AliAI
     public class AICmdForwardClient
     {
         public delegate void ReplyMsg(string evt, string data);
-        private const string sseUrl = "https://api.aiservice.example/v3/AICmd/Completion";
+        private static readonly string sseUrl = VelnoMex.AI.Toolkit.V3Api.Url("/v3/AICmd/Completion");
 
         public event ReplyMsg RecvReplyMsg;
 

@@ -43,8 +43,8 @@ namespace VelnoMex.AITool.Comm
             {
                 ModelMeta.Create(id:0, displayName: "DeepSeek-V3", backendEnum: WebAIModelEnum.DeepSeek_V3, provider: "DeepSeek", isDefaultEnabled: true, order: 0, description: "DeepSeek-V3 模型"),
                 ModelMeta.Create(id:1, displayName: "DeepSeek-R1(较慢)", backendEnum: WebAIModelEnum.DeepSeek_R1, provider: "DeepSeek", isDefaultEnabled: false, order: 1, description: "DeepSeek-R1 推理模型"),
-                ModelMeta.Create(id:2, displayName: "通义千问-MAX", backendEnum: WebAIModelEnum.TongyiMax, provider: "阿里云", isDefaultEnabled: false, order: 2, description: "通义千问-MAX 模型"),
-                ModelMeta.Create(id:3, displayName: "通义千问-Plus", backendEnum: WebAIModelEnum.TongyiPlus, provider: "阿里云", isDefaultEnabled: false, order: 3, description: "通义千问-Plus 模型"),
+                ModelMeta.Create(id:2, displayName: "通义千问-MAX", backendEnum: WebAIModelEnum.TongYi_MAX, provider: "阿里云", isDefaultEnabled: false, order: 2, description: "通义千问-MAX 模型"),
+                ModelMeta.Create(id:3, displayName: "通义千问-Plus", backendEnum: WebAIModelEnum.TongYi_Plus, provider: "阿里云", isDefaultEnabled: false, order: 3, description: "通义千问-Plus 模型"),
                 ModelMeta.Create(id:4, displayName: "豆包", backendEnum: WebAIModelEnum.DouBao, provider: "腾讯云", isDefaultEnabled: false, order: 4, description: "豆包 模型"),
                 ModelMeta.Create(id:5, displayName: "混元", backendEnum: WebAIModelEnum.HunYuan, provider: "字节跳动", isDefaultEnabled: false, order: 5, description: "混元 模型"),
             };

@@ -386,7 +386,7 @@ namespace VelnoMex.AITool.Comm
 
             try
             {
-                bool backupCreated = Backup.Rng(range);
+                bool backupCreated = Backup.Backup_Rng(range);
                 if (backupCreated)
                 {
                     _hasBackup = true;
@@ -417,7 +417,7 @@ namespace VelnoMex.AITool.Comm
 
             try
             {
-                bool backupCompleted = Backup.DoOK(_taskName);
+                bool backupCompleted = Backup.Backup_DoOK(_taskName);
                 if (backupCompleted)
                 {
                     // The flag is cleared only when DoOK reports success, so a later CleanupBackup
@@ -447,7 +447,7 @@ namespace VelnoMex.AITool.Comm
             {
                 // The result is ignored, and the finally block clears the flag even when DoOK
                 // fails or throws.
-                Backup.DoOK(_taskName);
+                Backup.Backup_DoOK(_taskName);
             }
             catch (Exception ex)
             {

@@ -20,13 +20,14 @@ using VelnoMex.Utils;
 using Markdig;
 using Newtonsoft.Json;
 using WebApi.v3.Model;
+using Task = System.Threading.Tasks.Task;
 
 
 namespace VelnoMex.AITool.Part_AIText
 {
     public partial class AI_TextAsk_Form : MyForm
     {
-        private readonly string URL = "https://api.sample-vendor.example/v3/AIAgent/AIAskBatch";
+        private readonly string URL = VelnoMex.AI.Toolkit.V3Api.Url("/v3/AIAgent/AIAskBatch");
         private MultiAreaDatar _mdr = null;
         private IModelRegistry _modelRegistry;
         private PreviewManager _previewManager;

@@ -19,13 +19,14 @@ using VelnoMex.Utils;
 using VelnoMex.AITool.Comm;
 using VelnoMex.AITool.Comm.AIServices;
 using System.Threading.Tasks;
+using Task = System.Threading.Tasks.Task;
 
 namespace VelnoMex.AITool.Part_AIText
 {
     public partial class AI_TextChoice_Form : MyForm
     {
         #region 私有字段
-        private readonly string URL = "https://api.office-tools.example/v3/AIAgent/AIChoiceBatch";
+        private readonly string URL = VelnoMex.AI.Toolkit.V3Api.Url("/v3/AIAgent/AIChoiceBatch");
 
         private MultiAreaDatar _mdrRlt = null;
         private bool _isPreviewMode = true; // true: 预览模式, false: 导出模式
@@ -181,7 +182,7 @@ namespace VelnoMex.AITool.Part_AIText
                             MessageBox.Show("任务正在运行中，请稍候", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information);
                             return;
                         }
-                        if (!_taskManager.StartTask(pageIndex: 0, textSetter: (text) => this.UIInvoke(() => splitButton1.Text = text)))
+                        if (!_taskManager.StartTask(totalSteps: 0, progressCallback: (text) => this.UIInvoke(() => splitButton1.Text = text)))
                             return;
                         
                         try
@@ -441,7 +442,7 @@ namespace VelnoMex.AITool.Part_AIText
                 return;
             }
             
-            if (!_taskManager.StartTask(pageIndex: 0, textSetter: (text) => this.UIInvoke(() => splitButton1.Text = text))) return;
+            if (!_taskManager.StartTask(totalSteps: 0, progressCallback: (text) => this.UIInvoke(() => splitButton1.Text = text))) return;
             
             try
             {
@@ -669,6 +670,7 @@ namespace VelnoMex.AITool.Part_AIText
                 HttpClientHelper httpHelper = new HttpClientHelper(TimeSpan.FromSeconds(240)); // 设置240秒超时
                 Dictionary<string, string> headers = new Dictionary<string, string>();
                 List<List<string>> questionList = new List<List<string>>();
+                List<int> questionRows = new List<int>(); // the data row of each question in questionList
 
                 // The login certificate is sent as the UserCert header on every part.
                 headers.Add("UserCert", userCert);
@@ -700,6 +702,7 @@ namespace VelnoMex.AITool.Part_AIText
                     }
                     list.Add(string.Join(";", answers));
                     questionList.Add(list);
+                    questionRows.Add(i);
                 }
                 // 检查是否有有效数据可发送
                 if (questionList.Count == 0)
@@ -735,6 +738,7 @@ namespace VelnoMex.AITool.Part_AIText
                 // Sized one larger in each dimension so it can be indexed from 1, like the cell
                 // data.
                 int[,] isExisted = new int[_mdrQuestion.rows + 1, _mdrQuestion.cols + 1];
+                int offset = 0; // questions sent in earlier parts
                 foreach (var qustionPart in queListPartList)
                 {
                     if (!_taskManager.IsProcessing) return false;
@@ -759,13 +763,14 @@ namespace VelnoMex.AITool.Part_AIText
                     var txtList = aiRlt.Data.TxtList;
                     for(int i = 0; i < txtList.Count; i++)
                     {
-                        int r = i + 1, c = 1;
+                        int r = questionRows[offset + i], c = 1;
                         if (isExisted[r, c] == 0)
                         {
                             ((object[,])_mdrQuestion.rectData)[r, c] = txtList[i];
                             isExisted[r, c] = 1; // 标记已存在
                         }                    
                     }
+                    offset += qustionPart.Count;
                 }
                 
                 return true;
@@ -926,7 +931,7 @@ namespace VelnoMex.AITool.Part_AIText
                 return;
             }
             
-            if (!_taskManager.StartTask(pageIndex: 0, textSetter: (text) => this.UIInvoke(() => splitButton1.Text = text))) return;
+            if (!_taskManager.StartTask(totalSteps: 0, progressCallback: (text) => this.UIInvoke(() => splitButton1.Text = text))) return;
             
             try
             {

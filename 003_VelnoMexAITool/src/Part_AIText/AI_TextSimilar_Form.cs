@@ -25,7 +25,7 @@ namespace VelnoMex.AITool.Part_AIText
         /// Endpoint for the similarity request. Every selected model posts to this one address; the
         /// model is chosen through the request body's modelId.
         /// </summary>
-        private const string URL = "https://api.textsuite.example/v3/AIAgent/AISimilarText";
+        private static readonly string URL = VelnoMex.AI.Toolkit.V3Api.Url("/v3/AIAgent/AISimilarText");
 
         #endregion
 
@@ -208,7 +208,7 @@ namespace VelnoMex.AITool.Part_AIText
                                 {
                                     if (!IsDisposed && !Disposing)
                                     {
-                                        this.UIInvoke(() => _taskManager.CompleteTask(success: true));
+                                        this.UIInvoke(() => _taskManager.CompleteTask(showResults: true));
                                     }
                                 }
                             }
@@ -543,13 +543,13 @@ namespace VelnoMex.AITool.Part_AIText
                 }
 
                 // 单元格数量校验
-                if (tarRng.CountLarge > 100)
+                if (Convert.ToInt64(tarRng.CountLarge) > 100)
                 {
                     _taskManager.AddError($"目标文本区域单元格数量不可超过100");
                     return;
                 }
 
-                if (findRng.CountLarge > 1000)
+                if (Convert.ToInt64(findRng.CountLarge) > 1000)
                 {
                     _taskManager.AddError($"查找区域单元格数量不可超过1000");
                     return;
@@ -606,9 +606,9 @@ namespace VelnoMex.AITool.Part_AIText
                     // The target data is re-read for every model. FindSimilarityProcess writes its
                     // answers into _mdrTar.rectData, and AddModelResult keeps that object, so each
                     // model needs its own array.
-                    _mdrTar.Read(tarRng, isContainEmpty: false, isValueSource: true);
+                    _mdrTar.Read(tarRng, false, true);
                     var _mdrFind = new Datar();
-                    _mdrFind.Read(findRng, isContainEmpty: false, isValueSource: true);
+                    _mdrFind.Read(findRng, false, true);
 
                     // 构建值-位置映射字典
                     var valLocDic = AiFuncHelper.BuildValueLocationMap(_mdrTar);
@@ -965,7 +965,7 @@ namespace VelnoMex.AITool.Part_AIText
             }
             finally
             {
-                _taskManager.CompleteTask(success: true);
+                _taskManager.CompleteTask(showResults: true);
             }
         }
 

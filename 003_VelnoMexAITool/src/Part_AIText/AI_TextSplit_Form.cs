@@ -18,6 +18,7 @@ using System.Net.NetworkInformation;
 using System.Windows.Forms;
 using WebApi.v3.Model;
 using WinExcel = Microsoft.Office.Interop.Excel;
+using Task = System.Threading.Tasks.Task;
 
 namespace VelnoMex.AITool.Part_AIText
 {
@@ -47,7 +48,7 @@ namespace VelnoMex.AITool.Part_AIText
             }
         }
 
-        readonly string URL = "https://api.splitservice.example/v3/AIAgent/AISplitBatch";
+        readonly string URL = VelnoMex.AI.Toolkit.V3Api.Url("/v3/AIAgent/AISplitBatch");
         /// <summary>
         /// This is set after a successful preview and cleared on an exception. Export reads from
         /// the preview manager, not from this field.
@@ -322,7 +323,7 @@ namespace VelnoMex.AITool.Part_AIText
         private void AI_TextSplit_Form_Load(object sender, EventArgs e)
         {
             UpdateCheckComboBoxText();
-            tbRng.Init(GLB.xlApp.Selection);
+            tbRng.Init(GLB.xlApp.Selection as WinExcel.Range);
 
             // The field already starts as true, so on first load the setter returns early and no
             // mode-change refresh runs from here.
@@ -707,8 +708,8 @@ namespace VelnoMex.AITool.Part_AIText
 
                 // ===== 获取目标位置 =====
                 var targetRange = _taskManager.GetUserSelectedRange(
-                    inputMessage: "请选择存放区域",
-                    inputTitle: "在Excel中选取");
+                    prompt: "请选择存放区域",
+                    title: "在Excel中选取");
 
                 // A null range means the user cancelled the pick, and that ends the export
                 // silently.

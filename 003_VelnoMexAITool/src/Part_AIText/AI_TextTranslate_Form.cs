@@ -13,12 +13,13 @@ using System.Threading.Tasks;
 using VelnoMex.AI.Toolkit;
 using VelnoMex.AITool.Comm.AIServices;
 using System.Drawing.Drawing2D;
+using Task = System.Threading.Tasks.Task;
 
 namespace VelnoMex.AITool.Part_AIText
 {
     public partial class AI_TextTranslate_Form : MyForm
     {
-        private readonly string URL = "https://api.translate-service.example/v3/AIAgent/AITranslateBatch";
+        private readonly string URL = VelnoMex.AI.Toolkit.V3Api.Url("/v3/AIAgent/AITranslateBatch");
 
         private IModelRegistry _modelRegistry;
         private PreviewManager _previewManager;

@@ -16,12 +16,13 @@ using System.Threading.Tasks;
 using System.Windows.Forms;
 using WebApi.v3.Model;
 using Excel = Microsoft.Office.Interop.Excel;
+using Task = System.Threading.Tasks.Task;
 
 namespace VelnoMex.AITool.Part_Analysis
 {
     public partial class AI_ChartReport_Form : MyForm
     {
-        private const string url = "http://api.office-tools.example/v3/AICommonAnalysis/AIQuery";
+        private static readonly string url = VelnoMex.AI.Toolkit.V3Api.Url("/v3/AICommonAnalysis/AIQuery");
         private const string MessageTitle = "数据助手";
 
         public AI_ChartReport_Form()

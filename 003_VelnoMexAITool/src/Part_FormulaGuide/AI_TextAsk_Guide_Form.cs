@@ -97,7 +97,7 @@ namespace VelnoMex.AITool.Part_FormulaGuide
         }
         private void btnOk_Click(object sender, EventArgs e)
         {
-            if (!UserTask.Prepare(Text, this, TabPage1.Text)) return;
+            if (!UserTask.Prepare(Text, this, TabPage1.Text, "")) return;
             try
             {
                 Range targetCell = tbrQuestion.GetRange().GetRangeValid();
@@ -138,7 +138,7 @@ namespace VelnoMex.AITool.Part_FormulaGuide
                         return;
                     }
                     // A multi-cell selection is reduced to its top-left cell.
-                    targetCell = targetCell.Cells[1, 1];
+                    targetCell = (Range)targetCell.Cells[1, 1];
                     if (targetCell.CheckCommCondition() || targetCell.CheckIsMatch(CheckCond.IsRow16384, CheckCond.IsRow1048576))
                     {
                         UserTask.ShowError(CheckXl.CheckMsg);
@@ -169,15 +169,15 @@ namespace VelnoMex.AITool.Part_FormulaGuide
                     UserTask.ShowError(CheckXl.CheckMsg);
                     return;
                 }
-                // Backup.RngValue must run before the formula is assigned, so the cell's earlier
+                // Backup.Backup_RngValue must run before the formula is assigned, so the cell's earlier
                 // value is captured first; DoOK follows only after the write succeeds.
-                UserTask.Start(AppFastType.Formula, false);
+                UserTask.Start(AppFastType.Formula, false, false);
                 // Only the first cell of the chosen range receives the formula.
-                resultCell = resultCell.Cells[1, 1];
-                Backup.RngValue(resultCell);
+                resultCell = (Range)resultCell.Cells[1, 1];
+                Backup.Backup_RngValue(resultCell);
                 string formulaArgsString = formulaArgs.ToString();
                 resultCell.Formula = string.Format("=FF.AIAsk({0})", formulaArgsString);
-                Backup.DoOK();
+                Backup.Backup_DoOK();
                 resultCell.Select();
             }
             catch (Exception ex)
@@ -212,7 +212,7 @@ namespace VelnoMex.AITool.Part_FormulaGuide
                     return false;
                 }
                 // Only the top-left cell of each parameter range is used.
-                range = range.Cells[1, 1];
+                range = (Range)range.Cells[1, 1];
                 formulaArgs.Append(range.get_Address(false, false, XlReferenceStyle.xlA1));
                 formulaArgs.Append(",");
             }

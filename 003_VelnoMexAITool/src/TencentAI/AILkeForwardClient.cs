@@ -25,7 +25,7 @@ namespace TencentAI
         /// evt "error".
         /// </summary>
         public delegate void ReplyMsg(string evt, string data);
-        private const string sseUrl = "https://api.aiservice.example/v3/AILke/Completion";
+        private static readonly string sseUrl = VelnoMex.AI.Toolkit.V3Api.Url("/v3/AILke/Completion");
 
         public event ReplyMsg RecvReplyMsg;
 
