@@ -14,7 +14,7 @@ Namespace VelnoMex
 ''' 目录导航生成窗体
 ''' </summary>
 Partial Public Class AdvDirectory_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     ''' <summary>
     ''' 为目录链接的工作表添加返回目录的超链接

@@ -8,7 +8,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 
 Namespace VelnoMex
 Partial Public Class AdvDirectory_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     ''' <summary>
     ''' Both ranges are required; DxXx pairs them cell by cell, so an empty selection on either side

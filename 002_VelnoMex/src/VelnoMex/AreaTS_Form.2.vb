@@ -9,7 +9,7 @@ Imports Microsoft.Office.Interop.Excel
 
 Namespace VelnoMex
 Partial Public Class AreaTS_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     '列转行格式
     Private Sub SingleColToRow(ByVal rngRead As Range, ByVal rngWrite As Range, ByVal strOption As OptionVal)

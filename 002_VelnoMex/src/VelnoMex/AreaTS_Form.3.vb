@@ -9,7 +9,7 @@ Imports Microsoft.Office.Tools.Excel.Extensions
 
 Namespace VelnoMex
 Partial Class AreaTS_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Private Function CreateListByRow(ByVal rng As Excel.Range, ByVal areaData As AreaSetting, ByRef lstComm As List(Of String())) As List(Of List(Of Object))
         ' Starts with one empty group so lstIndex 0 is valid before the first cell; each inner

@@ -5,7 +5,7 @@ Imports VelnoMex.Utils
 
 Namespace VelnoMex
 Partial Public Class AreaTS_Form
-	Inherits MyForm
+	Inherits Component.MyForm
 
 
 	'按行截取值

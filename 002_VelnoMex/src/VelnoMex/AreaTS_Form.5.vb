@@ -5,7 +5,7 @@ Imports VelnoMex.Utils
 Imports Microsoft.Office.Interop.Excel
 Namespace VelnoMex
 Partial Public Class AreaTS_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
 #Region "复制时添加前缀、按序号递增、按空行"
     '复制时添加前缀、按序号递增

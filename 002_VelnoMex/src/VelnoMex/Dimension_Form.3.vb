@@ -7,7 +7,7 @@ Namespace VelnoMex
 
 Partial Public Class Dimension_Form
 
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Dim dimdata(,) As Object
     Dim oRange      As Excel.Range

@@ -11,7 +11,7 @@ Imports Microsoft.Office.Interop
 
 Namespace VelnoMex
 Partial Public Class Dimension_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     '-----------------------------------变-----------量--------
     Dim g_t_SelData(,) As Object                 '选择数据

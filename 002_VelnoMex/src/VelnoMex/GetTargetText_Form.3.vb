@@ -9,7 +9,7 @@ Imports System.Text.RegularExpressions
 
 Namespace VelnoMex
 Partial Public Class GetTargetText_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
 
     ''' <summary>

@@ -7,7 +7,7 @@ Imports Microsoft.Office.Interop
 
 Namespace VelnoMex
 Partial Public Class GetTargetText_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Private KeyFont As List(Of String)
 

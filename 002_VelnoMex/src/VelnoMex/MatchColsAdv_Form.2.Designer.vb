@@ -40,7 +40,7 @@ Partial Class MatchColsAdv_Form
     Friend WithEvents btnSet As System.Windows.Forms.Button
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
-    Friend WithEvents txtSrcSheets As VelnoMex.TextBox_Sheets
+    Friend WithEvents txtSrcSheets As VelnoMex.Component.TextBox_Sheets
     Friend WithEvents ckLstSrc1 As System.Windows.Forms.CheckedListBox
     Friend WithEvents nbDataSrc1 As System.Windows.Forms.NumericUpDown
 End Class

@@ -8,7 +8,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace VelnoMex
 Partial Public Class MatchColsAdv_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Private Sub btnSingleOk_Click(a As Object, b As EventArgs) Handles btnSingleOk.Click
         Try

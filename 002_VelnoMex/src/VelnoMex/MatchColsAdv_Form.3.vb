@@ -9,7 +9,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace VelnoMex
 Partial Public Class MatchColsAdv_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Private MatchColsAdvMulMode As String
     Private MatchColsAdvList As List(Of Object())

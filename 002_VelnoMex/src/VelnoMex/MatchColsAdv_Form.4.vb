@@ -9,7 +9,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Imports Task = VelnoMex.Component.Task
 Namespace VelnoMex
 Partial Public Class MatchColsAdv_Form
-    Inherits MyForm
+    Inherits Component.MyForm
     Private compareMode As String
     ''' <summary>
     ''' Each entry holds the mode category at (0), a JSON list of key columns at (1) and a JSON list

@@ -13,7 +13,7 @@ Imports VelnoMex.Utils.RangeHelper
 
 Namespace VelnoMex
 Partial Public Class MatchColsAdv_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     ''' <summary>
     ''' 写入数据区域

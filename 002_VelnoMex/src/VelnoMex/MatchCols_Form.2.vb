@@ -4,7 +4,7 @@ Imports Microsoft.Office.Interop
 
 Namespace VelnoMex
 Partial Public Class MatchCols_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     ''' <summary>
     ''' rng is ByRef, so the caller's range is trimmed to its used rows; on error the original cell

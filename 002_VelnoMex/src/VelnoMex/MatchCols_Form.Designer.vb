@@ -3,7 +3,7 @@ Imports VelnoMex.Component
 Namespace VelnoMex
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class MatchCols_Form
-    Inherits MyForm
+    Inherits Component.MyForm
     <System.Diagnostics.DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso components IsNot Nothing Then components.Dispose()

@@ -14,7 +14,7 @@ Imports NPOI.OpenXmlFormats
 Imports VelnoMex.CustomFun.CustomFunHelper
 Namespace VelnoMex
 Partial Public Class MatchOneCol_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     '匹配生成公式
     Private Sub Match1Col_Base(searchCol As Excel.Range, compareCol As Excel.Range, matchCol As Excel.Range, resultCol As Excel.Range, backupaction As String)

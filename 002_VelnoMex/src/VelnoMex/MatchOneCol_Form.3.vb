@@ -7,7 +7,7 @@ Imports VelnoMex.Constant
 
 Namespace VelnoMex
 Partial Public Class MatchOneCol_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
 
 #Region "工具函数"

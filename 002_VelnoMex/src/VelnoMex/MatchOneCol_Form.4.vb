@@ -8,7 +8,7 @@ Imports VelnoMex.Utils
 
 Namespace VelnoMex
 Partial Public Class MatchOneCol_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Private Function CreateAlgMatcher(ByVal tarCond As Excel.Range, ByVal srcCond As Excel.Range,
                                       ByVal tarWrite As Excel.Range, ByVal srcWrite As Excel.Range) As AlgMatcher

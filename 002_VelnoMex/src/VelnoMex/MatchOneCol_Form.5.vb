@@ -9,7 +9,7 @@ Imports VelnoMex.AlgMatch
 
 Namespace VelnoMex
 Partial Public Class MatchOneCol_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
 #Region "执行匹配"
 

@@ -4,7 +4,7 @@ Namespace VelnoMex
 Partial Class MatchOneCol_Form
 
 
-    Inherits MyForm
+    Inherits Component.MyForm
 
         'NOTE: The following procedure is required by the Windows Form Designer
         'It can be modified using the Windows Form Designer.  

@@ -13,7 +13,7 @@ Imports Sheet6
 
 Namespace VelnoMex
 Partial Public Class MultiReplace_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
 #Region "File"
 

@@ -7,7 +7,7 @@ Imports Microsoft.Office.Interop
 
 Namespace VelnoMex
 Partial Public Class MultiReplace_Form
-    Inherits MyForm
+    Inherits Component.MyForm
     ''' <summary>
     ''' Runs each rule in turn over the sheet's used range in up to five passes (formulas, comments,
     ''' hyperlinks, values, dates), keeping only the cells that IsInArea accepts for ara. Any

@@ -4,7 +4,7 @@ Imports VelnoMex.Utils
 Imports Excel = Microsoft.Office.Interop.Excel
 Namespace VelnoMex
 Partial Public Class MultiReplace_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Friend WithEvents ckDateTime As CheckBox
 

@@ -11,7 +11,7 @@ Imports Langs
 
 Namespace VelnoMex
 Partial Public Class Multisort_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     ''' <summary>
     ''' 确定按钮方法-开始排序

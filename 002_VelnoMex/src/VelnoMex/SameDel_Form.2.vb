@@ -7,7 +7,7 @@ Imports Microsoft.Office.Interop
 
 Namespace VelnoMex
 Partial Public Class SameDel_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
 #Region "同行同列重复内容删除"
     Public Class IntComparer_Asc

@@ -6,7 +6,7 @@ Imports Microsoft.Office.Interop
 
 Namespace VelnoMex
 Partial Public Class SameDel_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Try

@@ -6,7 +6,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace VelnoMex
 Partial Public Class SameOrDifferent_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Partial Private Class t6MK1d4Ah76iYfnVLKy
         Public UjDHHdurx8j As List(Of o9HKvb4BlSWVMoX3cCj)

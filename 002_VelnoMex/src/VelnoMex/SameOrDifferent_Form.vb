@@ -6,7 +6,7 @@ Imports VelnoMex.Utils
 Imports Microsoft.Office.Interop
 
 Namespace VelnoMex
-Partial Public Class SameOrDifferent_Form: Inherits MyForm
+Partial Public Class SameOrDifferent_Form: Inherits Component.MyForm
 
     Friend WithEvents Label17 As Label
     Friend WithEvents NB1 As NumericUpDown

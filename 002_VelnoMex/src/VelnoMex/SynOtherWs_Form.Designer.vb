@@ -25,7 +25,7 @@ Partial Class SynOtherWs_Form
     Private Sub InitializeComponent()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.Textbox_rng1 = New VelnoMex.Textbox_rng()
+        Me.Textbox_rng1 = New VelnoMex.Component.Textbox_rng()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
         Me.RadioButton2 = New System.Windows.Forms.RadioButton()
@@ -34,7 +34,7 @@ Partial Class SynOtherWs_Form
         Me.RadioButton6 = New System.Windows.Forms.RadioButton()
         Me.RadioButton5 = New System.Windows.Forms.RadioButton()
         Me.RadioButton3 = New System.Windows.Forms.RadioButton()
-        Me.MulSheet1 = New VelnoMex.MulSheet()
+        Me.MulSheet1 = New VelnoMex.Component.MulSheet()
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox4.SuspendLayout()
         Me.SuspendLayout()
@@ -188,14 +188,14 @@ Partial Class SynOtherWs_Form
     End Sub
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents Textbox_rng1 As VelnoMex.Textbox_rng
+    Friend WithEvents Textbox_rng1 As VelnoMex.Component.Textbox_rng
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton4 As System.Windows.Forms.RadioButton
-    Friend WithEvents MulSheet1 As VelnoMex.MulSheet
+    Friend WithEvents MulSheet1 As VelnoMex.Component.MulSheet
     Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
 End Class

@@ -2,7 +2,7 @@ Imports VelnoMex
 Imports VelnoMex.Component
 Namespace VelnoMex
 Partial Class TemplateFill_FormV2
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Friend WithEvents TbsTemplate As VelnoMex.Component.TextBox_Sheet
     Friend WithEvents Label2 As Windows.Forms.Label

@@ -5,7 +5,7 @@ Imports Microsoft.Office.Interop
 
 Namespace VelnoMex
 Partial Public Class TextReplace_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Private Sub AutoReplaceFont(ByVal sender As Object, ByVal e As EventArgs) Handles ckReplaceFont.CheckedChanged
         ' Font mode needs per-character fonts that only range-read rules carry. So existing rows

@@ -9,7 +9,7 @@ Imports Microsoft.Office.Interop.Excel
 
 Namespace VelnoMex
 Partial Public Class WorkHour_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
 
 

@@ -9,7 +9,7 @@ Imports Microsoft.Office.Interop.Excel
 
 Namespace VelnoMex
 Partial Public Class WorkHour_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Private m_GradeItems As List(Of GradeItem)
     Private ReadOnly m_JbMark As Object

@@ -8,7 +8,7 @@ Imports VelnoMex.Utils
 Imports Microsoft.Office.Interop
 Namespace VelnoMex
 Partial Public Class WorkHour_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Private ReadOnly OgRLAf6ifDq As Object
     Private XKGLAGwRmTJ As String

@@ -8,7 +8,7 @@ Imports VelnoMex.Utils
 
 Namespace VelnoMex
 Partial Public Class WsSplit_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     ' 待处理的工作表
     Dim sheet As Worksheet

@@ -10,7 +10,7 @@ Imports System.IO
 
 Namespace VelnoMex
 Partial Public Class WsSplit_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
     Dim xlWs As Worksheet
 

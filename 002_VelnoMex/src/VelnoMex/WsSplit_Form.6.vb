@@ -11,7 +11,7 @@ Imports VelnoMex.Utils
 
 Namespace VelnoMex
 Partial Public Class WsSplit_Form
-    Inherits MyForm
+    Inherits Component.MyForm
 
 #Region "私有过程：拆分行列"
     ''' 取得完整合并单元格

@@ -1,6 +1,6 @@
 Namespace dmpNJ7S32YEbc4X9cq
 Module API
-    Public WaitForm As VelnoMex.Wait_Form
+    Public WaitForm As VelnoMex.Component.WaitForm
 
     Public Sub ShowForm(formType As Type, Optional withOwner As Boolean = False)
         Dim formName = formType.Name
@@ -24,7 +24,7 @@ Module API
             Next
 
             If WaitForm Is Nothing Then
-                WaitForm = New VelnoMex.Wait_Form()
+                WaitForm = New VelnoMex.Component.WaitForm()
                 ' The dialog runs modally on its own thread, so the caller's thread keeps working
                 ' and updating the message.
                 Dim waitThread As New System.Threading.Thread(AddressOf ShowWaitDialog)
@@ -36,7 +36,7 @@ Module API
         Return WaitForm.isStop
     End Function
 
-    Private Sub ShowWaitDialog(dialog As VelnoMex.Wait_Form)
+    Private Sub ShowWaitDialog(dialog As VelnoMex.Component.WaitForm)
         dialog.ShowDialog()
     End Sub
 

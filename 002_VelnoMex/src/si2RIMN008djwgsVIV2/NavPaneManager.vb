@@ -2,6 +2,7 @@ Imports Microsoft.Office.Core
 Imports Microsoft.Office.Interop.Excel
 Imports Microsoft.Office.Tools
 Imports VelnoMex
+Imports VelnoMex.Constant
 
 Namespace si2RIMN008djwgsVIV2
     Partial Module NavPaneManager
@@ -15,11 +16,11 @@ Namespace si2RIMN008djwgsVIV2
         Private Sub OnPaneVisibleChanged(ByVal a As Object, ByVal b As EventArgs)
             DebugLog.DebugLog.Log("由于用户手动隐藏，任务窗格    1: ")
 
-            If ExcelHelper.IsExcel2013More() Then
+            If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
             Else
                 ' Only the pre-2013 path refreshes the ribbon control after the user hides the
                 ' pane.
-                AppContext.AddInHost.Ribbon.InvalidateControl("fftaskpane")
+                GLB.xlRibbonUI.InvalidateControl("fftaskpane")
             End If
         End Sub
 
@@ -31,7 +32,7 @@ Namespace si2RIMN008djwgsVIV2
                 Return False
             End If
 
-            If ExcelHelper.IsExcel2013More() Then
+            If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
                 ' On 2013 and later this can create a pane for the active window.
                 Return GetActiveWindowPane().Visible
             Else
@@ -49,7 +50,7 @@ Namespace si2RIMN008djwgsVIV2
             ' This is set on the first call, whether showing or hiding.
             _initialized = True
             _wantVisible = a
-            If ExcelHelper.IsExcel2013More() Then
+            If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
                 ApplyPanePerWindow()
             Else
                 ApplySinglePane()
@@ -63,10 +64,10 @@ Namespace si2RIMN008djwgsVIV2
                 If _singlePane Is Nothing Then
                     Dim newPane As navPane = New navPane() ' CustomTaskPane
                     newPane.EnableSizeChanged(False)
-                    _singlePane = AppContext.AddInHost.AddIn.CustomTaskPanes.Add(
+                    _singlePane = GLB.Addin.CustomTaskPanes.Add(
                                                         newPane,
                                                         "fftaskpane",
-                                                        CType(AppContext.AddInHost.Application,
+                                                        CType(GLB.xlApp,
                                                         Microsoft.Office.Interop.Excel._Application).ActiveWindow)
 
                     _singlePane.DockPosition = MsoCTPDockPosition.msoCTPDockPositionLeft
@@ -125,7 +126,7 @@ Namespace si2RIMN008djwgsVIV2
                 Exit Sub
             End If
             DebugLog.DebugLog.Log("wblist")
-            If ExcelHelper.IsExcel2013More() Then
+            If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
                 Dim activePane As CustomTaskPane = GetActiveWindowPane()
                 ' Activating a window shows its pane, creating it if needed.
                 activePane.Visible = True
@@ -143,7 +144,7 @@ Namespace si2RIMN008djwgsVIV2
 
         Private Function GetActiveWindowPane() As CustomTaskPane
             On Error Resume Next
-            Dim activeWindow As Window = CType(AppContext.AddInHost.Application, Microsoft.Office.Interop.Excel._Application).ActiveWindow
+            Dim activeWindow As Window = CType(GLB.xlApp, Microsoft.Office.Interop.Excel._Application).ActiveWindow
 
             Dim pane As CustomTaskPane = Nothing
             ' Panes are keyed by the window handle, so each window gets its own pane. A window
@@ -153,7 +154,7 @@ Namespace si2RIMN008djwgsVIV2
                 ' Size-change reporting stays off while the starting width is applied. Otherwise
                 ' that width would be taken as a user resize and saved or copied to other panes.
                 newPane.EnableSizeChanged(False)
-                pane = AppContext.AddInHost.AddIn.CustomTaskPanes.Add(newPane, "fftaskpane", activeWindow)
+                pane = GLB.Addin.CustomTaskPanes.Add(newPane, "fftaskpane", activeWindow)
                 pane.DockPosition = MsoCTPDockPosition.msoCTPDockPositionLeft
                 EnsurePaneWidthLoaded()
                 ApplyPaneWidth(pane)
@@ -200,7 +201,7 @@ Namespace si2RIMN008djwgsVIV2
                 Return False
             End If
             ' Before 2013 there is only one pane, so its width is saved directly without syncing.
-            If ExcelHelper.IsExcel2013More() = False Then       ' 不是2013
+            If VelnoMex.Component.ExcelHelper.IsExcel2013More() = False Then       ' 不是2013
                 _currentWidth = _singlePane.Width
                 If _currentWidth <> _savedWidth Then
                     _savedWidth = _currentWidth
