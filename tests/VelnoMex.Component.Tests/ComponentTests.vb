@@ -15,6 +15,7 @@ Public Class ComponentTests
         Backup.Backup_Init()
 
         Assert.True(Task.Prepare("double", Nothing, "", "btnDouble"))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "bakbook.xlsx"), IO.Path.Combine(GLB.AppPath, "bakbook.xlsx"), True)
         Assert.True(Backup.Backup_RngValue(rng))
         Task.Start(AppFastType.None, False, 4, False, True)
         For Each c As Excel.Range In rng.Cells
@@ -33,6 +34,7 @@ Public Class ComponentTests
                                      End Sub
         AddHandler Application.Idle, closer
         Task.ShowReport()
+        Assert.Equal(BakState.OK, Backup.BakState)
         RemoveHandler Application.Idle, closer
         Assert.NotNull(shown)
         Assert.False(Task.IsRunning)
