@@ -43,6 +43,14 @@ Public Class ComponentTests
         Backup.undo_proc()
         Assert.Equal(4.0, CDbl(ws.Range("B2").Value))
         Assert.Equal(1.0, CDbl(ws.Range("A1").Value))
+
+        ' The report's detail window lists the messages.
+        Dim rpt As New Report()
+        rpt.AddWarning("over limit", "Sheet1!B2", "")
+        Using detail As New ReportDetail_Form(rpt)
+            detail.Show()
+            Assert.Equal(1, DirectCast(detail.Controls.Find("ListView1", True)(0), ListView).Items.Count)
+        End Using
     End Sub
 
     <Fact>
