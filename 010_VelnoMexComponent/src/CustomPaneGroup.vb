@@ -8,7 +8,7 @@ Partial Public Class CustomPaneGroup
     ''' <summary>
     ''' One pane per spreadsheet window, keyed by the window's Hwnd.
     ''' </summary>
-    Dim m_Panes As New Dictionary(Of Integer, Microsoft.Office.Tools.CustomTaskPane)
+    Protected m_Panes As New Dictionary(Of Integer, Microsoft.Office.Tools.CustomTaskPane)
     Private m_ToggleBtnName As String = ""
     Private m_UserControlType As Type = Nothing
     Private m_strTitle As String = ""
