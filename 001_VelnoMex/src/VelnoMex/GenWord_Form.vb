@@ -51,7 +51,7 @@ Public Class GenWord_Form
             '从Bookmark名称中获取Sheet名和Range名称
             If bookMarkName = "" Then Return Nothing
             If bookMarkName.IndexOf("BM4T") <> 0 Then Return Nothing '不符合约定
-            Dim str As String = bookMarkName.Substring(3)
+            Dim str As String = bookMarkName.Substring(4)
             ' Everything after the last underscore is discarded, so a usable bookmark name must
             ' end in an underscore and a suffix.
             Dim sumIndex = str.LastIndexOf("_") '结尾的"_"

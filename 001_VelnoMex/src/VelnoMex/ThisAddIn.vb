@@ -179,9 +179,15 @@ Namespace VelnoMex
             ' The AppDomain base directory is the add-in's install folder.
             AddInState.SettingValueOne = AppDomain.CurrentDomain.BaseDirectory
             GLB.Addin = Me
+            GLB.ExcelVersion = Val(Application.Version)
             BackupManager.Initialize()
             ComponentInitializer.Initialize()
             InputListService.Initialize()
+            ' The suite's shared parts: function hotkeys, the component undo backup, the worksheet-function add-in.
+            Component.HotKeyManager.Init()
+            Component.HotKeyManager.StartWatch()
+            Component.Backup.Backup_Init()
+            Component.UDF.InitUDFCom()
             ' Licence checks run last, so backup, palette and input lists are already prepared
             ' even if these fail.
             SoftRegAPIVI.SoftRegHelper.InitCheckReg(StringTable.GetString(4142), StringTable.GetString(31384), StringTable.GetString(31398), 30, StringTable.GetString(31424))
@@ -193,6 +199,8 @@ Namespace VelnoMex
             ' Resume Next ignores a failed notice so shutdown continues.
             On Error Resume Next
             MessageDialogs.ShowMessage(StringTable.GetString(31534))
+            ' Plug-ins started through PluginInvoker are shut down with the add-in.
+            PluginInvoker.ShutdownAll()
         End Sub
 
         Protected Overrides Function CreateRibbonExtensibilityObject() As Microsoft.Office.Core.IRibbonExtensibility

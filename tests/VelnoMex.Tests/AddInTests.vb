@@ -1,0 +1,173 @@
+Imports System.Reflection
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports Xunit
+Imports Excel = Microsoft.Office.Interop.Excel
+
+''' <summary>Starts the add-in once for the whole run in the stand-in Excel host (HostServices takes one add-in).</summary>
+Public Class AddInFixture
+    Public ReadOnly Host As New ExcelHost.Host()
+    Public ReadOnly App As Excel.Application
+    Public ReadOnly AddIn As Global.VelnoMex.ThisAddIn
+    Public ReadOnly Ribbon As Object
+
+    Public Sub New()
+        App = Host.App
+        App.Workbooks.Add()
+        AddIn = DirectCast(Host.LoadAddIn(GetType(Global.VelnoMex.ThisAddIn).Assembly.Location), Global.VelnoMex.ThisAddIn)
+        Ribbon = Host.RibbonObject
+    End Sub
+
+    ''' <summary>Runs a tool of the add-in directly, past the ribbon's licence gate.</summary>
+    Public Sub Run(typeName As String, method As String, ParamArray args() As Object)
+        GetType(Global.VelnoMex.ThisAddIn).Assembly.GetType(typeName, True).GetMethod(method).Invoke(Nothing, args)
+    End Sub
+
+    ''' <summary>A new workbook whose first sheet holds the values, with A1:An selected.</summary>
+    Public Function NewSheet(ParamArray values() As Object) As Excel.Worksheet
+        Dim wb As Excel.Workbook = App.Workbooks.Add()
+        Dim ws As Excel.Worksheet = wb.Worksheets(1)
+        For i As Integer = 0 To values.Length - 1
+            ws.Cells(i + 1, 1).Value = values(i)
+        Next
+        ws.Range("A1:A" & values.Length).Select()
+        Return ws
+    End Function
+End Class
+
+Public Class AddInTests
+    Implements IClassFixture(Of AddInFixture)
+
+    Private ReadOnly f As AddInFixture
+
+    Public Sub New(fixture As AddInFixture)
+        f = fixture
+    End Sub
+
+    <Fact>
+    Public Sub StartsLoadsRibbonAndShutsDown()
+        Assert.Same(f.App, VelnoMex.Constant.GLB.xlApp)
+        Assert.Same(f.AddIn, VelnoMex.Constant.GLB.Addin)
+        Assert.Same(f.Ribbon, VelnoMex.Constant.GLB.UserUI)
+        ' Every callback the ribbon XML names is a public method of the ribbon class.
+        Dim xml = XDocument.Parse(VelnoMex.Constant.GLB.RibbonXml)
+        For Each a In xml.Descendants().Attributes().Where(Function(x) x.Name.LocalName.StartsWith("on") OrElse x.Name.LocalName.StartsWith("get"))
+            Assert.NotNull(f.Ribbon.GetType().GetMethod(a.Value))
+        Next
+        Assert.NotNull(f.Host.Ribbon.Find("btn_ShowLog"))
+        Dim panes = f.AddIn.CustomTaskPanes
+        Dim pane = panes.Add(New UserControl(), "t")
+        pane.Visible = True
+        f.Host.Unload()
+        Assert.False(pane.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub LicenceGateStopsRibbonTools()
+        Dim ws = f.NewSheet(0, 5)
+        f.Host.Click("btn_ShowLog")
+        Assert.Equal(0.0, CDbl(ws.Range("A1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub ZeroClearingEmptiesZeroCells()
+        Dim ws = f.NewSheet(0, 5, "0")
+        f.Run("ExcelTools.ExcelMacros", "ClearZeroFormulas")
+        Assert.Null(ws.Range("A1").Value)
+        Assert.Equal(5.0, CDbl(ws.Range("A2").Value))
+    End Sub
+
+    <Theory>
+    <InlineData("ApplyRegexPassOne", "a" & ChrW(&H201C) & "x" & ChrW(&H201D) & "b" & ChrW(&H201C) & "y" & ChrW(&H201D))>
+    <InlineData("ApplyRegexPassTwo", "a[x]b[y]")>
+    <InlineData("ApplyRegexPassThree", "a(x)b(y)")>
+    <InlineData("ApplyRegexPassFour", "a<x>b<y>")>
+    <InlineData("ApplyRegexPassFive", "a{x}b{y}")>
+    Public Sub BracketExtractionKeepsTheBracketedText(tool As String, text As String)
+        Dim ws = f.NewSheet(text, "none")
+        f.Run("ExcelTools.ExcelMacros", tool)
+        Assert.Equal("xy", CStr(ws.Range("A1").Value))
+        Assert.Null(ws.Range("A2").Value)
+    End Sub
+
+    <Fact>
+    Public Sub UndoThroughAutomationServiceRestoresValues()
+        Dim ws = f.NewSheet(0, 7)
+        GetType(Global.VelnoMex.ThisAddIn).Assembly.GetType("WorkbookBackup.BackupManager").GetField("Enabled").SetValue(Nothing, True)
+        f.Run("ExcelTools.ExcelMacros", "ClearZeroFormulas")
+        Assert.Null(ws.Range("A1").Value)
+        Dim service As Object = f.App.COMAddIns.Item("VelnoMex").Object
+        CallByName(service, "VelnoMex_UndoCall", CallType.Method)
+        Assert.Equal(0.0, CDbl(ws.Range("A1").Value))
+        Assert.Equal(7.0, CDbl(ws.Range("A2").Value))
+    End Sub
+
+    <Fact>
+    Public Sub FastInputTakesEntriesFromTheSelectionAndWritesThem()
+        f.Host.Click("btn_FastInput_StopLoadScript")
+        Dim ws = f.NewSheet("甲", "乙")
+        f.Host.Click("btn_FastInput_LoadScript")
+        ws.Range("B1:B2").Select()
+        f.Host.Click("btnFastInputItem1")
+        Assert.Equal("乙", CStr(ws.Range("B2").Value))
+        f.Host.Click("btn_FastInput_StopLoadScript")
+        Assert.Empty(f.Host.Ribbon.Content(f.Host.Ribbon.Find("dmFastInput")).Elements())
+    End Sub
+
+    <Fact>
+    Public Sub HighlightToggleFillsThenClearsTheSelection()
+        Dim ws = f.NewSheet(1, 2)
+        Dim yellow As Double = ColorTranslator.ToOle(Color.Yellow)
+        f.Host.Click("btn_toggle_FillColor", True)
+        Assert.Equal(yellow, CDbl(ws.Range("A2").Interior.Color))
+        ' The second toggle comes the way hotkeys and the function search come: IUserUIContext.ClikControl.
+        VelnoMex.Constant.GLB.UserUI.ClikControl("btn_toggle_FillColor", "toggleBtn_act")
+        Assert.NotEqual(yellow, CDbl(ws.Range("A2").Interior.Color))
+    End Sub
+
+    <Fact>
+    Public Sub TemplateExtractListsTheTemplateCellOfEverySheet()
+        Dim ws = f.NewSheet("v1")
+        Dim wb As Excel.Workbook = ws.Parent
+        Dim ws2 As Excel.Worksheet = wb.Worksheets.Add(After:=ws)
+        ws2.Range("A1").Value = "v2"
+        Dim result = New Global.VelnoMex.TemplateExtract_Form().Extract({"A1"})
+        Assert.Equal("A1", CStr(result.Range("B1").Value))
+        Assert.Equal(ws.Name, CStr(result.Range("A2").Value))
+        Assert.Equal("v1", CStr(result.Range("B2").Value))
+        Assert.Equal("v2", CStr(result.Range("B3").Value))
+    End Sub
+
+    <Fact>
+    Public Sub InputListSwitchPutsAndTakesTheValidationList()
+        Dim ws = f.NewSheet("x")
+        Dim store = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "VelnoMex", "InputLists.txt")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(store))
+        IO.File.WriteAllText(store, "B1:B5" & vbTab & "是,否")
+        f.Run("VelnoMex.InputListService", "Initialize")
+        f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", True)
+        Assert.Equal(CInt(Excel.XlDVType.xlValidateList), ws.Range("B1").Validation.Type)
+        f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", False)
+        Assert.Equal(0, ws.Range("B1").Validation.Type)
+    End Sub
+
+    <Fact>
+    Public Sub SelectionExporterPutsReferencesOfEachSelectionOnTheClipboard()
+        Dim ws = f.NewSheet(1, 2)
+        f.Run("ClipboardExport.SelectionExporter", "SetActive", True)
+        ws.Range("B3").Select()
+        Dim text = Clipboard.GetText()
+        f.Run("ClipboardExport.SelectionExporter", "SetActive", False)
+        Assert.Equal("=B3", text)
+    End Sub
+    <Fact>
+    Public Sub CellAddressFormListensToSelectionChanges()
+        Dim ws = f.NewSheet(1)
+        Dim frm As New Global.VelnoMex.CopyCellsAddressSetting_Form()
+        frm.ListenStart()
+        ws.Range("C4").Select()
+        frm.ListenStop()
+        ws.Range("D5").Select()
+        Assert.Contains("#C4R", Clipboard.GetText())
+    End Sub
+End Class
