@@ -1,3 +1,4 @@
+Namespace VelnoMex.Utils
 ''' <summary>
 ''' 随机字符串（临时名称、密码等）
 ''' </summary>
@@ -19,3 +20,4 @@ Public Class RandomHelper
         Return sb.ToString()
     End Function
 End Class
+End Namespace
