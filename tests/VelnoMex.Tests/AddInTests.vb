@@ -148,6 +148,7 @@ Public Class AddInTests
         f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", True)
         Assert.Equal(CInt(Excel.XlDVType.xlValidateList), ws.Range("B1").Validation.Type)
         f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", False)
+        IO.File.Delete(store)
         Assert.Equal(0, ws.Range("B1").Validation.Type)
     End Sub
 
