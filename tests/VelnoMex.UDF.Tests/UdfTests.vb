@@ -36,6 +36,17 @@ Public Class UdfTests
     End Sub
 
     <Fact>
+    Public Sub ChartHelper_RoseTableRowSpansItsShareOfDegrees()
+        Dim ws = NewSheet()
+        ws.Range("A1:B3").Value = New Object(,) {{"name", "v"}, {"x", 1}, {"y", 3}}
+        ' Weights 1 and 3 of 4: row "y" holds 3 over degrees 91 to 360 and 0 before.
+        Dim r = udf.AssistSR(ws.Range("A1:B3"), 2, 3)
+        Assert.Equal(0.0, CDbl(r(1, 90)))
+        Assert.Equal(3.0, CDbl(r(1, 91)))
+        Assert.Equal(3.0, CDbl(r(1, 360)))
+    End Sub
+
+    <Fact>
     Public Sub Colour_BackgroundAndCount()
         Dim ws = NewSheet()
         ws.Range("A1:A3").Value = New Object(,) {{1}, {2}, {3}}
