@@ -88,7 +88,7 @@ Module BackupManager
         If b.Path = "" Then '未保存过的xlsx文件
             If _askForUnsavedWorkbook = False Then GoTo out1
             Dim mm As New VelnoMex.CustomMessageBox
-            If mm.ShowDlg("当前工作簿尚未保存为文件，请选择后续操作：", "保存为文件并继续", "取消", "不再弹出对话框此选项自动选择本选项----在完成对话框中修改") = System.Windows.Forms.DialogResult.OK Then
+            If mm.ShowDlg("提示", "当前工作簿尚未保存为文件，请选择后续操作：", "保存为文件并继续", "取消", "不再弹出对话框此选项自动选择本选项----在完成对话框中修改") = System.Windows.Forms.DialogResult.OK Then
                 ' 1 saves and goes on, 2 cancels, and 3 stops asking for the rest of the session.
                 ' The choice is held in memory only.
                 Select Case mm.m_Select
