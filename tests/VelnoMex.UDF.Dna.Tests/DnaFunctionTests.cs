@@ -41,6 +41,8 @@ public class DnaFunctionTests
     {
         var ws = NewSheet();
         Assert.Equal("11111111", Eval(ws, "=FF.Base(\"FF\",16,2)"));
+        // A custom symbol X for the digit 18 (I): 1I in base 20 is 1*20+18.
+        Assert.Equal("38", Eval(ws, "=FF.Base(\"1I\",20,10,0,\"X\",\"O\")"));
         Assert.Equal(2.0, Eval(ws, "=FF.RoundBank(2.5,0)"));
     }
 

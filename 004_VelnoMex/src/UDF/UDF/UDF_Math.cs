@@ -65,6 +65,8 @@ namespace VelnoMex.UDF.UDF
                 
                 if (!CheckValue(ref cell, detectedBase, orgChars))
                     return ExcelError.ExcelErrorNum;
+                // The checked text carries the custom I and O symbols; it is what gets converted.
+                str = (string)cell;
 
                 string res = "";
                 bool isErr = false;
