@@ -171,4 +171,11 @@ Public Class AddInTests
         ws.Range("D5").Select()
         Assert.Contains("#C4R", Clipboard.GetText())
     End Sub
+    <Fact>
+    Public Sub WordToolFormOpensWithItsResources()
+        Dim frm As New Global.VelnoMex.GenWord_Form()
+        frm.Show()
+        Assert.True(frm.Visible)
+        frm.Close()
+    End Sub
 End Class
