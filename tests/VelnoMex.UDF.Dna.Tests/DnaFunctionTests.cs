@@ -11,6 +11,8 @@ public class DnaFunctionTests
 
     static ApplicationClass Load()
     {
+        // The sign-in is kept under the user's settings folder: this run gets a folder of its own.
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath(), "vmx-udf-" + Guid.NewGuid().ToString("N")));
         var a = new ApplicationClass();
         XllLoader.Load(a, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelnoMex.UDF.Dna.dna"));
         return a;
@@ -116,9 +118,29 @@ public class DnaFunctionTests
     }
 
     [Fact]
-    public void AI_WithoutSignInAnswersNotLoggedIn()
+    public void AI_AsksTheV3ServiceOnlyWhenSignedIn()
     {
+        var ws = NewSheet();
         NewMem.LoginHelper.Logout();
-        Assert.Equal("出错了: 未登录", Eval(NewSheet(), "=FF.AITranslate(\"hello\",\"English\")"));
+        Assert.Equal("出错了: 未登录", Eval(ws, "=FF.AITranslate(\"hello\",\"English\")"));
+        using (var vendor = new AIVendors.VendorServer(FreePort()))
+        using (var v3 = new WebApiV3.V3Server(FreePort()))
+        {
+            WebApi.AIComponent.VendorUrls.DashScope = vendor.BaseUrl;
+            VelnoMex.UDF.Subform.HttpClientHelper.BaseUrl = v3.BaseUrl;
+            NewMem.LoginHelper.Login("tester", "pw");
+            // The vendor stand-in answers a translation with the text it was given.
+            Assert.Equal("hello", Eval(ws, "=FF.AITranslate(\"hello\",\"English\")"));
+            NewMem.LoginHelper.Logout();
+        }
+    }
+
+    static int FreePort()
+    {
+        var l = new System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0);
+        l.Start();
+        int port = ((System.Net.IPEndPoint)l.LocalEndpoint).Port;
+        l.Stop();
+        return port;
     }
 }

@@ -8,11 +8,12 @@ using System.Threading.Tasks;
 namespace VelnoMex.UDF.Subform
 {
     /// <summary>
-    /// Posts JSON to the v3 web service. The appSetting "AI.V3Url", when set, replaces the scheme and host of the URL
-    /// (e.g. http://127.0.0.1:5080 for the local service).
+    /// Posts JSON to the v3 web service. BaseUrl (appSettings "AI.V3Url"), when set, replaces the scheme and host of
+    /// the URL (e.g. http://127.0.0.1:5080 for the local service).
     /// </summary>
     public class HttpClientHelper
     {
+        public static string BaseUrl = ConfigurationManager.AppSettings["AI.V3Url"];
         private static readonly HttpClient client = new HttpClient { Timeout = TimeSpan.FromSeconds(240) };
 
         public async Task<string> PostAsync(string url, string json, Dictionary<string, string> headers)
@@ -29,10 +30,8 @@ namespace VelnoMex.UDF.Subform
 
         private static string MapUrl(string url)
         {
-            string baseUrl = ConfigurationManager.AppSettings["AI.V3Url"];
-            if (string.IsNullOrEmpty(baseUrl)) return url;
-            var u = new Uri(url);
-            return baseUrl.TrimEnd('/') + u.PathAndQuery;
+            if (string.IsNullOrEmpty(BaseUrl)) return url;
+            return BaseUrl.TrimEnd('/') + new Uri(url).PathAndQuery;
         }
     }
 }
