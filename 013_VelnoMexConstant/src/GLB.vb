@@ -18,7 +18,7 @@ Public Module GLB
     Public RibbonXml As String = ""
     ''' <summary>The add-in's install folder, where its assemblies lie.</summary>
     Public AppPath As String = Path.GetDirectoryName(GetType(GLB).Assembly.Location)
-    Public TmpPath As String = Path.Combine(Path.GetTempPath(), "VelnoMex")
+    Public TmpPath As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "VelnoMex")).FullName
     Public WebView2TmpPath As String = Path.Combine(TmpPath, "WebView2")
     Public WebConfigurl As String = ""
     Public VelnoMexRegApp As String = "Software\VelnoMex"
