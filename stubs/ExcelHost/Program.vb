@@ -6,6 +6,8 @@ Public Module Program
     <STAThread>
     Public Function Main(args As String()) As Integer
         Application.EnableVisualStyles()
+        ' An add-in's error in a window event is reported and the host goes on, as Excel does (Mono would end the program).
+        AddHandler Application.ThreadException, Sub(sender, e) Console.Error.WriteLine("ExcelHost: " & e.Exception.ToString())
         Dim script As New List(Of String())
         Dim openFile = "", addinPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelnoMex.dll"), quit = False
         Dim inputs As New Queue(Of String)
