@@ -7,7 +7,7 @@ Imports VelnoMex.Utils
 Imports office = Microsoft.Office.Core
 
 Namespace CellMap
-Module Module_CellMap
+Partial Module Module_CellMap
     Dim thePane As Microsoft.Office.Tools.CustomTaskPane = Nothing
     Dim dictCustomTaskPanes As New Dictionary(Of Integer, Microsoft.Office.Tools.CustomTaskPane)
     Dim bCellMapVisible As Boolean = False
@@ -21,7 +21,7 @@ Module Module_CellMap
 
     Sub TaskPaneVisibleChanged(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            If ExcelHelper.IsExcel2013More() = False Then GLB.xlRibbonUI.InvalidateControl("idCellMap")
+            If VelnoMex.Component.ExcelHelper.IsExcel2013More() = False Then GLB.xlRibbonUI.InvalidateControl("idCellMap")
         Catch ex As Exception
             Log.Err(ex.ToString())
         End Try
@@ -39,7 +39,7 @@ Module Module_CellMap
             If bGetSetting = False Then Return False
             ' From Excel 2013 on, each window gets its own pane; older versions share the single
             ' pane held in thePane.
-            If ExcelHelper.IsExcel2013More() Then
+            If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
                 Dim a = GetTaskPane()
                 If a Is Nothing Then Return False
                 Return a.Visible
@@ -58,7 +58,7 @@ Module Module_CellMap
             bGetSetting = True
             bCellMapVisible = bShow
 
-            If ExcelHelper.IsExcel2013More() Then
+            If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
                 RefreshCellMap()
             Else
                 RefreshCellMapOld()
@@ -72,7 +72,7 @@ Module Module_CellMap
     Private Sub RefreshDataCellMap()
         Try
             Dim a As CellMapPanel = Nothing
-            If ExcelHelper.IsExcel2013More() Then
+            If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
                 Dim p = GetTaskPane()
                 If p Is Nothing Then Exit Sub
                 ' Switching to a window without a pane creates one here, and the current

@@ -1,5 +1,6 @@
 Imports Microsoft.Office.Interop
-Imports lm = MessageDisplay.Dialog
+Imports lm = VelnoMex.Utils.CommHelper
+Imports VelnoMex.Constant
 Namespace ExcelAutoFilterTools
 Module AutoFilterCommands
 
@@ -9,10 +10,10 @@ Module AutoFilterCommands
     Sub ApplySelectionFilter()
 
         On Error Resume Next
-        Dim rng As Excel.Range = ExcelHost.ThisAddIn.Application.Selection
+        Dim rng As Excel.Range = GLB.xlApp.Selection
         If rng Is Nothing Then Exit Sub
         If VelnoMex.RangeHelper.isEntireRowCol(rng) Then
-            lm.Box(LookupNames.MemberNameTable.GetText(84250), MsgBoxStyle.Information, LookupNames.MemberNameTable.GetText(852))
+            lm.MSGTT(LookupNames.MemberNameTable.GetText(84250), MsgBoxStyle.Information, LookupNames.MemberNameTable.GetText(852))
             Exit Sub
         End If
         Dim st As Excel.Worksheet = rng.Worksheet
@@ -168,7 +169,7 @@ Module AutoFilterCommands
 
         On Error Resume Next
 
-        Dim rng As Excel.Range = ExcelHost.ThisAddIn.Application.Selection
+        Dim rng As Excel.Range = GLB.xlApp.Selection
         If rng Is Nothing Then Exit Sub
         Dim st As Excel.Worksheet = rng.Worksheet
 
@@ -236,7 +237,7 @@ Module AutoFilterCommands
     Sub ClearActiveFilter()
         On Error Resume Next
 
-        Dim st As Excel.Worksheet = ExcelHost.ThisAddIn.Application.ActiveSheet
+        Dim st As Excel.Worksheet = GLB.xlApp.ActiveSheet
         If st Is Nothing Then Exit Sub
         If Not st.AutoFilterMode Then Exit Sub
         ' ShowAllData raises an error when no filter is applied, so it is only called in filter

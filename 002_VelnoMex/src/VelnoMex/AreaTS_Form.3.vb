@@ -19,7 +19,7 @@ Partial Class AreaTS_Form
         Dim lstIndex As Long = 0
         Dim lastKey As String = Nothing
         Dim rgnAddr As String = rng.Address(False, False)
-        Dim rngData As New Utils.SingleAreaDatar
+        Dim rngData As New Component.SingleAreaDatar
         rngData.Read(rng, False)
         ' Reading is row by row, left to right, so groups follow the row-major order of the source
         ' cells.
@@ -124,7 +124,7 @@ Partial Class AreaTS_Form
         Backup.Backup_Rng(resultRng)
         Try
             Dim vbyData(,) As Object = ToDataArray(colNum, lstRet)
-            Utils.SingleAreaDatar.WriteOuterData(resultRng, vbyData, 1, False)
+            Component.SingleAreaDatar.WriteOuterData(resultRng, vbyData, 1, False)
             ' Comments are copied only when they were read, which happens only when HasComment is
             ' set.
             If lstComm.Count > 0 Then

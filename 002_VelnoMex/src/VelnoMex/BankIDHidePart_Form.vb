@@ -38,7 +38,7 @@ Public Class BankIDHidePart_Form
         End If
 
         Dim UdfArr(,) As Object = Nothing
-        Utils.UnUseExcelHelper.ReadRange(myRng, UdfArr)
+        Component.UnUseExcelHelper.ReadRange(myRng, UdfArr)
         If UdfArr Is Nothing Then
             Utils.CommHelper.MSGTT(CHS.BIHPF_readDataError, MsgBoxStyle.Critical, CHS.msgInformation)
             Exit Sub

@@ -44,7 +44,7 @@ Partial Class ClearNTime_Form
         '
         'Textbox_rng1
         '
-        Me.Textbox_rng1.AddressStyle = VelnoMex.Component.RangeAddressStyle.[Default]
+        Me.Textbox_rng1.AddressStyle = VelnoMex.Component.RangeAddressStyle.Default_Address
         Me.Textbox_rng1.AllowOneCell = False
         resources.ApplyResources(Me.Textbox_rng1, "Textbox_rng1")
         Me.Textbox_rng1.Name = "Textbox_rng1"

@@ -30,7 +30,7 @@ Partial Public Class Dimension_Form
                 If Slst.Count > 0 Then
                     ' a.data is 1-based within oRange, so the -1 turns a data column index into a
                     ' sheet column. Captions always come from oRange.Row.
-                    Dim _Sid = VelnoMex.Utils.RangeHelper.GenerateCellAddress(oRange.Column + rlst(colIndex) - 1, oRange.Row, True)
+                    Dim _Sid = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + rlst(colIndex) - 1, oRange.Row, True)
                     Updateslstcell(Slst, _Sid, rowIndex, colIndex)
                 End If
             Next
@@ -41,7 +41,7 @@ Partial Public Class Dimension_Form
                 Do Until colIndex >= ToDTRowMax
                     b.SetValue(rowIndex, colIndex, dvlst(indexDv))
                     If Slst.Count > 0 Then
-                        Dim _Sid = VelnoMex.Utils.RangeHelper.GenerateCellAddress(oRange.Column + dlst(indexDv) - 1, oRange.Row, True)
+                        Dim _Sid = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + dlst(indexDv) - 1, oRange.Row, True)
                         Updateslstcell(Slst, _Sid, rowIndex, colIndex)
                     End If
                     ' Wraps back to the first name. With dvlst = {"Qty","Amt"} and four free
@@ -66,7 +66,7 @@ Partial Public Class Dimension_Form
                         If Slst.Count > 0 Then
                             Dim varr() As String = dicC(key).Split(CType("|", Char))
                             For Each val In varr
-                                k = VelnoMex.Utils.RangeHelper.GenerateCellAddress(oRange.Column + clst(rowIndex) - 1, oRange.Row + CInt(val) - 1, True)
+                                k = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + clst(rowIndex) - 1, oRange.Row + CInt(val) - 1, True)
                                 Updateslstcell(Slst, k, rowIndex, colIndex)
                             Next
                         End If
@@ -97,7 +97,7 @@ Partial Public Class Dimension_Form
                     For index = 0 To sr.Count - 1
                         Dim val = sr(index)
                         Dim x As String
-                        x = VelnoMex.Utils.RangeHelper.GenerateCellAddress(oRange.Column + rlst(colIndex) - 1, oRange.Row + CInt(val) - 1, True)
+                        x = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + rlst(colIndex) - 1, oRange.Row + CInt(val) - 1, True)
                         Updateslstcell(Slst, x, rowIndex, colIndex)
                     Next
                 End If
@@ -135,7 +135,7 @@ Partial Public Class Dimension_Form
                             If MatchCnt > 0 And flag = False Then flag = True
 
                             If Slst.Count > 0 Then
-                                Dim _sid = VelnoMex.Utils.RangeHelper.GenerateCellAddress(oRange.Column + col - 1, oRange.Row + colSor - 1, True)
+                                Dim _sid = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + col - 1, oRange.Row + colSor - 1, True)
                                 Updateslstcell(Slst, _sid, rowIndex, colIndex, MatchCnt)
                             End If
 
@@ -177,7 +177,7 @@ Partial Public Class Dimension_Form
                     If MatchCnt > 0 And flag = False Then flag = True
 
                     If Slst.Count > 0 Then
-                        Dim _sid = VelnoMex.Utils.RangeHelper.GenerateCellAddress(oRange.Column + col - 1, oRange.Row + index - 1, True)
+                        Dim _sid = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + col - 1, oRange.Row + index - 1, True)
                         Updateslstcell(Slst, _sid, rowIndex, colIndex, MatchCnt)
                     End If
                 Next

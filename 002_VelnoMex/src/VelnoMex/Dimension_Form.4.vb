@@ -146,7 +146,7 @@ Partial Public Class Dimension_Form
                     If g_ListLink.Count > 0 Then
                         ' Sheet column and row of the source value cell, both 1-based from the
                         ' selection's top-left.
-                        Dim strAddress As String = Utils.RangeHelper.GenerateCellAddress(g_rngSel.Column + p_numProp + j - 1,
+                        Dim strAddress As String = Component.RangeHelper.GenerateCellAddress(g_rngSel.Column + p_numProp + j - 1,
                             g_rngSel.Row + p_numAttr + i - 1, True)
                         SetListLink(g_ListLink, strAddress, numindex - 1, p_numProp + p_numAttr, 0)
                     End If
@@ -332,7 +332,7 @@ Partial Public Class Dimension_Form
 
                     '根据设置生成链接
                     If g_ListLink.Count > 0 Then
-                        Dim strAddress As String = Utils.RangeHelper.GenerateCellAddress(g_rngSel.Column + p_numProp + J - 1,
+                        Dim strAddress As String = Component.RangeHelper.GenerateCellAddress(g_rngSel.Column + p_numProp + J - 1,
                             g_rngSel.Row + p_numAttr + I - 1, True)
                         SetListLink(g_ListLink, strAddress, p_numIRow, p_numColumn, 0)
                     End If

@@ -9,7 +9,7 @@ Imports VelnoMex.Component
 Imports VelnoMex.Utils
 Imports VelnoMex.Utils.ControlHelper
 Imports VelnoMex.Native
-Imports VelnoMex.Utils.RangeHelper
+Imports VelnoMex.Component.RangeHelper
 
 Namespace VelnoMex
 Partial Public Class MatchColsAdv_Form

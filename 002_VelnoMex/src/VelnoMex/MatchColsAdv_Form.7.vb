@@ -43,7 +43,7 @@ Partial Public Class MatchColsAdv_Form
             Dim RowRange As Excel.Range =
                 ws.Range(usedRange.Cells(rowIndex, 1), usedRange.Cells(rowIndex, usedRange.Columns.Count))
 
-            Dim adr As Utils.SingleAreaDatar = New Utils.SingleAreaDatar
+            Dim adr As Component.SingleAreaDatar = New Component.SingleAreaDatar
             adr.Read(RowRange, False)
             Dim values As Object(,) = adr.data
 
@@ -58,7 +58,7 @@ Partial Public Class MatchColsAdv_Form
         Next
         For Each colid In allColsDatas.Keys
             Dim sb As New StringBuilder
-            sb.Append($"列（{Utils.RangeHelper.IntToLetter(colid)}）：")
+            sb.Append($"列（{Component.RangeHelper.IntToLetter(colid)}）：")
             For Each value In allColsDatas(colid)
                 If value IsNot Nothing Then
                     sb.Append(value.ToString() + ",")
@@ -91,7 +91,7 @@ Partial Public Class MatchColsAdv_Form
             Dim RowRange As Excel.Range =
                 ws.Range(usedRange.Cells(rowIndex, 1), usedRange.Cells(rowIndex, usedRange.Columns.Count))
 
-            Dim adr As Utils.SingleAreaDatar = New Utils.SingleAreaDatar
+            Dim adr As Component.SingleAreaDatar = New Component.SingleAreaDatar
             adr.Read(RowRange, False)
             Dim values As Object(,) = adr.data
 

@@ -44,7 +44,7 @@ Partial Public Class MultiReplace_Form
                 Return
             End If
 
-            Dim mtData As New Utils.MultiAreaDatar
+            Dim mtData As New Component.MultiAreaDatar
             mtData.Read(rngSrc, False, False)
             Dim rows As Long = mtData.rows
             Dim cols As Long = mtData.cols
@@ -135,7 +135,7 @@ Partial Public Class MultiReplace_Form
                         If Me.ckSpecifiedArea.Checked Then
                             ' The picked range is applied by its address to each sheet. Sheets
                             ' where no valid range results are skipped.
-                            rangeValidSpecified = Utils.RangeHelper.GetRangeValid(ws1.Range(rngSpecified))
+                            rangeValidSpecified = Component.RangeHelper.GetRangeValid(ws1.Range(rngSpecified))
                             If rangeValidSpecified Is Nothing Then
                                 Continue For
                             End If
@@ -191,7 +191,7 @@ Partial Public Class MultiReplace_Form
 
                             Dim rangeValidSpecified As Excel.Range = Nothing
                             If Me.ckSpecifiedArea.Checked Then
-                                rangeValidSpecified = Utils.RangeHelper.GetRangeValid(ws1.Range(rngSpecified))
+                                rangeValidSpecified = Component.RangeHelper.GetRangeValid(ws1.Range(rngSpecified))
                                 If rangeValidSpecified Is Nothing Then
                                     Continue For
                                 End If

@@ -123,7 +123,7 @@ Partial Public Class MultiReplace_Form
 
             ' The border covers the header row 6 and rows 7 to 205 across columns A to J, which is
             ' 200 rows of 10 columns.
-            Call VelnoMex.Utils.RangeHelper.SetBorder(ws.Range("A6:J205", Reflection.Missing.Value), False)
+            Call VelnoMex.Component.RangeHelper.SetBorder(ws.Range("A6:J205", Reflection.Missing.Value), False)
 
 
             Me.ToolTip.SetToolTip(btnCreateConfig, VelnoMex.Constant.Values.ConfigCreatedTips)

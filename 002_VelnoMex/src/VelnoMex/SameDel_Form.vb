@@ -84,7 +84,7 @@ Partial Public Class SameDel_Form
         Try
             ' The array is 1-based, matching the worksheet rows and columns that all loops below
             ' index from 1.
-            Dim value2(,) As Object = Nothing : Utils.UnUseExcelHelper.ReadRange(r, value2)
+            Dim value2(,) As Object = Nothing : Component.UnUseExcelHelper.ReadRange(r, value2)
             Dim Row As Long = r.Rows.Count
             Dim Col As Long = r.Columns.Count
 
@@ -181,7 +181,7 @@ Partial Public Class SameDel_Form
                 r.ClearContents()
                 WriteRangeArray(value2, Row, Col, Rng)
             Else
-                Utils.UnUseExcelHelper.WriteRange(r, value2, Row, Col)
+                Component.UnUseExcelHelper.WriteRange(r, value2, Row, Col)
             End If
 
         Catch ex As Exception

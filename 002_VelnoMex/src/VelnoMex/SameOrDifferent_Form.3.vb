@@ -32,7 +32,7 @@ Partial Public Class SameOrDifferent_Form
             On Error Resume Next
             If sourceRange Is Nothing Then Exit Sub
             Call Py8HHbxkZvg.Clear()
-            Dim uu As New Utils.UnUseExcelDatar
+            Dim uu As New Component.UnUseExcelDatar
             Call uu.ReadRange(sourceRange)
             Dim defaultText As String = Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.Htx4OHNJda9()
             Dim va As String
@@ -70,7 +70,7 @@ Partial Public Class SameOrDifferent_Form
             On Error Resume Next
             If sourceRange Is Nothing Then Exit Sub
             Call eo7HHQdRLuw.Clear()
-            Dim uu As New Utils.UnUseExcelDatar
+            Dim uu As New Component.UnUseExcelDatar
             Call uu.ReadRange(sourceRange)
             Dim defaultText As String = Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.Htx4OHNJda9()
             Dim va As String

@@ -62,8 +62,8 @@ Partial Class SynOtherWs_Form
         '
         Me.Textbox_rng1.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Textbox_rng1.Location = New System.Drawing.Point(27, 31)
-        Me.Textbox_rng1.myPromp = Nothing
-        Me.Textbox_rng1.myTitle = "自动输入"
+        Me.Textbox_rng1.Prompt = Nothing
+        Me.Textbox_rng1.Title = "自动输入"
         Me.Textbox_rng1.Name = "Textbox_rng1"
         Me.Textbox_rng1.Size = New System.Drawing.Size(196, 21)
         Me.Textbox_rng1.TabIndex = 0

@@ -1,4 +1,5 @@
 Imports Microsoft.Office.Interop
+Imports VelnoMex.Constant
 Namespace VelnoMex
 Public Class SynOtherWs_Form
 
@@ -40,7 +41,7 @@ Public Class SynOtherWs_Form
 
         ' Every Exit Sub comes before this line, and On Error Resume Next keeps errors inside the
         ' loop, so ScreenUpdating is turned back on below.
-        Globals.ThisAddIn.Application.ScreenUpdating = False
+        GLB.xlApp.ScreenUpdating = False
 
         For Each wbn As String In wblist
             Dim wb As Excel.Workbook = Me.MulSheet1.GetTargetWb(wbn, IsOpen)
@@ -81,7 +82,7 @@ Public Class SynOtherWs_Form
             End If
         Next
 
-        Globals.ThisAddIn.Application.ScreenUpdating = True
+        GLB.xlApp.ScreenUpdating = True
 
         MsgBox("操作完成  共同步 " & wbsehCount & " 个工作表", MsgBoxStyle.OkOnly, "提示")
 
@@ -104,7 +105,7 @@ Public Class SynOtherWs_Form
         ElseIf Me.RadioButton2.Checked Then
             rng.Copy(t_rng)
         End If
-        Globals.ThisAddIn.Application.CutCopyMode = 0
+        GLB.xlApp.CutCopyMode = 0
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -113,7 +114,7 @@ Public Class SynOtherWs_Form
 
     Private Sub SynOtherWs_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
-        Me.Textbox_rng1.Init(Globals.ThisAddIn.Application.Selection)
+        Me.Textbox_rng1.Init(GLB.xlApp.Selection)
     End Sub
 End Class
 End Namespace

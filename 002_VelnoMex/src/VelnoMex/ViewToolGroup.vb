@@ -250,7 +250,7 @@ Public Class ViewToolGroup
             buf = Nothing
             Dim iRowIds As New List(Of Integer)
             Dim iColIds As New List(Of Integer)
-            Utils.UnUseExcelHelper.ReadRange(CurSel, buf)
+            Component.UnUseExcelHelper.ReadRange(CurSel, buf)
             '在内存中遍历数组
             For i = 1 To UBound(buf) '二维数组的行数
                 For c = 1 To UBound(buf, 2)  '二维数组的列数
@@ -267,7 +267,7 @@ Public Class ViewToolGroup
                 Next
             Next
             Dim tr As Excel.Range
-            tr = Utils.RangeHelper.GenerateRange(CurSel, iRowIds, iColIds)
+            tr = Component.RangeHelper.GenerateRange(CurSel, iRowIds, iColIds)
             If tr Is Nothing Then
                 Utils.CommHelper.MSGTT(GuideRes.strCkSameTextNone, MsgBoxStyle.OkOnly)
             Else

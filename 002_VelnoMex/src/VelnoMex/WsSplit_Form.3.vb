@@ -21,7 +21,7 @@ Partial Public Class WsSplit_Form
         End If
         Dim wb As Excel.Workbook = ws.Parent
         '获取工作表已用区域
-        Dim uRg = VelnoMex.Utils.RangeHelper.GetUsedRange(ws, True)
+        Dim uRg = VelnoMex.Component.RangeHelper.GetUsedRange(ws, True)
         Dim idxR1 = uRg.Row
         Dim idxR2 = uRg.Row + uRg.Rows.Count - 1
         Dim idxC1 = uRg.Column
@@ -224,7 +224,7 @@ Partial Public Class WsSplit_Form
             End If
             If rCntInsert > 0 Then
                 If needFormula = True Then
-                    Dim prevRng As Excel.Range = VelnoMex.Utils.RangeHelper.GetUsedRange(CType(theWs, Excel.Worksheet), True)
+                    Dim prevRng As Excel.Range = VelnoMex.Component.RangeHelper.GetUsedRange(CType(theWs, Excel.Worksheet), True)
                     ' After the row deletions the footer sits right under the kept data. The
                     ' source footer is pasted back at its original rows, then everything from the
                     ' old footer position down to the pasted copy is deleted. Example: idxR2=20
