@@ -82,7 +82,8 @@ public class DnaFunctionTests
     {
         var ws = NewSheet();
         ws.Range["A1:B3"].Value2 = new object[,] { { "x", "apple" }, { null, "banana" }, { "y", "cherry" } };
-        Assert.Equal("c", Eval(ws, "=FF.TextSplit(\"a-b,c\",-1,\"-\",\",\")"));
+        ws.Range["C1"].Value2 = "a-b,c";
+        Assert.Equal("c", Eval(ws, "=FF.TextSplit(C1,-1,\"-\",\",\")"));
         Assert.Equal("x,y", Eval(ws, "=FF.TextJoin(A1:A3,\",\",TRUE,TRUE,FALSE,TRUE)"));
         Assert.Equal("[b]", Eval(ws, "=FF.TextCut(\"a[b]c\",1,\"[\",1,\"]\")"));
         Assert.Equal("aef", Eval(ws, "=FF.TextDel(\"abcdef\",2,\"\",4,\"\")"));

@@ -116,7 +116,8 @@ Public Class UdfTests
         Table(ws)
         AutomationAddIns.Attach(app)
         app.AddIns.Add("VelnoMex.UDF").Installed = True
-        ws.Range("D1").Formula = "=MLookup(""a"",A1:B4,2,2)"
+        ws.Range("F1").Value = "a"
+        ws.Range("D1").Formula = "=MLookup(F1,A1:B4,2,2)"
         Assert.Equal(3.0, CDbl(ws.Range("D1").Value))
     End Sub
 End Class
