@@ -115,7 +115,8 @@ Public Class UdfTests
         Dim ws = NewSheet()
         Table(ws)
         AutomationAddIns.Attach(app)
-        app.AddIns.Add("VelnoMex.UDF").Installed = True
+        ' The suite installs the add-in by its ProgId (010's UDF.InitUDFCom).
+        Assert.True(VelnoMex.Component.UDF.InitUDFCom())
         ws.Range("F1").Value = "a"
         ws.Range("D1").Formula = "=MLookup(F1,A1:B4,2,2)"
         Assert.Equal(3.0, CDbl(ws.Range("D1").Value))
