@@ -10,7 +10,7 @@ Public Class MainForm
     Inherits Form
 
     Private ReadOnly _host As Host
-    Private ReadOnly _ribbon As New TabControl With {.Dock = DockStyle.Top, .Height = 118}
+    Private ReadOnly _ribbon As New TabControl With {.Dock = DockStyle.Top, .Height = 150}
     Private ReadOnly _nameBox As New TextBox With {.Width = 90, .Dock = DockStyle.Left}
     Private ReadOnly _formula As New TextBox With {.Dock = DockStyle.Fill}
     Private ReadOnly _grid As New DataGridView With {.Dock = DockStyle.Fill, .VirtualMode = True, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .RowHeadersWidth = 56, .SelectionMode = DataGridViewSelectionMode.CellSelect}
@@ -264,12 +264,19 @@ Public Class MainForm
             Dim flow As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .WrapContents = False, .AutoScroll = True}
             page.Controls.Add(flow)
             For Each grp In tabEl.Elements().Where(Function(x) x.Name.LocalName = "group")
-                Dim box As New GroupBox With {.Text = model.Label(grp), .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .Height = 86}
-                Dim inner As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .FlowDirection = FlowDirection.TopDown, .WrapContents = True, .AutoSize = True, .Height = 66, .MaximumSize = New Drawing.Size(2000, 66)}
+                Dim box As New GroupBox With {.Text = model.Label(grp), .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
+                ' Columns of up to three controls, side by side, as a ribbon group lays them out.
+                Dim inner As New FlowLayoutPanel With {.Location = New Drawing.Point(3, 16), .WrapContents = False, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
                 box.Controls.Add(inner)
+                Dim col As FlowLayoutPanel = Nothing
                 For Each el In grp.Elements()
                     Dim c = MakeControl(el)
-                    If c IsNot Nothing Then inner.Controls.Add(c)
+                    If c Is Nothing Then Continue For
+                    If col Is Nothing OrElse col.Controls.Count = 3 Then
+                        col = New FlowLayoutPanel With {.FlowDirection = FlowDirection.TopDown, .WrapContents = False, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .Margin = New Padding(0)}
+                        inner.Controls.Add(col)
+                    End If
+                    col.Controls.Add(c)
                 Next
                 flow.Controls.Add(box)
             Next
