@@ -1,20 +1,20 @@
 ' The option and rule types that 002's forms fill from their controls and hand to their workers.
 Namespace VelnoMex
 
-    ''' <summary>One replacement rule of TextReplace_Form's rule table.</summary>
+    ''' <summary>One replacement rule of TextReplace_Form's rule table (text, its new text, and the
+    ''' fonts of the new text's characters when fonts are replaced too).</summary>
     Public Class ReplaceRule
+        Public OriginalTexy As String = ""
+        Public NewText As String = ""
+        Public FontLst As List(Of Microsoft.Office.Interop.Excel.Font)
     End Class
 
-    ''' <summary>GetTargetText_Form: text behind/between keywords.</summary>
-    Public Class FindText_Para
-    End Class
-
-    ''' <summary>GetTargetText_Form: text in a given font.</summary>
-    Public Class FindText_FontPara
-    End Class
-
-    ''' <summary>GetTargetText_Form: how extracted parts are written.</summary>
-    Public Class CopyTableOption
-    End Class
+    ''' <summary>Small helpers of the text forms.</summary>
+    Friend Module VelnoMexUtils
+        ''' <summary>The clipboard's text, or "" when it holds none.</summary>
+        Friend Function GetClipboarText() As String
+            Return If(Clipboard.ContainsText(), Clipboard.GetText(), "")
+        End Function
+    End Module
 
 End Namespace

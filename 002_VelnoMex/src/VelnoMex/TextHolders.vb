@@ -330,4 +330,18 @@ Namespace VelnoMex
         Friend Shared ReadOnly Property 已删除 As String = "已删除"
     End Class
 
+    Friend NotInheritable Class KeyWords
+        Friend Shared ReadOnly Property 处理失败 As String = "处理失败"
+        Friend Shared ReadOnly Property 字符数 As String = "字符数"
+        Friend Shared ReadOnly Property 快速排除类型 As String = "快速排除类型"
+        Friend Shared ReadOnly Property 批量文本替换 As String = "批量文本替换"
+        Friend Shared ReadOnly Property 插入编码符号 As String = "插入编码符号"
+        Friend Shared ReadOnly Property 标题列提取 As String = "标题列提取"
+        Friend Shared ReadOnly Property 正则替换 As String = "正则替换"
+        Friend Shared ReadOnly Property 正则替换错误 As String = "正则替换错误"
+        Friend Shared ReadOnly Property 自定义 As String = "自定义"
+        Friend Shared ReadOnly Property 行首提取 As String = "行首提取"
+        Friend Shared ReadOnly Property 请输入编码词 As String = "请输入编码词"
+    End Class
+
 End Namespace

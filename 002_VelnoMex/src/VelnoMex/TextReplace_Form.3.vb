@@ -94,7 +94,7 @@ Partial Public Class TextReplace_Form
     End Sub
 
     Private Sub rbShow_CheckedChanged(sender As Object, e As EventArgs) Handles rbShow.CheckedChanged
-        Call RefreshPHPreview()
+        Call RefreshHint()
     End Sub
 
     ''' <summary>

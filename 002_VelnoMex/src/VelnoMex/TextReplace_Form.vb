@@ -239,7 +239,7 @@ Partial Public Class TextReplace_Form
                 ' Under Option Compare Text this comparison ignores case.
                 Dim fixedFixed As Boolean = Me.cmbLen.Text = RS.TEXT_REPLACE_FORM_TAB3_FIXED_LENGTH
                 Dim fixedLen As Integer = nbLen.GetNum
-                restr = PlaceholderCharReplace(txt, bshow, nHead, nTail, rpspace, fixedFixed, fixedLen)
+                restr = MaskText(txt, bshow, nHead, nTail, rpspace, fixedFixed, fixedLen)
             Case 4
                 Dim strKey As String = Me.cmbKeyWord.Text.Trim
                 If strKey <> "" Then
@@ -267,7 +267,7 @@ Partial Public Class TextReplace_Form
                     If ckStrType.Checked Then nType = Me.cbKeyType.SelectedIndex
                     Dim bAll As Boolean = Me.rbAll.Checked
                     Dim nNum As Integer = Convert.ToInt32(nb1.Value)
-                    restr = ReplaceByKeywordPNextEngine(txt, strKey, strRep, nKeyPos, nType, nNum, bAll)
+                    restr = ReplaceText(txt, strKey, strRep, nKeyPos, nType, nNum, bAll)
                 End If
 
             Case 5

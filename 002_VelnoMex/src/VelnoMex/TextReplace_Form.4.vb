@@ -1,0 +1,98 @@
+Option Compare Text
+
+Imports System.Text.RegularExpressions
+Imports Microsoft.Office.Interop.Excel
+Imports VelnoMex.Component
+Imports VelnoMex.Constant
+Imports VelnoMex.Utils
+
+Namespace VelnoMex
+Partial Public Class TextReplace_Form
+
+    ''' <summary>
+    ''' Space tab: 1 turns each run of blanks into one line break, 2 each blank into a line break,
+    ''' 3 each line break (CR, LF or CRLF) into a blank.
+    ''' </summary>
+    Private Function ReplaceSpaceHelper(txt As String, nOption As Integer) As String
+        Select Case nOption
+            Case 1 : Return Regex.Replace(txt, "[ \u3000]+", vbLf)
+            Case 2 : Return Regex.Replace(txt, "[ \u3000]", vbLf)
+            Case Else : Return Regex.Replace(txt, "\r\n|\r|\n", " ")
+        End Select
+    End Function
+
+    ''' <summary>The range or sheet each tab works on.</summary>
+    Private Function TargetRange() As Range
+        Select Case TabControl1.SelectedIndex
+            Case 0 : Return tbRngCustom.GetRange()
+            Case 1 : Return tbRngSpecial.GetRange()
+            Case 2 : Return tbRngSpace.GetRange()
+            Case 3 : Return tbRngPH.GetRange()
+            Case 4 : Return tbRngFindType.GetRange()
+            Case 5 : Return tbRngFindRE.GetRange()
+            Case Else
+                Dim ws As Worksheet = tbWS.GetSheet()
+                Return If(ws Is Nothing, Nothing, ws.UsedRange)
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' The OK button of every tab. The rule table tab replaces by its rules (with fonts when asked);
+    ''' the others put each text cell through the tab's own transform, the one its preview shows.
+    ''' </summary>
+    Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOkCustom.Click, btnOkSpecial.Click, btnOkSpace.Click, btnOkPH.Click, btnOkType.Click, btnOkRE.Click, btnOKTF.Click
+        Dim rng As Range = TargetRange()
+        If rng Is Nothing Then
+            MSGTT(My.Resources.RangeEmptyMsg, MsgBoxStyle.OkOnly, Text)
+            Exit Sub
+        End If
+        rng = GLB.xlApp.Intersect(rng, rng.Worksheet.UsedRange)
+        If rng Is Nothing Then Exit Sub
+        Backup.Backup_Rng(rng)
+        If TabControl1.SelectedIndex = 0 Then
+            Dim rules As List(Of ReplaceRule)
+            If dgReplace.Rows.Count = 0 Then
+                If Not getOrCheckInnerRng(True) Then Exit Sub
+                rules = getFromRng(tbRngOriginalCus.GetRange(), tbRngNewCus.GetRange(), ckReplaceFont.Checked)
+            Else
+                rules = GetReplaceRule()
+            End If
+            Dim dr As New MultiAreaDatar
+            dr.Read(rng)
+            If ckReplaceFont.Checked Then
+                replaceTextAndFont(dr, rules)
+            Else
+                replaceText(dr, rules)
+                dr.Write(rng)
+            End If
+        Else
+            Dim sample As String = RtBox1.Text
+            For Each cell As Range In rng.Cells
+                If cell.HasFormula OrElse Not TypeOf cell.Value Is String Then Continue For
+                RtBox1.Text = CStr(cell.Value)
+                RtBox2.Text = ""
+                Sampling()
+                ' A transform that leaves nothing (no key, no pattern) keeps the cell as it was.
+                If RtBox2.Text <> "" Then cell.Value = RtBox2.Text
+            Next
+            RtBox1.Text = sample
+        End If
+        Backup.Backup_DoOK(TabControl1.SelectedTab.Text)
+    End Sub
+
+    ''' <summary>Space tab links: blank lines out (1), or line ends and indents tidied (3).</summary>
+    Private Sub llLineBreaks_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llDeleteCR.LinkClicked, llFixLineBreaks.LinkClicked
+        Dim rng As Range = tbRngSpace.GetRange()
+        If rng Is Nothing Then Exit Sub
+        rng = GLB.xlApp.Intersect(rng, rng.Worksheet.UsedRange)
+        If rng Is Nothing Then Exit Sub
+        Backup.Backup_Rng(rng)
+        For Each cell As Range In rng.Cells
+            If cell.HasFormula OrElse Not TypeOf cell.Value Is String Then Continue For
+            cell.Value = TrimLineBreaks(CStr(cell.Value), If(sender Is llDeleteCR, 1, 3))
+        Next
+        Backup.Backup_DoOK(CType(sender, LinkLabel).Text)
+    End Sub
+
+End Class
+End Namespace
