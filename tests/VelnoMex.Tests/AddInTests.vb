@@ -35,8 +35,14 @@ Public Class AddInFixture
     End Function
 End Class
 
+''' <summary>Every test class that drives the add-in shares the one started add-in.</summary>
+<CollectionDefinition("AddIn")>
+Public Class AddInCollection
+    Implements ICollectionFixture(Of AddInFixture)
+End Class
+
+<Collection("AddIn")>
 Public Class AddInTests
-    Implements IClassFixture(Of AddInFixture)
 
     Private ReadOnly f As AddInFixture
 
