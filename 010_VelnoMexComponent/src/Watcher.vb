@@ -47,6 +47,7 @@ Class Watcher
     End Sub
 
     Private Sub registerHotKeys()
+        On Error Resume Next
         For Each k In _hotkeyList
             Dim modi = k.kc.GetFsModifoers
             ' The id given to Windows is the dictionary key, which WndProc hands back unchanged.
