@@ -2,7 +2,7 @@ Public Class ScreenColor_Form
 
     Private _bitmap As Bitmap = Nothing
 
-    Private _color As System.Drawing.Color = Color.Color
+    Private _color As System.Drawing.Color = System.Drawing.Color.Empty
 
     Private _hook As ScreenColorPicker.LibHelper.MouseHook = Nothing
 
