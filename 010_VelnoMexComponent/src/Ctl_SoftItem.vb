@@ -11,8 +11,8 @@ Public Class Ctl_SoftItem
     ''' </summary>
     Sub RefreshUI()
 
-        PictureBox1.Image = Res.My.Resources.Img.system_software_installer_3_64px
-        If si.appIsInner Then PictureBox1.Image = Res.My.Resources.Img.properties_software_64px_14
+        PictureBox1.Image = My.Resources.Img.system_software_installer_3_64px
+        If si.appIsInner Then PictureBox1.Image = My.Resources.Img.properties_software_64px_14
         LabelIsInner.Visible = Not si.appIsInner
         LabelTitle.Text = (si.appTitle)
         LabelInfo.Text = (si.appInfo)
@@ -20,16 +20,16 @@ Public Class Ctl_SoftItem
         If si.appInfoLink = "" Then
             lkInfo.Text = ""
         Else
-            lkInfo.Text = Res.My.Resources.MulLang.更多介绍
+            lkInfo.Text = My.Resources.MulLang.更多介绍
         End If
 
         ' Price bands: above 0 shows the amount and the buy link, 0 shows free, below 0 shows a
         ' blank.
         If si.appGold > 0 Then
-            LabelGold.Text = I18n.Fmts(Res.My.Resources.MulLang._appGold_财富值, "appGold", si.appGold)
+            LabelGold.Text = I18n.Fmts(My.Resources.MulLang._appGold_财富值, "appGold", si.appGold)
             lkBuy.Visible = True
         ElseIf si.appGold = 0 Then
-            LabelGold.Text = Res.My.Resources.MulLang.免费
+            LabelGold.Text = My.Resources.MulLang.免费
             lkBuy.Visible = False
         ElseIf si.appGold < 0 Then
             LabelGold.Text = (" ")
@@ -37,19 +37,19 @@ Public Class Ctl_SoftItem
         End If
 
         If si.appIsBuyed Then
-            lkBuy.Text = (Res.My.Resources.MulLang.已购买)
+            lkBuy.Text = (My.Resources.MulLang.已购买)
             lkBuy.Enabled = False
         Else
-            lkBuy.Text = (Res.My.Resources.MulLang.购买)
+            lkBuy.Text = (My.Resources.MulLang.购买)
             lkBuy.Enabled = True
         End If
 
         If si.appIsInstalled Then
-            Button1.Text = (Res.My.Resources.MulLang.删除)
-            Button1.Image = Res.My.Resources.Img.remove20.ToBitmap
+            Button1.Text = (My.Resources.MulLang.删除)
+            Button1.Image = My.Resources.Img.remove20.ToBitmap
         Else
-            Button1.Text = (Res.My.Resources.MulLang.添加)
-            Button1.Image = Res.My.Resources.Img.add_circle20.ToBitmap
+            Button1.Text = (My.Resources.MulLang.添加)
+            Button1.Image = My.Resources.Img.add_circle20.ToBitmap
         End If
 
         If Not si.appIsInner Then

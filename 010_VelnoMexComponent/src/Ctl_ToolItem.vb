@@ -9,7 +9,7 @@ Public Class Ctl_ToolItem
     ''' </summary>
     Overloads Sub RefreshUI()
 
-        PictureBox1.Image = Res.My.Resources.Img.system_software_installer_3_64px
+        PictureBox1.Image = My.Resources.Img.system_software_installer_3_64px
         If si.appIsInner Then PictureBox1.Image = My.Resources.Resources.properties_software_64px_14
         LabelIsInner.Visible = Not si.appIsInner
         LabelTitle.Text = (si.appTitle)
@@ -18,14 +18,14 @@ Public Class Ctl_ToolItem
         If si.appInfoLink = "" Then
             lkInfo.Text = ""
         Else
-            lkInfo.Text = Res.My.Resources.MulLang.更多介绍
+            lkInfo.Text = My.Resources.MulLang.更多介绍
         End If
 
         If si.appGold > 0 Then
-            LabelGold.Text = I18n.Fmts(Res.My.Resources.MulLang._appGold_财富值, "appGold", si.appGold)
+            LabelGold.Text = I18n.Fmts(My.Resources.MulLang._appGold_财富值, "appGold", si.appGold)
             lkBuy.Visible = True
         ElseIf si.appGold = 0 Then
-            LabelGold.Text = Res.My.Resources.MulLang.免费
+            LabelGold.Text = My.Resources.MulLang.免费
             lkBuy.Visible = False
         ElseIf si.appGold < 0 Then
             LabelGold.Text = (" ")
@@ -33,18 +33,18 @@ Public Class Ctl_ToolItem
         End If
 
         If si.appIsBuyed Then
-            lkBuy.Text = (Res.My.Resources.MulLang.已购买)
+            lkBuy.Text = (My.Resources.MulLang.已购买)
             lkBuy.Enabled = False
         Else
-            lkBuy.Text = (Res.My.Resources.MulLang.购买)
+            lkBuy.Text = (My.Resources.MulLang.购买)
             lkBuy.Enabled = True
         End If
 
         If si.appIsInstalled Then
-            Button1.Text = (Res.My.Resources.MulLang.打开)
+            Button1.Text = (My.Resources.MulLang.打开)
             Button1.Image = My.Resources.Resources.Start_16pxt
         Else
-            Button1.Text = (Res.My.Resources.MulLang.下载)
+            Button1.Text = (My.Resources.MulLang.下载)
             Button1.Image = My.Resources.Resources.download
         End If
 
@@ -67,7 +67,7 @@ Public Class Ctl_ToolItem
             si.appIsInstalled = False
         End If
 
-        Button1.Text = (Res.My.Resources.MulLang.下载)
+        Button1.Text = (My.Resources.MulLang.下载)
         Button1.Image = My.Resources.Resources.download
 
         ' Raises ButtonInstall_Click as if the user pressed the button, so subscribers handle it

@@ -2,7 +2,7 @@
 Namespace My.Resources
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
-    Friend Module Img
+    Partial Friend Module Img
         Private resourceMan As Global.System.Resources.ResourceManager
         Private resourceCulture As Global.System.Globalization.CultureInfo
 
@@ -23,19 +23,9 @@ Namespace My.Resources
                 Return CType(ResourceManager.GetObject("arrow_down_download_16px", resourceCulture), System.Drawing.Bitmap)
             End Get
         End Property
-        Friend ReadOnly Property remove20() As System.Drawing.Bitmap
-            Get
-                Return CType(ResourceManager.GetObject("remove20", resourceCulture), System.Drawing.Bitmap)
-            End Get
-        End Property
         Friend ReadOnly Property properties_software_64px_14() As System.Drawing.Bitmap
             Get
                 Return CType(ResourceManager.GetObject("properties_software_64px_14", resourceCulture), System.Drawing.Bitmap)
-            End Get
-        End Property
-        Friend ReadOnly Property add_circle20() As System.Drawing.Bitmap
-            Get
-                Return CType(ResourceManager.GetObject("add_circle20", resourceCulture), System.Drawing.Bitmap)
             End Get
         End Property
     End Module
