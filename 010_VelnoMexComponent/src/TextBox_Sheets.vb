@@ -44,6 +44,11 @@ Public Class TextBox_Sheets
 	''' <param name="e"></param>
 	Public Event SheetChanged(ByVal sender As Object, ByVal e As EventArgs)
 
+	''' <summary>
+	''' 同 SheetChanged（选定的工作表改变后）
+	''' </summary>
+	Public Event SheetselectedChanged(ByVal sender As Object, ByVal e As EventArgs)
+
 	Private Sub TextBox_Sheets_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 		Me.btnSheet.Image = My.Resources.Icons.icon_ws
 		Me.Height = Panel1.Height
@@ -75,6 +80,7 @@ Public Class TextBox_Sheets
 			ReloadSheets()
 
 			RaiseEvent SheetChanged(Me, New System.EventArgs)
+			RaiseEvent SheetselectedChanged(Me, New System.EventArgs)
 		End If
 
 	End Sub
