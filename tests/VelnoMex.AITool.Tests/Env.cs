@@ -1,0 +1,79 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Net;
+using System.Net.Sockets;
+using System.Reflection;
+using Microsoft.Office.Core;
+using VelnoMex.Constant;
+using Excel = Microsoft.Office.Interop.Excel;
+
+// The plug-in's state is shared (GLB, settings, the stand-in servers), so the tests run one after another.
+[assembly: Xunit.CollectionBehavior(DisableTestParallelization = true)]
+
+namespace VelnoMex.AITool.Tests
+{
+    /// <summary>An add-in folder of its own, an Excel with a new workbook, a signed-in user and the v3/vendor stand-ins.</summary>
+    static class Env
+    {
+        static bool ready;
+        public static WebApiV3.V3Server V3;
+        public static AIVendors.VendorServer Vendor;
+
+        public static Excel.Worksheet NewSheet()
+        {
+            if (!ready)
+            {
+                GLB.AppPath = Path.Combine(Path.GetTempPath(), "vmx-ai-" + Guid.NewGuid().ToString("N"));
+                Directory.CreateDirectory(Path.Combine(GLB.AppPath, "Config"));
+                GLB.xlApp = new Excel.ApplicationClass();
+                Vendor = new AIVendors.VendorServer(FreePort());
+                WebApi.AIComponent.VendorUrls.DashScope = Vendor.BaseUrl;
+                WebApi.AIComponent.VendorUrls.LkeSse = Vendor.BaseUrl + "/v1/qbot/chat/sse";
+                V3 = new WebApiV3.V3Server(FreePort());
+                VelnoMex.AI.Toolkit.V3Api.BaseUrl = V3.BaseUrl;
+                NewMem.LoginHelper.Login("tester", "pw");
+                ready = true;
+            }
+            Excel.ApplicationClass.InputBoxHandler = null;
+            return (Excel.Worksheet)GLB.xlApp.Workbooks.Add().Worksheets[1];
+        }
+
+        static int FreePort()
+        {
+            var l = new TcpListener(IPAddress.Loopback, 0);
+            l.Start();
+            int port = ((IPEndPoint)l.LocalEndpoint).Port;
+            l.Stop();
+            return port;
+        }
+
+        /// <summary>A private field or property of an object (the designers' controls are private).</summary>
+        public static T Get<T>(object o, string name)
+        {
+            var t = o.GetType();
+            for (; t != null; t = t.BaseType)
+            {
+                var f = t.GetField(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public);
+                if (f != null) return (T)f.GetValue(o);
+                var p = t.GetProperty(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public);
+                if (p != null) return (T)p.GetValue(o);
+            }
+            throw new MissingMemberException(o.GetType().Name, name);
+        }
+
+        public static object Call(object o, string method, params object[] args)
+        {
+            var m = o.GetType().GetMethods(BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).First(x => x.Name == method && x.GetParameters().Length == args.Length);
+            return m.Invoke(o, args);
+        }
+    }
+
+    class Ctl : IRibbonControl
+    {
+        public Ctl(string id) { Id = id; }
+        public string Id { get; }
+        public string Tag => "";
+        public object Context => null;
+    }
+}
