@@ -17,7 +17,7 @@ Public Class ComponentTests
         Assert.True(Task.Prepare("double", Nothing, "", "btnDouble"))
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "bakbook.xlsx"), IO.Path.Combine(GLB.AppPath, "bakbook.xlsx"), True)
         Assert.True(Backup.Backup_RngValue(rng))
-        Task.Start(AppFastType.None, False, 4, False, True)
+        Task.Start(AppFastType.None, True, 4, True, True)
         For Each c As Excel.Range In rng.Cells
             c.Value = c.Value * 2
             Task.AddDealCount()
