@@ -99,7 +99,13 @@ Public Class Waiter
                 If _isStop Then Exit Try
                 ' The window in front is saved before the dialog takes focus, so it can be brought
                 ' back when the dialog ends.
-                _handle = WinAPI.GetForegroundWindow
+                ' Without user32 (this host) there is no window to hand focus back to; the dialog
+                ' still starts.
+                Try
+                    _handle = WinAPI.GetForegroundWindow
+                Catch ex As Exception
+                    _handle = 0
+                End Try
 
                 _thread = New Thread(AddressOf ShowThread_)
                 _thread.Start()

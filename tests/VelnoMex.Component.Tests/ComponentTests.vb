@@ -25,6 +25,17 @@ Public Class ComponentTests
         Task.AddWarning("over limit", ws.Range("B2"))
         Assert.Equal(4L, Task.GetDealCount())
 
+        ' The user cancels in the progress window (it runs on its own thread).
+        Dim wait As WaitForm = Nothing
+        For i = 1 To 100
+            wait = Application.OpenForms.OfType(Of WaitForm)().FirstOrDefault()
+            If wait IsNot Nothing AndAlso wait.IsHandleCreated Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Dim cancel = DirectCast(wait.Controls.Find("btnCancel", True)(0), Button)
+        wait.Invoke(Sub() cancel.PerformClick())
+        Assert.True(Task.IsCancel())
+
         ' A warning makes the report dialog open; note what it shows and close it.
         Dim shown As Report_Form = Nothing
         Dim closer As EventHandler = Sub(s, e)
