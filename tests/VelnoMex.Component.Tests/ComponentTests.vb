@@ -130,6 +130,28 @@ Public Class ComponentTests
         Assert.Equal("AB", RangeHelper.IntToLetter(28))
         Assert.Equal("C5", RangeHelper.GenerateCellAddress(3, 5))
     End Sub
+    <Fact>
+    Public Sub SheetBoxPicksASheetOfAnOpenWorkbook()
+        Dim ws = NewSheet()
+        Dim box As New TextBox_Sheet()
+        Dim changed = False
+        AddHandler box.SheetChanged, Sub(s, e) changed = True
+        Dim picker As EventHandler = Sub(s, e)
+                                         Dim f = Application.OpenForms.OfType(Of SheetSelectForm)().FirstOrDefault()
+                                         If f Is Nothing Then Return
+                                         Dim tv = f.Controls.OfType(Of TreeView)().Single()
+                                         Dim wbNode = tv.Nodes.Cast(Of TreeNode)().Last()
+                                         tv.SelectedNode = wbNode.Nodes(0)
+                                         f.Controls.OfType(Of Button)().Single().PerformClick()
+                                     End Sub
+        AddHandler Application.Idle, picker
+        box.chooseSheet()
+        RemoveHandler Application.Idle, picker
+        Assert.True(changed)
+        Assert.Equal(ws.Name, box.wsName)
+        Assert.Same(ws, box.GetSheet())
+    End Sub
+
     Private Class RibbonButton
         Implements Microsoft.Office.Core.IRibbonControl
         Public ReadOnly Property Id As String Implements Microsoft.Office.Core.IRibbonControl.Id
