@@ -730,7 +730,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Property
         Public ReadOnly Property Width As Object Implements XL.Range.Width
             Get
-                Return Enumerable.Range(A0.C1, A0.Cols).Sum(Function(c) CDbl(Sub1(A0.R1, c).ColumnWidth) * 7.5 + If(CDbl(Sub1(A0.R1, c).ColumnWidth) > 0, 3.75, 0))
+                Return Enumerable.Range(A0.C1, A0.Cols).Sum(Function(c) If(CDbl(Sub1(A0.R1, c).ColumnWidth) > 0, (CDbl(Sub1(A0.R1, c).ColumnWidth) * 7 + 5) * 0.75, 0))
             End Get
         End Property
         Public ReadOnly Property Left As Object Implements XL.Range.Left

@@ -599,9 +599,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function CompareSideBySideWith(WindowName As Object) As Boolean
             Return True
         End Function
-        Public Function SyncScrollingSideBySide() As Boolean
-            Return True
-        End Function
+        Public Property SyncScrollingSideBySide As Boolean = True
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return _items.GetEnumerator()
         End Function
