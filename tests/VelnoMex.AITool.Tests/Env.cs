@@ -64,8 +64,32 @@ namespace VelnoMex.AITool.Tests
 
         public static object Call(object o, string method, params object[] args)
         {
-            var m = o.GetType().GetMethods(BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).First(x => x.Name == method && x.GetParameters().Length == args.Length);
-            return m.Invoke(o, args);
+            for (var t = o.GetType(); ; t = t.BaseType)
+            {
+                var m = t.GetMethods(BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public | BindingFlags.DeclaredOnly).FirstOrDefault(x => x.Name == method && x.GetParameters().Length == args.Length);
+                if (m != null) return m.Invoke(o, args);
+            }
+        }
+
+        static string Texts(System.Windows.Forms.Control c) => c.Text + " " + string.Join(" ", c.GetType().GetFields(BindingFlags.Instance | BindingFlags.NonPublic).Where(f => f.FieldType == typeof(string)).Select(f => (string)f.GetValue(c))) + string.Join(" ", c.Controls.Cast<System.Windows.Forms.Control>().Select(Texts));
+
+        /// <summary>Runs act; the texts of the message boxes and dialogs it opens are collected, and each is closed as soon as it shows.</summary>
+        public static System.Collections.Generic.List<string> Dismissing(Action act)
+        {
+            var seen = new System.Collections.Generic.List<string>();
+            EventHandler closer = (s, e) =>
+            {
+                foreach (var f in System.Windows.Forms.Application.OpenForms.Cast<System.Windows.Forms.Form>().ToList())
+                {
+                    if (!f.Modal && !f.GetType().Name.Contains("MessageBox")) continue;
+                    seen.Add(f.Text + ": " + Texts(f));
+                    f.Close();
+                }
+            };
+            System.Windows.Forms.Application.Idle += closer;
+            try { act(); }
+            finally { System.Windows.Forms.Application.Idle -= closer; }
+            return seen;
         }
     }
 
