@@ -66,6 +66,7 @@ namespace VelnoMex.AITool.AIChat
             if (ctp == null)
             {
                 ctp = this.CreatePane(window);
+                m_Panes.Add(window.Hwnd, ctp);
             }
             // The panel is made visible before the model is passed to it.
             if (!ctp.Visible)
