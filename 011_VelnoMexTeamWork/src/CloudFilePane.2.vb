@@ -6,6 +6,7 @@ Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Excel
 Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
+Imports VelnoMex.TeamWork.TeamworkCommon
 
 Partial Public Class CloudFilePane
     Inherits UserControl

@@ -22,88 +22,6 @@ Partial Public Class CloudFilePane
     Private Property lvSharedFolder As System.Windows.Forms.ListView
     Private Property lvRecvFolder As System.Windows.Forms.ListView
 
-    ''' <summary>
-    ''' 显示接件夹
-    ''' </summary>
-    ''' <param name="_listview"></param>
-    ''' <remarks></remarks>
-    Sub ListUpdate_EnterReceiver(Optional ByRef _listview As ListView = Nothing)
-        Try
-            Dim receiver = Path.Combine(OSSControl.LocalDirectory, ServerHelp.GetuserName(), secondItem)
-
-            ' The cloud folder is refreshed first, so the local walk below sees synced files.
-            OSSControl.RefreshDirectory(ServerHelp.GetuserName() & "/" & secondItem)
-
-            If _listview Is Nothing Then
-                _listview = lvRecvFolder
-            End If
-            ListViewShow(_listview)
-            _listview.BringToFront()
-            Waiter.ShowMsg("正在显示中...")
-            toolStripStatusLabel1.Text = "正在显示中.."
-            _listview.Items.Clear()
-            _listview.View = View.Details
-            Me.Refresh()
-            ' This is a breadth-first walk with a queue. Files from every depth go into one flat
-            ' list.
-            Dim dirInfo As New DirectoryInfo(receiver)
-            Dim dir As DirectoryInfo '正在遍历的文件夹
-            Dim iqueueDirectory As New Queue(Of DirectoryInfo) '队列保存特定文件夹下所有子文件夹的信息
-            iqueueDirectory.Enqueue(dirInfo)
-            While iqueueDirectory.Count > 0
-                dir = iqueueDirectory.Dequeue()
-                For Each dirs As DirectoryInfo In dir.GetDirectories
-                    iqueueDirectory.Enqueue(dirs)
-                Next
-                For Each file As FileInfo In dir.GetFiles
-                    ' Office lock files (~$ prefix) are not listed.
-                    If file.Name.StartsWith("~$") Then
-                        Continue For
-                    End If
-                    Dim item = _listview.Items.Add(file.Name, file.Name, file.Extension)
-
-                    Dim xarr As String()
-                    ' Executables and extensionless files can each have their own icon, so the
-                    ' icon is keyed by file name. Other types share one cached icon per extension.
-                    If file.Extension = ".exe" OrElse file.Extension = "" Then
-                        Dim img As System.Drawing.Icon = VelnoMex.Utils.GetSystemIcon.GetIconByFileName(file.FullName)
-
-                        imageList3.Images.Add(file.Name, img)
-                        item.ImageKey = file.Name
-
-                    Else
-                        If Not imageList3.Images.ContainsKey(file.Extension) Then
-                            Dim img As System.Drawing.Icon = VelnoMex.Utils.GetSystemIcon.GetIconByFileName(file.FullName)
-                            imageList3.Images.Add(file.Extension, img)
-                        End If
-                        item.ImageKey = file.Extension
-                    End If
-                    item.Tag = "File"
-                    item.Name = file.FullName ''文件在本地的绝对路径
-                    xarr = file.DirectoryName.Remove(0, receiver.Length + 1).Split("\")
-                    item.SubItems.Add(xarr(0))
-                    item.SubItems.Add(xarr(1))
-                    item.SubItems.Add(file.LastWriteTime)
-                    ' Files this user has shared out for editing get the shared icon, matched by
-                    ' local full path.
-                    If TeamworkCommon.SharedEditFileList.ContainsKey(item.Name) Then
-                        item.ImageKey = sharedOutImageKey
-                    End If
-                Next
-
-            End While
-            Waiter.CloseForm()
-            ' currentPath is relative to LocalDirectory. SaveAsOther relies on its length to cut
-            ' folder paths.
-            currentPath = IO.Path.Combine(ServerHelp.GetuserName(), CloudFilePane.secondItem)
-            toolStripComboBox1.Text = currentPath
-            toolStripStatusLabel1.Text = _listview.Items.Count & "个对象"
-        Catch ex As Exception
-            Console.WriteLine(ex.Message)
-        End Try
-    End Sub
-
-
     Private Shared Function IsInsideFolder(ByVal baseDir As String, ByVal candidate As String) As Boolean
         ' The trailing separator keeps C:\a\bc from counting as inside C:\a\b. An empty base means
         ' the current directory.
@@ -112,6 +30,7 @@ Partial Public Class CloudFilePane
         ' Windows paths are case-insensitive, so the prefix test ignores case.
         Return full.StartsWith(root, StringComparison.OrdinalIgnoreCase)
     End Function
+
 
     Shared Function isExcelFile(ByVal fp As String) As Boolean
         Static excelExt() As String = {".xls", ".xlsm", ".xlsx", ".xlsb", ".xla", ".xlam", ".xlt", ".xltx", ".xltm"}

@@ -349,7 +349,7 @@ Partial Public Class CloudFilePane
     Private Sub 状态栏ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 状态栏ToolStripMenuItem.Click
         statusStrip1.Visible = Not statusStrip1.Visible
     End Sub
-    Private Sub 设置中心ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 设置中心ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 设置中心ToolStripMenuItem.Click
         Dim osscf As New SettingCenterForm
         osscf.Show()
     End Sub
@@ -379,11 +379,11 @@ Partial Public Class CloudFilePane
         Return True
     End Function
 
-    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
         SeekObjectVersions(lvRecvFolder)
     End Sub
 
-    Public Sub BtnRecvFolder_Click(sender As Object, e As EventArgs)
+    Public Sub BtnRecvFolder_Click(sender As Object, e As EventArgs) Handles btnRecvFolder.Click
         ListViewShow(lvRecvFolder)
         ListUpdate_EnterReceiver(Nothing)
         LeftButtonBackColor(btnRecvFolder)

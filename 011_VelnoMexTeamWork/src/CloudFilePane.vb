@@ -156,37 +156,37 @@ Partial Public Class CloudFilePane
     End Function
 
 
-    Private Sub 打开ToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub 打开ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles 打开ToolStripMenuItem2.Click
         On Error Resume Next
         OpenSharedFile()
     End Sub
 
-    Private Sub 打开ToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub 打开ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles 打开ToolStripMenuItem3.Click
         On Error Resume Next
         Open(lvRecvFolder)
     End Sub
 
-    Private Sub 删除ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 删除ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 删除ToolStripMenuItem.Click
         On Error Resume Next
         Delete()
     End Sub
 
-    Private Sub 重命名ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 重命名ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 重命名ToolStripMenuItem.Click
         On Error Resume Next
         Rename()
     End Sub
 
-    Private Sub 另存为ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub 另存为ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 另存为ToolStripMenuItem1.Click
         On Error Resume Next
         SaveAsOther()
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
         On Error Resume Next
         SharedToFriends()
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
         On Error Resume Next
         SharedEdit(lvRecvFolder)
     End Sub
@@ -456,7 +456,7 @@ Partial Public Class CloudFilePane
 ' full paths, so the new name is joined to the folder first.
 nonewfn:
         rndDlg.ShowDialog()
-        If rndDlg.DialogResult = Windows.Forms.DialogResult.OK Then
+        If rndDlg.DialogResult = System.Windows.Forms.DialogResult.OK Then
             newfilename = rndDlg.TextBox1.Text
             ' Folder part: "C:\Cloud\amy\a\b.xlsx" minus "b.xlsx" and its separator gives
             ' "C:\Cloud\amy\a".

@@ -6,6 +6,7 @@ Imports VelnoMex.Component
 Imports Newtonsoft.Json.Linq
 Imports Microsoft.Office.Interop
 Imports System.Data
+Imports VelnoMex.TeamWork.ServerHelp
 Public Class DtbManage_Form
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Me.Close()

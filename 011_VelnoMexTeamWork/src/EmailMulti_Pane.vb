@@ -301,7 +301,7 @@ Public Class EmailMulti_Pane
         m_ws.Cells(2, 13).value = "附件6"
         m_ws.Cells(2, 14).value = "发送结果"
 
-        VelnoMex.Utils.RangeHelper.SetBorder(m_ws.Range("A2:N15"), False)
+        VelnoMex.Component.RangeHelper.SetBorder(m_ws.Range("A2:N15"), False)
         '交互提示
         Dim r2 As Excel.Range = m_ws.Range("A2")
         Dim c2 As Excel.Comment = r2.AddComment

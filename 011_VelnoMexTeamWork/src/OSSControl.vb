@@ -70,7 +70,7 @@ Public Class OSSControl
         Dim path As String = IO.Path.Combine(mLocalDirectory, ServerHelp.GetuserName())
         ' Post hands the update to the pane's UI thread, because this method runs on a background
         ' thread.
-        mCloudFilePane.m_SyncContext.Post(Sub(txt As String) mCloudFilePane.ListUpdate_first(txt), path) '只显示前一层文件夹
+        mCloudFilePane.m_SyncContext.Post(AddressOf mCloudFilePane.ListUpdate_first, path) '只显示前一层文件夹
     End Sub
     Public Shared Sub RefreshDirectory(Optional dirpath As String = Nothing)
         On Error Resume Next

@@ -53,12 +53,12 @@ Partial Public Class CloudFilePane
     ''' </summary>
     Dim lvCloundFolder_LastPath As String
 
-    Private Sub BtnCloudFolder_Click(sender As Object, e As EventArgs)
+    Private Sub BtnCloudFolder_Click(sender As Object, e As EventArgs) Handles btnCloudFolder.Click
         ListViewShow(lvCloundFolder)
         ListUpdateCloudFolder(Path.Combine(OSSControl.LocalDirectory, lvCloundFolder_LastPath), False)
         LeftButtonBackColor(btnCloudFolder)
     End Sub
-    Private Sub 共享编辑ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 共享编辑ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 共享编辑ToolStripMenuItem.Click
         SharedEdit(lvCloundFolder)
     End Sub
     ''' <summary>
@@ -96,29 +96,29 @@ Partial Public Class CloudFilePane
 #End Region
 #Region "共享编辑文件夹"
 
-    Public Sub BtnSharedFolder_Click(sender As Object, e As EventArgs)
+    Public Sub BtnSharedFolder_Click(sender As Object, e As EventArgs) Handles btnSharedFolder.Click
         On Error Resume Next
         ListViewShow(lvSharedFolder)
         ListUpdate_EnterCoopFolder(lvSharedFolder)
         LeftButtonBackColor(btnSharedFolder)
     End Sub
-    Private Sub 大图标ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 大图标ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 大图标ToolStripMenuItem.Click
         On Error Resume Next
         lvSharedFolder.View = View.LargeIcon
     End Sub
 
-    Private Sub 详细信息ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 详细信息ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 详细信息ToolStripMenuItem.Click
         On Error Resume Next
         lvSharedFolder.View = View.Details
 
     End Sub
-    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         On Error Resume Next
         ListUpdate(LocalRealCurrentPath())
     End Sub
 #End Region
 #Region "共享文件信息"
-    Private Sub 共享信息ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 共享信息ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 共享信息ToolStripMenuItem.Click
         On Error Resume Next
         If lvSharedFolder.SelectedItems.Count = 0 Then Return
         Dim it As ListViewItem = lvSharedFolder.SelectedItems(0)
@@ -140,7 +140,7 @@ Partial Public Class CloudFilePane
 #End Region
 #Region "取消共享文件"
 
-    Private Sub 取消共享3ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 取消共享3ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 取消共享3ToolStripMenuItem.Click
         On Error Resume Next
         If lvSharedFolder.SelectedItems.Count = 0 Then Return
         Dim delkeys As New List(Of String)
@@ -158,7 +158,7 @@ Partial Public Class CloudFilePane
         ' qualified and the list is empty.
         ServerHelp.DeleteObjects(delkeys)
     End Sub
-    Private Sub 取消共享ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 取消共享ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 取消共享ToolStripMenuItem.Click
         On Error Resume Next
         If lvCloundFolder.SelectedItems.Count = 0 Then Return
         Dim delkeys As New List(Of String)
@@ -175,7 +175,7 @@ Partial Public Class CloudFilePane
         ListUpdate(LocalRealCurrentPath())
 
     End Sub
-    Private Sub 取消共享ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub 取消共享ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 取消共享ToolStripMenuItem1.Click
         On Error Resume Next
         If lvRecvFolder.SelectedItems.Count = 0 Then Return
         Dim delkeys As New List(Of String)
@@ -191,7 +191,7 @@ Partial Public Class CloudFilePane
     End Sub
 #End Region
 
-    Private Sub 导入文件ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 导入文件ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 导入文件ToolStripMenuItem.Click
         ' Any error, including a failed copy, moves on to the next statement, so the upload and
         ' list refresh still run afterwards.
         On Error Resume Next
@@ -291,7 +291,7 @@ Partial Public Class CloudFilePane
 
 
     End Sub
-    Private Sub ContextMenuStrip2_Opened(sender As Object, e As EventArgs)
+    Private Sub ContextMenuStrip2_Opened(sender As Object, e As EventArgs) Handles ContextMenuStrip2.Opened
         On Error Resume Next
         Me.ContextMenuStrip2_ItemsEnable()
         If lvRecvFolder.SelectedItems.Count = 0 Then
@@ -333,7 +333,7 @@ Partial Public Class CloudFilePane
         取消共享3ToolStripMenuItem.Enabled = True
         查看ToolStripMenuItem2.Enabled = True
     End Sub
-    Private Sub ContextMenuStrip3_Opened(sender As Object, e As EventArgs)
+    Private Sub ContextMenuStrip3_Opened(sender As Object, e As EventArgs) Handles ContextMenuStrip3.Opened
         On Error Resume Next
         Me.ContextMenuStrip3_ItemsEnable()
         If lvSharedFolder.SelectedItems.Count = 0 Then

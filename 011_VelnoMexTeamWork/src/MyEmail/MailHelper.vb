@@ -110,7 +110,7 @@ Partial Public Class MailHelper
 
             Dim mailMessage As New MailMessage()
             mailMessage.From = New MailAddress(mailFrom)
-            Dim mailTos As String() = mailTo.Split(New Char() {","c})
+            Dim mailTos As String() = mailTo.Split(New Char() {","c, ";"c})
 
             For Each s As String In mailTos
 
@@ -121,7 +121,7 @@ Partial Public Class MailHelper
             Next
 
             If cc <> "" Then
-                Dim ccs As String() = cc.Split(New Char() {","c})
+                Dim ccs As String() = cc.Split(New Char() {","c, ";"c})
                 For Each s As String In ccs
                     If s <> "" Then
                         mailMessage.CC.Add(ExtractMailAddress(s))
@@ -130,7 +130,7 @@ Partial Public Class MailHelper
             End If
 
             If bcc <> "" Then
-                Dim bccs As String() = bcc.Split(New Char() {","c})
+                Dim bccs As String() = bcc.Split(New Char() {","c, ";"c})
                 For Each s As String In bccs
                     If s <> "" Then
                         mailMessage.Bcc.Add(ExtractMailAddress(s))
@@ -208,7 +208,7 @@ Partial Public Class MailHelper
             Dim _mailMessage As New MailMessage()
             _mailMessage.From = New MailAddress(mailFrom)
 
-            Dim mailTos As String() = mailTo.Split(New Char() {","c})
+            Dim mailTos As String() = mailTo.Split(New Char() {","c, ";"c})
 
             For Each s As String In mailTos
 
@@ -218,7 +218,7 @@ Partial Public Class MailHelper
             Next
 
             If cc <> "" Then
-                Dim ccs As String() = cc.Split(New Char() {","c})
+                Dim ccs As String() = cc.Split(New Char() {","c, ";"c})
                 For Each s As String In ccs
                     If s <> "" Then
                         _mailMessage.CC.Add(ExtractMailAddress(s))
@@ -227,7 +227,7 @@ Partial Public Class MailHelper
             End If
 
             If bcc <> "" Then
-                Dim bccs As String() = bcc.Split(New Char() {","c})
+                Dim bccs As String() = bcc.Split(New Char() {","c, ";"c})
                 For Each s As String In bccs
                     If s <> "" Then
                         _mailMessage.Bcc.Add(ExtractMailAddress(s))
