@@ -74,8 +74,8 @@ Public Class Textbox_rng
         On Error Resume Next
         If r IsNot Nothing Then
             Range0 = If(_AllowOneCell, r.Cells(1, 1), r)
-            TextBox1.Text = RngAddress(Range0)
             Sheet0 = Range0.Worksheet
+            TextBox1.Text = RngAddress(Range0)
         Else
             Range0 = Nothing
             TextBox1.Text = ""
@@ -107,6 +107,8 @@ Public Class Textbox_rng
         ElseIf _AddressStyle = RangeAddressStyle.WbWsRange Then
             Dim wb As Excel.Workbook = a.Worksheet.Parent
             strRet = "[" & wb.Name & "]" & Sheet0.Name & "!" & str
+        Else
+            strRet = str
         End If
         Return strRet
     End Function
