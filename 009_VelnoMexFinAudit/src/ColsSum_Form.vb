@@ -11,15 +11,14 @@ Public Class ColsSum_Form
     Inherits VelnoMex.Component.MyForm
 
     Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
-    Friend WithEvents RadioButton1 As New RadioButton With {.Location = New Point(20, 70), .AutoSize = True, .Text = "写入公式", .Checked = True}
-    Friend WithEvents RadioButton2 As New RadioButton With {.Location = New Point(130, 70), .AutoSize = True, .Text = "写入数值"}
+    Friend WithEvents CheckBox1 As New CheckBox With {.Location = New Point(20, 70), .AutoSize = True, .Text = "写入数值（不写公式）"}
     Friend WithEvents Button1 As New Button With {.Location = New Point(13, 110), .Size = New Size(116, 41), .Text = "确定"}
     Friend WithEvents Button2 As New Button With {.Location = New Point(173, 110), .Size = New Size(116, 41), .Text = "退出"}
 
     Public Sub New()
         Text = "多列求和"
         ClientSize = New Size(310, 170)
-        Controls.AddRange({New Label With {.Text = "求和区域：", .Location = New Point(13, 10), .AutoSize = True}, Textbox_rng1, RadioButton1, RadioButton2, Button1, Button2})
+        Controls.AddRange({New Label With {.Text = "求和区域：", .Location = New Point(13, 10), .AutoSize = True}, Textbox_rng1, CheckBox1, Button1, Button2})
     End Sub
 
     Private Sub ColsSum_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -41,7 +40,7 @@ Public Class ColsSum_Form
         Backup.Backup_Rng(totalRow)
         For j As Integer = 1 To rng.Columns.Count
             Dim col As Range = rng.Columns(j)
-            If RadioButton1.Checked Then
+            If Not CheckBox1.Checked Then
                 totalRow.Cells(1, j).Formula = "=SUM(" & col.Address(False, False) & ")"
             Else
                 totalRow.Cells(1, j).Value = GLB.xlApp.WorksheetFunction.Sum(col)

@@ -13,8 +13,7 @@ Public Class Fin_AnJie
     Friend WithEvents TextBox_Money As New TextBox With {.Location = New Point(120, 15), .Size = New Size(120, 26), .Text = "1000000"}
     Friend WithEvents TextBox_Rate As New TextBox With {.Location = New Point(120, 50), .Size = New Size(120, 26), .Text = "4.9"}
     Friend WithEvents TextBox_Years As New TextBox With {.Location = New Point(120, 85), .Size = New Size(120, 26), .Text = "30"}
-    Friend WithEvents RadioButton1 As New RadioButton With {.Location = New Point(20, 120), .AutoSize = True, .Text = "等额本息", .Checked = True}
-    Friend WithEvents RadioButton2 As New RadioButton With {.Location = New Point(130, 120), .AutoSize = True, .Text = "等额本金"}
+    Friend WithEvents CheckBox1 As New CheckBox With {.Location = New Point(20, 120), .AutoSize = True, .Text = "等额本金（不选为等额本息）"}
     Friend WithEvents Button1 As New Button With {.Location = New Point(13, 155), .Size = New Size(116, 41), .Text = "确定"}
     Friend WithEvents Button2 As New Button With {.Location = New Point(173, 155), .Size = New Size(116, 41), .Text = "退出"}
 
@@ -24,7 +23,7 @@ Public Class Fin_AnJie
         Controls.AddRange({New Label With {.Text = "贷款总额(元)：", .Location = New Point(13, 18), .AutoSize = True}, TextBox_Money,
                            New Label With {.Text = "年利率(%)：", .Location = New Point(13, 53), .AutoSize = True}, TextBox_Rate,
                            New Label With {.Text = "贷款年限：", .Location = New Point(13, 88), .AutoSize = True}, TextBox_Years,
-                           RadioButton1, RadioButton2, Button1, Button2})
+                           CheckBox1, Button1, Button2})
     End Sub
 
     ''' <summary>
@@ -65,7 +64,7 @@ Public Class Fin_AnJie
         If wb Is Nothing Then wb = GLB.xlApp.Workbooks.Add()
         Dim ws As Worksheet = wb.Worksheets.Add(, wb.Worksheets(wb.Worksheets.Count))
         ws.Name = WorkSheetHelper.GetNearlyValidWsName(wb, "按揭还款表")
-        ws.Range("A1").Resize(months + 1, 5).Value = Schedule(money, rate, months, RadioButton1.Checked)
+        ws.Range("A1").Resize(months + 1, 5).Value = Schedule(money, rate, months, Not CheckBox1.Checked)
         Me.Close()
     End Sub
 

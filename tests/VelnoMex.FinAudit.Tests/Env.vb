@@ -36,6 +36,13 @@ Module Env
         End Try
     End Sub
 
+    ''' <summary>Selects r as the user would: its workbook and sheet come to the front first.</summary>
+    Sub Sel(r As Excel.Range)
+        DirectCast(r.Worksheet.Parent, Excel.Workbook).Activate()
+        r.Worksheet.Activate()
+        r.Select()
+    End Sub
+
     ''' <summary>Answers Excel's InputBox with the given address.</summary>
     Sub AnswerInputBox(address As String)
         Excel.ApplicationClass.InputBoxHandler = Function(p, t, d) address
@@ -51,6 +58,12 @@ Module Env
         Dim t = GetType(VelnoMex.FinAudit.Main).Assembly.GetType("VelnoMex.FinAudit." & moduleName, True)
         Return t.GetMethod(method, Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, args)
     End Function
+
+    ''' <summary>Puts r into the form's first range box (rng01 or Textbox_rng1), as the user would pick it.</summary>
+    Sub SetBox(form As Object, r As Excel.Range)
+        Dim p = If(form.GetType().GetProperty("rng01", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public), form.GetType().GetProperty("Textbox_rng1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public))
+        If p IsNot Nothing Then DirectCast(p.GetValue(form), VelnoMex.Component.Textbox_rng).SetRange(r)
+    End Sub
 
     Sub Click(form As Object, name As String)
         Ctl(Of Button)(form, name).PerformClick()

@@ -22,7 +22,7 @@ Public Class FinanceTests
         Next
         ' 正负转换 from its control: the licence gate shows its dialog, the tool still runs.
         ws.Range("A1:A2").Value = New Object(,) {{5}, {-3}}
-        ws.Range("A1:A2").Select()
+        Sel(ws.Range("A1:A2"))
         Dismissing(Sub() plugin.Btn_Action("btnAudit_act", New Ctl("btn_ChangeSign")))
         Assert.Equal(-5.0, CDbl(ws.Range("A1").Value))
         Assert.Equal(3.0, CDbl(ws.Range("A2").Value))
@@ -65,19 +65,21 @@ Public Class FinanceTests
     Public Sub NumbersToCapitalAmountsAndBack()
         Dim ws = NewSheet()
         ws.Range("A1:A3").Value = New Object(,) {{1234.5}, {100}, {10005.07}}
-        ws.Range("A1:A3").Select()
+        Sel(ws.Range("A1:A3"))
         AnswerInputBox("B1")
         Using f As New Fin_NumToMoney_Form
             f.Show()
+            SetBox(f, ws.Range("A1:A3"))
             Click(f, "Button1")
         End Using
         Assert.Equal("壹仟贰佰叁拾肆元伍角", ws.Range("B1").Value)
         Assert.Equal("壹佰元整", ws.Range("B2").Value)
         Assert.Equal("壹万零伍元零柒分", ws.Range("B3").Value)
-        ws.Range("B1:B3").Select()
+        Sel(ws.Range("B1:B3"))
         AnswerInputBox("C1")
         Using f As New Fin_MoneyToNum_Form
             f.Show()
+            SetBox(f, ws.Range("B1:B3"))
             Click(f, "Button1")
         End Using
         Assert.Equal(1234.5, CDbl(ws.Range("C1").Value), 6)
@@ -88,10 +90,11 @@ Public Class FinanceTests
     Public Sub TextAmountsToNumbers()
         Dim ws = NewSheet()
         ws.Range("A1:A2").Value = New Object(,) {{"一百二十三"}, {"三千零五"}}
-        ws.Range("A1:A2").Select()
+        Sel(ws.Range("A1:A2"))
         AnswerInputBox("B1")
         Using f As New Fin_StrToNum_Form
             f.Show()
+            SetBox(f, ws.Range("A1:A2"))
             Click(f, "Button1")
         End Using
         Assert.Equal(123.0, CDbl(ws.Range("B1").Value))
@@ -102,10 +105,11 @@ Public Class FinanceTests
     Public Sub NumbersToEnglishAmounts()
         Dim ws = NewSheet()
         ws.Range("A1").Value = 21.5
-        ws.Range("A1").Select()
+        Sel(ws.Range("A1"))
         AnswerInputBox("B1")
         Using f As New Fin_NumToEMoney_Form
             f.Show()
+            SetBox(f, ws.Range("A1"))
             Click(f, "Button1")
         End Using
         Assert.Contains("Twenty One", CStr(ws.Range("B1").Value))
