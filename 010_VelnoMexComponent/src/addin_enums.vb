@@ -22,9 +22,12 @@ Public Enum RangeAddressStyle
     Absolute
     A1
     TwoTextbox
-    Relative
     A1_Row_Column
     Both
+    ''' <summary>
+    ''' 相对地址（与 Range 相同，如 A1:B2）
+    ''' </summary>
+    Relative = Range
 End Enum
 
 Public Enum WriteRngFmt
