@@ -1,0 +1,63 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+Imports Excel = Microsoft.Office.Interop.Excel
+
+''' <summary>002's tool forms and panes, opened as the program opens them (past the ribbon's licence gate).</summary>
+<Collection("AddIn")>
+Public Class Part002Tests
+    Private ReadOnly f As AddInFixture
+
+    Public Sub New(fixture As AddInFixture)
+        f = fixture
+    End Sub
+
+    ''' <summary>A control (Friend WithEvents) of a form.</summary>
+    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
+        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
+    End Function
+
+    Private Shared Sub SetRange(frm As Object, box As String, rng As Excel.Range)
+        CallByName(Ctl(Of Object)(frm, box), "SetRange", CallType.Method, rng)
+    End Sub
+
+    <Fact>
+    Public Sub BankIDHidePartMasksTheMiddle()
+        Dim ws = f.NewSheet("11010519491231002X", "1234")
+        Using frm As New Global.VelnoMex.BankIDHidePart_Form()
+            frm.Show()
+            SetRange(frm, "Textbox_rng1", ws.Range("A1:A2"))
+            Ctl(Of RadioButton)(frm, "rbMid8").Checked = True
+            Ctl(Of Button)(frm, "Button1").PerformClick()
+        End Using
+        Assert.Equal("1101**********002X", CStr(ws.Range("A1").Value))
+        Assert.Equal(1234.0, CDbl(ws.Range("A2").Value))
+    End Sub
+
+    <Fact>
+    Public Sub ClearNTimeKeepsOnlyTimesOfDay()
+        Dim ws = f.NewSheet(0.25, 5, "abc")
+        Using frm As New Global.VelnoMex.ClearNTime_Form()
+            frm.Show()
+            SetRange(frm, "Textbox_rng1", ws.Range("A1:A3"))
+            Ctl(Of Button)(frm, "Button1").PerformClick()
+        End Using
+        Assert.Equal(0.25, CDbl(ws.Range("A1").Value))
+        Assert.True(String.IsNullOrEmpty(CStr(ws.Range("A2").Value)))
+        Assert.True(String.IsNullOrEmpty(CStr(ws.Range("A3").Value)))
+    End Sub
+
+    <Fact>
+    Public Sub TextReplaceSpaceTabTurnsLineBreaksIntoBlanks()
+        Dim ws = f.NewSheet("a" & vbLf & "b", "c")
+        Using frm As New Global.VelnoMex.TextReplace_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+            Ctl(Of RadioButton)(frm, "rdNextLineToBlank").Checked = True
+            SetRange(frm, "tbRngSpace", ws.Range("A1:A2"))
+            Ctl(Of Button)(frm, "btnOkSpace").PerformClick()
+        End Using
+        Assert.Equal("a b", CStr(ws.Range("A1").Value))
+        Assert.Equal("c", CStr(ws.Range("A2").Value))
+    End Sub
+End Class
