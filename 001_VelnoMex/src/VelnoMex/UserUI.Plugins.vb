@@ -5,7 +5,8 @@ Namespace VelnoMex
     ''' Ribbon callbacks of the plug-ins' controls. A plug-in's controls sit in a group (or tab) of
     ''' the ribbon XML whose tag names the plug-in as "dll|type", e.g.
     ''' tag="VelnoMex.AITool.dll|VelnoMex.AITool.Main"; each callback hands the control on to that
-    ''' plug-in through PluginInvoker, which loads and starts it on first use.
+    ''' plug-in through PluginInvoker, which loads and starts it on first use. As in UserUI's other
+    ''' callbacks, a failure (a plug-in not installed) is skipped: the control then reads as hidden.
     ''' </summary>
     Partial Public Class UserUI
         Private Shared Function PluginOf(ByVal control As Office.IRibbonControl) As String()
@@ -25,46 +26,55 @@ Namespace VelnoMex
         End Function
 
         Public Sub Plugin_Btn_Action(control As Office.IRibbonControl)
+            On Error Resume Next
             Dim p As String() = PluginOf(control)
             PluginInvoker.Btn_Action(p(0), p(1), control)
         End Sub
 
         Public Sub Plugin_TglBtn_Action(control As Office.IRibbonControl, pressed As Boolean)
+            On Error Resume Next
             Dim p As String() = PluginOf(control)
             PluginInvoker.TglBtn_Action(p(0), p(1), control, pressed)
         End Sub
 
         Public Function Plugin_GetPressed_Action(control As Office.IRibbonControl) As Boolean
+            On Error Resume Next
             Dim p As String() = PluginOf(control)
             Return PluginInvoker.GetPressed_Action(p(0), p(1), control)
         End Function
 
         Public Function Plugin_GetImage_Action(control As Office.IRibbonControl) As Bitmap
+            On Error Resume Next
             Dim p As String() = PluginOf(control)
             Return PluginInvoker.GetImage_Action(p(0), p(1), control)
         End Function
 
         Public Function Plugin_GetVisible_Action(control As Office.IRibbonControl) As Boolean
+            On Error Resume Next
             Dim p As String() = PluginOf(control)
             Return PluginInvoker.GetVisible_Action(p(0), p(1), control)
         End Function
 
         Public Function Plugin_GetEnabled_Action(control As Office.IRibbonControl) As Boolean
+            On Error Resume Next
             Dim p As String() = PluginOf(control)
             Return PluginInvoker.GetEnabled_Action(p(0), p(1), control)
         End Function
 
         Public Function Plugin_GetLabel_Action(control As Office.IRibbonControl) As String
+            On Error Resume Next
             Dim p As String() = PluginOf(control)
             Return PluginInvoker.GetLabel_Action(p(0), p(1), control)
         End Function
 
         Public Function Plugin_GetContent_Action(control As Office.IRibbonControl) As String
+            On Error Resume Next
             Dim p As String() = PluginOf(control)
             Return PluginInvoker.GetContent_Action(p(0), p(1), control)
         End Function
 
         Public Function Plugin_GetSupertip_Action(control As Office.IRibbonControl) As String
+            On Error Resume Next
             Dim p As String() = PluginOf(control)
             Return PluginInvoker.GetSupertip_Action(p(0), p(1), control)
         End Function
