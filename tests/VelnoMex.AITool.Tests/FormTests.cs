@@ -81,6 +81,26 @@ namespace VelnoMex.AITool.Tests
         }
 
         [Fact]
+        public void ExtractForm_PreviewsTheServicesAnswers_AndExportsThem()
+        {
+            var ws = Env.NewSheet();
+            ws.Range["A1"].Value2 = "订单123";
+            ws.Range["A2"].Value2 = "订单456";
+            using (var form = new AI_TextExtract_Form())
+            {
+                Env.Get<Textbox_rng>(form, "tbRng").Init(ws.Range["A1:A2"]);
+                Env.Get<TextBox>(form, "tbRule").Text = "订单号";
+                System.Threading.Tasks.Task.Run(() => form.PreviewAsync()).Wait();
+                var dgv = Env.Get<DataGridView>(form, "dgv");
+                Assert.Equal("订单456", dgv.Rows[1].Cells[0].Value);
+                Excel.ApplicationClass.InputBoxHandler = (p, t, d) => "$C$1";
+                Env.Call(form, "Export");
+            }
+            Assert.Equal("订单123", ws.Range["C1"].Value2);
+            Assert.Equal("订单456", ws.Range["C2"].Value2);
+        }
+
+        [Fact]
         public void ChartReport_SavesTheServicesAnalysisAsHtml()
         {
             Env.NewSheet();
