@@ -60,4 +60,53 @@ Public Class Part002Tests
         Assert.Equal("a b", CStr(ws.Range("A1").Value))
         Assert.Equal("c", CStr(ws.Range("A2").Value))
     End Sub
+    <Fact>
+    Public Sub AddMinusDivMultiAddsTheAnsweredNumber()
+        Dim ws = f.NewSheet(1, 2, "x")
+        Excel.ApplicationClass.InputBoxHandler = Function(prompt As String, title As String, def As String) "10"
+        Try
+            f.Run("XSABc4pE2nB4hewgxB.m_AuxAddMinusDivMulti", "AddValue")
+        Finally
+            Excel.ApplicationClass.InputBoxHandler = Nothing
+        End Try
+        Assert.Equal(11.0, CDbl(ws.Range("A1").Value))
+        Assert.Equal(12.0, CDbl(ws.Range("A2").Value))
+        Assert.Equal("x", CStr(ws.Range("A3").Value))
+    End Sub
+
+    <Fact>
+    Public Sub NavigationPaneListsTheSheetsAndActivatesOne()
+        Dim ws = f.NewSheet(1)
+        Dim wb As Excel.Workbook = ws.Parent
+        Dim second As Excel.Worksheet = wb.Worksheets.Add(After:=ws)
+        second.Name = "Second"
+        ws.Activate()
+        f.Run("si2RIMN008djwgsVIV2.NavPaneManager", "SetNavPaneVisible", True)
+        Dim pane = f.AddIn.CustomTaskPanes.Cast(Of Object)().Last(Function(p) p.Control.GetType().Name = "navPane")
+        Assert.True(CBool(pane.Visible))
+        Dim tree = Ctl(Of TreeView)(pane.Control, "tvSheets")
+        Dim node = tree.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = wb.Name).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Second")
+        node.Tag.Activate()
+        Assert.Equal("Second", CStr(f.App.ActiveSheet.Name))
+        f.Run("si2RIMN008djwgsVIV2.NavPaneManager", "SetNavPaneVisible", False)
+        Assert.False(CBool(pane.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub CellMapPaneShowsTheCellOnEverySheet()
+        Dim ws = f.NewSheet(7)
+        Dim wb As Excel.Workbook = ws.Parent
+        Dim other As Excel.Worksheet = wb.Worksheets.Add(After:=ws)
+        other.Range("A1").Value = 9
+        ws.Activate()
+        ws.Range("A1").Select()
+        f.Run("CellMap.Module_CellMap", "ShowCellMapVisible", True)
+        ws.Range("A1").Select()
+        Dim pane = f.AddIn.CustomTaskPanes.Cast(Of Object)().Last(Function(p) p.Control.GetType().Name = "CellMapPanel")
+        Dim lv = Ctl(Of ListView)(pane.Control, "lvMap")
+        Dim texts = lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).ToList()
+        Assert.Contains("7", texts)
+        Assert.Contains("9", texts)
+        f.Run("CellMap.Module_CellMap", "ShowCellMapVisible", False)
+    End Sub
 End Class
