@@ -1,6 +1,7 @@
 Imports System.Web
 
 Public Class Main
+    Implements VelnoMex.Constant.IRibbonPlugin, VelnoMex.Constant.IPlugin
 
     '1.**********************************************************************
     Public Sub New()
@@ -26,6 +27,75 @@ Public Class Main
         End If
         Return ret
     End Function
+
+#Region "IPlugin / IRibbonPlugin"
+    Private Sub IPlugin_Startup() Implements VelnoMex.Constant.IPlugin.Startup
+        Startup()
+    End Sub
+
+    Private Sub IPlugin_Shutdown() Implements VelnoMex.Constant.IPlugin.Shutdown
+        Shutdown()
+    End Sub
+
+    Public Sub HotKey_Action(funName As String, tag As String) Implements VelnoMex.Constant.IPlugin.HotKey_Action
+    End Sub
+
+    Public Sub RightBar_Action(funName As String) Implements VelnoMex.Constant.IPlugin.RightBar_Action
+    End Sub
+
+    ''' <summary>
+    ''' Each ribbon action goes to the CallBack method named by callbackName. When the add-in hands
+    ''' on a generic name (its Plugin_*_Action callbacks), the control's own attribute in this
+    ''' plug-in's ribbon XML (onAction, getImage, ...) names the CallBack method.
+    ''' </summary>
+    Private Shared Function Forward(callbackName As String, attribute As String, ParamArray args() As Object) As Object
+        Dim m = GetType(CallBack).GetMethod(callbackName)
+        If m Is Nothing Then
+            Dim control = CType(args(0), Microsoft.Office.Core.IRibbonControl)
+            Dim el = System.Xml.Linq.XDocument.Parse(GetCustomUI()).Descendants().FirstOrDefault(Function(x) CStr(x.Attribute("id")) = control.Id)
+            Dim name = If(el Is Nothing, Nothing, CStr(el.Attribute(attribute)))
+            If name Is Nothing Then Return Nothing
+            m = GetType(CallBack).GetMethod(name)
+        End If
+        Return m.Invoke(Nothing, args)
+    End Function
+
+    Public Sub Btn_Action(callbackName As String, control As Microsoft.Office.Core.IRibbonControl) Implements VelnoMex.Constant.IRibbonPlugin.Btn_Action
+        Forward(callbackName, "onAction", control)
+    End Sub
+
+    Public Function GetPressed_Action(callbackName As String, control As Microsoft.Office.Core.IRibbonControl) As Boolean Implements VelnoMex.Constant.IRibbonPlugin.GetPressed_Action
+        Return CBool(If(Forward(callbackName, "getPressed", control), False))
+    End Function
+
+    Public Sub TglBtn_Action(callbackName As String, control As Microsoft.Office.Core.IRibbonControl, pressed As Boolean) Implements VelnoMex.Constant.IRibbonPlugin.TglBtn_Action
+        Forward(callbackName, "onAction", control, pressed)
+    End Sub
+
+    Public Function GetImage_Action(callbackName As String, control As Microsoft.Office.Core.IRibbonControl) As Bitmap Implements VelnoMex.Constant.IRibbonPlugin.GetImage_Action
+        Return Forward(callbackName, "getImage", control)
+    End Function
+
+    Public Function GetVisible_Action(callbackName As String, control As Microsoft.Office.Core.IRibbonControl) As Boolean Implements VelnoMex.Constant.IRibbonPlugin.GetVisible_Action
+        Return CBool(If(Forward(callbackName, "getVisible", control), True))
+    End Function
+
+    Public Function GetEnabled_Action(callbackName As String, control As Microsoft.Office.Core.IRibbonControl) As Boolean Implements VelnoMex.Constant.IRibbonPlugin.GetEnabled_Action
+        Return CBool(If(Forward(callbackName, "getEnabled", control), True))
+    End Function
+
+    Public Function GetLabel_Action(callbackName As String, control As Microsoft.Office.Core.IRibbonControl) As String Implements VelnoMex.Constant.IRibbonPlugin.GetLabel_Action
+        Return CStr(Forward(callbackName, "getLabel", control))
+    End Function
+
+    Public Function GetContent_Action(callbackName As String, control As Microsoft.Office.Core.IRibbonControl) As String Implements VelnoMex.Constant.IRibbonPlugin.GetContent_Action
+        Return CStr(Forward(callbackName, "getContent", control))
+    End Function
+
+    Public Function GetSupertip_Action(callbackName As String, control As Microsoft.Office.Core.IRibbonControl) As String Implements VelnoMex.Constant.IRibbonPlugin.GetSupertip_Action
+        Return CStr(Forward(callbackName, "getSupertip", control))
+    End Function
+#End Region
 
 End Class
 
@@ -66,6 +136,9 @@ Public Class CallBack
                 Dim isFromBtn As Boolean = False
                 Dim IsBigFile As Boolean = False
                 TeamworkCommon.TeamworkFileBeforeSaveEvent(hostWb, isFromBtn, IsBigFile)
+            Case "btn_SharedFile"
+                Dim frm As New SharedFileForm
+                frm.Show()
             Case "btn_Help"
                 System.Diagnostics.Process.Start("http://www.sheettools.example/help/tw/openGuide.html") '网址
         End Select
