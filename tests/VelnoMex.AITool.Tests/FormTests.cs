@@ -26,7 +26,7 @@ namespace VelnoMex.AITool.Tests
             Assert.True(main.GetVisible_Action("", new Ctl("btn_AI_Ask")));
         }
 
-        [Fact(Skip = "waits for 010: RangeAddressStyle.Relative gives no address in Textbox_rng")]
+        [Fact]
         public void AskGuide_WritesTheFormulaIntoTheResultCell()
         {
             var ws = Env.NewSheet();
