@@ -275,7 +275,7 @@ Public Class OSSControl
     Public Shared Sub VersionObjectToLatVersion(objectName As String, versionID As String)
         Try
             Dim client As New OssClient(endpoint, accessKeyId, accessKeySecret, securityToken)
-            Dim req = New CopyObjectRequest(bucketName, objectName, bucketName, objectName)
+            Dim req = New CopyObjectRequest(bucketName, objectName, bucketName, objectName) With {.SourceVersionId = versionID}
             client.CopyObject(req)
         Catch ex As Exception
             Utils.CommHelper.MSGTT("版本文件设置为最新失败" & ex.Message, MsgBoxStyle.OkOnly, "数据助手")

@@ -5,7 +5,7 @@ Imports Newtonsoft.Json
 Imports VelnoMex.Constant
 
 Public Class SendSms_Pane
-    Private smsServerHost As String = "https://api.smsgateway.example"
+    Private smsServerHost As String = If(System.Configuration.ConfigurationManager.AppSettings("TeamWork.SmsHost"), "https://api.smsgateway.example")
     Private Templates As New Dictionary(Of String, String)
     Private Template_Code As New Dictionary(Of String, String)
     Private key As String

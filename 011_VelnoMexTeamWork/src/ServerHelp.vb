@@ -15,8 +15,8 @@ Imports VelnoMex.Utils
 Public Class ServerHelp
 
     Public Shared ReadOnly http As String = "http://"
-    Public Shared ReadOnly webApiHost As String = "svc.example"
-    Public Shared ReadOnly webPageHost As String = "svc.example:88"
+    Public Shared ReadOnly webApiHost As String = If(System.Configuration.ConfigurationManager.AppSettings("TeamWork.WebApiHost"), "svc.example")
+    Public Shared ReadOnly webPageHost As String = If(System.Configuration.ConfigurationManager.AppSettings("TeamWork.WebPageHost"), "svc.example:88")
     Private Shared serverToken As String = ""
 
     ''Desc：get Username
