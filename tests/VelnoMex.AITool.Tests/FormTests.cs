@@ -56,6 +56,11 @@ namespace VelnoMex.AITool.Tests
                 Assert.True(shown.Count == 0, string.Join(" | ", shown));
             }
             Assert.Equal("=FF.AITranslate(B2,\"英文\",0)", (string)ws.Range["C2"].Formula);
+            // 004's worksheet function evaluates it through the v3 stand-in (whose vendor answers with the text given).
+            ExcelDna.Integration.XllLoader.Load((Excel.ApplicationClass)VelnoMex.Constant.GLB.xlApp, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelnoMex.UDF.Dna.dna"));
+            Type.GetType("VelnoMex.UDF.Subform.HttpClientHelper, VelnoMex.UDF.Dna", true).GetField("BaseUrl").SetValue(null, Env.V3.BaseUrl);
+            ws.Range["C2"].Formula = ws.Range["C2"].Formula;
+            Assert.Equal("你好", ws.Range["C2"].Value2);
         }
 
         [Fact]
