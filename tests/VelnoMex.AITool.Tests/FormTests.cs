@@ -114,6 +114,9 @@ namespace VelnoMex.AITool.Tests
                 var path = (string)Env.Call(form, "Query", UserCertHelper.GetLocalUserCert(), "按地区汇总销售额", "[[\"地区\",\"销售额\"],[\"华东\",\"10\"]]");
                 Assert.True(File.Exists(path), path);
                 Assert.Contains("按地区汇总销售额", File.ReadAllText(path));
+                var ws = (Excel.Worksheet)VelnoMex.Constant.GLB.xlApp.ActiveSheet;
+                Env.Call(form, "ShowReport", path, true, ws.Range["E1:H10"]);
+                Assert.Equal(path, ws.Range["E1"].Hyperlinks[1].Address);
             }
         }
     }
