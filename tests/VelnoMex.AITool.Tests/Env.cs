@@ -25,6 +25,8 @@ namespace VelnoMex.AITool.Tests
             if (!ready)
             {
                 GLB.AppPath = Path.Combine(Path.GetTempPath(), "vmx-ai-" + Guid.NewGuid().ToString("N"));
+                // The sign-in and the settings are kept under the user's settings folder: this run gets a folder of its own.
+                Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(GLB.AppPath, "home"));
                 Directory.CreateDirectory(Path.Combine(GLB.AppPath, "Config"));
                 GLB.xlApp = new Excel.ApplicationClass();
                 Vendor = new AIVendors.VendorServer(FreePort());
