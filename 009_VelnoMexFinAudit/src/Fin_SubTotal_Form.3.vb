@@ -82,7 +82,7 @@ Partial Public Class Fin_SubTotal_Form
         Dim beginCol As Integer = ws.UsedRange.Column '第一列
         Dim endCol As Integer = ws.UsedRange.Column + ws.UsedRange.Columns.Count - 1
         Dim maxcol As Integer = ws.UsedRange.Column + ws.UsedRange.Columns.Count - 1
-        Dim isStyle As Boolean = ckStyle.Checked, bkcolor = lblBkColor.BackColor, fcolor = lblColor.BackColor
+        Dim isStyle As Boolean = ckStyle.Checked, bkcolor = ColorTranslator.ToOle(lblBkColor.BackColor), fcolor = ColorTranslator.ToOle(lblColor.BackColor)
         Dim isBold As Boolean = ckBold.Checked, isLean As Boolean = ckLean.Checked
         Dim txtSub As String = If(ckShowTxt.Checked, txtSubTotal.Text, If(TabControl1.SelectedIndex = 2, "本页小计：", "小计："))
         If dType > 1 Then : txtSub = txtTotal.Text : End If

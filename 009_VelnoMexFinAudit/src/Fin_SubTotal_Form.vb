@@ -158,12 +158,12 @@ Partial Public Class Fin_SubTotal_Form
                 End If
             Case 5
                 ' A row marked for totalling cannot also use column 5, so the tick is undone.
-                If c3.Value = True Then
+                If c3.Value = True And c5.Value = True Then
                     c5.Value = False
                 ElseIf c5.Value = True Then
                 End If
             Case 6
-                If c3.Value = True Then
+                If c3.Value = True And c6.Value = True Then
                     c6.Value = False
                 ElseIf c6.Value = True Then
                     ' Only one row per grid may have column 6 checked. Clearing the other rows

@@ -43,6 +43,19 @@ Module Env
         r.Select()
     End Sub
 
+    ''' <summary>The plug-in as the add-in gets it from PluginInvoker.</summary>
+    Function Plugin() As IRibbonPlugin
+        Return PluginInvoker.GetRibbonPlugin(GetType(VelnoMex.FinAudit.Main).Assembly.Location, "VelnoMex.FinAudit.Main")
+    End Function
+
+    ''' <summary>Clicks an audit control: the licence dialog it shows is closed, the tool runs.</summary>
+    Sub Audit(id As String, Optional callback As String = "btnAudit_act")
+        Plugin().Btn_Action(callback, New Ctl(id))
+        For Each f In Application.OpenForms.OfType(Of VelnoMex.Component.VIPReg_Form)().ToList()
+            f.Close()
+        Next
+    End Sub
+
     ''' <summary>Answers Excel's InputBox with the given address.</summary>
     Sub AnswerInputBox(address As String)
         Excel.ApplicationClass.InputBoxHandler = Function(p, t, d) address

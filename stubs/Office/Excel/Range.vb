@@ -80,6 +80,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                 Return
             End If
             Dim ce = Ws.GetCell(r, c, True)
+            ' A value written over a formula replaces it, as in Excel (NPOI would only set the cached result).
+            If ce.CellType = CellType.Formula AndAlso Not (TypeOf v Is String AndAlso CStr(v).StartsWith("=") AndAlso CStr(v).Length > 1) Then ce.SetCellFormula(Nothing)
             If TypeOf v Is String Then
                 Dim s = CStr(v)
                 Dim d As Double

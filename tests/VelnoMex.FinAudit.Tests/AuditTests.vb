@@ -1,0 +1,106 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports VelnoMex.FinAudit
+Imports Excel = Microsoft.Office.Interop.Excel
+
+Public Class AuditTests
+
+    <Fact>
+    Public Sub ZeroClear()
+        Dim ws = NewSheet()
+        ws.Range("A1:A3").Value = New Object(,) {{0}, {5}, {"x"}}
+        Sel(ws.Range("A1:A3"))
+        Audit("btn_zero_clear")
+        Assert.Null(ws.Range("A1").Value)
+        Assert.Equal(5.0, CDbl(ws.Range("A2").Value))
+        Assert.Equal("x", ws.Range("A3").Value)
+    End Sub
+
+    <Fact>
+    Public Sub RoundAddedAndRemoved()
+        Dim ws = NewSheet()
+        ws.Range("A1").Value = 1.234
+        ws.Range("A2").Formula = "=A1*2"
+        Sel(ws.Range("A1:A2"))
+        AnswerInputBox("2")
+        Audit("btn_round_add")
+        Assert.Equal("=round(1.234,2)", CStr(ws.Range("A1").Formula).ToLower())
+        Assert.Equal("=round(a1*2,2)", CStr(ws.Range("A2").Formula).ToLower())
+        Assert.Equal(2.46, CDbl(ws.Range("A2").Value), 9)
+        Sel(ws.Range("A1:A2"))
+        Audit("btn_round_del")
+        Assert.Equal(1.234, CDbl(ws.Range("A1").Value), 9)
+        Assert.Equal("=a1*2", CStr(ws.Range("A2").Formula).ToLower())
+    End Sub
+
+    <Fact>
+    Public Sub FormulasToValues()
+        Dim ws = NewSheet()
+        ws.Range("A1").Value = 3
+        ws.Range("A2").Formula = "=A1*2"
+        Sel(ws.Range("A1:A2"))
+        Audit("btn_OnlyValue")
+        Assert.Equal(6.0, CDbl(ws.Range("A2").Value))
+        Assert.False(CBool(ws.Range("A2").HasFormula))
+    End Sub
+
+    <Fact>
+    Public Sub NumberFormat()
+        Dim ws = NewSheet()
+        ws.Range("A1:B2").Value = New Object(,) {{1.5, 2}, {3, 4}}
+        Sel(ws.Range("A1:B2"))
+        Audit("btn_FormatNum")
+        Assert.Equal("0.00", CStr(ws.Range("B2").NumberFormat))
+    End Sub
+
+    <Fact>
+    Public Sub TopAndBottomBorders()
+        Dim ws = NewSheet()
+        ws.Range("A1:B2").Value = New Object(,) {{1.5, 2}, {3, 4}}
+        Sel(ws.Range("A1:B2"))
+        Audit("btn_insertBorder_TopBottom")
+        Assert.Equal(CInt(Excel.XlLineStyle.xlContinuous), CInt(ws.Range("A1:B2").Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle))
+    End Sub
+
+    <Fact>
+    Public Sub SameAddressOnAllSheetsAndHideSheet()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        Dim ws2 As Excel.Worksheet = wb.Worksheets.Add(, ws)
+        Sel(ws.Range("C3"))
+        Audit("btn_ws_asyncArea")
+        ws2.Activate()
+        Assert.Equal("$C$3", CStr(DirectCast(VelnoMex.Constant.GLB.xlApp.Selection, Excel.Range).Address))
+        Sel(ws2.Range("A1"))
+        Audit("btn_ws_hide")
+        Assert.Equal(Excel.XlSheetVisibility.xlSheetHidden, CType(ws2.Visible, Excel.XlSheetVisibility))
+    End Sub
+
+    <Fact>
+    Public Sub SheetListWithLinks()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        wb.Worksheets.Add(, ws).Name = "资产负债表"
+        Sel(ws.Range("A1"))
+        AnswerInputBox("D1")
+        Audit("btn_WsCoded1")
+        Assert.Equal("Worksheet", ws.Range("D1").Value)
+        Assert.Equal(ws.Name, ws.Range("D2").Value)
+        Assert.Equal("资产负债表", ws.Range("D3").Value)
+        Assert.True(ws.Hyperlinks.Count >= 2)
+    End Sub
+
+    <Fact>
+    Public Sub HomeBookmark()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        Dim home As Excel.Worksheet = wb.Worksheets.Add(, ws)
+        home.Name = "导航"
+        home.Activate()
+        Audit("btn_fast_SetHome")
+        Assert.Equal("导航", Plugin().GetLabel_Action("getLabelAudit_act", New Ctl("btn_fast_Home")))
+        ws.Activate()
+        Audit("btn_fast_Home")
+        Assert.Equal("导航", CStr(VelnoMex.Constant.GLB.xlApp.ActiveSheet.Name))
+    End Sub
+End Class
