@@ -4,8 +4,7 @@ Imports VelnoMex.Constant
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Excel
 Imports Microsoft.Office.Core
-Imports VelnoMex.Component.ExcelPictureHelper
-Imports VelnoMex.Component.ExcelCellHelper
+Imports VelnoMex.PictureTool.ExcelPictureHelper
 
 ''' <summary>
 ''' Pastes a clipboard bitmap, or the image files on the clipboard, into the selected cells. It

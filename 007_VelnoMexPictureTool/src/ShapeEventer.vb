@@ -58,6 +58,7 @@ Public Class ShapeEventer
         Init()
         '得到CommandBars
         commandBars = xlApp.CommandBars
+        cmdbarUpate = AddressOf CMDBars_OnUpdate
         '若成功
         If commandBars IsNot Nothing Then
             '开始事件

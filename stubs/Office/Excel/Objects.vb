@@ -619,8 +619,14 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property HasDataLabels As Boolean
         Public ReadOnly Property DataLabels As New DataLabels
         Public Property ChartType As XlChartType
+        Public ReadOnly Property Format As New ChartFormat
         Public Sub Delete()
         End Sub
+    End Class
+
+    Public Class ChartFormat
+        Public ReadOnly Property Fill As New FillFormat
+        Public ReadOnly Property Line As New LineFormat
     End Class
 
     Public Class DataLabels
