@@ -5,8 +5,8 @@ Imports VelnoMex.Constant
 ''' box; Apply writes it back. Pressed = the window is open.
 ''' </summary>
 Public Module FormulaEditor_Manager
-    Friend m_Editor As Form
-    Friend m_Text As TextBox
+    Public m_Editor As Form
+    Public m_Text As TextBox
 
     Public Function FormulaEditor_RetPressed() As Boolean
         Return m_Editor IsNot Nothing AndAlso Not m_Editor.IsDisposed AndAlso m_Editor.Visible

@@ -11,11 +11,11 @@ Public Class Parameter_Extract_Form
     Inherits Form
 
     Protected m_Formula As InputFormula
-    Protected txtTarget As New TextBox With {.Width = 220}
-    Protected txtParams As New List(Of TextBox)
+    Public txtTarget As New TextBox With {.Width = 220}
+    Public txtParams As New List(Of TextBox)
     Private pnl As New TableLayoutPanel With {.Dock = DockStyle.Fill, .ColumnCount = 2, .AutoSize = True}
     Private lblFormula As New Label With {.AutoSize = True, .MaximumSize = New Size(380, 0)}
-    Protected WithEvents btnOK As New Button With {.Text = "确定", .DialogResult = DialogResult.None}
+    Public WithEvents btnOK As New Button With {.Text = "确定"}
     Protected WithEvents btnCancel As New Button With {.Text = "取消", .DialogResult = DialogResult.Cancel}
 
     Public Sub New()

@@ -1,0 +1,141 @@
+Imports System.Windows.Forms
+Imports Microsoft.Office.Core
+Imports VelnoMex.Constant
+Imports VelnoMex.FormulaGuide
+Imports Xunit
+Imports Excel = Microsoft.Office.Interop.Excel
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>005's tools clicked through the plug-in as the add-in hands them on (the trial nag is closed).</summary>
+Public Class FormulaGuideTests
+    Private Shared ReadOnly app As Excel.Application = Init()
+
+    Private Shared Function Init() As Excel.Application
+        GLB.AppPath = IO.Path.Combine(IO.Path.GetTempPath(), "vmx-fg-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(GLB.AppPath, "Config"))
+        GLB.xlApp = New Excel.Application
+        Excel.AutomationAddIns.Attach(GLB.xlApp)
+        VelnoMex.Component.UDF.InitUDFCom()
+        Return GLB.xlApp
+    End Function
+
+    Private Shared Function NewSheet() As Excel.Worksheet
+        Return app.Workbooks.Add().Worksheets(1)
+    End Function
+
+    Private Shared Function Plugin() As IRibbonPlugin
+        Return PluginInvoker.GetRibbonPlugin(GetType(Main).Assembly.Location, "VelnoMex.FormulaGuide.Main")
+    End Function
+
+    Private Shared Sub Click(callback As String, id As String, Optional tag As String = "")
+        Plugin().Btn_Action(callback, New Ctl(id, tag))
+        For Each f In Application.OpenForms.OfType(Of VelnoMex.Component.VIPReg_Form)().ToList() : f.Close() : Next
+    End Sub
+
+    Private Shared Function Opened(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
+    <Fact>
+    Public Sub GuideWritesItsFormula_WhichEvaluates()
+        Dim ws = NewSheet()
+        ws.Range("A1:B3").Value = New Object(,) {{"x", 1}, {"y", 2}, {"x", 4}}
+        ws.Range("D1").Select()
+        Click("btnMath_act", "btnMath_Math_SumIf")
+        Dim f = Opened(Of Form_Math_SumIf)()
+        Assert.Equal("D1", f.txtTarget.Text)
+        f.txtParams(0).Text = "A1:A3" : f.txtParams(1).Text = """x""" : f.txtParams(2).Text = "B1:B3"
+        f.btnOK.PerformClick()
+        Assert.Equal("=SUMIF(A1:A3,""x"",B1:B3)", ws.Range("D1").Formula)
+        Assert.Equal(5.0, CDbl(ws.Range("D1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub GuideOfASuiteFunction_Evaluates()
+        Dim ws = NewSheet()
+        ws.Range("A1:B3").Value = New Object(,) {{"a", 1}, {"b", 2}, {"a", 3}}
+        ws.Range("D1").Select()
+        Click("btnFind_act", "btnFind_MLookup")
+        Dim f = Opened(Of Form_MLookup)()
+        f.txtParams(0).Text = """a""" : f.txtParams(1).Text = "A1:B3" : f.txtParams(2).Text = "2" : f.txtParams(3).Text = "-1"
+        f.btnOK.PerformClick()
+        Assert.Equal("=MLookup(""a"",$A$1:$B$3,2,-1)", ws.Range("D1").Formula)
+        Assert.Equal("1,3", CStr(ws.Range("D1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub EasyDeal_IfErrorAndRoundAddedAndRemoved_FormulasToValues()
+        Dim ws = NewSheet()
+        ws.Range("A1").Formula = "=1/0"
+        ws.Range("A2").Formula = "=IF(1,2,3)/4"
+        ws.Range("A1:A2").Select()
+        Click("btnLg_act", "btnLg_AddIferror")
+        Assert.Equal("=IFERROR(1/0,"""")", ws.Range("A1").Formula)
+        Assert.Equal("", CStr(ws.Range("A1").Value))
+        Click("btnLg_act", "btnLg_DelIferror")
+        Assert.Equal("=1/0", ws.Range("A1").Formula)
+        Assert.Equal("=IF(1,2,3)/4", ws.Range("A2").Formula)
+        ws.Range("A2").Select()
+        Click("btnLg_act", "btnLg_FormulaDel")
+        Assert.False(CBool(ws.Range("A2").HasFormula))
+        Assert.Equal(0.5, CDbl(ws.Range("A2").Value))
+    End Sub
+
+    <Fact>
+    Public Sub QuickFormula_AddedThenInsertedFromItsMenu()
+        Dim name = "qf" & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim add As New FastFormulaAdd_Form()
+        add.Show()
+        add.txtName.Text = name : add.txtFormula.Text = "=SUM({区域})*2"
+        add.btnOK.PerformClick()
+        Plugin().Btn_Action("btn_FastInputFormula_act", New Ctl("btn_UDFFastItem004", "Refresh"))
+        Assert.Contains("tag=""" & name & """", Plugin().GetContent_Action("dmFastInputFormula_getContent", New Ctl("dw_FastInputFormula")))
+        Dim ws = NewSheet()
+        ws.Range("A1:A2").Value = New Object(,) {{1}, {2}}
+        ws.Range("C1").Select()
+        Dim fill As EventHandler = Sub(s, e)
+                                       Dim f = Application.OpenForms.OfType(Of Parameter_Extract_Form)().FirstOrDefault()
+                                       If f Is Nothing Then Return
+                                       f.txtParams(0).Text = "A1:A2" : f.btnOK.PerformClick()
+                                   End Sub
+        AddHandler Application.Idle, fill
+        Try
+            Plugin().Btn_Action("btn_UDFFastItemFormular_act", New Ctl("btn_UDFFastItem1", name))
+        Finally
+            RemoveHandler Application.Idle, fill
+        End Try
+        Assert.Equal(6.0, CDbl(ws.Range("C1").Value))
+        ' Removed again through the manage dialog's list.
+        Dim mag As New FastUDF_Manage_Form()
+        mag.Show()
+        mag.lstNames.SelectedItem = name : mag.btnDel.PerformClick() : mag.btnOK.PerformClick()
+        Assert.DoesNotContain(name, New FastUDF_Manage_Form().lstNames.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub FormulaEditorToggle_ShowsAndWritesTheActiveCellsFormula()
+        Dim ws = NewSheet()
+        ws.Range("A1").Value = 3
+        ws.Range("B1").Formula = "=A1+1"
+        ws.Range("B1").Select()
+        Plugin().TglBtn_Action("FormulaGuide_toggleBtn_act", New Ctl("btn_FormartEditor"), True)
+        Assert.True(Plugin().GetPressed_Action("FormulaGuide_getPressed_act", New Ctl("btn_FormartEditor")))
+        Assert.Equal("=A1+1", FormulaEditor_Manager.m_Text.Text)
+        FormulaEditor_Manager.m_Text.Text = "=A1*" & vbCrLf & "10"
+        FormulaEditor_Manager.FormulaEditor_Apply()
+        Assert.Equal(30.0, CDbl(ws.Range("B1").Value))
+        Plugin().TglBtn_Action("FormulaGuide_toggleBtn_act", New Ctl("btn_FormartEditor"), False)
+        Assert.False(Plugin().GetPressed_Action("FormulaGuide_getPressed_act", New Ctl("btn_FormartEditor")))
+    End Sub
+End Class
+
+Public Class Ctl
+    Implements IRibbonControl
+    Public Sub New(id As String, Optional tag As String = "")
+        Me.Id = id : Me.Tag = tag
+    End Sub
+    Public ReadOnly Property Id As String Implements IRibbonControl.Id
+    Public ReadOnly Property Tag As String Implements IRibbonControl.Tag
+    Public ReadOnly Property Context As Object Implements IRibbonControl.Context
+End Class
