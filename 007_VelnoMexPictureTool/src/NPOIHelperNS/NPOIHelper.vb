@@ -152,7 +152,7 @@ Namespace NPOIHelperNS
 
             ' Pictures sit in the drawing part related to the sheet, not in the sheet itself, so
             ' the relations are searched for XSSFDrawing.
-            Dim dir As List(Of NPOI.POIXMLDocumentPart) = sheet.GetRelations()
+            Dim dir As IList(Of NPOI.POIXMLDocumentPart) = sheet.GetRelations()
             For Each obj As NPOI.POIXMLDocumentPart In dir
 
                 If TypeOf obj Is XSSFDrawing Then
@@ -160,7 +160,7 @@ Namespace NPOIHelperNS
                     Dim chart As XSSFDrawing = CType(obj, XSSFDrawing)
 
 
-                    Dim shapes As List(Of XSSFShape) = chart.GetShapes
+                    Dim shapes As IList(Of XSSFShape) = chart.GetShapes
 
                     For Each shape As XSSFShape In shapes
 

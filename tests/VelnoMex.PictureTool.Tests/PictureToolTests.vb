@@ -1,0 +1,82 @@
+Imports System.Drawing
+Imports System.IO
+Imports System.Windows.Forms
+Imports VelnoMex.Constant
+Imports VelnoMex.PictureTool
+Imports Xunit
+Imports Excel = Microsoft.Office.Interop.Excel
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>007's tools called past the licence gate (its callbacks stop there when unlicensed).</summary>
+Public Class PictureToolTests
+    Private Shared ReadOnly app As Excel.Application = Init()
+    Private Shared ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "vmx-pic-" & Guid.NewGuid().ToString("N"))
+
+    Private Shared Function Init() As Excel.Application
+        GLB.xlApp = New Excel.Application
+        Excel.AutomationAddIns.Attach(GLB.xlApp)
+        VelnoMex.Component.UDF.InitUDFCom()
+        Return GLB.xlApp
+    End Function
+
+    Private Shared Function NewSheet() As Excel.Worksheet
+        Directory.CreateDirectory(dir)
+        Return app.Workbooks.Add().Worksheets(1)
+    End Function
+
+    Private Shared Sub Run(f As Form)
+        f.Show()
+        f.Controls(0).Controls.OfType(Of Button).First(Function(b) b.Text = "确定").PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub ImportPicturesByName_BesideTheirNames()
+        Dim ws = NewSheet()
+        Using bmp As New Bitmap(40, 30)
+            bmp.Save(Path.Combine(dir, "cat.png"), Imaging.ImageFormat.Png)
+        End Using
+        ws.Range("A2:A3").Value = New Object(,) {{"cat"}, {"none"}}
+        ws.Range("A2:A3").Select()
+        Dim f As New PicImport_Form()
+        f.txtFolder.Text = dir
+        Run(f)
+        Assert.Equal(1, ws.Shapes.Count)
+        Assert.Equal(CDbl(ws.Range("B2").Left), CDbl(ws.Shapes.Item(1).Left), 3)
+        Assert.Equal(CDbl(ws.Range("B2").Top), CDbl(ws.Shapes.Item(1).Top), 3)
+    End Sub
+
+    <Fact>
+    Public Sub QrCodesGenerated_ThenDecodedFromTheSheet()
+        Dim ws = NewSheet()
+        ws.Range("A1").Value = "hello 007"
+        ws.Range("A1").Select()
+        Run(New QRGenList_Form())
+        Assert.Equal(1, ws.Shapes.Count)
+        ws.Range("D5").Select()
+        Run(New QrDecodeMul_ZXing_Form())
+        Dim found = ws.UsedRange.Cells.Cast(Of Excel.Range).Count(Function(c) CStr(c.Value) = "hello 007")
+        Assert.Equal(2, found)
+    End Sub
+
+    <Fact>
+    Public Sub BarcodeKinds_RoundTrip()
+        Dim f As New QrCodeMul_ZXing_Form()
+        f.cboType.SelectedIndex = 1
+        Using bmp = f.Generate("ABC-123")
+            Assert.Equal("ABC-123", QrCodeZXingNs.QrCoder.Decode(bmp))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RoseChart_DrawnFromTheSelection()
+        Dim ws = NewSheet()
+        ws.Range("A1:C4").Value = New Object(,) {{"", "s1", "s2"}, {"a", 1, 2}, {"b", 3, 4}, {"c", 5, 6}}
+        ws.Range("A1:C4").Select()
+        Dim charts = GetType(Main).Assembly.GetType("VelnoMex.PictureTool.UdfCharts", True)
+        charts.GetMethod("SingleRose").Invoke(Nothing, {1})
+        charts.GetMethod("MultilayerRose").Invoke(Nothing, Nothing)
+        Assert.Equal(2, ws.Shapes.Cast(Of Excel.Shape).Count(Function(s) s.Chart IsNot Nothing))
+    End Sub
+
+End Class
