@@ -2,6 +2,7 @@ Imports Office = Microsoft.Office.Core
 Imports VelnoMex.Constant
 Imports VelnoMex.Constant.GLB
 Imports VelnoMex.UI
+Imports Microsoft.Office.Interop.Excel
 
 Public Class Main
     Implements IRibbonPlugin, IPlugin

@@ -83,7 +83,7 @@ Public Class PicPasteToCell
     Public Shared Function ReadKc(kc As KeyCombine) As Boolean
 
         Try
-            Dim strKc As String = AppSettingHelper.GetValue(m_RegSectionName, "PicPasteToCell", "KC", "")
+            Dim strKc As String = AppSettingHelper.GetValue("VelnoMex", "SystemHotKey-" & FunName, "KeyText", "")
 
             If kc Is Nothing Then
                 Return False
@@ -118,13 +118,13 @@ Public Class PicPasteToCell
 
     Public Shared Function WriteKc(kc As KeyCombine) As Boolean
         On Error Resume Next
-        AppSettingHelper.SetValue(m_RegSectionName, "PicPasteToCell", "KC", KeyCombine.ToText(kc))
+        AppSettingHelper.SetValue("VelnoMex", "SystemHotKey-" & FunName, "KeyText", KeyCombine.ToText(kc))
         Return True
     End Function
 
     Public Shared Function ReadPasteKeyEnable() As Boolean
         On Error Resume Next
-        Dim str As String = AppSettingHelper.GetValue(m_RegSectionName, "PicPasteToCell", "Enable", "")
+        Dim str As String = AppSettingHelper.GetValue("VelnoMex", "SystemHotKey-" & FunName, "IsEnable", "")
 
         ' A missing value means the hotkey is disabled. Text that Convert.ToBoolean rejects is
         ' skipped by On Error Resume Next, and the function returns False.
@@ -138,7 +138,7 @@ Public Class PicPasteToCell
 
     Public Shared Sub WritePasteKeyEnable(b As Boolean)
         On Error Resume Next
-        AppSettingHelper.SetValue(m_RegSectionName, "PicPasteToCell", "Enable", b.ToString())
+        AppSettingHelper.SetValue("VelnoMex", "SystemHotKey-" & FunName, "IsEnable", b.ToString())
     End Sub
 
 

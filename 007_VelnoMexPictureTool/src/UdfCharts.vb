@@ -7,6 +7,9 @@ Imports Office = Microsoft.Office.Core
 
 
 Module UdfCharts
+    ''' <summary>
+    ''' Module-level field, so one value is shared by every caller in the process.
+    ''' </summary>
     Public shpName As String = ""
 
     '单系列南丁格尔玫瑰图

@@ -1,5 +1,0 @@
-Imports Microsoft.Office.Interop.Excel
-
-Public Class Main
-
-End Class
