@@ -4,6 +4,8 @@ Imports System.Text.RegularExpressions
 Imports System.Web
 
 Public Class QRCodeApiClientvb
+    ''' <summary>The short-link service's address: appSettings QRLink.Url (the public host when unset).</summary>
+    Public Shared BaseUrl As String = If(System.Configuration.ConfigurationManager.AppSettings("QRLink.Url"), "http://api.qrlink.example")
     Public Shared Function GetQRCodeStr(ByVal txt As String) As String
         Dim hasCn As Boolean = Regex.IsMatch(txt, "[\u4e00-\u9fa5]+")
 
@@ -12,7 +14,7 @@ Public Class QRCodeApiClientvb
             Return txt
         Else
             If txt.Length <= 20 Then
-                Return "http://api.qrlink.example/QRCode/s?txt=" + HttpUtility.UrlEncode(txt)
+                Return BaseUrl + "/QRCode/s?txt=" + HttpUtility.UrlEncode(txt)
             End If
             Dim userName = NewMem.LoginHelper.GetLocalUserName()
             Dim pwd = NewMem.LoginHelper.GetLocalEnpwd()
@@ -28,7 +30,7 @@ Public Class QRCodeApiClientvb
         jo.Add("userName", userName)
         jo.Add("pwd", pwd)
 
-        Dim url = "http://api.qrlink.example/Token/GetToken"
+        Dim url = BaseUrl + "/Token/GetToken"
         Dim res As String = String.Empty
         Try
             res = Post(url, jo.ToString)
@@ -53,7 +55,7 @@ Public Class QRCodeApiClientvb
         jo.Add("userName", userName)
         jo.Add("txt", txt)
 
-        Dim url = "http://api.qrlink.example/QRCode/GetUrl"
+        Dim url = BaseUrl + "/QRCode/GetUrl"
         Dim res As String = String.Empty
         Try
             res = Post(url, jo.ToString)
@@ -114,7 +116,7 @@ Public Class QRCodeApiClientvb
 
 
     Public Shared Function GetDecodeStr(id As String) As String
-        Dim strUrl As String = "http://api.qrlink.example/QRCode/Decode?id=" + id
+        Dim strUrl As String = BaseUrl + "/QRCode/Decode?id=" + id
         Return GetResponseString(strUrl)
     End Function
 

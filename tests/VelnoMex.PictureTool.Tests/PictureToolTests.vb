@@ -79,4 +79,24 @@ Public Class PictureToolTests
         Assert.Equal(2, ws.Shapes.Cast(Of Excel.Shape).Count(Function(s) s.Chart IsNot Nothing))
     End Sub
 
+    <Fact>
+    Public Sub LongChineseTextQr_CarriesAShortLinkThatGivesTheTextBack()
+        Dim srv As New QRLinkServer.Server("http://127.0.0.1:5093/")
+        srv.Start()
+        Try
+            QRCodeApiClientvb.BaseUrl = "http://127.0.0.1:5093"
+            Dim text = "这是一段超过二十个字的中文内容，用来生成二维码的短链接测试文字。"
+            Dim ws = NewSheet()
+            ws.Range("B2").Select()
+            Dim f As New QRGenOne_Form()
+            f.txtText.Text = text
+            Run(f)
+            ws.Range("A1").Select()
+            Run(New QrDecodeMul_ZXing_Form())
+            Dim url = ws.UsedRange.Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Value)).First(Function(v) v IsNot Nothing AndAlso v.StartsWith("http"))
+            Assert.Equal(text, QRCodeApiClientvb.GetResponseString(url))
+        Finally
+            srv.Stop()
+        End Try
+    End Sub
 End Class
