@@ -321,7 +321,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Loop
             Dim sh As ISheet
             If target Is WB Then
-                sh = WB.Book.CloneSheet(WB.Book.GetSheetIndex(Sh))
+                sh = WB.Book.CloneSheet(WB.Book.GetSheetIndex(Me.Sh))
                 WB.Book.SetSheetName(WB.Book.GetSheetIndex(sh), newName)
             Else
                 sh = target.Book.CreateSheet(newName)
