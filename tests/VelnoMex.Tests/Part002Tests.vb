@@ -109,4 +109,28 @@ Public Class Part002Tests
         Assert.Contains("9", texts)
         f.Run("CellMap.Module_CellMap", "ShowCellMapVisible", False)
     End Sub
+    <Fact>
+    Public Sub TemplateFillMakesOneFilledCopyPerRecord()
+        Dim data = f.NewSheet("Name", "Ann", "Bob")
+        data.Name = "Data"
+        Dim wb As Excel.Workbook = data.Parent
+        Dim tpl As Excel.Worksheet = wb.Worksheets.Add(After:=data)
+        tpl.Name = "Tpl"
+        tpl.Range("A1").Value = "Name:"
+        Using frm As New Global.VelnoMex.TemplateFill_FormV2()
+            frm.Show()
+            CallByName(Ctl(Of Object)(frm, "TbsData"), "init", CallType.Method, "", wb.Name, "Data")
+            CallByName(Ctl(Of Object)(frm, "TbsTemplate"), "init", CallType.Method, "", wb.Name, "Tpl")
+            frm.GetType().GetMethod("TbsData_SheetChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {Nothing, EventArgs.Empty})
+            Dim grid = Ctl(Of DataGridView)(frm, "RowMergeView1")
+            Dim i = grid.Rows.Add()
+            grid.Rows(i).Cells(0).Value = "B1"
+            grid.Rows(i).Cells(1).Value = True
+            grid.Rows(i).Cells(4).Value = "Name"
+            Ctl(Of Button)(frm, "Button1").PerformClick()
+        End Using
+        Assert.Equal("Ann", CStr(wb.Worksheets("1").Range("B1").Value))
+        Assert.Equal("Bob", CStr(wb.Worksheets("2").Range("B1").Value))
+        Assert.Equal("Name:", CStr(wb.Worksheets("2").Range("A1").Value))
+    End Sub
 End Class

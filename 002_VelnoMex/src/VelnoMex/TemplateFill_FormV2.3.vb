@@ -164,7 +164,6 @@ Partial Public Class TemplateFill_FormV2
         If groups.Count = 0 Then Exit Sub
         Dim targetWb As Excel.Workbook = If(ComboBoxSave.SelectedIndex = 0, GLB.xlApp.Workbooks.Add(), CType(tmplWs.Parent, Excel.Workbook))
         Dim num As Integer = CInt(NumericUpDown1.Value)
-        Backup.Backup_File(tmplWs.Parent)
         For Each grp In groups
             Dim after As Excel.Worksheet = targetWb.Worksheets(targetWb.Worksheets.Count)
             tmplWs.Copy(After:=after)
@@ -184,7 +183,6 @@ Partial Public Class TemplateFill_FormV2
                 Next
             Next
         Next
-        Backup.Backup_DoOK(Text)
         Close()
     End Sub
 

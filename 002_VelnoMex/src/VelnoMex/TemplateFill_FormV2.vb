@@ -31,7 +31,7 @@ Partial Public Class TemplateFill_FormV2
     Friend WithEvents Column4 As System.Windows.Forms.DataGridViewCheckBoxColumn
     Friend WithEvents Column5 As System.Windows.Forms.DataGridViewComboBoxColumn
 
-    Dim p_rng_termary As List(Of String)
+    Dim p_rng_termary As New List(Of String)
 
     Private Sub TemplateFill_FormV2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
