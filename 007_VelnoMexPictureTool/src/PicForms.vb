@@ -14,6 +14,8 @@ Public MustInherit Class PicToolForm
     Public WithEvents btnOK As New Button With {.Text = "确定"}
     ''' <summary>Set by DoWork to say what was done (shown in the status bar).</summary>
     Public ResultText As String = ""
+    ''' <summary>A viewer stays open after OK.</summary>
+    Protected KeepOpen As Boolean
 
     Protected Sub New(title As String)
         Me.Text = title : Me.AutoSize = True : Me.AutoSizeMode = AutoSizeMode.GrowAndShrink
@@ -50,6 +52,7 @@ Public MustInherit Class PicToolForm
         Try
             DoWork()
             If ResultText <> "" Then GLB.xlApp.StatusBar = ResultText
+            If KeepOpen Then Return
             Me.DialogResult = DialogResult.OK
             Me.Close()
         Catch ex As Exception
@@ -311,7 +314,7 @@ Public Class PicShow_Form : Inherits PicToolForm
     Public pic As New PictureBox With {.Width = 300, .Height = 300, .SizeMode = PictureBoxSizeMode.Zoom}
     Public Sub New()
         MyBase.New("查看图片") : pnl.Controls.Add(pic) : FinishLayout()
-        btnOK.Text = "显示"
+        btnOK.Text = "显示" : KeepOpen = True
     End Sub
     Public Overrides Sub DoWork()
         Dim v = CStr(GLB.xlApp.ActiveCell.Text).Trim
@@ -319,7 +322,6 @@ Public Class PicShow_Form : Inherits PicToolForm
         If fp = "" Then Throw New FileNotFoundException("未找到图片：" & v)
         pic.Image = Image.FromFile(fp)
         ResultText = fp
-        Throw New OperationCanceledException("") ' keeps the window open
     End Sub
 End Class
 
