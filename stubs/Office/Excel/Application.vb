@@ -267,7 +267,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Intersect(Arg1 As Range, Arg2 As Range, ParamArray Args() As Object) As Range Implements _Application.Intersect
             Dim acc = DirectCast(Arg1, Impl.Range)
             For Each o In New Object() {Arg2}.Concat(Args)
-                If o Is Nothing OrElse acc Is Nothing Then Continue For
+                If IsNone(o) OrElse acc Is Nothing Then Continue For
                 acc = acc.IntersectWith(DirectCast(o, Impl.Range))
             Next
             Return acc
