@@ -133,4 +133,16 @@ Public Class Part002Tests
         Assert.Equal("Bob", CStr(wb.Worksheets("2").Range("B1").Value))
         Assert.Equal("Name:", CStr(wb.Worksheets("2").Range("A1").Value))
     End Sub
+    <Fact>
+    Public Sub SameDelKeepsTheFirstOfRepeatedValues()
+        Dim ws = f.NewSheet("x", "x", "y")
+        Dim frm As New Global.VelnoMex.SameDel_Form()
+        frm.Show()
+        SetRange(frm, "Textbox_rng1", ws.Range("A1:A3"))
+        Ctl(Of ComboBox)(frm, "cmbCount").SelectedIndex = 0
+        Ctl(Of Button)(frm, "Button1").PerformClick()
+        Assert.Equal("x", CStr(ws.Range("A1").Value))
+        Assert.True(String.IsNullOrEmpty(CStr(ws.Range("A2").Value)))
+        Assert.Equal("y", CStr(ws.Range("A3").Value))
+    End Sub
 End Class
