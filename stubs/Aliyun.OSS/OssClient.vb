@@ -1,6 +1,7 @@
 ' Stand-in for Aliyun.OSS.OssClient (object storage). No OSS server can be had here, so a versioned
 ' bucket lives in a local folder: <root>\<endpoint host>\<bucket>\<sha1 of key>\ holding "key" (the key's
 ' text) and one file per version (name = version id, rising). root = %ALIYUN_OSS_ROOT% or %TEMP%\AliyunOSS.
+' LastModified is UTC (GMT), as the service gives it.
 Imports System.IO
 Imports System.Security.Cryptography
 Imports System.Text
@@ -93,7 +94,7 @@ Namespace Aliyun.OSS
                     If Not result.CommonPrefixes.Contains(cp) Then result.CommonPrefixes.Add(cp)
                 Else
                     Dim v = VersionFile(request.BucketName, k, Nothing)
-                    result.ObjectSummaries.Add(New OssObjectSummary With {.BucketName = request.BucketName, .Key = k, .Size = New FileInfo(v).Length, .LastModified = File.GetLastWriteTime(v)})
+                    result.ObjectSummaries.Add(New OssObjectSummary With {.BucketName = request.BucketName, .Key = k, .Size = New FileInfo(v).Length, .LastModified = File.GetLastWriteTimeUtc(v)})
                 End If
                 result.NextMarker = k
             Next
@@ -107,7 +108,7 @@ Namespace Aliyun.OSS
                 Dim vs = Versions(KeyDir(request.BucketName, k))
                 For i = vs.Length - 1 To 0 Step -1
                     list.ObjectVersionSummaries.Add(New ObjectVersionSummary With {.BucketName = request.BucketName, .Key = k, .VersionId = Path.GetFileName(vs(i)),
-                        .IsLatest = (i = vs.Length - 1), .Size = New FileInfo(vs(i)).Length, .LastModified = File.GetLastWriteTime(vs(i))})
+                        .IsLatest = (i = vs.Length - 1), .Size = New FileInfo(vs(i)).Length, .LastModified = File.GetLastWriteTimeUtc(vs(i))})
                 Next
             Next
             Return list
@@ -121,7 +122,7 @@ Namespace Aliyun.OSS
         End Function
 
         Private Shared Function Meta(versionPath As String) As ObjectMetadata
-            Return New ObjectMetadata With {.ContentLength = New FileInfo(versionPath).Length, .LastModified = File.GetLastWriteTime(versionPath)}
+            Return New ObjectMetadata With {.ContentLength = New FileInfo(versionPath).Length, .LastModified = File.GetLastWriteTimeUtc(versionPath)}
         End Function
 
         Private Shared Function Versions(dir As String) As String()

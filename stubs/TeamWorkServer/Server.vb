@@ -150,7 +150,7 @@ Public Class Server
         Dim v = CType(rec.DeepClone(), JObject)
         v("permission") = rec("rangePermissions").Any(Function(r) CInt(r(1)) = 1)
         Try
-            v("lastModified") = New Aliyun.OSS.OssClient(OssEndpoint, "", "").GetObjectMetadata(OssBucket, CStr(rec("fileName"))).LastModified.ToString("yyyy-MM-dd HH:mm:ss")
+            v("lastModified") = New Aliyun.OSS.OssClient(OssEndpoint, "", "").GetObjectMetadata(OssBucket, CStr(rec("fileName"))).LastModified.ToLocalTime().ToString("yyyy-MM-dd HH:mm:ss")
         Catch
             v("lastModified") = ""
         End Try
