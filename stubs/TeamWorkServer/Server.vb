@@ -47,8 +47,9 @@ Public Class Server
         If IsNumeric(prefix) Then prefix = "http://127.0.0.1:" & prefix & "/"
         Dim s As New Server(prefix, If(args.Length > 1, args(1), Path.Combine(Path.GetTempPath(), "TeamWorkServer")))
         s.Start()
-        Console.WriteLine("TeamWorkServer listening; Enter stops it.")
-        Console.ReadLine()
+        Console.WriteLine("TeamWorkServer listening on " & prefix & "; Enter stops it.")
+        ' Started in the background (no console input), it runs until the process is ended.
+        If Console.ReadLine() Is Nothing Then Threading.Thread.Sleep(Threading.Timeout.Infinite)
         s.Stop()
     End Sub
 
