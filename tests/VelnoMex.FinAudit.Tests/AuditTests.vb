@@ -103,4 +103,29 @@ Public Class AuditTests
         Audit("btn_fast_Home")
         Assert.Equal("导航", CStr(VelnoMex.Constant.GLB.xlApp.ActiveSheet.Name))
     End Sub
+
+    <Fact>
+    Public Sub CheckSumUnderAColumn()
+        Dim ws = NewSheet()
+        ws.Range("A1:A4").Value = New Object(,) {{10}, {20}, {5}, {36}}
+        Sel(ws.Range("A1:A4"))
+        Audit("btn_CheckSum")
+        Assert.Equal("=SUM(A1:A3)-A4", CStr(ws.Range("A5").Formula).ToUpper())
+        Assert.Equal(-1.0, CDbl(ws.Range("A5").Value))
+    End Sub
+
+    <Fact>
+    Public Sub SheetRenamingList()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        ws.Name = "旧表"
+        Sel(ws.Range("A1"))
+        Audit("btn_ws_listName")
+        Dim list As Excel.Worksheet = VelnoMex.Constant.GLB.xlApp.ActiveSheet
+        Assert.Equal("工作表重命名表", list.Name)
+        Assert.Equal("旧表", list.Range("A4").Value)
+        list.Range("B4").Value = "新表"
+        Dismissing(Sub() Audit("btn_ws_rename"))
+        Assert.Equal("新表", CStr(DirectCast(wb.Worksheets(1), Excel.Worksheet).Name))
+    End Sub
 End Class

@@ -47,6 +47,27 @@ Public Class FinanceTests
     End Sub
 
     <Fact>
+    Public Sub BonusLabourAndRoyaltyTax()
+        NewSheet()
+        Using f As New Fin_PersonTaxNew_Form
+            f.Show()
+            Dim kind = Ctl(Of ComboBox)(f, "cbMoneyType")
+            Dim calc = Function(type As Integer, money As String) As String
+                           kind.SelectedIndex = type
+                           Ctl(Of Control)(f, "txtMoney").Text = money
+                           Click(f, "btnProc")
+                           Return Ctl(Of Control)(f, "txtTax").Text
+                       End Function
+            ' Bonus 36000: 3000 a month, 3%; labour 3000: (3000 - 800) x 20%; royalties 5000: 5000 x 80% x 14%.
+            Assert.Equal("1080.00", calc(1, "36000"))
+            Assert.Equal("440.00", calc(2, "3000"))
+            Assert.Equal("560.00", calc(3, "5000"))
+            ' Labour above 20000 of base: 30% less 2000.
+            Assert.Equal("4000.00", calc(2, "25000"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub YearBonusTaxFormula()
         Dim ws = NewSheet()
         ws.Range("A1").Value = 36000
