@@ -128,4 +128,25 @@ Public Class AuditTests
         Dismissing(Sub() Audit("btn_ws_rename"))
         Assert.Equal("新表", CStr(DirectCast(wb.Worksheets(1), Excel.Worksheet).Name))
     End Sub
+
+    <Fact>
+    Public Sub CellMapAcrossSheets()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        Dim ws2 As Excel.Worksheet = wb.Worksheets.Add(, ws)
+        ws.Range("B2").Value = 7
+        ws2.Range("B2").Formula = "=1+2"
+        Sel(ws.Range("B2"))
+        Audit("btn_CellPivot")
+        Dim f = Application.OpenForms.OfType(Of CellMap_Form)().Single()
+        Dim lv = Ctl(Of ListView)(f, "ListView1")
+        Assert.Equal(2, lv.Items.Count)
+        Assert.Equal("7", lv.Items(0).SubItems(1).Text)
+        Assert.Equal("=1+2", lv.Items(1).SubItems(2).Text)
+        AnswerInputBox("E1")
+        Click(f, "Button1")
+        f.Close()
+        Assert.Equal("Sheet Name", ws.Range("E2").Value)
+        Assert.Equal(ws2.Name, ws.Range("E4").Value)
+    End Sub
 End Class

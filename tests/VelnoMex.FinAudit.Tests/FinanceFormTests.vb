@@ -232,4 +232,18 @@ Public Class FinanceFormTests
         Run("Finance", "btn_showFormatNumbic", Nothing, False)
         Assert.False(CBool(Run("Finance", "btn_showFormatNumbic_RetPressed")))
     End Sub
+
+    <Fact>
+    Public Sub NumericTextToNumbers()
+        Dim ws = NewSheet()
+        ws.Range("A1:A3").Value = New Object(,) {{"'123"}, {"'4.5"}, {"abc"}}
+        Assert.Equal("123", ws.Range("A1").Value)
+        Sel(ws.Range("A1:A3"))
+        Using f As New FinanceToNumFmt_Form
+            Dismissing(Sub() f.s1())
+        End Using
+        Assert.Equal(123.0, ws.Range("A1").Value)
+        Assert.Equal(4.5, ws.Range("A2").Value)
+        Assert.Equal("abc", ws.Range("A3").Value)
+    End Sub
 End Class
