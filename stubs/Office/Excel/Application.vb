@@ -45,11 +45,11 @@ Namespace Microsoft.Office.Interop.Excel
             If old IsNot Nothing Then RaiseEvent SheetDeactivate(old)
             RaiseEvent SheetActivate(ws)
         End Sub
-        Friend Sub OnWorkbookOpened(wb As WorkbookClass, isNew As Boolean)
+        Friend Sub OnWorkbookOpened(wb As WorkbookClass, isNew As Boolean, Optional activate As Boolean = True)
             If EnableEvents Then
                 If isNew Then RaiseEvent NewWorkbook(wb) Else RaiseEvent WorkbookOpen(wb)
             End If
-            ActivateBook(wb)
+            If activate Then ActivateBook(wb)
         End Sub
         Friend Sub ActivateBook(wb As WorkbookClass)
             If ActiveBook Is wb Then Return

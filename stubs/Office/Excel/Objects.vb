@@ -434,17 +434,18 @@ Namespace Microsoft.Office.Interop.Excel
                 Return CellAt(Left + Width, Top + Height)
             End Get
         End Property
+        ' A corner within a thousandth of a point below a cell edge counts as on it (Excel keeps positions as Single).
         Private Function CellAt(x As Double, y As Double) As Range
             Dim r = 1, c = 1, acc = 0.0
             Do
                 Dim h = CDbl(Ws.Cells(r, 1).RowHeight)
-                If acc + h > y OrElse r >= Ws.MaxRow Then Exit Do
+                If acc + h > y + 0.001 OrElse r >= Ws.MaxRow Then Exit Do
                 acc += h : r += 1
             Loop
             acc = 0
             Do
                 Dim w = CDbl(Ws.Cells(1, c).Width)
-                If acc + w > x OrElse c >= Ws.MaxCol Then Exit Do
+                If acc + w > x + 0.001 OrElse c >= Ws.MaxCol Then Exit Do
                 acc += w : c += 1
             Loop
             Return New Impl.Range(Ws, New Area(r, c, r, c))

@@ -60,7 +60,8 @@ Namespace Microsoft.Office.Interop.Excel
             If Not File.Exists(full) Then Throw New Global.System.Runtime.InteropServices.COMException("'" & Filename & "' could not be found.")
             Dim wb As New WorkbookClass(_app, LoadBook(full), full) With {.IsReadOnly = Not IsNone([ReadOnly]) AndAlso CBool([ReadOnly])}
             _app.Books.Add(wb)
-            _app.OnWorkbookOpened(wb, False)
+            ' A workbook saved with its window hidden opens hidden and leaves the active workbook as it was.
+            _app.OnWorkbookOpened(wb, False, Not wb.WindowHidden)
             Return wb
         End Function
         Private Shared Function LoadBook(path As String) As IWorkbook
@@ -136,6 +137,27 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             ActiveWs = If(SheetList.Count > 0, SheetList(Math.Min(Math.Max(book.ActiveSheetIndex, 0), SheetList.Count - 1)), Nothing)
         End Sub
+
+        ''' <summary>The workbook window's hidden state, as the file keeps it (XSSF: the first bookView's visibility).</summary>
+        Friend Property WindowHidden As Boolean
+            Get
+                Dim x = TryCast(Book, XSSFWorkbook)
+                If x Is Nothing Then Return Book.IsHidden
+                Dim views = x.GetCTWorkbook().bookViews
+                Return views IsNot Nothing AndAlso views.workbookView.Count > 0 AndAlso views.workbookView(0).visibility <> NPOI.OpenXmlFormats.Spreadsheet.ST_Visibility.visible
+            End Get
+            Set(value As Boolean)
+                Dim x = TryCast(Book, XSSFWorkbook)
+                If x Is Nothing Then
+                    Book.IsHidden = value
+                    Return
+                End If
+                Dim ct = x.GetCTWorkbook()
+                Dim views = If(ct.bookViews, ct.AddNewBookViews())
+                Dim v = If(views.workbookView.Count > 0, views.workbookView(0), views.AddNewWorkbookView())
+                v.visibility = If(value, NPOI.OpenXmlFormats.Spreadsheet.ST_Visibility.hidden, NPOI.OpenXmlFormats.Spreadsheet.ST_Visibility.visible)
+            End Set
+        End Property
 
         Friend ReadOnly Property IsXlsx As Boolean
             Get
@@ -527,7 +549,17 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property DisplayHeadings As Boolean = True
         Public Property View As XlWindowView = XlWindowView.xlNormalView
         Public Property Zoom As Object = 100
-        Public Property Visible As Boolean = True
+        ''' <summary>False for a hidden window (kept in the file); hiding the active workbook's window activates another.</summary>
+        Public Property Visible As Boolean
+            Get
+                Return Not _wb.WindowHidden
+            End Get
+            Set(value As Boolean)
+                _wb.WindowHidden = Not value
+                If Not value AndAlso _wb.App.ActiveBook Is _wb Then _wb.App.ActivateBook(_wb.App.Books.LastOrDefault(Function(b) b IsNot _wb AndAlso Not b.WindowHidden))
+                If value Then _wb.Activate()
+            End Set
+        End Property
         Public Property WindowState As XlWindowState = XlWindowState.xlMaximized
         Public Property Split As Boolean
         Public Property FreezePanes As Boolean
