@@ -277,7 +277,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim first = DirectCast(Arg1, Impl.Range)
             Dim areas As New List(Of Area)(first.AreaList)
             For Each o In New Object() {Arg2}.Concat(Args)
-                If o Is Nothing Then Continue For
+                If IsNone(o) Then Continue For
                 Dim r = DirectCast(o, Impl.Range)
                 If r.Ws IsNot first.Ws Then Throw New Global.System.Runtime.InteropServices.COMException("Method 'Union' of object '_Application' failed")
                 areas.AddRange(r.AreaList)
