@@ -346,12 +346,18 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(r As Impl.Range, which As XlBordersIndex())
             _r = r
             _which = which
-            Dim bs = SideOf(_r.FirstStyle(), which(0))
+            Dim bs = SideOf(EdgeStyle(which(0)), which(0))
             If bs <> BorderStyle.None Then
                 _style = StyleOf(bs)
                 _weight = WeightOf(bs)
             End If
         End Sub
+        ''' <summary>The style of the cell that carries the edge: bottom and right edges sit on the last row/column.</summary>
+        Private Function EdgeStyle(i As XlBordersIndex) As ICellStyle
+            Dim a = _r.AreaList(0)
+            Dim r = If(i = XlBordersIndex.xlEdgeBottom, a.R2, a.R1), c = If(i = XlBordersIndex.xlEdgeRight, a.C2, a.C1)
+            Return New Impl.Range(_r.Ws, New Area(r, c, r, c)).FirstStyle()
+        End Function
         Private Shared Function SideOf(st As ICellStyle, i As XlBordersIndex) As BorderStyle
             Select Case i
                 Case XlBordersIndex.xlEdgeLeft, XlBordersIndex.xlInsideVertical : Return st.BorderLeft
@@ -453,7 +459,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
         Public Property LineStyle As Object
             Get
-                Return StyleOf(SideOf(_r.FirstStyle(), _which(0)))
+                Return StyleOf(SideOf(EdgeStyle(_which(0)), _which(0)))
             End Get
             Set(value As Object)
                 _style = CInt(value)
@@ -462,7 +468,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Public Property Weight As Object
             Get
-                Return WeightOf(SideOf(_r.FirstStyle(), _which(0)))
+                Return WeightOf(SideOf(EdgeStyle(_which(0)), _which(0)))
             End Get
             Set(value As Object)
                 _weight = CInt(value)
