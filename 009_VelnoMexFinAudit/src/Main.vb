@@ -44,9 +44,18 @@ Public Class Main
 
     End Sub
 
-    ' Each ribbon action goes to the CallBack method named by callbackName.
+    ' Each ribbon action goes to the CallBack method named by callbackName. A host that calls with
+    ' its own generic name (e.g. Plugin_Btn_Action) gets the callback this plug-in's ribbon XML
+    ' gives the control for that attribute.
     Private Shared Function Forward(callbackName As String, ParamArray args() As Object) As Object
-        Return GetType(CallBack).GetMethod(callbackName).Invoke(Nothing, args)
+        Dim m = GetType(CallBack).GetMethod(callbackName)
+        If m Is Nothing Then
+            Dim attr As String = If(callbackName.Contains("Image"), "getImage", If(callbackName.Contains("Pressed"), "getPressed", If(callbackName.Contains("Label"), "getLabel", "onAction")))
+            Dim id As String = DirectCast(args(0), Office.IRibbonControl).Id
+            Dim el = XDocument.Parse(GetCustomUI()).Descendants().First(Function(x) CStr(x.Attribute("id")) = id)
+            m = GetType(CallBack).GetMethod(CStr(el.Attribute(attr)))
+        End If
+        Return m.Invoke(Nothing, args)
     End Function
 
     Public Sub Btn_Action(callbackName As String, control As Office.IRibbonControl) Implements IRibbonPlugin.Btn_Action

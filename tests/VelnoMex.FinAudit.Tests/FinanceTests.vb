@@ -27,6 +27,9 @@ Public Class FinanceTests
         Assert.Equal(-5.0, CDbl(ws.Range("A1").Value))
         Assert.Equal(3.0, CDbl(ws.Range("A2").Value))
         Assert.False(plugin.GetPressed_Action("getFinAudit_Pressed_act", New Ctl("btn_showFormatNumbic")))
+        ' A host forwarding under its generic names reaches the same callbacks through the XML.
+        Dismissing(Sub() plugin.Btn_Action("Plugin_Btn_Action", New Ctl("btn_ChangeSign")))
+        Assert.Equal(5.0, CDbl(ws.Range("A1").Value))
         PluginInvoker.Shutdown(dll, "VelnoMex.FinAudit.Main")
     End Sub
 
