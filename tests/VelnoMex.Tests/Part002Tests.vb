@@ -145,4 +145,22 @@ Public Class Part002Tests
         Assert.True(String.IsNullOrEmpty(CStr(ws.Range("A2").Value)))
         Assert.Equal("y", CStr(ws.Range("A3").Value))
     End Sub
+    <Fact>
+    Public Sub AdvDirectoryBuildsALinkedDirectorySheet()
+        Dim ws = f.NewSheet(1)
+        ws.Name = "Sales"
+        Dim wb As Excel.Workbook = ws.Parent
+        Dim other As Excel.Worksheet = wb.Worksheets.Add(After:=ws)
+        other.Name = "Costs"
+        Using frm As New Global.VelnoMex.AdvDirectory_Form()
+            frm.Show()
+            Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+            Ctl(Of TextBox)(frm, "TBoxSheetName").Text = "Dir"
+            Ctl(Of Button)(frm, "Button1").PerformClick()
+        End Using
+        Dim dirWs As Excel.Worksheet = wb.Worksheets("Dir")
+        Assert.Equal("Sales", CStr(dirWs.Range("A1").Value))
+        Assert.Equal("Costs", CStr(dirWs.Range("A2").Value))
+        Assert.Equal(1, CInt(dirWs.Range("A2").Hyperlinks.Count))
+    End Sub
 End Class

@@ -452,7 +452,7 @@ Partial Public Class AdvDirectory_Form
             setColumn += 1
             ws.Columns(setColumn).Insert
 
-            SortSet(sourceRng, ShtNameList)
+            DeleteSheetThenChangeIndex(sourceRng, ShtNameList)
 
 
         

@@ -390,11 +390,11 @@ Partial Public Class AdvDirectory_Form
             ' The insert step runs before the delete step. Each runs only when its box is checked,
             ' and both may run in one click.
             If cbInsert.Checked Then
-                DBC()
+                RemoveHyperLinks()
             End If
 
             If cbDelete.Checked Then
-                qaWd()
+                RemoveAllSubDirectory()
             End If
 
         Catch ex As Exception
