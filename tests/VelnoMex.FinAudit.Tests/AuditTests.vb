@@ -149,4 +149,23 @@ Public Class AuditTests
         Assert.Equal("Sheet Name", ws.Range("E2").Value)
         Assert.Equal(ws2.Name, ws.Range("E4").Value)
     End Sub
+
+    <Fact>
+    Public Sub DisparityReport()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        ws.Range("A1:A3").Value = New Object(,) {{1.25}, {2.5}, {3.125}}
+        Sel(ws.Range("A1:A3"))
+        Audit("btn_disparity")
+        Dim f = Application.OpenForms.OfType(Of Disparity_Form)().Single()
+        SetBox(f, ws.Range("A1:A3"))
+        Ctl(Of VelnoMex.Component.TextBox_Num)(f, "TextBox_Num1").SetNum(1)
+        Dismissing(Sub() Click(f, "Button1"))
+        f.Close()
+        ' Values that change when rounded to 1 place: A1 and A3.
+        Dim rep As Excel.Worksheet = wb.Worksheets("尾差报告")
+        Assert.Equal("A1", CStr(rep.Range("A5").Value))
+        Assert.Equal("A3", CStr(rep.Range("A6").Value))
+        Assert.Null(rep.Range("A7").Value)
+    End Sub
 End Class
