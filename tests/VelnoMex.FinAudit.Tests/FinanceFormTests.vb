@@ -246,4 +246,23 @@ Public Class FinanceFormTests
         Assert.Equal(4.5, ws.Range("A2").Value)
         Assert.Equal("abc", ws.Range("A3").Value)
     End Sub
+
+    <Fact>
+    Public Sub Payslips()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        ws.Range("A1:B3").Value = New Object(,) {{"姓名", "工资"}, {"张三", 5000}, {"李四", 6000}}
+        Sel(ws.Range("A1"))
+        Using f As New Fin_GongZiTiao_Form
+            f.Show()
+            Ctl(Of CheckBox)(f, "ckWrap").Checked = False
+            Dismissing(Sub() Click(f, "Button1"))
+        End Using
+        Dim s As Excel.Worksheet = wb.Worksheets(ws.Name & "工资条")
+        ' Header, one person, a spacer row; again for the next.
+        Assert.Equal("姓名", s.Range("A1").Value)
+        Assert.Equal("张三", s.Range("A2").Value)
+        Assert.Equal("姓名", s.Range("A4").Value)
+        Assert.Equal(6000.0, CDbl(s.Range("B5").Value))
+    End Sub
 End Class
