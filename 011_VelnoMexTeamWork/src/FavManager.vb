@@ -14,7 +14,7 @@ Module FavManager
     ''' </summary>
     Public Const FAV_MaxGroup = 12
     Public Const FAV_RootName As String = "收藏夹"
-    Private Const FAVORITE_SETTING_XML = "Config\TeamworkConfig\FavSetting.xml"
+    Private Const FAVORITE_SETTING_XML = "Config/TeamworkConfig/FavSetting.xml"
     Private m_FavList As New List(Of FavItem)
     Private m_GroupList As New List(Of String)
     Private m_isFavInited As Boolean = False

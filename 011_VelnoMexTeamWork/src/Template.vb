@@ -299,7 +299,7 @@ Module Template
 
         For i = 1 To vList.Count
             Dim tmpItem As TmpltItem = vList(i - 1)
-            RegistryHelper.SetValue(m_RegSectionName, "Template" & i, "ShowName", tmpItem.showName)
+            RegistryHelper.SetValue(m_RegSectionName, "Template" & i, "showName", tmpItem.showName)
             RegistryHelper.SetValue(m_RegSectionName, "Template" & i, "fp", tmpItem.fp)
             RegistryHelper.SetValue(m_RegSectionName, "Template" & i, "sheetName", tmpItem.sheetName)
             RegistryHelper.SetValue(m_RegSectionName, "Template" & i, "addr", tmpItem.addr)

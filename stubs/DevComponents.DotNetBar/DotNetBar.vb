@@ -154,6 +154,16 @@ Namespace DevComponents.DotNetBar.Controls
             End Set
         End Property
 
+        ' The text shown is the picked node's.
+        Public Overrides Property Text As String
+            Get
+                Return If(mSelected Is Nothing, MyBase.Text, mSelected.Text)
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+            End Set
+        End Property
+
         Protected Overrides Sub OnDropDown(e As EventArgs)
             Items.Clear() : mShown.Clear()
             AddNodes(Nodes, 0)

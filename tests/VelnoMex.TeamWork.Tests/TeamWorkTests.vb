@@ -1,9 +1,11 @@
 Imports System.IO
+Imports System.Collections
 Imports Microsoft.Office.Core
 Imports Newtonsoft.Json.Linq
 Imports VelnoMex.Constant
 Imports VelnoMex.TeamWork
 Imports Excel = Microsoft.Office.Interop.Excel
+Imports System.Windows.Forms
 Imports Xunit
 
 ' Shared state (GLB, the signed-in user, the server), so the tests run one after another.
@@ -19,6 +21,31 @@ Public Class Ctl
     Public ReadOnly Property Tag As String Implements IRibbonControl.Tag
 End Class
 
+Public Class TagCtl
+    Implements IRibbonControl
+    Public Sub New(id As String, tag As String)
+        Me.Id = id : Me.Tag = tag
+    End Sub
+    Public ReadOnly Property Id As String Implements IRibbonControl.Id
+    Public ReadOnly Property Context As Object Implements IRibbonControl.Context
+    Public ReadOnly Property Tag As String Implements IRibbonControl.Tag
+End Class
+
+Public Class Ribbon
+    Implements IRibbonUI
+    Public ReadOnly Invalidated As New List(Of String)
+    Public Sub Invalidate() Implements IRibbonUI.Invalidate
+        Invalidated.Add("*")
+    End Sub
+    Public Sub InvalidateControl(ControlID As String) Implements IRibbonUI.InvalidateControl
+        Invalidated.Add(ControlID)
+    End Sub
+    Public Sub InvalidateControlMso(ControlID As String) Implements IRibbonUI.InvalidateControlMso
+    End Sub
+    Public Sub ActivateTab(ControlID As String) Implements IRibbonUI.ActivateTab
+    End Sub
+End Class
+
 Module Env
     Public ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "vmx-teamwork-" & Guid.NewGuid().ToString("N"))
     Private server As TeamWorkServer.Server
@@ -30,6 +57,7 @@ Module Env
         GLB.AppPath = Path.Combine(Root, "addin")
         Directory.CreateDirectory(Path.Combine(GLB.AppPath, "Config", "TeamworkConfig"))
         GLB.xlApp = New Excel.Application
+        GLB.xlRibbonUI = New Ribbon
         server = New TeamWorkServer.Server("http://127.0.0.1:18765/", Path.Combine(Root, "server"))
         server.Start()
     End Sub
@@ -39,6 +67,35 @@ Module Env
         NewMem.LoginHelper.Login(user, "pw")
         ServerHelp.InitServerToken()
     End Sub
+
+    ''' <summary>Runs act; message boxes and dialogs it opens are noted and closed as soon as they show.</summary>
+    Function Dismissing(act As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim closer As EventHandler = Sub(s, e)
+                                         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                             If f.Modal OrElse f.GetType().Name.Contains("MessageBox") Then
+                                                 seen.Add(f.Text & ": " & Texts(f))
+                                                 f.Close()
+                                             End If
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, closer
+        Try
+            act()
+        Finally
+            RemoveHandler Application.Idle, closer
+        End Try
+        Return seen
+    End Function
+
+    Private Function Texts(c As Control) As String
+        Return String.Join(" ", c.Controls.Cast(Of Control)().Select(Function(x) x.Text & " " & Texts(x)))
+    End Function
+
+    ''' <summary>A form's control by its designer name (the controls are Friend).</summary>
+    Function Field(Of T)(form As Object, name As String) As T
+        Return CType(form.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(form), T)
+    End Function
 
     ''' <summary>Calls a routine of one of the plug-in's Friend modules.</summary>
     Function Run(moduleName As String, method As String, ParamArray args() As Object) As Object
@@ -134,6 +191,51 @@ Public Class TeamWorkTests
         Dim a = MyEmail.MailHelper.ExtractMailAddress(" 张三<zs@mail.test>")
         Assert.Equal("zs@mail.test", a.Address)
         Assert.Equal("张三", a.DisplayName)
+    End Sub
+
+    <Fact>
+    Sub Favourites_AddThenRibbonShowsAndOpens()
+        Dim target = Path.Combine(Root, "fav.txt")
+        File.WriteAllText(target, "fav")
+        Dim frm As New FavEdit With {.m_id = 0}
+        frm.Show()
+        Field(Of TextBox)(frm, "tb_name").Text = "常用文件"
+        Field(Of TextBox)(frm, "tb_path").Text = target
+        Field(Of DevComponents.DotNetBar.Controls.ComboTree)(frm, "ComboTree1").SelectedNode = Field(Of DevComponents.DotNetBar.Controls.ComboTree)(frm, "ComboTree1").Nodes(0)
+        Dim shown = Dismissing(Sub() Field(Of Button)(frm, "Button1").PerformClick())
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Equal(DialogResult.OK, frm.DialogResult)
+        frm.Close()
+        ' The first root favourite is ribbon button btn_Fav1 with its name as label.
+        Dim favs = CType(Run("FavManager", "Fav_GetFavList"), IList)
+        Assert.Equal("常用文件|收藏夹", String.Join(";", favs.Cast(Of Object)().Select(Function(x) x.GetType().GetField("m_name").GetValue(x) & "|" & x.GetType().GetField("m_group").GetValue(x))))
+        Assert.Equal("常用文件", CallBack.getFavLabel_act(New Ctl("btn_Fav1")))
+        Assert.True(CallBack.getFavVisible_act(New Ctl("btn_Fav1")))
+        Assert.Contains("btn_Fav1", CType(GLB.xlRibbonUI, Ribbon).Invalidated)
+    End Sub
+
+    <Fact>
+    Sub Templates_NewThenInsertCopiesTheRange()
+        Dim src = CType(GLB.xlApp.Workbooks.Add().Worksheets(1), Excel.Worksheet)
+        src.Range("A1").Value = "项目" : src.Range("B2").Value = 42
+        Dim fp = Path.Combine(Root, "tmpl.xlsx")
+        CType(src.Parent, Excel.Workbook).SaveAs(fp)
+        Assert.Equal(fp, CType(src.Parent, Excel.Workbook).FullName)
+        Dim frm As New TemplateItemAdd_Form
+        frm.Show()
+        Field(Of TextBox)(frm, "tb_name").Text = "底稿一"
+        Field(Of VelnoMex.Component.Textbox_rng)(frm, "Textbox_rng1").SetRange(src.Range("A1:B2"))
+        Dim shown = Dismissing(Sub() Field(Of Button)(frm, "Button1").PerformClick())
+        Assert.NotNull(Field(Of VelnoMex.Component.Textbox_rng)(frm, "Textbox_rng1").GetRange())
+        frm.Close()
+
+        Dim target = CType(GLB.xlApp.Workbooks.Add().Worksheets(1), Excel.Worksheet)
+        target.Activate()
+        Assert.Contains("底稿一", CallBack.dmTemplate_getContent(New Ctl("dm_Template")))
+        shown = Dismissing(Sub() CallBack.btn_TemplateItem_act(New TagCtl("btn_TemplateItem1", "底稿一")))
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Equal("项目", CStr(target.Range("A1").Value))
+        Assert.Equal(42.0, CDbl(target.Range("B2").Value))
     End Sub
 
     <Fact>
