@@ -168,4 +168,26 @@ Public Class AuditTests
         Assert.Equal("A3", CStr(rep.Range("A6").Value))
         Assert.Null(rep.Range("A7").Value)
     End Sub
+
+    <Fact>
+    Public Sub SheetCompareReport()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        Dim ws2 As Excel.Worksheet = wb.Worksheets.Add(, ws)
+        ws.Range("A1:A2").Value = New Object(,) {{1}, {2}}
+        ws2.Range("A1:A2").Value = New Object(,) {{1}, {3}}
+        Sel(ws.Range("A1"))
+        Audit("btn_ws_cmp")
+        Dim f = Application.OpenForms.OfType(Of WsComp_Form)().Single()
+        Ctl(Of ComboBox)(f, "cmbWb1").SelectedItem = wb.Name
+        Ctl(Of ComboBox)(f, "cmbWb2").SelectedItem = wb.Name
+        Ctl(Of ComboBox)(f, "cmbWs1").SelectedItem = ws.Name
+        Ctl(Of ComboBox)(f, "cmbWs2").SelectedItem = ws2.Name
+        Dismissing(Sub() Click(f, "Button1"))
+        f.Close()
+        Dim rep As Excel.Worksheet = wb.Worksheets("比较结果报告")
+        Dim listed = Enumerable.Range(7, 4).Select(Function(r) CStr(rep.Cells(r, 1).Value)).ToList()
+        Assert.Contains("A2", listed)
+        Assert.DoesNotContain("A1", listed)
+    End Sub
 End Class
