@@ -187,10 +187,25 @@ Public Class TeamWorkTests
     End Sub
 
     <Fact>
-    Sub Recipients_PickedWithSemicolons_AreEachOneAddress()
-        Dim a = MyEmail.MailHelper.ExtractMailAddress(" 张三<zs@mail.test>")
-        Assert.Equal("zs@mail.test", a.Address)
-        Assert.Equal("张三", a.DisplayName)
+    Sub Mail_ToPickedRecipientsWithAttachments_ThroughSmtp()
+        ' A real SMTP server (Debian's python3-aiosmtpd, .ci/setup) delivering into a Maildir.
+        Dim box = Path.Combine(Root, "maildir")
+        Dim smtp = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -u -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox " & box) With {.UseShellExecute = False})
+        Try
+            Threading.Thread.Sleep(1500)
+            Dim a1 = Path.Combine(Root, "a1.txt"), a2 = Path.Combine(Root, "a2.txt")
+            File.WriteAllText(a1, "one") : File.WriteAllText(a2, "two")
+            Dim mail As New MyEmail.MailHelper("127.0.0.1", "2525", False, "me@mail.test", "pw")
+            Dim err As String = ""
+            ' As the recipient picker writes them: name<mail>;name<mail>;
+            Assert.True(mail.SendEmail("张三<zs@mail.test>;李四<ls@mail.test>;", "", "", "月报", "见附件", a1 & ";" & vbCrLf & a2, "", err), err)
+            Dim sent = File.ReadAllText(Directory.GetFiles(Path.Combine(box, "new")).Single())
+            Assert.Contains("zs@mail.test", sent)
+            Assert.Contains("ls@mail.test", sent)
+            Assert.Contains("a2.txt", sent)
+        Finally
+            smtp.Kill()
+        End Try
     End Sub
 
     <Fact>
