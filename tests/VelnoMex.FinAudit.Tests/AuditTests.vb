@@ -63,7 +63,7 @@ Public Class AuditTests
     End Sub
 
     <Fact>
-    Public Sub SameAddressOnAllSheetsAndHideSheet()
+    Public Sub SameAddressOnAllSheetsAndHideUnhideSheets()
         Dim ws = NewSheet()
         Dim wb As Excel.Workbook = ws.Parent
         Dim ws2 As Excel.Worksheet = wb.Worksheets.Add(, ws)
@@ -74,6 +74,13 @@ Public Class AuditTests
         Sel(ws2.Range("A1"))
         Audit("btn_ws_hide")
         Assert.Equal(Excel.XlSheetVisibility.xlSheetHidden, CType(ws2.Visible, Excel.XlSheetVisibility))
+        Sel(ws.Range("A1"))
+        Audit("btn_ws_unhide")
+        Dim f = Application.OpenForms.OfType(Of SheetUnHide_Form)().Single()
+        Assert.Equal(1, Ctl(Of CheckedListBox)(f, "cklst_ws").Items.Count)
+        Dismissing(Sub() Click(f, "Button1"))
+        f.Close()
+        Assert.Equal(Excel.XlSheetVisibility.xlSheetVisible, CType(ws2.Visible, Excel.XlSheetVisibility))
     End Sub
 
     <Fact>
