@@ -254,6 +254,24 @@ Public Class TeamWorkTests
     End Sub
 
     <Fact>
+    Sub Sms_FromTheSheet_ThroughTheGateway()
+        VelnoMex.RegistryHelper.SetValue("SmsSend", "AliyunAccessKey", "key-id,key-secret")
+        CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Activate()
+        Dim pane As New SendSms_Pane
+        Dim host As New Form
+        host.Controls.Add(pane)
+        host.Show()
+        pane.DoInit()
+        Dim ws = CType(GLB.xlApp.ActiveWorkbook.Worksheets("发送短信"), Excel.Worksheet)
+        ws.Range("A3").Value = "13800000000" : ws.Range("B3").Value = "团队协作" : ws.Range("C3").Value = "通知"
+        ws.Range("D3").Value = "张三" : ws.Range("E3").Value = "明天开会"
+        Dim shown = Dismissing(Sub() Field(Of Button)(pane, "Button1").PerformClick())
+        host.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Equal("已发送", CStr(ws.Range("L3").Value))
+    End Sub
+
+    <Fact>
     Sub FilePane_AttributesOfAFile()
         Dim f = Path.Combine(Root, "attr.txt")
         File.WriteAllText(f, New String("x"c, 2048))
