@@ -150,6 +150,27 @@ Public Class TeamWorkTests
     End Sub
 
     <Fact>
+    Sub CloudPane_OpensWithTheUsersCloudFolderListed()
+        SignIn("tw_cara")
+        Dim local = Path.Combine(Root, "plan.xlsx")
+        File.WriteAllText(local, "x")
+        Dim ctl As New OSSControl()
+        OSSControl.UpdataObject("tw_cara/云端文件夹/plan.xlsx", local)
+        Dim pane As New CloudFilePane
+        Dim host As New Form
+        host.Controls.Add(pane)
+        host.Show()
+        Dim lv = Field(Of ListView)(pane, "lvCloundFolder")
+        Dim until = DateTime.Now.AddSeconds(10)
+        While lv.Items.Count = 0 AndAlso DateTime.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        host.Close()
+        Assert.Contains(lv.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "plan.xlsx" AndAlso CStr(i.Tag) = "File")
+    End Sub
+
+    <Fact>
     Sub FriendsMessagesAndSharing_ThroughTheServer()
         SignIn("tw_bob")
         SignIn("tw_amy")
