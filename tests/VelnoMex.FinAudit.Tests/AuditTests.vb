@@ -197,4 +197,25 @@ Public Class AuditTests
         Assert.Contains("A2", listed)
         Assert.DoesNotContain("A1", listed)
     End Sub
+
+    <Fact>
+    Public Sub ContraAccountsRegular()
+        Dim ws = NewSheet()
+        ws.Range("A1:E5").Value = New Object(,) {{"凭证号", "科目", "方向", "金额", "对方科目"},
+                                                 {"记1", "现金", "借", 100, Nothing}, {"记1", "银行存款", "贷", 100, Nothing},
+                                                 {"记2", "管理费用", "借", 50, Nothing}, {"记2", "现金", "贷", 50, Nothing}}
+        Sel(ws.Range("A1"))
+        Audit("btn_opposite")
+        Dim f = Application.OpenForms.OfType(Of Opposite_Form)().Single()
+        Dim tr = Function(n As String) Ctl(Of VelnoMex.Component.Textbox_rng)(f, n)
+        tr("TR11").SetRange(ws.Range("A1")) : tr("TR12").SetRange(ws.Range("B1")) : tr("TR13").SetRange(ws.Range("C1"))
+        tr("TR14").SetRange(ws.Range("D1")) : tr("TR15").SetRange(ws.Range("E1"))
+        Ctl(Of CheckBox)(f, "ckExactSameCol").Checked = False
+        Dismissing(Sub() Click(f, "Button1"))
+        f.Close()
+        Assert.Equal("银行存款", ws.Range("E2").Value)
+        Assert.Equal("现金", ws.Range("E3").Value)
+        Assert.Equal("现金", ws.Range("E4").Value)
+        Assert.Equal("管理费用", ws.Range("E5").Value)
+    End Sub
 End Class

@@ -79,7 +79,14 @@ Module Env
     End Sub
 
     Sub Click(form As Object, name As String)
-        Ctl(Of Button)(form, name).PerformClick()
+        Dim b = Ctl(Of Button)(form, name)
+        ' PerformClick does nothing for a button the layout leaves unselectable (e.g. on a tab page
+        ' not shown); the click event itself is raised then.
+        If b.CanSelect Then
+            b.PerformClick()
+        Else
+            GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(b, {EventArgs.Empty})
+        End If
     End Sub
 
     Function Values(r As Excel.Range) As Object(,)
