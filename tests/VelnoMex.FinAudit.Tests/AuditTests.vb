@@ -199,7 +199,7 @@ Public Class AuditTests
     End Sub
 
     <Fact>
-    Public Sub ContraAccountsRegular()
+    Public Sub ContraAccountsRegularAndExact()
         Dim ws = NewSheet()
         ws.Range("A1:E5").Value = New Object(,) {{"凭证号", "科目", "方向", "金额", "对方科目"},
                                                  {"记1", "现金", "借", 100, Nothing}, {"记1", "银行存款", "贷", 100, Nothing},
@@ -217,5 +217,20 @@ Public Class AuditTests
         Assert.Equal("现金", ws.Range("E3").Value)
         Assert.Equal("现金", ws.Range("E4").Value)
         Assert.Equal("管理费用", ws.Range("E5").Value)
+        ' Exact mode works on a copy, "准确对方科目结果", pairing amounts.
+        Dim wb As Excel.Workbook = ws.Parent
+        ws.Range("E2:E5").Value = Nothing
+        Sel(ws.Range("A1"))
+        Audit("btn_opposite")
+        f = Application.OpenForms.OfType(Of Opposite_Form)().Single()
+        tr("TR11").SetRange(ws.Range("A1")) : tr("TR12").SetRange(ws.Range("B1")) : tr("TR13").SetRange(ws.Range("C1"))
+        tr("TR14").SetRange(ws.Range("D1")) : tr("TR15").SetRange(ws.Range("E1"))
+        Ctl(Of CheckBox)(f, "ckExactSameCol").Checked = True
+        Dismissing(Sub() Click(f, "Button1"))
+        f.Close()
+        Dim x As Excel.Worksheet = wb.Worksheets(wb.Worksheets.Count)
+        Assert.StartsWith("准确对方科目结果", x.Name)
+        Assert.Equal("银行存款", x.Range("E2").Value)
+        Assert.Equal("管理费用", x.Range("E5").Value)
     End Sub
 End Class
