@@ -171,6 +171,31 @@ Public Class TeamWorkTests
     End Sub
 
     <Fact>
+    Sub CloudWorkbook_OpenChangeSaveBack()
+        SignIn("tw_dan")
+        Dim ctl As New OSSControl()
+        Dim key = "tw_dan/云端文件夹/sales.xlsx"
+        Dim src = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        CType(src.Worksheets(1), Excel.Worksheet).Range("A1").Value = 1
+        Dim first = Path.Combine(Root, "sales.xlsx")
+        src.SaveAs(first) : src.Close()
+        OSSControl.UpdataObject(key, first)
+        OSSControl.RefreshDirectory()
+
+        Dim wb = CloudFilePane.OpenFile(Path.Combine(OSSControl.LocalDirectory, key), key)
+        CType(wb.Worksheets(1), Excel.Worksheet).Range("A1").Value = 99
+        CallBack.TeamWork_btn_act(New Ctl("btn_saveChange"))
+        wb.Close(False)
+
+        Assert.Equal(2, OSSControl.GetObjectVersionList(key).Count())
+        Dim back = Path.Combine(Root, "sales-back.xlsx")
+        OSSControl.GetObject(key, back)
+        Dim got = CType(GLB.xlApp.Workbooks.Open(back), Excel.Workbook)
+        Assert.Equal(99.0, CDbl(CType(got.Worksheets(1), Excel.Worksheet).Range("A1").Value))
+        got.Close(False)
+    End Sub
+
+    <Fact>
     Sub FriendsMessagesAndSharing_ThroughTheServer()
         SignIn("tw_bob")
         SignIn("tw_amy")
