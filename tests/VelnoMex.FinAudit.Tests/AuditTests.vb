@@ -233,4 +233,33 @@ Public Class AuditTests
         Assert.Equal("银行存款", x.Range("E2").Value)
         Assert.Equal("管理费用", x.Range("E5").Value)
     End Sub
+
+    <Fact>
+    Public Sub ExtractSameAreaFromSheets()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        Dim ws2 As Excel.Worksheet = wb.Worksheets.Add(, ws)
+        Dim dst As Excel.Worksheet = wb.Worksheets.Add(, ws2)
+        ws.Range("A1:B1").Value = New Object(,) {{"x1", 1}}
+        ws2.Range("A1:B1").Value = New Object(,) {{"y1", 2}}
+        Sel(dst.Range("A1"))
+        Audit("btn_extract_range")
+        Dim f = Application.OpenForms.OfType(Of ExtractRange_Form)().Single()
+        Dim lb = Ctl(Of ListBox)(f, "ListBox2")
+        For k = 0 To lb.Items.Count - 1
+            Dim t = CStr(lb.Items(k))
+            lb.SetSelected(k, t = "[" & wb.Name & "]" & ws.Name OrElse t = "[" & wb.Name & "]" & ws2.Name)
+        Next
+        Ctl(Of TextBox)(f, "tbStart").Text = "A1"
+        Ctl(Of TextBox)(f, "tbEnd").Text = "B1"
+        Ctl(Of RadioButton)(f, "RadioButton1").Checked = True
+        Ctl(Of CheckBox)(f, "CheckBox1").Checked = False
+        Ctl(Of VelnoMex.Component.Textbox_rng)(f, "Textbox_rng1").SetRange(dst.Range("A1"))
+        Dismissing(Sub() f.DoOK())
+        f.Close()
+        Dim got = Enumerable.Range(1, 3).SelectMany(Function(r) Enumerable.Range(1, 3).Select(Function(c) CStr(dst.Cells(r, c).Value))).ToList()
+        Assert.Contains("x1", got)
+        Assert.Contains("y1", got)
+        Assert.Contains("2", got)
+    End Sub
 End Class
