@@ -220,6 +220,36 @@ Public Class TeamWorkTests
     End Sub
 
     <Fact>
+    Sub SharedEdit_GrantWriteToAFriend()
+        SignIn("tw_fay")
+        SignIn("tw_eve")
+        ServerHelp.AddFriends(New JArray("tw_fay"), Nothing, "")
+        Dim ctl As New OSSControl()
+        Dim key = "tw_eve/云端文件夹/co.xlsx"
+        Dim src = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        Dim first = Path.Combine(Root, "co.xlsx")
+        src.SaveAs(first) : src.Close()
+        OSSControl.UpdataObject(key, first)
+        OSSControl.RefreshDirectory()
+        Dim wb = CloudFilePane.OpenFile(Path.Combine(OSSControl.LocalDirectory, key), key)
+
+        ' One permission as the permission dialog adds it: whole workbook, friend tw_fay, writable.
+        Dim frm As New FileSharedEdit_New(wb, Nothing)
+        frm.Show()
+        Dim it = Field(Of ListView)(frm, "ListView1").Items.Add("整个工作簿")
+        it.Name = "All"
+        it.SubItems.Add("tw_fay").Name = "tw_fay"
+        it.SubItems.Add("✔").Name = "✔"
+        it.SubItems.Add("✔").Name = "✔"
+        Dismissing(Sub() Field(Of Button)(frm, "Button5").PerformClick())
+        frm.Close()
+
+        SignIn("tw_fay")
+        Dim got = JArray.Parse(ServerHelp.GetRecievedSharedRangeFiles())
+        Assert.Contains(got, Function(r) CStr(r("fileName")) = key)
+    End Sub
+
+    <Fact>
     Sub Publish_AddCountListDelete()
         SignIn("tw_amy")
         Dim before = CInt(ServerHelp.GetPublishNum())
