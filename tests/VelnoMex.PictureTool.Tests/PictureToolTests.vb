@@ -99,4 +99,33 @@ Public Class PictureToolTests
             srv.Stop()
         End Try
     End Sub
+    <Fact>
+    Public Sub SheetPictures_ListedExportedResizedDeleted()
+        Dim ws = NewSheet()
+        Using bmp As New Bitmap(40, 30)
+            bmp.Save(Path.Combine(dir, "dog.png"), Imaging.ImageFormat.Png)
+        End Using
+        ws.Range("A1").Value = "dog"
+        ws.Range("A1").Select()
+        Dim imp As New PicImport_Form()
+        imp.txtFolder.Text = dir
+        Run(imp)
+        ws.Range("D1").Select()
+        Run(New PictureInfo_Form())
+        Assert.Equal("dog.png", CStr(ws.Range("D2").Value))
+        Assert.Equal("B1", CStr(ws.Range("E2").Value))
+        Dim outDir = Path.Combine(dir, "out")
+        Dim ex As New PicExport_Form()
+        ex.txtFolder.Text = outDir
+        Run(ex)
+        Assert.True(File.Exists(Path.Combine(outDir, "dog.png")))
+        ws.Range("A1:C3").Select()
+        Dim sz As New PicSize_Form()
+        sz.txtW.Text = "60" : sz.txtH.Text = "20"
+        Run(sz)
+        Assert.Equal(60.0, CDbl(ws.Shapes.Item(1).Width), 3)
+        ws.Range("A1:C3").Select()
+        Run(New PicDel_Form())
+        Assert.Equal(0, ws.Shapes.Count)
+    End Sub
 End Class
