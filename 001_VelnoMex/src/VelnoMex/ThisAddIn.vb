@@ -188,6 +188,11 @@ Namespace VelnoMex
             Component.HotKeyManager.StartWatch()
             Component.Backup.Backup_Init()
             Component.UDF.InitUDFCom()
+            ' The installed plug-ins start with the add-in: their Startup registers their hotkeys and formulas.
+            PluginInvoker.GetPlugin("VelnoMex.FormulaGuide.dll", "VelnoMex.FormulaGuide.Main")
+            PluginInvoker.GetPlugin("VelnoMex.PictureTool.dll", "VelnoMex.PictureTool.Main")
+            PluginInvoker.GetPlugin("VelnoMex.FinAudit.dll", "VelnoMex.FinAudit.Main")
+            PluginInvoker.GetPlugin("VelnoMex.TeamWork.dll", "VelnoMex.TeamWork.Main")
             ' Licence checks run last, so backup, palette and input lists are already prepared
             ' even if these fail.
             SoftRegAPIVI.SoftRegHelper.InitCheckReg(StringTable.GetString(4142), StringTable.GetString(31384), StringTable.GetString(31398), 30, StringTable.GetString(31424))
