@@ -24,7 +24,7 @@ Public Class CtlNum
         Height = 22
     End Sub
     <Browsable(True)> _
-    Public Overrides Property Text() As String
+    Public Overrides Property Text() As String = ""
 
     Private changeService As IComponentChangeService
 

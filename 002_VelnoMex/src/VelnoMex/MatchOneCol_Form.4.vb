@@ -16,22 +16,22 @@ Partial Public Class MatchOneCol_Form
         Try
             Dim SR As Excel.Range
             Dim TR As Excel.Range
-            SR = GetRangeOneCol(srcCond, srcWrite)
+            SR = GetExcellRange(srcCond, srcWrite)
             ' Trims the source to the used range so whole-column selections do not scan empty
             ' rows. If there is no overlap, Intersect returns Nothing and the source is reported
             ' as unparseable.
             If SR IsNot Nothing Then SR = SR.Application.Intersect(SR.Worksheet.UsedRange, SR)
             If SR Is Nothing Then
-                Task.AddError(ResText.FormatArray(RS().PrecaseData_ParseError, "", srcCond.Worksheet.Parent.Name, srcCond.Worksheet.Name))
+                Task.AddError(ResText.FormatArray(RS.PrecaseData_ParseError, "", srcCond.Worksheet.Parent.Name, srcCond.Worksheet.Name))
                 Return Nothing
             End If
-            TR = GetRangeOneCol(tarCond, tarWrite)
+            TR = GetExcellRange(tarCond, tarWrite)
             If TR IsNot Nothing Then
                 tarWrite.Cells(1, 1).Value = ""
                 TR = TR.Application.Intersect(TR.Worksheet.UsedRange, TR)
             End If
             If TR Is Nothing Then
-                Task.AddError(RS().PleaseSelectValidCell)
+                Task.AddError(RS.PleaseSelectValidCell)
                 Return Nothing
             End If
 
@@ -41,33 +41,33 @@ Partial Public Class MatchOneCol_Form
                 algS = New AlgMatcher(TR, SR, 0.2)
             End If
 
-            Dim srcColIndex As Integer = GetCol(tarCond, TR)
+            Dim srcColIndex As Integer = GetColIndex(tarCond, TR)
             ' -1 means the condition column lies outside the trimmed target.
             If srcColIndex = -1 Then
-                Task.AddError(RS().PleaseSelectValidCell)
+                Task.AddError(RS.PleaseSelectValidCell)
                 Return Nothing
             End If
             algS.WriteCond.Add(srcColIndex)
             algS.WriteRlt.Add(RangeHelper.GetColName(tarWrite.Cells(1, 1)))
             algS.WriteColName.Add(RangeHelper.GetColName(tarWrite.Cells(1, 1)))
 
-            algS.SrcCond.Add(GetCol(srcCond, SR))
-            algS.SrcWrite.Add(GetCol(srcWrite, SR))
+            algS.SrcCond.Add(GetColIndex(srcCond, SR))
+            algS.SrcWrite.Add(GetColIndex(srcWrite, SR))
 
             If algS.WriteCond.Count = 0 Or algS.WriteRlt.Count = 0 Or algS.SrcCond.Count = 0 Or algS.SrcWrite.Count = 0 Then
-                Task.AddError(RS().CondAndRltNumNotMatch)
+                Task.AddError(RS.CondAndRltNumNotMatch)
                 Return Nothing
             End If
             If algS.WriteCond.Count <> algS.SrcCond.Count Then
-                Task.AddError(ResText.FormatArray(RS().NumNot0Equal, "", algS.WriteCond.Count, algS.SrcCond.Count))
+                Task.AddError(ResText.FormatArray(RS.NumNot0Equal, "", algS.WriteCond.Count, algS.SrcCond.Count))
                 Return Nothing
             End If
             If algS.WriteRlt.Count <> algS.SrcWrite.Count Then
-                Task.AddError(ResText.FormatArray(RS().NumNot0Equal, "", algS.WriteRlt.Count, algS.SrcWrite.Count))
+                Task.AddError(ResText.FormatArray(RS.NumNot0Equal, "", algS.WriteRlt.Count, algS.SrcWrite.Count))
                 Return Nothing
             End If
         Catch ex As Exception
-            Task.AddError(ResText.FormatArray(RS().Msg1, "", ex.Message))
+            Task.AddError(ResText.FormatArray(RS.Msg1, "", ex.Message))
         End Try
         Return algS
     End Function
@@ -156,7 +156,7 @@ Partial Public Class MatchOneCol_Form
                 If isBackup Then Backup.Backup_DoOK(moduleName)
             Next
         Catch ex As Exception
-            Task.AddError(ResText.FormatArray(RS().Msg1, "", ex.Message))
+            Task.AddError(ResText.FormatArray(RS.Msg1, "", ex.Message))
         End Try
 
     End Sub

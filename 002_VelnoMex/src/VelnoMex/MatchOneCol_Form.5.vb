@@ -86,7 +86,7 @@ Partial Public Class MatchOneCol_Form
                         OneSrcRngInfo_Result = OneSrcRngInfo_Result.Resize(OneSrcRngInfo_Result.Worksheet.UsedRange.Rows.Count + OneSrcRngInfo_Result.Worksheet.UsedRange.Row - OneSrcRngInfo_Result.Row, OneSrcRngInfo_Result.Columns.Count)
                     End If
                 End If
-                mat = GetMatcher(OneSrcRngInfo_Desc, OneSrcRngInfo_Source, OneSrcRngInfo_Result, OneSrcRngInfo_WriteTo)
+                mat = CreateAlgMatcher(OneSrcRngInfo_Desc, OneSrcRngInfo_Source, OneSrcRngInfo_Result, OneSrcRngInfo_WriteTo)
                 ' A sheet with no matcher is skipped, and the run goes on to the next one.
                 If mat Is Nothing Then
                     Continue For
@@ -186,6 +186,12 @@ Partial Public Class MatchOneCol_Form
 #End Region
 
 #Region "FormulaMode Checked"
+    ' Load: fills the mode combo boxes and lays out the current tab.
+    Private Sub CheckControl()
+        ModifyNoSeletdCond()
+        ModifyHelpButtonB1Parent()
+    End Sub
+
     Private Sub ModifyNoSeletdCond()
         Try
             ' All three tabs get the same choices, with the first item selected.

@@ -257,7 +257,7 @@ Partial Public Class SameOrDifferent_Form
         ' Layout: row 0 holds the section titles, row 1 the column headers, data from row 2.
         ' Columns 0-1 are same, 2-5 different (left pair then right pair), 6-7 only left, 8-9 only
         ' right.
-        Dim dtx = New Utils.DataTableEx(10)
+        Dim dtx = New DataTableEx(10)
         dtx.SetValue(0, 0, Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.L7u4QEmlHnb())
         dtx.SetValue(0, 2, Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.zSdJsvuDvd())
         dtx.SetValue(0, 6, Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.dhGZTFSlSU())
@@ -350,7 +350,7 @@ Partial Public Class SameOrDifferent_Form
                 Else
                     Dim field() As String = addr.Split(CChar(","))
                     Dim nameLst = SplitToGroups(field.ToList, 10)
-                    For Each name In nameLst
+                    For Each name As String In nameLst
                         .Range(name).Interior.Color = b
                     Next
                 End If

@@ -56,6 +56,11 @@ Namespace VelnoMex
 
     Friend NotInheritable Class RS
         Friend Shared ReadOnly Property CUT_NUM_UNMATCH As String = "NUM UNMATCH"
+        Friend Shared ReadOnly Property CondAndRltNumNotMatch As String = "Cond and rlt num not match"
+        Friend Shared ReadOnly Property Msg1 As String = "Msg 1"
+        Friend Shared ReadOnly Property NumNot0Equal As String = "Num not 0 equal"
+        Friend Shared ReadOnly Property PleaseSelectValidCell As String = "Please select valid cell"
+        Friend Shared ReadOnly Property PrecaseData_ParseError As String = "Precase data parse error"
         Friend Shared ReadOnly Property REPLACENAME_ERROR As String = "REPLACENAME ERROR"
         Friend Shared ReadOnly Property REPLACENAME_TEXT As String = "REPLACENAME TEXT"
         Friend Shared ReadOnly Property TEXT_REPLACE_FORM_TAB3_FIXED_LENGTH As String = "REPLACE FORM TAB 3 FIXED LENGTH"
