@@ -69,6 +69,18 @@ Public Class AddInTests
     End Sub
 
     <Fact>
+    Public Sub PluginTabJoinsTheRibbonAndItsClickReachesThePlugin()
+        ' 005's tab comes from its Main.GetCustomUI; the click goes on to 005 under its own callback name.
+        Assert.Equal("VelnoMex.FormulaGuide.dll|VelnoMex.FormulaGuide.Main", CStr(f.Host.Ribbon.Find("tab_FormulaGuide").Attribute("tag")))
+        Dim ws = f.NewSheet(0)
+        ws.Range("A1").Formula = "=1/0"
+        ws.Range("A1").Select()
+        f.Host.Click("btnLg_AddIferror")
+        For Each nag In Application.OpenForms.OfType(Of VelnoMex.Component.VIPReg_Form)().ToList() : nag.Close() : Next
+        Assert.Equal("=IFERROR(1/0,"""")", ws.Range("A1").Formula)
+    End Sub
+
+    <Fact>
     Public Sub LicenceGateStopsRibbonTools()
         Dim ws = f.NewSheet(0, 5)
         f.Host.Click("btn_ShowLog")

@@ -189,10 +189,9 @@ Namespace VelnoMex
             Component.Backup.Backup_Init()
             Component.UDF.InitUDFCom()
             ' The installed plug-ins start with the add-in: their Startup registers their hotkeys and formulas.
-            PluginInvoker.GetPlugin("VelnoMex.FormulaGuide.dll", "VelnoMex.FormulaGuide.Main")
-            PluginInvoker.GetPlugin("VelnoMex.PictureTool.dll", "VelnoMex.PictureTool.Main")
-            PluginInvoker.GetPlugin("VelnoMex.FinAudit.dll", "VelnoMex.FinAudit.Main")
-            PluginInvoker.GetPlugin("VelnoMex.TeamWork.dll", "VelnoMex.TeamWork.Main")
+            For Each p As String() In UserUI.RibbonPlugins
+                PluginInvoker.GetPlugin(p(0), p(1))
+            Next
             ' Licence checks run last, so backup, palette and input lists are already prepared
             ' even if these fail.
             SoftRegAPIVI.SoftRegHelper.InitCheckReg(StringTable.GetString(4142), StringTable.GetString(31384), StringTable.GetString(31398), 30, StringTable.GetString(31424))

@@ -35,7 +35,7 @@ Public Class UserUI
         On Error Resume Next
         Dim basePath = System.AppDomain.CurrentDomain.BaseDirectory
         MessageDialogs.DebugPrint("CustomUI=" & basePath)
-        Dim s As String = UiXmlProvider.ReadEmbedXml()
+        Dim s As String = MergePluginTabs(UiXmlProvider.ReadEmbedXml())
         s = WpsHelper.EditUI(s)
         ' The rest of the suite reads the ribbon and its XML from the shared state.
         GLB.UserUI = Me
