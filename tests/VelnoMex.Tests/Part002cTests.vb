@@ -1,0 +1,40 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+Imports Excel = Microsoft.Office.Interop.Excel
+
+''' <summary>002's compare form, driven in the shared stand-in host (past the licence gate).</summary>
+<Collection("AddIn")>
+Public Class Part002cTests
+    Private ReadOnly f As AddInFixture
+
+    Public Sub New(fixture As AddInFixture)
+        f = fixture
+    End Sub
+
+    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
+        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
+    End Function
+
+    Private Shared Sub SetRange(frm As Object, box As String, rng As Excel.Range)
+        CallByName(Ctl(Of Object)(frm, box), "SetRange", CallType.Method, rng)
+    End Sub
+
+    <Fact>
+    Public Sub SameOrDifferentColoursTheCellsThatDiffer()
+        Dim ws = f.NewSheet("a", "b", "c")
+        ws.Range("B1").Value = "A"
+        ws.Range("B2").Value = "x"
+        ws.Range("B3").Value = "c"
+        Using frm As New Global.VelnoMex.SameOrDifferent_Form()
+            frm.Show()
+            SetRange(frm, "TbRngExact1", ws.Range("A1:A3"))
+            SetRange(frm, "TbRngExact2", ws.Range("B1:B3"))
+            Ctl(Of Button)(frm, "BtnOK1").PerformClick()
+            Assert.Equal(1, Ctl(Of ListView)(frm, "Lv1").Items.Count)
+            Ctl(Of Button)(frm, "Button10").PerformClick()
+        End Using
+        Assert.Equal(255, CInt(ws.Range("A2").Font.Color))
+        Assert.NotEqual(255, CInt(ws.Range("A1").Font.Color))
+    End Sub
+End Class
