@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports Excel = Microsoft.Office.Interop.Excel
 
-''' <summary>002's compare form, driven in the shared stand-in host (past the licence gate).</summary>
+''' <summary>002's compare and sort forms, driven in the shared stand-in host (past the licence gate).</summary>
 <Collection("AddIn")>
 Public Class Part002cTests
     Private ReadOnly f As AddInFixture
@@ -36,5 +36,24 @@ Public Class Part002cTests
         End Using
         Assert.Equal(255, CInt(ws.Range("A2").Font.Color))
         Assert.NotEqual(255, CInt(ws.Range("A1").Font.Color))
+    End Sub
+    <Fact>
+    Public Sub MultisortSortsRowsByTheChosenColumn()
+        Dim ws = f.NewSheet("a", "b", "c")
+        ws.Range("B1").Value = 3
+        ws.Range("B2").Value = 1
+        ws.Range("B3").Value = 2
+        ws.Range("A1:B3").Select()
+        ' A saved book: the sort backs the book up first, and asks where to save an unsaved one.
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "Part002c_Multisort.xlsx"))
+        Using frm As New Global.VelnoMex.Multisort_Form()
+            frm.Show()
+            Dim grid = Ctl(Of DataGridView)(frm, "DGV1")
+            Assert.Equal(1, grid.Rows.Count)
+            grid.Rows(0).Cells(0).Value = "列B"
+            Ctl(Of Button)(frm, "Btn_OK").PerformClick()
+        End Using
+        Assert.Equal({"b", "c", "a"}, {CStr(ws.Range("A1").Value), CStr(ws.Range("A2").Value), CStr(ws.Range("A3").Value)})
+        Assert.Equal(1.0, CDbl(ws.Range("B1").Value))
     End Sub
 End Class

@@ -1096,7 +1096,8 @@ Partial Public Class Multisort_Form
                 '写入排序号到单元格中---不管是隐藏（取消合并不用移动），还是不隐藏，只要是排序，那么就移动--否则不移动
                 If cond IsNot Nothing Then
                     Dim columnIndex = j + 1
-                    hlxZ2.Rng.Columns(columnIndex).insert = Type.Missing
+                    ' (was: hlxZ2.Rng.Columns(columnIndex).insert = Type.Missing: a value assigned to the Insert
+                    ' method throws, so the sort stopped with ranks and Ids left in the cells.)
                 End If
             Next
 
