@@ -128,4 +128,121 @@ Public Class PictureToolTests
         Run(New PicDel_Form())
         Assert.Equal(0, ws.Shapes.Count)
     End Sub
+    Private Shared Function MakePng(name As String, c As Color) As String
+        Dim fp = Path.Combine(dir, name & ".png")
+        Using bmp As New Bitmap(40, 30), g = Graphics.FromImage(bmp)
+            g.Clear(c)
+            bmp.Save(fp, Imaging.ImageFormat.Png)
+        End Using
+        Return fp
+    End Function
+
+    <Fact>
+    Public Sub WaterMark_DrawnOnACopyOfEachPicture()
+        NewSheet()
+        Dim wmDir = Path.Combine(dir, "wm")
+        Directory.CreateDirectory(wmDir)
+        Using bmp As New Bitmap(200, 100), g = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
+            bmp.Save(Path.Combine(wmDir, "p.png"), Imaging.ImageFormat.Png)
+        End Using
+        Dim f As New AddWaterMark_Form()
+        f.txtFolder.Text = wmDir
+        Run(f)
+        Using wm As New Bitmap(Path.Combine(wmDir, "p_wm.png"))
+            Dim marked = Enumerable.Range(0, wm.Width).Any(Function(x) Enumerable.Range(0, wm.Height).Any(Function(y) wm.GetPixel(x, y).ToArgb <> Color.White.ToArgb))
+            Assert.True(marked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SheetToPicture_SavesTheUsedRangeAsAGrid()
+        Dim ws = NewSheet()
+        ws.Range("A1:B3").Value = New Object(,) {{"a", 1}, {"b", 2}, {"c", 3}}
+        Dim f As New SheetToPicture_Form()
+        f.txtFile.Text = Path.Combine(dir, "sheet.png")
+        Run(f)
+        Using bmp As New Bitmap(f.txtFile.Text)
+            Assert.Equal(200, bmp.Width)
+            Assert.Equal(72, bmp.Height)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CommentPictures_ImportedThenExported()
+        Dim ws = NewSheet()
+        MakePng("fox", Color.Red)
+        ws.Range("A1").Value = "fox"
+        ws.Range("A1").Select()
+        Dim imp As New PicImportToComment_Form()
+        imp.txtFolder.Text = dir
+        Run(imp)
+        Assert.NotNull(ws.Range("A1").Comment)
+        Dim outDir = Path.Combine(dir, "comments")
+        Dim ex As New PicExportComment_Form()
+        ex.txtFolder.Text = outDir
+        Run(ex)
+        Assert.True(File.Exists(Path.Combine(outDir, "fox.png")))
+    End Sub
+
+    <Fact>
+    Public Sub PasteToCell_PutsTheCopiedFilesIntoTheCellsWithTheirNames()
+        Dim ws = NewSheet()
+        Dim a = MakePng("one", Color.Blue), b = MakePng("two", Color.Green)
+        PicPasteToCell.WriteSettings(ExcelPictureSizeType.CellSize, 200, 200, False, False, False, True, 2, 3, 1, 0, 0)
+        ' Copied files arrive as a FileDrop string array (Mono's SetFileDropList stores a StringCollection instead).
+        Clipboard.SetDataObject(New DataObject(DataFormats.FileDrop, New String() {a, b}))
+        ws.Range("B2").Select()
+        PicPasteToCell.PasteToCell()
+        Assert.Equal(2, ws.Shapes.Count)
+        Assert.Equal("one", CStr(ws.Range("C2").Value))
+        Assert.Equal("two", CStr(ws.Range("C3").Value))
+    End Sub
+
+    <Fact>
+    Public Sub QrWithCaption_DecodedFromItsFile()
+        Dim ws = NewSheet()
+        Dim gen As New QRCodeAddText()
+        gen.txtText.Text = "caption test"
+        gen.txtCaption.Text = "below"
+        Dim fp = Path.Combine(dir, "qrcap.png")
+        Using bmp = gen.Generate()
+            bmp.Save(fp, Imaging.ImageFormat.Png)
+        End Using
+        ws.Range("A1").Select()
+        Dim dec As New QRDecode_Form()
+        dec.txtFile.Text = fp
+        Run(dec)
+        Assert.Equal("caption test", CStr(ws.Range("A1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub MainColour_WrittenBesideEachPicturePath()
+        Dim ws = NewSheet()
+        ws.Range("A1").Value = MakePng("red", Color.Red)
+        ws.Range("A1").Select()
+        Run(New PicMainColor_Form())
+        Assert.Equal("FF0000", CStr(ws.Range("B1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub PictureFiles_InsertedFromTheirPathsThenDeletedByName()
+        Dim ws = NewSheet()
+        Dim a = MakePng("m1", Color.Red), b = MakePng("m2", Color.Blue)
+        ws.Range("A1:A2").Value = New Object(,) {{a}, {b}}
+        ws.Range("A1:A2").Select()
+        Run(New PicImportByText_Form())
+        Assert.Equal(2, ws.Shapes.Count)
+        ws.Range("C1").Select()
+        Dim ins As New PicMulFileInsert_Form()
+        ins.txtFiles.Text = a & "|" & b
+        Run(ins)
+        Assert.Equal(4, ws.Shapes.Count)
+        ws.Range("D1:D2").Value = New Object(,) {{"m1"}, {"m2"}}
+        ws.Range("D1:D2").Select()
+        Dim del As New PicMulFileDel_Form()
+        del.txtFolder.Text = dir
+        Run(del)
+        Assert.False(File.Exists(a) OrElse File.Exists(b))
+    End Sub
 End Class

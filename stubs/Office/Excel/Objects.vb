@@ -86,9 +86,14 @@ Namespace Microsoft.Office.Interop.Excel
             End If
             Return cur
         End Function
+        ''' <summary>The comment's box, one per comment: its size and fill (a picture) are kept while the comment stands.</summary>
         Public ReadOnly Property Shape As Shape
             Get
-                Return New Shape(_ws) With {.Name = "Comment " & Parent.Address(False, False), .Type = MsoShapeType.msoComment, .Left = CDbl(Parent.Left) + CDbl(Parent.Width), .Top = CDbl(Parent.Top), .Width = 108, .Height = 60}
+                Dim key = Parent.Address(False, False), s As Shape = Nothing
+                If _ws.CommentShapes.TryGetValue(key, s) Then Return s
+                s = New Shape(_ws) With {.Name = "Comment " & key, .Type = MsoShapeType.msoComment, .Left = CDbl(Parent.Left) + CDbl(Parent.Width), .Top = CDbl(Parent.Top), .Width = 108, .Height = 60}
+                _ws.CommentShapes(key) = s
+                Return s
             End Get
         End Property
         Public Sub Delete()

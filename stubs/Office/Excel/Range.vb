@@ -819,6 +819,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Public Function AddComment(Optional Text As Object = Nothing) As Comment Implements XL.Range.AddComment
             Dim ce = Cell(True)
             If ce.CellComment IsNot Nothing Then Throw New COMException("Application-defined or object-defined error")
+            Ws.CommentShapes.Remove(Address(False, False))
             Dim helper = Book.Book.GetCreationHelper()
             Dim anchor = helper.CreateClientAnchor()
             anchor.Col1 = ce.ColumnIndex + 1 : anchor.Col2 = ce.ColumnIndex + 4

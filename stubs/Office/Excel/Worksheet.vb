@@ -13,6 +13,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Friend SelectionRange As Range
         Friend ActiveCellRange As Range
         Private _protectPassword As String
+        ''' <summary>Each comment's box by cell address (Comment.Shape); a new comment starts a new one.</summary>
+        Friend ReadOnly CommentShapes As New Dictionary(Of String, XL.Shape)
 
         Public Event SelectionChange As DocEvents_SelectionChangeEventHandler Implements XL.Worksheet.SelectionChange
         Public Event Change As DocEvents_ChangeEventHandler Implements XL.Worksheet.Change
