@@ -52,7 +52,7 @@ Partial Public Class WsSplit_Form
 
         '按关键字拆分表
         Dim errInfo As String = ""
-        Dim lstCol = GetKeyCols(ws, errInfo)
+        Dim lstCol = GetKeyColumnIndexes(ws, errInfo)
         If lstCol Is Nothing Then
             '获取列失败
             CommHelper.MSGTT(errInfo, vbInformation, CONSTANTS.Splt2)
@@ -80,7 +80,7 @@ Partial Public Class WsSplit_Form
             Exit Sub
         End If
         On Error Resume Next
-        UpdateProgBar(1, CONSTANTS.Splt13)
+        UpdState(1, CONSTANTS.Splt13)
 
         Dim k As String
         For nr = rCntIgnore + 1 To rCntPrev - rCntInsert
@@ -94,7 +94,7 @@ Partial Public Class WsSplit_Form
             Dim mergeCnt As Integer = 1
             If needMerge Then
                 Dim rowRng As Excel.Range = ws.Range(ws.Cells(idxR1 + nr - 1, idxC1), ws.Cells(idxR1 + nr - 1, idxC2))
-                rowRng = CalcMergeRngWithSameRowsNumbers(rowRng)
+                rowRng = ExpandToMergedRows(rowRng)
                 mergeCnt = rowRng.Rows.Count
             End If
             If d.ContainsKey(k) = False Then
@@ -132,7 +132,7 @@ Partial Public Class WsSplit_Form
         Dim totCount As Integer = 0
         For Each k In d.Keys
             totCount += 1
-            UpdateProgBar(totCount / d.Count * 100,
+            UpdState(totCount / d.Count * 100,
                 ResText.FormatArray(CONSTANTS.Splt12, CONSTANTS.Splt1, k))
             Dim PortionWB As Excel.Workbook = Nothing
             Dim theWs As Excel.Worksheet = Nothing
@@ -248,12 +248,12 @@ Partial Public Class WsSplit_Form
                 End If
                 ' The last argument is the data row count. Example: used range starting at row 1,
                 ' 2 header rows and the first footer row at 8 gives 8-2-1 = 5.
-                AddFileSum(theWs, refCol, firstInsertTgtRowIdx, firstInsertTgtRowIdx - rCntIgnore - CType(theWs, Excel.Worksheet).UsedRange.Row)
+                AddSumFx(theWs, refCol, firstInsertTgtRowIdx, firstInsertTgtRowIdx - rCntIgnore - CType(theWs, Excel.Worksheet).UsedRange.Row)
             End If
 
             If ckDelCol.Checked Then
                 refCol = Me.txtDelCol.Text
-                DelDupCol(theWs, refCol)
+                DelColumns(theWs, refCol)
             End If
 
             usdRng = CType(theWs, Excel.Worksheet).UsedRange
@@ -264,12 +264,12 @@ Partial Public Class WsSplit_Form
                 If usmident > 0 And ckAddSumfx.Checked Then '序号是否已经包含了合计行
                     usmident += 1
                 End If
-                AddMySeriesNum(theWs, usdRng.Row, usdRng.Column, usdRng.Rows.Count, rCntIgnore, usmident, needFmt, needMerge)
+                AddSerialNumber(theWs, usdRng.Row, usdRng.Column, usdRng.Rows.Count, rCntIgnore, usmident, needFmt, needMerge)
             End If
 
             '格式和公式  添加批注
             usdRng = CType(theWs, Excel.Worksheet).UsedRange
-            SetCopyWsFmlaNotes(needFmt, needNote, needFormula, usdRng)
+            ApplyKeepOptions(needFmt, needNote, needFormula, usdRng)
 
             '滚到顶部
             CType(theWs, Excel.Worksheet).Application.ActiveWindow.ScrollRow = CType(theWs, Excel.Worksheet).UsedRange.Cells(1, 1).Row
@@ -317,7 +317,7 @@ Partial Public Class WsSplit_Form
         GLB.xlApp.Calculation = Excel.XlCalculation.xlCalculationAutomatic
         If needSaveToWb Then Me.TopMost = False
         Dim str As String = ResText.FormatArray(CONSTANTS.Splt30, CONSTANTS.Splt31, totCount, Math.Round((Date.Now - startTime).TotalSeconds, 2))
-        UpdateProgBar(100, str)
+        UpdState(100, str)
         CommHelper.MSGTT(str, vbInformation, CONSTANTS.Splt2)
     End Sub
 

@@ -101,7 +101,7 @@ rngMergeT2 = Nothing
 For rStart = r0 + HdCnt To rEnd - TailCnt Step LineCntEachFile
     iCount = iCount + 1
 
-    UpdateProcess(CInt(iCount / ((TotalCnt - HdCnt - TailCnt) / LineCntEachFile) * 100), CStr(ResText.FormatArray("正在处理第{0}份", "fenfen {0}", New Object() {iCount})))
+    UpdState(CInt(iCount / ((TotalCnt - HdCnt - TailCnt) / LineCntEachFile) * 100), CStr(ResText.FormatArray("正在处理第{0}份", "fenfen {0}", New Object() {iCount})))
     Dim xlWsNew As Worksheet
     xlWsNew = Nothing
     Dim xlWbNew As Workbook
@@ -131,7 +131,7 @@ For rStart = r0 + HdCnt To rEnd - TailCnt Step LineCntEachFile
         If cbdobothMerge Then
             Dim rngIrr As Range
             rngIrr = xlWsNew.Range(xlWsNew.Cells(nBottom, c0), xlWsNew.Cells(nBottom, cEnd))
-            rngMergeT2 = GetMergeRange(rngIrr)
+            rngMergeT2 = ExpandToMergedRows(rngIrr)
             ' Extends the chunk to the bottom of a merged area so the merge is not split across
             ' two chunks.
             If nBottom < rngMergeT2.Row + rngMergeT2.Rows.Count - 1 Then
@@ -204,7 +204,7 @@ For rStart = r0 + HdCnt To rEnd - TailCnt Step LineCntEachFile
 
     Dim rngY As Range
     rngY = xlWsNew.UsedRange
-    DoFilters(ckFmt, ckNote, ckFormula, rngY)
+    ApplyKeepOptions(ckFmt, ckNote, ckFormula, rngY)
 
     xlWsNew.Application.ActiveWindow.ScrollRow = xlWsNew.UsedRange.Cells(1, 1).Row
     xlWsNew.UsedRange.Cells(1, 1).Select()
@@ -252,7 +252,7 @@ End If
 
 Dim cxx1 As String
 cxx1 = CStr(ResText.FormatArray("辛苦了，用时{1}秒，成功拆分成了文件{0}份", " {0} files got, with  {1} s", New Object() {iCount, Math.Round((DateTime.Now - t0).TotalSeconds, 2)}))
-UpdateProcess(100, cxx1)
+UpdState(100, cxx1)
 
 CommHelper.MSGTT(cxx1, MsgBoxStyle.Information, ResText.CH("产品提示", "Product Notice"))
 

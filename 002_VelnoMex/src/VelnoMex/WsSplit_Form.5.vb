@@ -87,7 +87,7 @@ Partial Public Class WsSplit_Form
             ig1 += 1 '当前处理组
             ' Percent is the group number over the expected group count. With 8 middle columns and
             ' 3 per group, group 1 shows 1 / 2.67 * 100 = 37.
-            Call fShowProcess(CInt(ig1 / ((nCol - nTl - nEl) / nLines3) * 100), ResText.FormatArray(ResText.sProcessing7399, "", ig1))
+            Call UpdState(CInt(ig1 / ((nCol - nTl - nEl) / nLines3) * 100), ResText.FormatArray(ResText.sProcessing7399, "", ig1))
 
             xlWs2 = Nothing
             xlWb2 = Nothing
@@ -119,7 +119,7 @@ Partial Public Class WsSplit_Form
                 If bMerge3 Then '合并单元格
                     '扩展至合并单元格所占的列
                     TT2 = xlWs2.Range(xlWs2.Cells(nr1, myD), xlWs2.Cells(nr2, myD))
-                    TT2 = ExpandToMergedColumns(TT2)
+                    TT2 = GetTotolMergeRange(TT2)
                     ' The group only ever grows, so a merged area crossing its right edge is kept
                     ' whole.
                     If myD < TT2.Column + TT2.Columns.Count - 1 Then
@@ -147,7 +147,7 @@ Partial Public Class WsSplit_Form
             ' data.
             TT4 = xlWs2.UsedRange
             If ckSumfx3.Checked Then
-                Call fAddTotalRow(xlWs2, txtSumCol3.Text, TT4.Row + TT4.Rows.Count, TT4.Rows.Count)
+                Call AddSumFx(xlWs2, txtSumCol3.Text, TT4.Row + TT4.Rows.Count, TT4.Rows.Count)
             End If
 
             If Not bFmt3 Then xlWs2.UsedRange.ClearFormats()
@@ -204,7 +204,7 @@ Partial Public Class WsSplit_Form
 
         If bSaveToWb3 Then TopMost = False
         g1 = ResText.FormatArray(ResText.sTotallysplits680, "", ig1, Math.Round((DateTime.Now - dt1).TotalSeconds, 2))
-        Call fShowProcess(100, g1)
+        Call UpdState(100, g1)
         CommHelper.MSGTT(g1, vbInformation)
     End Sub
 
@@ -230,8 +230,8 @@ Partial Public Class WsSplit_Form
 
         Dim lst As New List(Of Integer)
         Dim sCol1 As String = CmbFields.Text.Trim()
-        sCol1 = sCol1.Substring(1, sCol1.IndexOf("") - 1)
-        If xlWs.Range(sCol1 & "") Is Nothing Then
+        sCol1 = sCol1.Substring(1, sCol1.IndexOf("]") - 1)
+        If xlWs.Range(sCol1 & "1") Is Nothing Then
             sErr = ""
             Return Nothing
         End If
@@ -246,8 +246,8 @@ Partial Public Class WsSplit_Form
 
         If CmbFields2.Visible Then
             Dim sCol2 As String = CmbFields2.Text.Trim()
-            sCol2 = sCol2.Substring(1, sCol2.IndexOf("") - 1)
-            If xlWs.Range(sCol2 & "") Is Nothing Then
+            sCol2 = sCol2.Substring(1, sCol2.IndexOf("]") - 1)
+            If xlWs.Range(sCol2 & "1") Is Nothing Then
                 sErr = ""
                 Return Nothing
             End If

@@ -58,7 +58,7 @@ Partial Public Class WsSplit_Form
         cbKey.SelectedIndex = 0
 
         ''默认导出目录
-        Dim sfolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), ResText.FormatArray(R.PublicFolder, , Now.ToString("yyyyMMddHHmm")))
+        Dim sfolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), ResText.FormatArray(R.PublicFolder, "", Now.ToString("yyyyMMddHHmm")))
         TBFolder.Text = sfolder
         TBFolder2.Text = sfolder
         TBFolder3.Text = sfolder
@@ -111,7 +111,7 @@ Partial Public Class WsSplit_Form
         ' When the used range already spans every row of the sheet, the row count is only reported
         ' as information and the split still goes ahead.
         If ws.UsedRange.Rows.Count >= ws.Rows.Count Then
-            CommHelper.MSGTT(ResText.FormatArray(R.MsgWsSplit, , ws.Rows.Count), MsgBoxStyle.Information)
+            CommHelper.MSGTT(ResText.FormatArray(R.MsgWsSplit, "", ws.Rows.Count), MsgBoxStyle.Information)
         End If
 
         ' The workbook holding the sheet is backed up before any split work, so every check that
