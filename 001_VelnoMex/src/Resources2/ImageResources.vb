@@ -58,6 +58,16 @@ Namespace Resources2
                 Return Blank(16)
             End Get
         End Property
+        Friend Shared ReadOnly Property slider_3 As Bitmap
+            Get
+                Return Blank(48)
+            End Get
+        End Property
+        Friend Shared ReadOnly Property download As Bitmap
+            Get
+                Return Blank(16)
+            End Get
+        End Property
 
         Friend Shared Function TooManyCellsText() As String
             Return "选择的单元格太多。"

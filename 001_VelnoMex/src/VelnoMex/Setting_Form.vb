@@ -26,11 +26,11 @@ Public Class Setting_Form
 
         ' The saved hotkey is loaded into m_fastPaste before its text is shown; KeyDown overwrites
         ' it later.
-        ColorPalette.ComponentInitializer.LoadFastPasteParam(m_fastPaste)
-        Me.TB_FastPasteKc.Text = ColorPalette.ComponentInitializer.GetFastPasteRegString(m_fastPaste)
+        ColorPalette.ComponentInitializer.LoadHotkey(m_fastPaste)
+        Me.TB_FastPasteKc.Text = ColorPalette.ComponentInitializer.HotkeyToText(m_fastPaste)
 
 
-        Me.ck_pasteV.Checked = ColorPalette.ComponentInitializer.g_enableFastPaste
+        Me.ck_pasteV.Checked = ColorPalette.ComponentInitializer.PasteValuesOnly
 
         RefreshRegPanel()
         Me.Label1.Text = Utility.getVersionInfo
@@ -68,14 +68,14 @@ Public Class Setting_Form
     Private Sub TB_FastPasteKc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TB_FastPasteKc.KeyDown
         ' m_fastPaste keeps the last pressed combination even when it is rejected below, so the
         ' save step checks it again with GetFastPasteRegParam.
-        m_fastPaste.isCtrl = e.Control
-        m_fastPaste.isShift = e.Shift
-        m_fastPaste.isAlt = e.Alt
-        m_fastPaste.key = e.KeyValue
+        m_fastPaste.Control = e.Control
+        m_fastPaste.Shift = e.Shift
+        m_fastPaste.Alt = e.Alt
+        m_fastPaste.KeyValue = e.KeyValue
 
         ' A rejected combination leaves the shown text unchanged.
-        If ColorPalette.ComponentInitializer.GetFastPasteRegParam(m_fastPaste) = False Then Exit Sub
-        Me.TB_FastPasteKc.Text = ColorPalette.ComponentInitializer.GetFastPasteRegString(m_fastPaste)
+        If ColorPalette.ComponentInitializer.IsValidHotkey(m_fastPaste) = False Then Exit Sub
+        Me.TB_FastPasteKc.Text = ColorPalette.ComponentInitializer.HotkeyToText(m_fastPaste)
     End Sub
 
     Private Sub btn_saveRegluar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_saveRegluar.Click
@@ -92,25 +92,25 @@ Public Class Setting_Form
 
         Dim b_isHotSet As Boolean = False
         ' The fast-paste checkbox is applied only when the current combination passes this check.
-        If ColorPalette.ComponentInitializer.GetFastPasteRegParam(m_fastPaste) Then
+        If ColorPalette.ComponentInitializer.IsValidHotkey(m_fastPaste) Then
             ' A new combination is saved only when it differs from s_fastPaste in at least one of
             ' the four fields.
-            If ColorPalette.ComponentInitializer.s_fastPaste.isCtrl = m_fastPaste.isCtrl And ColorPalette.ComponentInitializer.s_fastPaste.isShift = m_fastPaste.isShift And ColorPalette.ComponentInitializer.s_fastPaste.isAlt = m_fastPaste.isAlt And ColorPalette.ComponentInitializer.s_fastPaste.key = m_fastPaste.key Then
+            If ColorPalette.ComponentInitializer.CurrentHotkey.Control = m_fastPaste.Control And ColorPalette.ComponentInitializer.CurrentHotkey.Shift = m_fastPaste.Shift And ColorPalette.ComponentInitializer.CurrentHotkey.Alt = m_fastPaste.Alt And ColorPalette.ComponentInitializer.CurrentHotkey.KeyValue = m_fastPaste.KeyValue Then
             Else
-                ColorPalette.ComponentInitializer.SaveFastPasteParam(m_fastPaste)
+                ColorPalette.ComponentInitializer.RegisterHotkey(m_fastPaste)
                 b_isHotSet = True
             End If
 
-            If Me.ck_pasteV.Checked <> ColorPalette.ComponentInitializer.g_enableFastPaste Then
-                ColorPalette.ComponentInitializer.EnableFastPaste(Me.ck_pasteV.Checked)
+            If Me.ck_pasteV.Checked <> ColorPalette.ComponentInitializer.PasteValuesOnly Then
+                ColorPalette.ComponentInitializer.SetHighlightOptions(Me.ck_pasteV.Checked, ColorPalette.ComponentInitializer.HighlightColor)
                 b_isHotSet = True
             End If
 
             ' SaveHotkey and SettingFastPaste run only when the combination or the checkbox
             ' changed.
             If b_isHotSet Then
-                ColorPalette.ComponentInitializer.SaveHotkey()
-                ColorPalette.ComponentInitializer.SettingFastPaste()
+                ColorPalette.ComponentInitializer.SaveSettings()
+                ColorPalette.ComponentInitializer.ApplySettings()
                 If Me.ck_pasteV.Checked Then
                 End If
             End If

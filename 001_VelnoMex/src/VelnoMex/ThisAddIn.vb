@@ -187,6 +187,7 @@ Namespace VelnoMex
             Component.HotKeyManager.Init()
             Component.HotKeyManager.StartWatch()
             Component.Backup.Backup_Init()
+            Component.UserOperateMag.Init()
             Component.UDF.InitUDFCom()
             ' The installed plug-ins start with the add-in: their Startup registers their hotkeys and formulas.
             For Each p As String() In UserUI.RibbonPlugins
