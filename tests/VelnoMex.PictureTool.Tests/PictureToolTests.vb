@@ -245,4 +245,50 @@ Public Class PictureToolTests
         Run(del)
         Assert.False(File.Exists(a) OrElse File.Exists(b))
     End Sub
+    <Fact>
+    Public Sub Album_LaysTheFolderOutWithNamesUnderEachPicture()
+        Dim ws = NewSheet()
+        Dim alb = Path.Combine(dir, "album")
+        Directory.CreateDirectory(alb)
+        For Each n In {"a", "b", "c", "d"}
+            Using bmp As New Bitmap(20, 20)
+                bmp.Save(Path.Combine(alb, n & ".png"), Imaging.ImageFormat.Png)
+            End Using
+        Next
+        ws.Range("A1").Select()
+        Dim f As New PicAlbum_Form()
+        f.txtFolder.Text = alb
+        Run(f)
+        Assert.Equal(4, ws.Shapes.Count)
+        Assert.Equal("c", CStr(ws.Range("C2").Value))
+        Assert.Equal("d", CStr(ws.Range("A4").Value))
+    End Sub
+
+    <Fact>
+    Public Sub PicMatch_MovesThePictureBesideTheCellOfItsName()
+        Dim ws = NewSheet()
+        ws.Range("E9").Value = MakePng("mv", Color.Red)
+        ws.Range("E9").Select()
+        Run(New PicImportByText_Form())
+        ws.Range("A3").Value = "mv.png"
+        ws.Range("A3").Select()
+        Run(New PicMatch_Form())
+        Assert.Equal(CDbl(ws.Range("B3").Top), CDbl(ws.Shapes.Item(1).Top), 3)
+        Assert.Equal(CDbl(ws.Range("B3").Left), CDbl(ws.Shapes.Item(1).Left), 3)
+    End Sub
+
+    <Fact>
+    Public Sub AreaShot_RendersTheSelectedCells()
+        Dim ws = NewSheet()
+        ws.Range("A1:B2").Value = New Object(,) {{"x", 1}, {"y", 2}}
+        ws.Range("A1:B2").Select()
+        Dim f As New AreaShotcut_Form()
+        f.txtFile.Text = Path.Combine(dir, "area.png")
+        Run(f)
+        ' Mono's X11 clipboard gives no image back in-process, so the copy saved beside it is checked.
+        Using img As New Bitmap(f.txtFile.Text)
+            Assert.Equal(200, img.Width)
+            Assert.Equal(48, img.Height)
+        End Using
+    End Sub
 End Class
