@@ -2,6 +2,15 @@ Namespace AppResourceStrings
     Partial Friend Class AppResources
 
         Private Shared resourceCulture As Global.System.Globalization.CultureInfo
+        Private Shared resourceMan As Global.System.Resources.ResourceManager
+
+        ' The class's resource table; the entries are not in the repository, so a lookup finds none.
+        Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager(GetType(AppResources))
+                Return resourceMan
+            End Get
+        End Property
 
         Friend Shared ReadOnly Property ResourceText01() As String
             Get

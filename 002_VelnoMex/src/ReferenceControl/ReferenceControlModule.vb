@@ -4,7 +4,7 @@ Option Explicit On
 Imports Microsoft.Office.Interop
 Imports VelnoMex.Constant
 Imports VelnoMex.Constant.GLB
-Imports VelnoMex.Utils.FastINI
+Imports VelnoMex.FastINI
 
 Namespace ReferenceControl
 Module ReferenceControlModule

@@ -6,7 +6,7 @@ Module API
         Dim formName = formType.Name
         Dim frm = GetForm(formName)
         If withOwner Then
-            frm.Show(AppContext.AddInHost.FuikyTo8hjd)
+            frm.Show(VelnoMex.Constant.GLB.xlAppWin)
         Else
             frm.Show()
             frm.Activate()
@@ -120,7 +120,7 @@ Module API
 
     Public Sub OpenFormHelp(formName As String)
         Try
-            Dim helpUrl = VelnoMex.Tip.GetHelpUrl_ByFormName(formName)
+            Dim helpUrl = VelnoMex.Component.Tip.GetHelpUrl_ByFormName(formName)
             If helpUrl = "" Then
                 Call MsgBox(ResourceStrings.StringTable.DecodeString(24156), vbInformation, ResourceStrings.StringTable.DecodeString(21224))
             Else
