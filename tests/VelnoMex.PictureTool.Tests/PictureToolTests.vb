@@ -291,4 +291,38 @@ Public Class PictureToolTests
             Assert.Equal(48, img.Height)
         End Using
     End Sub
+    <Fact>
+    Public Sub TransparentImport_ClearsTheCornerColour()
+        Dim ws = NewSheet()
+        Dim fp = Path.Combine(dir, "tr.png")
+        Using bmp As New Bitmap(20, 20), g = Graphics.FromImage(bmp)
+            g.Clear(Color.White) : g.FillRectangle(Brushes.Red, 5, 5, 10, 10)
+            bmp.Save(fp, Imaging.ImageFormat.Png)
+        End Using
+        ws.Range("B2").Select()
+        Dim f As New PicTransparentImport_Form()
+        f.txtFile.Text = fp
+        Run(f)
+        Dim saved = Path.Combine(dir, "tr.xlsx"), err = ""
+        app.ActiveWorkbook.SaveCopyAs(saved)
+        Dim pics = NPOIHelperNS.NPOIHelper.GetPicInfoList(saved, ws.Name, err)
+        Using ms As New MemoryStream(pics(0).PictureData), bmp As New Bitmap(ms)
+            Assert.Equal(0, bmp.GetPixel(0, 0).A)
+            Assert.Equal(Color.Red.ToArgb, bmp.GetPixel(10, 10).ToArgb)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PicShow_ShowsThePictureTheCellNames()
+        Dim ws = NewSheet()
+        MakePng("seen", Color.Red)
+        ws.Range("A1").Value = "seen"
+        ws.Range("A1").Select()
+        Dim f As New PicShow_Form()
+        f.txtFolder.Text = dir
+        f.Show()
+        f.btnOK.PerformClick()
+        Assert.Equal(40, f.pic.Image.Width)
+        f.Close()
+    End Sub
 End Class
