@@ -325,4 +325,41 @@ Public Class PictureToolTests
         Assert.Equal(40, f.pic.Image.Width)
         f.Close()
     End Sub
+    ''' <summary>Serves the test folder's files over http on this machine for one test.</summary>
+    Private Shared Function ServeDir(port As Integer) As Net.HttpListener
+        Dim l As New Net.HttpListener()
+        l.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        l.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     While l.IsListening
+                                         Try
+                                             Dim c = l.GetContext()
+                                             Dim b = File.ReadAllBytes(Path.Combine(dir, c.Request.Url.AbsolutePath.TrimStart("/"c)))
+                                             c.Response.OutputStream.Write(b, 0, b.Length) : c.Response.Close()
+                                         Catch
+                                         End Try
+                                     End While
+                                 End Sub)
+        Return l
+    End Function
+
+    <Fact>
+    Public Sub WebPictures_InsertedBesideTheirUrlsAndDownloaded()
+        Dim ws = NewSheet()
+        MakePng("web", Color.Red)
+        Dim l = ServeDir(5097)
+        Try
+            ws.Range("A1").Value = "http://127.0.0.1:5097/web.png"
+            ws.Range("A1").Select()
+            Run(New PicImportFromWeb_Form())
+            Assert.Equal(1, ws.Shapes.Count)
+            Assert.Equal(CDbl(ws.Range("B1").Left), CDbl(ws.Shapes.Item(1).Left), 3)
+            Dim dl As New PicDownloadFormWeb()
+            dl.txtFolder.Text = Path.Combine(dir, "dl")
+            Run(dl)
+            Assert.True(File.Exists(Path.Combine(dir, "dl", "web.png")))
+        Finally
+            l.Stop()
+        End Try
+    End Sub
 End Class
