@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports Excel = Microsoft.Office.Interop.Excel
 
-''' <summary>002's sheet-split form, driven in the shared stand-in host (past the licence gate).</summary>
+''' <summary>002's sheet-split and multi-replace forms, driven in the shared stand-in host (past the licence gate).</summary>
 <Collection("AddIn")>
 Public Class P002WsTests
     Private ReadOnly f As AddInFixture
@@ -16,6 +16,17 @@ Public Class P002WsTests
         Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
     End Function
 
+    ''' <summary>Runs a click whose tool ends with a modal report box, closing the box as soon as it shows.</summary>
+    Private Shared Sub ClickClosingReports(btn As Button)
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
+                                End Sub
+        closer.Start()
+        btn.PerformClick()
+        closer.Stop()
+    End Sub
+
     <Fact>
     Public Sub WsSplitMakesOneSheetPerKey()
         Dim ws = f.NewSheet("name", "a", "a", "b")
@@ -23,22 +34,31 @@ Public Class P002WsTests
         Dim wb = CType(ws.Parent, Excel.Workbook)
         ' A saved book: the split backs the book up first, and asks where to save an unsaved one.
         wb.SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "P002ws_WsSplit.xlsx"))
-        ' The split ends with a report box; it is closed as soon as it shows.
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
-                                End Sub
         Using frm As New Global.VelnoMex.WsSplit_Form()
             frm.Show()
             Ctl(Of NumericUpDown)(frm, "nb1").Value = 1
             Ctl(Of ComboBox)(frm, "CmbFields").SelectedIndex = 0
-            closer.Start()
-            Ctl(Of Button)(frm, "Button1").PerformClick()
-            closer.Stop()
+            ClickClosingReports(Ctl(Of Button)(frm, "Button1"))
         End Using
         Dim a As Excel.Worksheet = wb.Worksheets("a"), b As Excel.Worksheet = wb.Worksheets("b")
         Dim texts = Function(sh As Excel.Worksheet, addrs As String()) addrs.Select(Function(x) CStr(sh.Range(x).Value) & "").ToArray()
         Assert.Equal({"v", "1", "2", ""}, texts(a, {"B1", "B2", "B3", "B4"}))
         Assert.Equal({"name", "b", "3", ""}, texts(b, {"A1", "A2", "B2", "B3"}))
+    End Sub
+
+    <Fact>
+    Public Sub MultiReplaceReplacesByTheRuleSheet()
+        Dim rules As Excel.Worksheet = CType(f.App.Workbooks.Add(), Excel.Workbook).Worksheets(1)
+        rules.Range("A6").Value = "find" : rules.Range("B6").Value = "replace"
+        rules.Range("A7").Value = "cat" : rules.Range("B7").Value = "dog"
+        Dim ws = f.NewSheet("a cat", "cow")
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "P002ws_MultiReplace.xlsx"))
+        Using frm As New Global.VelnoMex.MultiReplace_Form()
+            frm.Show()
+            Ctl(Of TextBox)(frm, "tbWbWsName").Text = "[" & CType(rules.Parent, Excel.Workbook).Name & "]" & rules.Name
+            ClickClosingReports(Ctl(Of Button)(frm, "btnOk"))
+        End Using
+        Assert.Equal({"a dog", "cow"}, {CStr(ws.Range("A1").Value), CStr(ws.Range("A2").Value)})
+        Assert.Equal("cat", CStr(rules.Range("A7").Value))
     End Sub
 End Class

@@ -27,7 +27,7 @@ Partial Public Class MultiReplace_Form
             End If
 
             Dim wsName = tbWbWsName.Text
-            Dim operWs As Excel.Worksheet = GetOperWs(wsName)
+            Dim operWs As Excel.Worksheet = FindWs(wsName)
             If operWs Is Nothing Then
                 Task.ShowError(Res.AecCopy_Msg7, MsgBoxStyle.OkOnly, LangRes.ResBase.Info)
                 Return
@@ -36,7 +36,7 @@ Partial Public Class MultiReplace_Form
             Dim lstData As New Dictionary(Of String, String)
             Dim lstFont As New Dictionary(Of String, Excel.Font)
 
-            Dim rngSrc = GLB.xlApp.Intersect(operWs.UsedRange, operWs.Range("A2"))
+            Dim rngSrc = GLB.xlApp.Intersect(operWs.UsedRange, operWs.Range("A6:B" & operWs.Rows.Count))
             ' The pairs table must be exactly two columns wide and more than one row tall;
             ' anything else stops before any sheet is touched.
             If Not (rngSrc.Columns.Count = 2) Or rngSrc.Rows.Count <= 1 Then
@@ -141,7 +141,7 @@ Partial Public Class MultiReplace_Form
                             End If
                         End If
 
-                        Multireplene(ws1, lstData, lstFont, rangeValidSpecified)
+                        ReplaceInSheet(ws1, lstData, lstFont, rangeValidSpecified)
                     Next
                 Catch ex As Exception
                     Task.AddError(Utils.ResText.FormatArray(Res.Base_EmgErr, "", ex.Message))
@@ -165,7 +165,7 @@ Partial Public Class MultiReplace_Form
 
                         Dim wb As Excel.Workbook = Nothing
                         Try
-                            wb = Me.GetOperWb(fullname)
+                            wb = Me.FindWb(fullname)
                             If wb Is Nothing Then
                                 wb = GLB.xlApp.Workbooks.Open(fullname)
                                 closeAfter = True
@@ -197,7 +197,7 @@ Partial Public Class MultiReplace_Form
                                 End If
                             End If
 
-                            Multireplene(ws1, lstData, lstFont, rangeValidSpecified)
+                            ReplaceInSheet(ws1, lstData, lstFont, rangeValidSpecified)
                         Next
 
                         If closeAfter Then

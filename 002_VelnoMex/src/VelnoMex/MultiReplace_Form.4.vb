@@ -48,9 +48,9 @@ Partial Public Class MultiReplace_Form
                     fst = c.Find(kv.Key, c.Cells(1, 1), Excel.XlFindLookIn.xlFormulas, If(isCell, Excel.XlLookAt.xlWhole, Excel.XlLookAt.xlPart), Excel.XlSearchOrder.xlByRows, Excel.XlSearchDirection.xlNext, isUpper)
                     If fst Is Nothing Then
                     Else
-                        If Not IsInArea(ara, fst) Then
+                        If Not IsIntersect(ara, fst) Then
                             Dim firstTime As Excel.Range = fst
-                            Do While Not IsInArea(ara, fst)
+                            Do While Not IsIntersect(ara, fst)
                                 fst = c.FindNext(fst)
                                 ' If FindNext wraps back to the first outside hit, no match lies
                                 ' in the area. Continue For then moves to the next rule, so this
@@ -63,20 +63,20 @@ Partial Public Class MultiReplace_Form
                             If replaceOnce Or Tag Then
                                 If Not CellsNum.ContainsKey(fst.Address) Then
                                     CellsNum.Add(fst.Address, 1)
-                                    fst.Formula = ReplaceStrByRegex(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
+                                    fst.Formula = Replace3(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
                                     ' With replaceOnce, a later pass skips any cell already in
                                     ' CellsNum. So the comment and value of this cell are
                                     ' rewritten here, on its first visit.
                                     If replaceOnce And (Comment And fst.Comment IsNot Nothing) Then
                                         If isUpper And fst.Comment.Text.IndexOf(kv.Key) > 0 Or
                                Not isUpper And fst.Comment.Text.ToLower.IndexOf(kv.Key.ToLower) > 0 Then
-                                            fst.Comment.Text(ReplaceStrByRegex(fst.Comment.Text, kv.Key, kv.Value, isUpper))
+                                            fst.Comment.Text(Replace3(fst.Comment.Text, kv.Key, kv.Value, isUpper))
                                         End If
                                     End If
                                     If replaceOnce And Value Then
                                         If isUpper And fst.Value.ToString.IndexOf(kv.Key) > 0 Or
                                Not isUpper And fst.Value.ToString.ToLower.IndexOf(kv.Key.ToLower) > 0 Then
-                                            fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                                            fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                         End If
                                     End If
                                     If Tag Then
@@ -90,18 +90,18 @@ Partial Public Class MultiReplace_Form
                                         ' With Tag but not replaceOnce, repeated hits are still
                                         ' replaced, while the colour is set only on the first
                                         ' visit.
-                                        If Not replaceOnce Then fst.Formula = ReplaceStrByRegex(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
+                                        If Not replaceOnce Then fst.Formula = Replace3(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
                                     End If
                                 End If
                             Else
-                                fst.Formula = ReplaceStrByRegex(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
+                                fst.Formula = Replace3(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
                             End If
                             ' FindNext continues from the last hit. The loop ends when it returns
                             ' Nothing or comes back to fstAddr.
                             fst = c.FindNext(fst)
-                            If fst IsNot Nothing AndAlso Not IsInArea(ara, fst) Then
+                            If fst IsNot Nothing AndAlso Not IsIntersect(ara, fst) Then
                                 Dim nextFirst As Excel.Range = fst
-                                Do While Not IsInArea(ara, fst)
+                                Do While Not IsIntersect(ara, fst)
                                     fst = c.FindNext(fst)
                                     If fst.Address = nextFirst.Address Then Continue For
                                 Loop
@@ -113,9 +113,9 @@ Partial Public Class MultiReplace_Form
                     fst = c.Find(kv.Key, c.Cells(1, 1), Excel.XlFindLookIn.xlComments, If(isCell, Excel.XlLookAt.xlWhole, Excel.XlLookAt.xlPart), Excel.XlSearchOrder.xlByRows, Excel.XlSearchDirection.xlNext, isUpper)
                     If fst Is Nothing Then
                     Else
-                        If Not IsInArea(ara, fst) Then
+                        If Not IsIntersect(ara, fst) Then
                             Dim firstTime As Excel.Range = fst
-                            Do While Not IsInArea(ara, fst)
+                            Do While Not IsIntersect(ara, fst)
                                 fst = c.FindNext(fst)
                                 If fst.Address = firstTime.Address Then Continue For
                             Loop
@@ -125,7 +125,7 @@ Partial Public Class MultiReplace_Form
                             If replaceOnce Or Tag Then
                                 If Not CellsNum.ContainsKey(fst.Address) Then
                                     CellsNum.Add(fst.Address, 1)
-                                    fst.Comment.Text(ReplaceStrByRegex(fst.Comment.Text, kv.Key, kv.Value, isUpper))
+                                    fst.Comment.Text(Replace3(fst.Comment.Text, kv.Key, kv.Value, isUpper))
                                     If Tag Then
                                         fst.Interior.Color = tagCol
                                     End If
@@ -134,16 +134,16 @@ Partial Public Class MultiReplace_Form
                                     If CellsNum(fst.Address) > rules.Count Then
                                         Exit Do
                                     Else
-                                        If Not replaceOnce Then fst.Comment.Text(ReplaceStrByRegex(fst.Comment.Text, kv.Key, kv.Value, isUpper))
+                                        If Not replaceOnce Then fst.Comment.Text(Replace3(fst.Comment.Text, kv.Key, kv.Value, isUpper))
                                     End If
                                 End If
                             Else
-                                fst.Comment.Text(ReplaceStrByRegex(fst.Comment.Text, kv.Key, kv.Value, isUpper))
+                                fst.Comment.Text(Replace3(fst.Comment.Text, kv.Key, kv.Value, isUpper))
                             End If
                             fst = c.FindNext(fst)
-                            If fst IsNot Nothing AndAlso Not IsInArea(ara, fst) Then
+                            If fst IsNot Nothing AndAlso Not IsIntersect(ara, fst) Then
                                 Dim nextFirst As Excel.Range = fst
-                                Do While Not IsInArea(ara, fst)
+                                Do While Not IsIntersect(ara, fst)
                                     fst = c.FindNext(fst)
                                     If fst.Address = nextFirst.Address Then Continue For
                                 Loop
@@ -156,9 +156,9 @@ Partial Public Class MultiReplace_Form
                     ' also contain the rule key are changed.
                     Dim oldVal As String = "." + "htm"
                     fst = c.Find(oldVal, c.Cells(1, 1), Excel.XlFindLookIn.xlFormulas, Excel.XlLookAt.xlPart, Excel.XlSearchOrder.xlByRows, Excel.XlSearchDirection.xlNext, False)
-                    If Not IsInArea(ara, fst) Then
+                    If Not IsIntersect(ara, fst) Then
                         Dim firstTime As Excel.Range = fst
-                        Do While Not IsInArea(ara, fst)
+                        Do While Not IsIntersect(ara, fst)
                             fst = c.FindNext(fst)
                             If fst.Address = firstTime.Address Then Continue For
                         Loop
@@ -177,7 +177,7 @@ Partial Public Class MultiReplace_Form
                                 If replaceOnce Or Tag Then
                                     If Not CellsNum.ContainsKey(fst.Address) Then
                                         CellsNum.Add(fst.Address, 1)
-                                        fst.Formula = ReplaceStrByRegex(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
+                                        fst.Formula = Replace3(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
                                         If Tag Then
                                             fst.Interior.Color = tagCol
                                         End If
@@ -186,17 +186,17 @@ Partial Public Class MultiReplace_Form
                                         If CellsNum(fst.Address) > rules.Count Then
                                             Exit Do
                                         Else
-                                            If Not replaceOnce Then fst.Formula = ReplaceStrByRegex(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
+                                            If Not replaceOnce Then fst.Formula = Replace3(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
                                         End If
                                     End If
                                 Else
-                                    fst.Formula = ReplaceStrByRegex(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
+                                    fst.Formula = Replace3(fst.Formula.ToString, kv.Key, kv.Value, isUpper)
                                 End If
                             End If
                             fst = c.FindNext(fst)
-                            If Not IsInArea(ara, fst) Then
+                            If Not IsIntersect(ara, fst) Then
                                 Dim nextFirst As Excel.Range = fst
-                                Do While Not IsInArea(ara, fst)
+                                Do While Not IsIntersect(ara, fst)
                                     fst = c.FindNext(fst)
                                     If fst.Address = nextFirst.Address Then Continue For
                                 Loop
@@ -208,7 +208,7 @@ Partial Public Class MultiReplace_Form
                         ' Parent of a worksheet hyperlink is the range it is attached to, so the
                         ' area filter works on that cell.
                         fst = hlink.Parent
-                        If Not IsInArea(ara, fst) Then
+                        If Not IsIntersect(ara, fst) Then
                             Continue For
                         End If
                         Dim addr As String = If(hlink.Address, "")
@@ -232,21 +232,21 @@ Partial Public Class MultiReplace_Form
                                 ' rules.Count cut-off never applies to hyperlinks.
                                 If Not CellsNum.ContainsKey(fst.Address) Then
                                     CellsNum.Add(fst.Address, 1)
-                                    hlink.Address = ReplaceStrByRegex(addr, kv.Key, kv.Value, isUpper)
-                                    fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                                    hlink.Address = Replace3(addr, kv.Key, kv.Value, isUpper)
+                                    fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                     If Tag Then
                                         fst.Interior.Color = tagCol
                                     End If
                                 Else
                                     If Not replaceOnce Then
-                                        hlink.Address = ReplaceStrByRegex(addr, kv.Key, kv.Value, isUpper)
-                                        fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                                        hlink.Address = Replace3(addr, kv.Key, kv.Value, isUpper)
+                                        fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                     End If
 
                                 End If
                             Else
-                                hlink.Address = ReplaceStrByRegex(addr, kv.Key, kv.Value, isUpper)
-                                fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                                hlink.Address = Replace3(addr, kv.Key, kv.Value, isUpper)
+                                fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                             End If
                         End If
                     Next
@@ -255,9 +255,9 @@ Partial Public Class MultiReplace_Form
                 If Value Then
                     fst = c.Find(kv.Key, c.Cells(1, 1), Excel.XlFindLookIn.xlValues, If(isCell, Excel.XlLookAt.xlWhole, Excel.XlLookAt.xlPart), Excel.XlSearchOrder.xlByRows, Excel.XlSearchDirection.xlNext, isUpper)
                     If fst IsNot Nothing Then
-                        If Not IsInArea(ara, fst) Then
+                        If Not IsIntersect(ara, fst) Then
                             Dim firstTime As Excel.Range = fst
-                            Do While Not IsInArea(ara, fst)
+                            Do While Not IsIntersect(ara, fst)
                                 fst = c.FindNext(fst)
                                 If fst.Address = firstTime.Address Then Continue For
                             Loop
@@ -271,7 +271,7 @@ Partial Public Class MultiReplace_Form
                             If replaceOnce Or Tag Then
                                 If Not CellsNum.ContainsKey(fst.Address) Then
                                     CellsNum.Add(fst.Address, 1)
-                                    fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                                    fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                     If Tag Then
                                         fst.Interior.Color = tagCol
                                     End If
@@ -280,12 +280,12 @@ Partial Public Class MultiReplace_Form
                                     If CellsNum(fst.Address) > rules.Count Then
                                         Exit Do
                                     Else
-                                        If Not replaceOnce Then fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                                        If Not replaceOnce Then fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                     End If
 
                                 End If
                             Else
-                                fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                                fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                             End If
                             If ckFont.Checked Then
                                 ' When ckFont is checked, rulesFont must hold every rule key. A
@@ -351,9 +351,9 @@ Partial Public Class MultiReplace_Form
                                 End If
                             End If
                             fst = c.FindNext(fst)
-                            If fst IsNot Nothing AndAlso Not IsInArea(ara, fst) Then
+                            If fst IsNot Nothing AndAlso Not IsIntersect(ara, fst) Then
                                 Dim nextFirst As Excel.Range = fst
-                                Do While Not IsInArea(ara, fst)
+                                Do While Not IsIntersect(ara, fst)
                                     fst = c.FindNext(fst)
                                     If fst.Address = nextFirst.Address Then Continue For
                                 Loop
@@ -387,7 +387,7 @@ Partial Public Class MultiReplace_Form
                         If replaceOnce Or Tag Then
                             If Not CellsNum.ContainsKey(fst.Address) Then
                                 CellsNum.Add(fst.Address, 1)
-                                fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                                fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                 If Tag Then
                                     fst.Interior.Color = tagCol
                                 End If
@@ -398,12 +398,12 @@ Partial Public Class MultiReplace_Form
                                     ' rule at the first cell over the limit.
                                     Exit For
                                 Else
-                                    If Not replaceOnce Then fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                                    If Not replaceOnce Then fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                 End If
 
                             End If
                         Else
-                            fst.Value = ReplaceStrByRegex(fst.Value.ToString, kv.Key, kv.Value, isUpper)
+                            fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                         End If
                         ' The original number format is put back after the text edit.
                         fst.NumberFormat = oNumber

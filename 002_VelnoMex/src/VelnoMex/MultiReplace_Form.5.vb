@@ -126,7 +126,7 @@ Partial Public Class MultiReplace_Form
             Call VelnoMex.Component.RangeHelper.SetBorder(ws.Range("A6:J205", Reflection.Missing.Value), False)
 
 
-            Me.ToolTip.SetToolTip(btnCreateConfig, VelnoMex.Constant.Values.ConfigCreatedTips)
+            Me.ToolTip1.SetToolTip(btnCreateConfig, VelnoMex.Constant.Values.ConfigCreatedTips)
 
         Catch ex As Exception
             Log.Err(Me.Text & " err:" & ex.ToString)
@@ -170,7 +170,7 @@ Partial Public Class MultiReplace_Form
                     End If
                 End If
                 Me.tbWbWsName.Text = m_name1
-                Me.ToolTip.SetToolTip(btnCreateConfig, VelnoMex.Constant.Values.ConfigCreatedTips)
+                Me.ToolTip1.SetToolTip(btnCreateConfig, VelnoMex.Constant.Values.ConfigCreatedTips)
 
                 Me.Activate()
 
