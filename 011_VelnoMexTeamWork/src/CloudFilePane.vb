@@ -445,7 +445,7 @@ Partial Public Class CloudFilePane
             Return
 
         End If
-        Dim oldFileName As String = fn.Substring(fn.LastIndexOf("\") + 1)
+        Dim oldFileName As String = Path.GetFileName(fn)
 
         Dim newfilename As String = ""
 
@@ -480,7 +480,7 @@ nonewfn:
 
         Dim oldOSSFile As String = fn.Remove(0, OSSControl.LocalDirectory.Length + 1).Replace("\", "/")
 
-        Dim newOSSFile As String = Path.Combine(fn.Substring(0, fn.LastIndexOf("\")).Remove(0, OSSControl.LocalDirectory.Length + 1), newfilename).Replace("\", "/")
+        Dim newOSSFile As String = Path.Combine(Path.GetDirectoryName(fn).Remove(0, OSSControl.LocalDirectory.Length + 1), newfilename).Replace("\", "/")
         OSSControl.ReNameObject(oldOSSFile, newOSSFile)
         ServerHelp.ReNameObject(oldOSSFile, newOSSFile)
         Waiter.ShowMsg("文件重命名完成...", "", False, 0L, False, False)

@@ -755,9 +755,9 @@ Public Class FilePane
             If frmRename.ShowDialog() = DialogResult.OK Then
                 Try
                     newName = frmRename.newName
-                    oFile.MoveTo(oFile.DirectoryName & "\" & newName)
+                    oFile.MoveTo(System.IO.Path.Combine(oFile.DirectoryName, newName))
                     lvi.Text = newName
-                    lvi.Name = oFile.DirectoryName & "\" & newName
+                    lvi.Name = System.IO.Path.Combine(oFile.DirectoryName, newName)
                 Catch expx As Exception
                     MessageBox.Show(expx.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
@@ -786,9 +786,9 @@ Public Class FilePane
                 Try
                     newName = frmRename.newName
                     ' The new folder path is the parent folder joined with the new name.
-                    System.IO.Directory.Move(oDir.FullName, oDir.Parent.FullName & "\" & newName)
+                    System.IO.Directory.Move(oDir.FullName, System.IO.Path.Combine(oDir.Parent.FullName, newName))
                     lvi.Text = newName
-                    lvi.Name = oDir.Parent.FullName & "\" & newName
+                    lvi.Name = System.IO.Path.Combine(oDir.Parent.FullName, newName)
                 Catch expx As Exception
                     MessageBox.Show(expx.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
