@@ -50,6 +50,7 @@ Public Enum AppFastType
     Formula
     ExcelApp
     Calculate
+    单区域遍历快 = Fast
 End Enum
 
 ''' <summary>
@@ -133,6 +134,10 @@ Public Enum CheckCond
     字符串带换行字符
     MultiArea = MoreAreas
     IsMerge = HasMergeCells
+    是合并单元格 = HasMergeCells
+    合并单元格拆分N = HasMergeCells
+    不支持合并单元格N = HasMergeCells
+    是锁定 = RangeProtected
     WorkSheet_Protect = SheetProtected
     Selectiion_MultiArea = MoreAreas
     MergedCell = HasMergeCells

@@ -69,7 +69,7 @@ Partial Public Class GetTargetText_Form
         ElseIf tabMain.SelectedIndex = 1 Then
             showTypeSample2()
         ElseIf tabMain.SelectedIndex = 2 Then
-            showSepSample()
+            ShowSepPreview()
         End If
     End Sub
 
@@ -448,45 +448,45 @@ Partial Public Class GetTargetText_Form
             End If
 
             '' 取前后
-            Dim _key_info As New KeyInfo
+            Dim _key_info As New CopyTableOption
             ' 假设分隔符存在
             '1) 开始匹配
             If rdS1.Checked Then
-                _key_info.IsStart = True
-                _key_info.StartDir = cmbDirS1.SelectedIndex
-                _key_info.StartIndex = nbS1.Value
+                _key_info.StartAfter = True
+                _key_info.StartDirection = cmbDirS1.SelectedIndex
+                _key_info.StartNo = nbS1.Value
                 _key_info.StartType = cmbTypeS1.SelectedIndex
             Else
-                _key_info.IsStart = False
-                _key_info.StartDir = cmbDirS2.SelectedIndex
-                _key_info.StartIndex = nbS2.Value
+                _key_info.StartAfter = False
+                _key_info.StartDirection = cmbDirS2.SelectedIndex
+                _key_info.StartNo = nbS2.Value
                 _key_info.StartType = cmbTypeS2.SelectedIndex
             End If
 
             '2）结束匹配
             If rdE1.Checked Then
-                _key_info.IsEnd = True
-                _key_info.EndDir = cmbDirE1.SelectedIndex
-                _key_info.EndIndex = nbE1.Value
+                _key_info.EndAfter = True
+                _key_info.EndDirection = cmbDirE1.SelectedIndex
+                _key_info.EndNo = nbE1.Value
                 _key_info.EndType = cmbTypeE1.SelectedIndex
             Else
-                _key_info.IsEnd = False
-                _key_info.EndDir = cmbDirE2.SelectedIndex
-                _key_info.EndIndex = nbE2.Value
+                _key_info.EndAfter = False
+                _key_info.EndDirection = cmbDirE2.SelectedIndex
+                _key_info.EndNo = nbE2.Value
                 _key_info.EndType = cmbTypeE2.SelectedIndex
             End If
 
             '###############################################################################
             '针对符合条件的去掉符合条件的字符 --将未输入的值赋值成空字符串
 
-            _key_info.IsRightSign = ckSign21.Checked
-            _key_info.RightSign = IIf(ckSign22.Checked, cmbSign2.Text, "")
-            _key_info.IncludePreKey = ckPre2.Checked
-            _key_info.IncludeEndKey = ckEnd2.Checked
+            _key_info.DiffLevel = ckSign21.Checked
+            _key_info.Separators = IIf(ckSign22.Checked, cmbSign2.Text, "")
+            _key_info.IncludeStart = ckPre2.Checked
+            _key_info.IncludeEnd = ckEnd2.Checked
             '############################################################################
             ' 取起始点和结束点
-            Dim _i1 As Integer = getTargetString(_sep, True, _key_info)
-            Dim _i2 As Integer = getTargetString(_sep, False, _key_info)
+            Dim _i1 As Integer = GetPosIndex(_sep, True, _key_info)
+            Dim _i2 As Integer = GetPosIndex(_sep, False, _key_info)
             ' A negative start, or an end before the start, means no match and gives an empty
             ' preview.
             If _i1 >= 0 AndAlso _i2 >= _i1 Then
@@ -532,45 +532,45 @@ Partial Public Class GetTargetText_Form
 
             ' 获取 选择项
             '' 取前后
-            Dim _key_info As New KeyInfo
+            Dim _key_info As New CopyTableOption
 
             '1) 开始匹配
             If rdS1.Checked Then
-                _key_info.IsStart = True
-                _key_info.StartDir = cmbDirS1.SelectedIndex
-                _key_info.StartIndex = nbS1.Value
+                _key_info.StartAfter = True
+                _key_info.StartDirection = cmbDirS1.SelectedIndex
+                _key_info.StartNo = nbS1.Value
                 _key_info.StartType = cmbTypeS1.SelectedIndex
             Else
-                _key_info.IsStart = False
-                _key_info.StartDir = cmbDirS2.SelectedIndex
-                _key_info.StartIndex = nbS2.Value
+                _key_info.StartAfter = False
+                _key_info.StartDirection = cmbDirS2.SelectedIndex
+                _key_info.StartNo = nbS2.Value
                 _key_info.StartType = cmbTypeS2.SelectedIndex
             End If
 
             '2）结束匹配
             If rdE1.Checked Then
-                _key_info.IsEnd = True
-                _key_info.EndDir = cmbDirE1.SelectedIndex
-                _key_info.EndIndex = nbE1.Value
+                _key_info.EndAfter = True
+                _key_info.EndDirection = cmbDirE1.SelectedIndex
+                _key_info.EndNo = nbE1.Value
                 _key_info.EndType = cmbTypeE1.SelectedIndex
             Else
-                _key_info.IsEnd = False
-                _key_info.EndDir = cmbDirE2.SelectedIndex
-                _key_info.EndIndex = nbE2.Value
+                _key_info.EndAfter = False
+                _key_info.EndDirection = cmbDirE2.SelectedIndex
+                _key_info.EndNo = nbE2.Value
                 _key_info.EndType = cmbTypeE2.SelectedIndex
             End If
 
             '###############################################################################
             '针对符合条件的去掉符合条件的字符 --将未输入的值赋值成空字符串
 
-            _key_info.IsRightSign = ckSign21.Checked
-            _key_info.RightSign = IIf(ckSign22.Checked, cmbSign2.Text, "")
-            _key_info.IncludePreKey = ckPre2.Checked
-            _key_info.IncludeEndKey = ckEnd2.Checked
+            _key_info.DiffLevel = ckSign21.Checked
+            _key_info.Separators = IIf(ckSign22.Checked, cmbSign2.Text, "")
+            _key_info.IncludeStart = ckPre2.Checked
+            _key_info.IncludeEnd = ckEnd2.Checked
             '############################################################################
 
 
-            _resultArrRegex(_rng, _targetRng, _key_info)
+            WorkingOnCutData(_rng, _targetRng, _key_info)
 
             Backup.Backup_DoOK(Me.Text & tpType.Text)
 

@@ -302,7 +302,7 @@ Partial Public Class GetTargetText_Form
             ' Intersect returns Nothing when the range lies outside the used area, and the preview
             ' then uses sampleText.
             rng = GLB.xlApp.Intersect(rng, rng.Worksheet.UsedRange)
-            Dim opt As SepOption
+            Dim opt As FindText_Para
             If rng IsNot Nothing Then
                 Dim cellText As String = If(CallByName(rng.Cells(1, 1), "", CallType.Get), "")
                 ' A blank or whitespace-only first cell also falls back to sampleText.
@@ -310,8 +310,8 @@ Partial Public Class GetTargetText_Form
                     srcText = cellText
                 End If
             End If
-            opt = New SepOption With {.StartNo = CInt(nbStartNo.Value), .StartText = txtStart.Text, .EndNo = CInt(nbEndNo.Value), .EndText = txtEnd.Text, .IncludeStart = ckPre3.Checked, .IncludeEnd = ckEnd3.Checked, .Separator = cmbSepor3.Text}
-            resultText = GetSeparatedText(srcText, opt)
+            opt = New FindText_Para With {.KeyBeforeCount = CInt(nbStartNo.Value), .KeyWordBefore = txtStart.Text, .KeyAfterCount = CInt(nbEndNo.Value), .KeyWordAfter = txtEnd.Text, .AttachBefore = ckPre3.Checked, .AttachAfter = ckEnd3.Checked, .Separator = cmbSepor3.Text}
+            resultText = findAllBehindKeyText(srcText, opt)
         Catch ex As Exception
             Log.Err(Me.Text & "" & ex.ToString())
         Finally
@@ -349,8 +349,8 @@ Partial Public Class GetTargetText_Form
                 Task.ShowNone()
                 Return
             End If
-            Dim opt = New SepOption With {.StartNo = CInt(nbStartNo.Value), .StartText = txtStart.Text, .EndNo = CInt(nbEndNo.Value), .EndText = txtEnd.Text, .IncludeStart = ckPre3.Checked, .IncludeEnd = ckEnd3.Checked, .Separator = cmbSepor3.Text}
-            WorkingOnSeparate(searchRange, outputRange, opt)
+            Dim opt = New FindText_Para With {.KeyBeforeCount = CInt(nbStartNo.Value), .KeyWordBefore = txtStart.Text, .KeyAfterCount = CInt(nbEndNo.Value), .KeyWordAfter = txtEnd.Text, .AttachBefore = ckPre3.Checked, .AttachAfter = ckEnd3.Checked, .Separator = cmbSepor3.Text}
+            DoFindAllBehindKeyText(searchRange, outputRange, opt)
         Catch ex As Exception
             Task.AddError(ResText.FormatArray(ResText.ErrInvoke, "", ex.Message))
             Log.Err(String.Format("", Me.Text, ex.ToString()))

@@ -323,7 +323,7 @@ Partial Public Class GetTargetText_Form
             ' index. A font matches by either the shown name or that entry. For the Yes/No combos,
             ' index 0 means True.
             Dim args As New FindText_FontPara With {
-                .Bl_Name = ckFontName.Checked, .Md_NameID = KeyFont(cmbFontFamily.SelectedIndex), .Md_Name = cmbFontFamily.Text,
+                .Bl_Name = ckFontName.Checked, .Md_NameID = fontFamilyList(cmbFontFamily.SelectedIndex), .Md_Name = cmbFontFamily.Text,
                 .Bl_Size = ckFontSize.Checked, .Md_Size = Convert.ToInt32(nbFontSize.Value),
                 .Bl_Color = ckFontColor.Checked, .Md_Color = ColorTranslator.ToOle(lblC1.BackColor), .Bl_ColorOther = ckOtherColor.Checked,
                 .Bl_Bold = ckBold.Checked, .Md_Bold = cmbBold.SelectedIndex = 0,
@@ -372,7 +372,7 @@ Partial Public Class GetTargetText_Form
             If C Is Nothing Then Task.ShowNone() : Exit Sub
 
             Dim aSepor As String = cbSepor5.Text
-            GetTargetText_FindTextKey(A, B, C, aSepor)
+            doString(A, B, C, aSepor)
         Catch ex As Exception
             Task.AddError(ResText.FormatArray(LangManager.Text, LangManager.获取异常, New Object() {ex.Message}))
             Log.Err($"{Me.Text}：{NameOf(btnKeyOk_Click)}发生异常，{ex.ToString}")

@@ -122,135 +122,135 @@ Partial Public Class GetTargetText_Form
     ''' Every option control from here on routes to the same call, so any change to them re-runs it.
     ''' </summary>
     Private Sub cmbDir1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDir1.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub nb1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nb1.ValueChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbType1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbType1.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub ckSign11_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckSign11.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub ckSign12_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckSign12.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbSign1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSign1.TextChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub rdS1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdS1.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub rdS2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdS2.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub rdE1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdE1.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub rdE2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdE2.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbDirS1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDirS1.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbDirS2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDirS2.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbDirE1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDirE1.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbDirE2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDirE2.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub nbS1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nbS1.ValueChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub nbS2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nbS2.ValueChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub nbE1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nbE1.ValueChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub nbE2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nbE2.ValueChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbTypeS1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTypeS1.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbTypeS2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTypeS2.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbTypeE1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTypeE1.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbTypeE2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTypeE2.SelectedIndexChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub ckSign21_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckSign21.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub ckSign22_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckSign22.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbSign2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSign2.TextChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub ckPre2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckPre2.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub ckEnd2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckEnd2.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub txtStart_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStart.TextChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub nbNo_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nbEndNo.ValueChanged, nbStartNo.ValueChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub txtEnd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEnd.TextChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub ckPre3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckPre3.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub ckEnd3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckEnd3.CheckedChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbSepor3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSepor3.TextChanged
-        AFEardPTXOF()
+        refreshSample()
     End Sub
 
     Private Sub cmbStrigt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbStrigt.SelectedIndexChanged
