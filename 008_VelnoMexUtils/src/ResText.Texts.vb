@@ -33,7 +33,7 @@ Partial Public Class ResText
     Public Shared ReadOnly Property FixPerfixRepeat As String = "Fix perfix repeat"
     Public Shared ReadOnly Property SelectOutputRange As String = "Select output range"
     Public Shared ReadOnly Property SymbolColon As String = "："
-    Public Shared ReadOnly Property TXT_DIMENSION_COLUMN As String = "DIMENSION COLUMN"
+    Public Shared ReadOnly Property TXT_DIMENSION_COLUMN As String = "DIMENSION COLUMN {0}"
     Public Shared ReadOnly Property Undo_CreateHyperlinks As String = "Undo create hyperlinks"
     Public Shared ReadOnly Property Undo_DeleteHyperlinks As String = "Undo delete hyperlinks"
     Public Shared ReadOnly Property Undo_SortDirectory As String = "Undo sort directory"

@@ -137,6 +137,8 @@ Public Enum CheckCond
     Selectiion_MultiArea = MoreAreas
     MergedCell = HasMergeCells
     MergeCells = HasMergeCells
+    包含合并单元格 = HasMergeCells
+    结果单元格内容检查 = NonEmpty
     IsMultiArea = MoreAreas
     HasMergeCell = HasMergeCells
     Formula = HasFormula

@@ -12,7 +12,7 @@ Partial Public Class AreaTS_Form
     Inherits Component.MyForm
 
     '列转行格式
-    Private Sub SingleColToRow(ByVal rngRead As Range, ByVal rngWrite As Range, ByVal strOption As OptionVal)
+    Private Sub SingleColToRow(ByVal rngRead As Range, ByVal rngWrite As Range, ByVal strOption As AreaSetting)
         If rngRead Is Nothing Then Exit Sub
 
         ' With a multi-area selection, only the first area is read.
@@ -26,15 +26,15 @@ Partial Public Class AreaTS_Form
         Dim ws = rngRead.Worksheet
         Dim wbName As String = ws.Parent.Name
         Dim lstComm As New List(Of String())
-        If strOption.ckComment Then
+        If strOption.HasComment Then
             lstComm = GetCommList(rngRead)
         End If
 
         Dim aryData As List(Of Object)
-        If strOption.isByRow Then
-            aryData = GetAryBylColByRow(rngRead, lstComm, strOption.ckIgnoreBlank)
+        If strOption.ByRow Then
+            aryData = GetAryBylColByRow(rngRead, lstComm, strOption.IgnoreBlank)
         Else
-            aryData = GetAryByRowByCol(rngRead, lstComm, strOption.ckIgnoreBlank)
+            aryData = GetAryByRowByCol(rngRead, lstComm, strOption.IgnoreBlank)
         End If
 
         ' Nothing here means the user cancelled. Nothing is written or backed up.
@@ -46,7 +46,7 @@ Partial Public Class AreaTS_Form
         Dim cntRes = aryData.Count
 
         ' A direction value of 20 writes a single row. Any other value writes a single column.
-        Dim isRowStatus = strOption.nbDirection = 20
+        Dim isRowStatus = strOption.AreaKind = 20
         Try
             If isRowStatus Then
                 ' Resize throws when the result would pass the sheet's last row or column. That is
@@ -80,7 +80,7 @@ Partial Public Class AreaTS_Form
 
             SingleAreaDatar.WriteOuterData(rngWrite, aryResult, 1, False)
             '写入批注
-            If strOption.ckComment And lstComm.Count > 0 Then
+            If strOption.HasComment And lstComm.Count > 0 Then
                 PasteCommList(rngRead, rngWrite, lstComm, isRowStatus)
             End If
         Catch ex As Exception
@@ -189,7 +189,7 @@ Partial Public Class AreaTS_Form
             Dim strTmpAddress = valAddress
             ' Stores the zero-based position of the value just added, for example 3 for the fourth
             ' value, against the cell's comment entry.
-            SetCommIndex(lstComm, strTmpAddress, 0, lst.Count - 1)
+            UpdateComment(lstComm, strTmpAddress, 0, lst.Count - 1)
         End If
     End Sub
 
@@ -225,7 +225,7 @@ Partial Public Class AreaTS_Form
         If Not Task.Prepare(Text, Me, TabPage1.Text, "") Then Exit Sub
         Try
             Dim rngRead As Range = tbRngArea1.GetRange()
-            If Not CheckReadRange(rngRead, 0) Then Exit Sub
+            If Not CheckSrcRange(rngRead, 0) Then Exit Sub
             If rbKey.Checked AndAlso String.IsNullOrEmpty(txtKey.Text) Then
                 Task.ShowError(Words.CON_KeyEmpty, MsgBoxStyle.OkOnly, FNxH38eafDP(62406))
                 Exit Sub
@@ -246,31 +246,31 @@ Partial Public Class AreaTS_Form
             End If
 
             ' Read-order index 0 means reading row by row. Any other index reads column by column.
-            Dim strOption As New OptionVal With {.ckIgnoreBlank = ckIgoreBlank1.Checked, .ckComment = ckComment1.Checked, .isByRow = cbReadOrder.SelectedIndex = 0}
+            Dim strOption As New AreaSetting With {.IgnoreBlank = ckIgoreBlank1.Checked, .HasComment = ckComment1.Checked, .ByRow = cbReadOrder.SelectedIndex = 0}
             If rbNum.Checked Then
-                Dim optNum As New OptionNum With {.nbDirection = 1, .nbFix = numFix.GetNum()}
-                optNum.CopyFrom(strOption)
-                TransByNum(rngRead, rngWrite, optNum)
+                Dim optNum As New FixSetting With {.AreaKind = 1, .FixCount = numFix.GetNum()}
+                optNum.CopyCommon(strOption)
+                GatherFix(rngRead, rngWrite, optNum)
             End If
             If rbBlank.Checked Then
                 ' Blank mode always reads blanks, whatever the ignore-blank box says.
-                strOption.nbDirection = 0
-                strOption.ckIgnoreBlank = False
-                TransByBlank(rngRead, rngWrite, strOption)
+                strOption.AreaKind = 0
+                strOption.IgnoreBlank = False
+                GatherBlank(rngRead, rngWrite, strOption)
             End If
             If rbKey.Checked Then
-                Dim optKey As New OptionKey With {.nbDirection = -1, .keyIndex = cbKey.SelectedIndex, .keyText = txtKey.Text}
-                optKey.CopyFrom(strOption)
-                TransByKey(rngRead, rngWrite, optKey)
+                Dim optKey As New KeySetting With {.AreaKind = -1, .KeyMode = cbKey.SelectedIndex, .KeyText = txtKey.Text}
+                optKey.CopyCommon(strOption)
+                GatherKey(rngRead, rngWrite, optKey)
             End If
             If rbKeyType.Checked Then
-                Dim optType As New OptionKeyType With {.nbDirection = -2, .numType = cbNumType.SelectedIndex, .numNo = Convert.ToInt32(numNo.Value), .txtType = CInt(cbTxtType.SelectedIndex.ToString())}
-                optType.CopyFrom(strOption)
-                TransByKeyType(rngRead, rngWrite, optType)
+                Dim optType As New KeyTypeSetting With {.AreaKind = -2, .NumType = cbNumType.SelectedIndex, .NumCount = Convert.ToInt32(numNo.Value), .TxtType = CInt(cbTxtType.SelectedIndex.ToString())}
+                optType.CopyCommon(strOption)
+                GatherKeyType(rngRead, rngWrite, optType)
             End If
             If rbTxtLen.Checked Then
-                strOption.nbDirection = -3
-                TransByTxtLen(rngRead, rngWrite, strOption)
+                strOption.AreaKind = -3
+                GatherTxtLen(rngRead, rngWrite, strOption)
             End If
         Catch ex As Exception
             Task.AddError(ResText.FormatArray(Words.CON_RunError, FNxH38eafDP(187294), ex.Message))
@@ -281,20 +281,20 @@ Partial Public Class AreaTS_Form
         End Try
     End Sub
 
-    Private Sub TransArea(ByVal rngRead As Range, ByVal rngWrite As Range, ByVal strOption As OptionVal)
+    Private Sub GatherData(ByVal rngRead As Range, ByVal rngWrite As Range, ByVal strOption As AreaSetting)
         ' The progress display is shown only when the cell count exceeds GLB.WaitShowMinCount.
         Task.Start(AppFastType.Multi, rngRead.CountLarge > GLB.WaitShowMinCount, rngRead.CountLarge, False, True)
         Dim lstData As List(Of List(Of Object))
         Dim lstComm As New List(Of String())
-        If strOption.ckComment Then lstComm = GetCommList(rngRead)
-        If strOption.isByRow Then
-            lstData = GetGroupByRow(rngRead, strOption, lstComm)
+        If strOption.HasComment Then lstComm = GetCommList(rngRead)
+        If strOption.ByRow Then
+            lstData = SplitByRow(rngRead, strOption, lstComm)
         Else
-            lstData = GetGroupByCol(rngRead, strOption, lstComm)
+            lstData = SplitByCol(rngRead, strOption, lstComm)
         End If
         If lstData Is Nothing Then Exit Sub
 
-        Dim maxCols = GetMaxCount(lstData)
+        Dim maxCols = GetMaxColCount(lstData)
         ' With no columns there is nothing to write, so the target is left untouched.
         If maxCols = 0 Then Exit Sub
         Try
@@ -305,7 +305,7 @@ Partial Public Class AreaTS_Form
             Task.ShowError(Words.CON_DataSpanExcel, vbOKOnly, "")
             Exit Sub
         End Try
-        WriteGroupData(rngRead, rngWrite, maxCols, lstData, lstComm)
+        WriteResult(rngRead, rngWrite, maxCols, lstData, lstComm)
     End Sub
 
 End Class

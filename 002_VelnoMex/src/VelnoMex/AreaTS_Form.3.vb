@@ -123,12 +123,12 @@ Partial Class AreaTS_Form
         ' fails, because it sits outside the Try.
         Backup.Backup_Rng(resultRng)
         Try
-            Dim vbyData(,) As Object = ToDataArray(colNum, lstRet)
+            Dim vbyData(,) As Object = ListToArray(colNum, lstRet)
             Component.SingleAreaDatar.WriteOuterData(resultRng, vbyData, 1, False)
             ' Comments are copied only when they were read, which happens only when HasComment is
             ' set.
             If lstComm.Count > 0 Then
-                CopyComments(srcRng, resultRng, lstComm, True)
+                PasteCommList(srcRng, resultRng, lstComm, True)
             End If
         Catch ex As Exception
             Task.AddError(ResText.FormatArray(ResText.写入结果失败_0, ResText.操作失败_0, ex.Message))
@@ -189,7 +189,7 @@ Partial Class AreaTS_Form
         If lstComm.Count > 0 Then
             ' The comment is placed at the value's new spot: row lstIndex, column = its index in
             ' that group.
-            SetCommentPos(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
+            UpdateComment(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
         End If
     End Sub
     Private Function AddByKey(ByVal value As Object, ByRef lst As List(Of List(Of Object)), nfi As KeySetting, ByRef lstIndex As Integer, cellAddr As String, ByVal lstComm As List(Of String())) As Integer
@@ -197,13 +197,13 @@ Partial Class AreaTS_Form
             ' The key only starts a new group when the current group already holds something. The
             ' matching cell opens the new group, and a match on the very first cell does not
             ' create an empty group.
-            If lst(lstIndex).Count > 0 AndAlso IsKeyMatch(nfi, CStr(value)) Then
+            If lst(lstIndex).Count > 0 AndAlso IsContainMatch(nfi, CStr(value)) Then
                 lst.Add(New List(Of Object))
                 lstIndex += 1
             End If
             lst(lstIndex).Add(value)
             If lstComm.Count > 0 Then
-                SetCommentPos(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
+                UpdateComment(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
             End If
         Catch ex As Exception
             Task.AddWarning(ResText.FormatArray(ResText.企业级用户可以定制个性化报表打印方案, ResText.操作失败_0, ex.Message), cellAddr, "")
@@ -217,13 +217,13 @@ Partial Class AreaTS_Form
         Try
             ' Same rule as AddByKey: a type match opens a new group only when the current one is
             ' non-empty.
-            If lst(lstIndex).Count > 0 AndAlso IsKeyTypeMatch(ntfi, CStr(value)) Then
+            If lst(lstIndex).Count > 0 AndAlso IsPositionMatch(ntfi, CStr(value)) Then
                 lst.Add(New List(Of Object))
                 lstIndex += 1
             End If
             lst(lstIndex).Add(value)
             If lstComm.Count > 0 Then
-                SetCommentPos(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
+                UpdateComment(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
             End If
         Catch ex As Exception
             Task.AddWarning(ResText.FormatArray(ResText.企业级用户可以定制个性化报表打印方案, ResText.操作失败_0, ex.Message), cellAddr, "")
@@ -242,7 +242,7 @@ Partial Class AreaTS_Form
                 lst(lstIndex).Add(value)
             End If
             If lstComm.Count > 0 Then
-                SetCommentPos(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
+                UpdateComment(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
             End If
         Catch ex As Exception
             Task.AddWarning(ResText.FormatArray(ResText.企业级用户可以定制个性化报表打印方案, ResText.操作失败_0, ex.Message), cellAddr, "")
@@ -261,7 +261,7 @@ Partial Class AreaTS_Form
             End If
             lst(lstIndex).Add(value)
             If lstComm.Count > 0 Then
-                SetCommentPos(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
+                UpdateComment(lstComm, cellAddr, lstIndex, lst(lstIndex).Count - 1)
             End If
         Catch ex As Exception
             Task.AddWarning(ResText.FormatArray(ResText.企业级用户可以定制个性化报表打印方案, ResText.操作失败_0, ex.Message), cellAddr, "")
@@ -371,12 +371,12 @@ Partial Class AreaTS_Form
         ' Without HasComment, lstComm stays empty, and every later comment step checks Count > 0
         ' and is skipped.
         If setting.HasComment Then
-            lstComm = ReadComments(srcRng)
+            lstComm = GetCommList(srcRng)
         End If
         If setting.ByRow Then
-            lstRet = CollectByRow(srcRng, setting, lstComm)
+            lstRet = CreateListByRow(srcRng, setting, lstComm)
         Else
-            lstRet = CollectByCol(srcRng, setting, lstComm)
+            lstRet = CreateListByCol(srcRng, setting, lstComm)
         End If
         If lstRet Is Nothing Then
             Return

@@ -9,7 +9,7 @@ Partial Public Class AreaTS_Form
 
 
 	'按行截取值
-	Private Function SplitByRow(ByVal rng As Microsoft.Office.Interop.Excel.Range, ByVal opt As SplitOption, ByRef lstComm As List(Of String())) As List(Of List(Of Object))
+	Private Function SplitByRow(ByVal rng As Microsoft.Office.Interop.Excel.Range, ByVal opt As AreaSetting, ByRef lstComm As List(Of String())) As List(Of List(Of Object))
 		Dim lst As New List(Of List(Of Object)) From {New List(Of Object)}
 		Dim oValue As Object = Nothing
 		Dim lstX As Long = 0
@@ -39,7 +39,7 @@ Partial Public Class AreaTS_Form
 						oValue = rng.Cells(i, j).Value2
 					End If
 					sWsName = RangeHelper.GenerateCellAddress(sArea, i, j, True)
-					Select Case opt.Mode
+					Select Case opt.AreaKind
 						Case 1
 							SplitByCount(oValue, lst, opt, lstX, sWsName, lstComm)
 						Case 0
@@ -66,7 +66,7 @@ Partial Public Class AreaTS_Form
 		Return lst
 	End Function
 	'按列截取值
-	Private Function SplitByCol(ByVal rng As Microsoft.Office.Interop.Excel.Range, ByVal opt As SplitOption, ByRef lstComm As List(Of String())) As List(Of List(Of Object))
+	Private Function SplitByCol(ByVal rng As Microsoft.Office.Interop.Excel.Range, ByVal opt As AreaSetting, ByRef lstComm As List(Of String())) As List(Of List(Of Object))
 		Dim lst As New List(Of List(Of Object)) From {New List(Of Object)}
 		Dim oValue As Object = Nothing
 		Dim lstX As Long = 0
@@ -95,7 +95,7 @@ Partial Public Class AreaTS_Form
 						oValue = rng.Cells(i, j).Value2
 					End If
 					sWsName = RangeHelper.GenerateCellAddress(sArea, i, j, True)
-					Select Case opt.Mode
+					Select Case opt.AreaKind
 						Case 1
 							SplitByCount(oValue, lst, opt, lstX, sWsName, lstComm)
 						Case 0
@@ -117,11 +117,11 @@ Partial Public Class AreaTS_Form
 		Return lst
 	End Function
 	'分列,按个数
-	Private Sub SplitByCount(ByVal value As Object, ByRef lst As List(Of List(Of Object)), ByVal opt As CountSplitOption, ByRef idx As Integer, ByVal cellAddr As String, ByVal lstComm As List(Of String()))
+	Private Sub SplitByCount(ByVal value As Object, ByRef lst As List(Of List(Of Object)), ByVal opt As FixSetting, ByRef idx As Integer, ByVal cellAddr As String, ByVal lstComm As List(Of String()))
 		Try
 
 			'超过个数
-			If idx >= opt.ItemCount Then
+			If idx >= opt.FixCount Then
 				' Fills the unused columns of the finished group with Nothing so that every column
 				' stays the same length before the next group starts at column 0.
 				For ns As Integer = idx To lst.Count - 1
@@ -150,7 +150,7 @@ Partial Public Class AreaTS_Form
 		End Try
 	End Sub
 	'分列,按包涵
-	Private Sub SplitByContain(ByVal value As Object, ByRef lst As List(Of List(Of Object)), ByVal opt As ContainSplitOption, ByRef idx As Integer, ByVal cellAddr As String, ByVal lstComm As List(Of String()))
+	Private Sub SplitByContain(ByVal value As Object, ByRef lst As List(Of List(Of Object)), ByVal opt As KeySetting, ByRef idx As Integer, ByVal cellAddr As String, ByVal lstComm As List(Of String()))
 		Try
 
 			'标志+1
@@ -178,7 +178,7 @@ Partial Public Class AreaTS_Form
 		End Try
 	End Sub
 	'分列,按位置
-	Private Sub SplitByPosition(ByVal value As Object, ByRef lst As List(Of List(Of Object)), ByVal opt As PositionSplitOption, ByRef idx As Integer, ByVal cellAddr As String, ByVal lstComm As List(Of String()))
+	Private Sub SplitByPosition(ByVal value As Object, ByRef lst As List(Of List(Of Object)), ByVal opt As KeyTypeSetting, ByRef idx As Integer, ByVal cellAddr As String, ByVal lstComm As List(Of String()))
 		Try
 
 			'标志+1
@@ -300,43 +300,43 @@ Partial Public Class AreaTS_Form
 	End Function
 
 	'【是=真】
-	Private Function IsContainMatch(ByVal opt As ContainSplitOption, ByVal value As String) As Boolean
+	Private Function IsContainMatch(ByVal opt As KeySetting, ByVal value As String) As Boolean
 		Dim [result] As Boolean = False
 		If String.IsNullOrEmpty(value) Then
 			Return [result]
 		End If
-		If opt.Mode = -1 Then
-			Select Case opt.MatchType
+		If opt.AreaKind = -1 Then
+			Select Case opt.KeyMode
 				Case 0
-					[result] = value.StartsWith(opt.MatchText)
+					[result] = value.StartsWith(opt.KeyText)
 				Case 1
-					[result] = value.EndsWith(opt.MatchText)
+					[result] = value.EndsWith(opt.KeyText)
 				Case 2
-					[result] = value.Contains(opt.MatchText)
+					[result] = value.Contains(opt.KeyText)
 				Case 3
-					[result] = Not value.Contains(opt.MatchText)
+					[result] = Not value.Contains(opt.KeyText)
 				Case 4
 					' Under Option Compare Text this comparison ignores case, while StartsWith,
 					' EndsWith and Contains above do not follow that option.
-					[result] = value = opt.MatchText
+					[result] = value = opt.KeyText
 			End Select
 		End If
 		Return [result]
 	End Function
-	Private Function IsPositionMatch(ByVal opt As PositionSplitOption, ByVal value As String) As Boolean
+	Private Function IsPositionMatch(ByVal opt As KeyTypeSetting, ByVal value As String) As Boolean
 		Dim [result] As Boolean = False
 		If String.IsNullOrEmpty(value) Then
 			Return [result]
 		End If
-		If opt.Mode = -2 Then
-			Dim lPos As Integer = opt.Position
-			Dim op As Integer = opt.CharType
+		If opt.AreaKind = -2 Then
+			Dim lPos As Integer = opt.NumCount
+			Dim op As Integer = opt.TxtType
 			' A value shorter than Position never matches.
 			If value.Length < lPos Then
 				Return False
 			End If
 			Dim sValue As String
-			If opt.Direction = 0 Then
+			If opt.NumType = 0 Then
 				sValue = value.Substring(lPos - 1, 1)
 			Else
 				' Direction 0 counts Position from the left, any other value counts from the
@@ -367,7 +367,7 @@ Partial Public Class AreaTS_Form
 		End If
 		Try
 			Dim rngInput As Microsoft.Office.Interop.Excel.Range = tbRngArea2.GetRange()
-			If Not CheckData(rngInput, 1) Then
+			If Not CheckSrcRange(rngInput, 1) Then
 				Exit Sub
 			End If
 			'获取输出结果单元格
@@ -383,13 +383,13 @@ Partial Public Class AreaTS_Form
 				Exit Sub
 			End If
 
-			Dim vr As New SplitOption() With {
-							.Mode = 20,
-							.RowFirst = rbRowCol2.Checked,
+			Dim vr As New AreaSetting() With {
+							.AreaKind = 20,
+							.ByRow = rbRowCol2.Checked,
 							.IgnoreBlank = ckIgoreBlank2.Checked,
-							.KeepComment = ckComment2.Checked
+							.HasComment = ckComment2.Checked
 						}
-			AreaPro(rngInput, rngRes, vr)
+			SingleColToRow(rngInput, rngRes, vr)
 		Catch ex As Exception
 			Task.AddError(ResText.FormatArray(LangText.处理遇到错误(), "发生错误#0", New Object() {ex.Message}))
 			Log.Err(ex.ToString())
@@ -404,7 +404,7 @@ Partial Public Class AreaTS_Form
 		End If
 		Try
 			Dim rngInput As Microsoft.Office.Interop.Excel.Range = tbRngArea3.GetRange()
-			If Not CheckData(rngInput, 2) Then
+			If Not CheckSrcRange(rngInput, 2) Then
 				Exit Sub
 			End If
 			'获取输出结果单元格
@@ -419,13 +419,13 @@ Partial Public Class AreaTS_Form
 				Exit Sub
 			End If
 
-			Dim vr As New SplitOption() With {
-							.Mode = 21,
-							.RowFirst = rbRowCol3.Checked,
+			Dim vr As New AreaSetting() With {
+							.AreaKind = 21,
+							.ByRow = rbRowCol3.Checked,
 							.IgnoreBlank = ckIgoreBlank3.Checked,
-							.KeepComment = ckComment3.Checked
+							.HasComment = ckComment3.Checked
 						}
-			AreaPro(rngInput, rngRes, vr)
+			SingleColToRow(rngInput, rngRes, vr)
 		Catch ex As Exception
 			Task.AddError(ResText.FormatArray(LangText.处理遇到错误(), "发生错误#0", New Object() {ex.Message}))
 			Log.Err(ex.ToString())

@@ -23,8 +23,8 @@ Partial Public Class AreaTS_Form
             lblFix1.Visible = rbNum1.Checked
             rbNum1.Text = Utils.ResText.FormatArray(ResText.FixPerfixIncrease, "", If(rbNum1.Checked, "", lblFix1.Text))
         End If
-        ' Called after the visibility and caption updates, so UpdateEnable sees the new state.
-        UpdateEnable()
+        ' Called after the visibility and caption updates, so UpdatePreview sees the new state.
+        UpdatePreview()
     End Sub
     '复制时添加前缀、按指定值递增
     Private Sub rbKey_CheckedChanged(a As Object, b As EventArgs) Handles rbKey.CheckedChanged, rbKey1.CheckedChanged
@@ -40,7 +40,7 @@ Partial Public Class AreaTS_Form
             lblKey1.Visible = rbKey1.Checked
             rbKey1.Text = Utils.ResText.FormatArray(ResText.FixPerfixIncreaseStr, "", If(rbKey1.Checked, "", lblKey1.Text))
         End If
-        UpdateEnable()
+        UpdatePreview()
     End Sub
     '复制时添加前缀、按类型递增
     Private Sub rbKeyType_CheckedChanged(a As Object, b As EventArgs) Handles rbKeyType.CheckedChanged, rbKeyType1.CheckedChanged
@@ -63,19 +63,19 @@ Partial Public Class AreaTS_Form
             rbKeyType1.Text = If(rbKeyType1.Checked, ResText.FixPerfixIncreaseStrType, Utils.ResText.FormatArray(ResText.FixPerfixRepeat, "", lblTxtType1.Text))
 
         End If
-        UpdateEnable()
+        UpdatePreview()
     End Sub
     Private Sub rbBlank_CheckedChanged(a As Object, b As EventArgs) Handles rbBlank.CheckedChanged
         ckIgoreBlank1.Enabled = Not rbBlank.Checked
         ' Turning rbBlank on also clears the checkbox. Turning it off does not restore an earlier
         ' tick.
         ckIgoreBlank1.Checked = Not rbBlank.Checked AndAlso ckIgoreBlank1.Checked
-        UpdateEnable()
+        UpdatePreview()
     End Sub
     Private Sub rbBlank1_CheckedChanged(a As Object, b As EventArgs) Handles rbBlank1.CheckedChanged
         ckIgoreBlank11.Enabled = Not rbBlank1.Checked
         ckIgoreBlank11.Checked = Not rbBlank1.Checked AndAlso ckIgoreBlank11.Checked
-        UpdateEnable()
+        UpdatePreview()
     End Sub
 #End Region
     '退出
@@ -83,47 +83,73 @@ Partial Public Class AreaTS_Form
         Me.Close()
     End Sub
 
-    Private Class FillSetting
-        Public Mode As Integer
-        Public SkipBlank As Boolean
-        Public KeepFormat As Boolean
-        Public AddPrefix As Boolean
+    ''' <summary>
+    ''' The source check of every tab (kind: 0 the gather and split tabs, 1 one row, 2 one column): an
+    ''' empty box or a range the common checks refuse is reported and not run.
+    ''' </summary>
+    Private Function CheckSrcRange(rng As Range, kind As Integer) As Boolean
+        If rng Is Nothing Then
+            Task.ShowError(ResText.CommSelectRange, MsgBoxStyle.Exclamation, "")
+            Return False
+        End If
+        If CheckXl.CheckCommCondition(rng) Then
+            Task.ShowError(CheckXl.CheckMsg, MsgBoxStyle.Exclamation, "")
+            Return False
+        End If
+        Return True
+    End Function
+
+    ' The split kinds; their values are the modes the gather and split code reads (0 blank, 1 fixed count,
+    ' -1 key, -2 key type, -3 text length; 20 and 21 write one row or one column).
+    Private Enum areaType
+        区域间隔 = 0
+        指定间隔 = 1
+        关键字间隔 = -1
+        关键字类型间隔 = -2
+        文本长度间隔 = -3
+    End Enum
+
+    Private Class AreaSetting
+        Public AreaKind As areaType
+        Public IgnoreBlank As Boolean
+        Public HasComment As Boolean
+        Public ByRow As Boolean
 
         Public Sub New()
         End Sub
 
         ''' <summary>
-        ''' Copies only the three flags. Mode and subclass fields are left unchanged.
+        ''' Copies only the three flags. AreaKind and subclass fields are left unchanged.
         ''' </summary>
-        Public Sub CopyFrom(a As FillSetting)
-            SkipBlank = a.SkipBlank
-            KeepFormat = a.KeepFormat
-            AddPrefix = a.AddPrefix
+        Public Sub CopyCommon(a As AreaSetting)
+            IgnoreBlank = a.IgnoreBlank
+            HasComment = a.HasComment
+            ByRow = a.ByRow
         End Sub
     End Class
 
-    Private Class NumberSetting
-        Inherits FillSetting
-        Public StartNumber As Integer
+    Private Class FixSetting
+        Inherits AreaSetting
+        Public FixCount As Integer
 
         Public Sub New()
         End Sub
     End Class
 
     Private Class KeySetting
-        Inherits FillSetting
-        Public StepValue As Integer
-        Public Key As String
+        Inherits AreaSetting
+        Public KeyMode As Integer
+        Public KeyText As String
 
         Public Sub New()
         End Sub
     End Class
 
-    Private Class TypeSetting
-        Inherits FillSetting
-        Public NumberTypeIndex As Integer
-        Public TextTypeIndex As Integer
-        Public StartNumber As Integer
+    Private Class KeyTypeSetting
+        Inherits AreaSetting
+        Public NumType As Integer
+        Public TxtType As Integer
+        Public NumCount As Integer
 
         Public Sub New()
         End Sub

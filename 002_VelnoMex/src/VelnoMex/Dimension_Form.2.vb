@@ -20,7 +20,7 @@ Partial Public Class Dimension_Form
         ' DoTrans2 or DoTrans3.
         rngSource = If(TabControl1.SelectedIndex = 0, Textbox_rng1.GetRange, If(TabControl1.SelectedIndex = 1, Textbox_rng2.GetRange, Textbox_rng3.GetRange))
         '如果选择的范围不可用
-        If Not CheckRange(rngSource) Then Return
+        If Not CheckCols(rngSource) Then Return
 
 
         '如果选择的范围太小
@@ -32,8 +32,10 @@ Partial Public Class Dimension_Form
         ' Comment positions are collected before the reshaping so the column and row splits can
         ' move them.
         lstComment = GetAllCommentsInRange(rngSource)
+        ' The other pieces read the range and its comment list under their own names.
+        oRange = rngSource : Slst = lstComment : g_rngSel = rngSource : g_ListLink = lstComment
         lstRowCount = WorkBookHelper.GetMaxRows(rngSource.Worksheet.Parent.Name)
-        lstColCount = WorkBookHelper.GetMaxRows(rngSource.Worksheet.Parent.Name)
+        lstColCount = WorkBookHelper.GetMaxCols(rngSource.Worksheet.Parent.Name)
 
         If TabControl1.SelectedIndex = 0 Then
             DoTrans1()
@@ -100,6 +102,28 @@ Partial Public Class Dimension_Form
         Catch ex As Exception
             Log.Err(ex.ToString)
         End Try
+    End Sub
+
+    ' The cross-table tabs: their readers leave the table and its values under the g_ names.
+    Private Sub DoTrans2()
+        GetSortData()
+        dtView = g_dt : sData = g_t_Data
+    End Sub
+
+    Private Sub DoTrans3()
+        GenerateData()
+        dtView = g_dt : sData = g_t_Data
+    End Sub
+
+    Private Sub InitData()
+        initLv()
+        ResetData()
+    End Sub
+
+    ' A new range: the field list is read again from its title row and the last result is dropped.
+    Private Sub ResetData()
+        ClearControls()
+        sData = Nothing
     End Sub
 
     Private Function GetAllCommentsInRange(rng As Excel.Range) As List(Of String())
@@ -170,16 +194,16 @@ Partial Public Class Dimension_Form
 
         '不使用Table，准备写入数据，行区域，先写入标题
         Dim m = rlst.Count - 1
-        Dim tem As New TempArrayDataTool(titlesForEachCols)
+        Dim tem As New DyIndex(titlesForEachCols)
 
         '如果rlst有值，那么在结果集的左侧插入rlst，保持其计数;如果没有值，直接使用结果集的行号
         Do
-            Dim rdata As List(Of Object) = tem.NextCount
+            Dim rdata As List(Of Object) = tem.NextR
             m += 1
             For rownum = 0 To rdata.Count - 1
                 dt.SetValue(rownum, m, rdata(rownum))
             Next
-        Loop While tem.NextIs
+        Loop While tem.HasNextR
 
         '创建一个字典，用于检查是否有重复的行，如果有重复的，直接不管
         Dim dicRows As New Dictionary(Of String, Integer)
@@ -202,8 +226,8 @@ Partial Public Class Dimension_Form
 
         '主要作用是将数据写入到相应单元格中
         For i = 2 To dataCollection.rows
-            Dim dicClsNumRowNumOndlstNum = GetValidRowFromlst(dataCollection, i, dt, rlst, clst, dlst, dvlst)
-            Dim clsnums As List(Of Integer) = GetRelateddtClsFromlst(dataCollection, i, dt, rlst, clst, dlst, dvlst)
+            Dim dicClsNumRowNumOndlstNum = doit_by_rexCol(dataCollection, i, dt, rlst, clst, dlst, dvlst)
+            Dim clsnums As List(Of Integer) = getCol(dataCollection, i, dt, rlst, clst, dlst, dvlst)
 
             For newDataColNum = 0 To dvlst.Count - 1
                 Dim relaDtRowNums As List(Of Integer) = dicClsNumRowNumOndlstNum(newDataColNum)
@@ -241,7 +265,7 @@ Partial Public Class Dimension_Form
         '检查列的内容
         Dim col1Dic As New Dictionary(Of String, String)
         Dim col2Dic As New Dictionary(Of String, String)
-        FillColumnDictionaries(col2Dic, col1Dic, dataCollect, rlst, clst)
+        mergeIndex(col2Dic, col1Dic, dataCollect, rlst, clst)
 
         ' E.g. 2 row fields, 3 distinct column values and 2 data fields give 2 + 3*2 = 8 rows.
         Dim rows As Integer = rlst.Count + If(col1Dic.Count = 0, dlst.Count, col1Dic.Count * dlst.Count)
@@ -257,9 +281,9 @@ Partial Public Class Dimension_Form
         For j = 0 To realColNum - 1
             Dim relRows = 0
             If j < DColMum Then
-                WriteHeaderColumn(rlst, clst, dlst, dvlst, dataCollect, dtNew, col1Dic, DColMum, rows, j, relRows)
+                doit_by_merge(rlst, clst, dlst, dvlst, dataCollect, dtNew, col1Dic, DColMum, rows, j, relRows)
             Else
-                Dim rowDgo As Boolean = WriteDataColumn(rlst, dlst, dataCollect, dtNew, col2Dic, col1Dic, DColMum, j, relRows, dicRelateRows)
+                Dim rowDgo As Boolean = doit_by_byField(rlst, dlst, dataCollect, dtNew, col2Dic, col1Dic, DColMum, j, relRows, dicRelateRows)
                 ' Once any data column reports true, later columns cannot reset it.
                 If rowDgo Then rowDataGo = rowDgo
             End If
@@ -294,13 +318,13 @@ Partial Public Class Dimension_Form
                 If dicCols.ContainsKey(i) Then '此列需拆分
 
                     ' A value without ";" stays a single part in its own column.
-                    Dim lst() As String = dtView(j)(i).ToString.Split(";")
+                    Dim lst() As String = dtView.Rows(j)(i).ToString.Split(";")
                     For k = 0 To lst.Length - 1
                         If newDtView.Columns.Count <= colNum1 + k Then newDtView.Columns.Add(dtView.Columns(i).ColumnName & "-" & k.ToString, dtView.Columns(i).DataType)
-                        newDtView(j)(colNum1 + k) = lst(k)
+                        newDtView.Rows(j)(colNum1 + k) = lst(k)
                     Next
                 Else
-                    newDtView(j)(colNum1) = dtView(j)(i)
+                    newDtView.Rows(j)(colNum1) = dtView.Rows(j)(i)
                 End If
             Next
             If dicCols.ContainsKey(i) Then
@@ -333,14 +357,14 @@ Partial Public Class Dimension_Form
             Dim ishas As Boolean = False
             For i As Integer = 0 To dtView.Columns.Count - 1
                 If dicCols.ContainsKey(i) Then '此列需拆分
-                    Dim lst() As String = dtView(j)(i).ToString.Split(";")
+                    Dim lst() As String = dtView.Rows(j)(i).ToString.Split(";")
                     For k = 0 To lst.Length - 1
                         If newDtView.Rows.Count <= colNum1 + k Then newDtView.Rows.Add(newDtView.NewRow)
-                        newDtView(colNum1 + k)(i) = lst(k)
+                        newDtView.Rows(colNum1 + k)(i) = lst(k)
                     Next
                     ishas = True
                 Else
-                    newDtView(colNum1)(i) = dtView(j)(i)
+                    newDtView.Rows(colNum1)(i) = dtView.Rows(j)(i)
                 End If
             Next
             If ishas Then

@@ -65,7 +65,7 @@ Partial Public Class Dimension_Form
                         b.SetValue(rowIndex, colIndex, karr(rowIndex))
                         If Slst.Count > 0 Then
                             Dim varr() As String = dicC(key).Split(CType("|", Char))
-                            For Each val In varr
+                            For Each val As String In varr
                                 k = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + clst(rowIndex) - 1, oRange.Row + CInt(val) - 1, True)
                                 Updateslstcell(Slst, k, rowIndex, colIndex)
                             Next
@@ -202,8 +202,9 @@ Partial Public Class Dimension_Form
 
     Private Sub mergeIndex(ByRef dayR As Dictionary(Of String, String), ByRef dayC As Dictionary(Of String, String), a As UnUseExcelDatar, rlst As List(Of Integer), clst As List(Of Integer))
         ' Row 1 of the range is the header, so grouping starts at row 2. Each key joins the field
-        ' values with commas, using blank for Nothing, and maps to the comma-joined source row
-        ' numbers. For example, rows 2 and 5 sharing "East,Jan" give "2,5".
+        ' values with "|", using blank for Nothing, and maps to the "|"-joined source row numbers
+        ' (the split that doit_by_merge and doit_by_byField read). For example, rows 2 and 5
+        ' sharing "East|Jan" give "2|5".
         For rowS = 2 To CInt(a.rows)
             If rlst.Count > 0 Then
                 Dim strKey As String = ""
@@ -214,11 +215,11 @@ Partial Public Class Dimension_Form
                     colSor = rlst(index)
                     cv = a.data(rowS, colSor)
                     If cv Is Nothing Then cv = ""
-                    strKey = strKey & If(index = 0, "", ",") & cv
+                    strKey = strKey & If(index = 0, "", "|") & cv
                 Next
 
                 If dayR.ContainsKey(strKey) Then
-                    dayR(strKey) = dayR(strKey) & "," & rowS.ToString
+                    dayR(strKey) = dayR(strKey) & "|" & rowS.ToString
                 Else
                     dayR.Add(strKey, rowS.ToString)
                 End If
@@ -233,11 +234,11 @@ Partial Public Class Dimension_Form
                     colSor = clst(index)
                     cv = a.data(rowS, colSor)
                     If cv Is Nothing Then cv = ""
-                    strKey = strKey & If(index = 0, "", ",") & cv
+                    strKey = strKey & If(index = 0, "", "|") & cv
                 Next
 
                 If dayC.ContainsKey(strKey) Then
-                    dayC(strKey) = dayC(strKey) & "," & rowS.ToString
+                    dayC(strKey) = dayC(strKey) & "|" & rowS.ToString
                 Else
                     dayC.Add(strKey, rowS.ToString)
                 End If
@@ -598,9 +599,9 @@ Partial Public Class Dimension_Form
             l.MultiSelect = False
             ' AddHandler is cumulative, so calling initLv again attaches each drag handler a
             ' second time.
-            AddHandler l.ItemDrag, AddressOf ListView_ItemDrag
-            AddHandler l.DragEnter, AddressOf ListView_DragEnter
-            AddHandler l.DragDrop, AddressOf ListView_DragDrop
+            AddHandler l.ItemDrag, AddressOf MoveMulti_ListView
+            AddHandler l.DragEnter, AddressOf MoveMulti_DragEnter
+            AddHandler l.DragDrop, AddressOf MoveMulti_DragDrop
         Next
 
         lvAll.Columns.Add(LNG.String0509, lvAll.Width - 5)

@@ -46,8 +46,8 @@ Partial Public Class Dimension_Form
             Dim scolName As String = rngTitle.Cells(1, i).Text
             If scolName Is Nothing Then Continue For
             If scolName.Trim = "" Then Continue For
-            If Not Me.lvAll.Items.Contains(scolName) Then
-                Me.lvAll.Items.Add(scolName)
+            If Not Me.lvAll.Items.ContainsKey(scolName) Then
+                Me.lvAll.Items.Add(scolName, scolName, -1)
             End If
         Next
 
@@ -148,7 +148,7 @@ Partial Public Class Dimension_Form
                         ' selection's top-left.
                         Dim strAddress As String = Component.RangeHelper.GenerateCellAddress(g_rngSel.Column + p_numProp + j - 1,
                             g_rngSel.Row + p_numAttr + i - 1, True)
-                        SetListLink(g_ListLink, strAddress, numindex - 1, p_numProp + p_numAttr, 0)
+                        Updateslstcell(g_ListLink, strAddress, numindex - 1, p_numProp + p_numAttr, 0)
                     End If
                 Next
             Next
@@ -157,7 +157,7 @@ Partial Public Class Dimension_Form
             g_dt = New DataTable
             For i = 1 To g_SumCols
                 Dim dc As New DataColumn
-                dc.ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, i.ToString)
+                dc.ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, "0", i.ToString)
                 dc.Caption = ResText.COLUMN_CAPTION_PROPERTY & i.ToString
                 g_dt.Columns.Add(dc)
             Next
@@ -334,7 +334,7 @@ Partial Public Class Dimension_Form
                     If g_ListLink.Count > 0 Then
                         Dim strAddress As String = Component.RangeHelper.GenerateCellAddress(g_rngSel.Column + p_numProp + J - 1,
                             g_rngSel.Row + p_numAttr + I - 1, True)
-                        SetListLink(g_ListLink, strAddress, p_numIRow, p_numColumn, 0)
+                        Updateslstcell(g_ListLink, strAddress, p_numIRow, p_numColumn, 0)
                     End If
 
                     If Not chkR2C.Checked Then    '按类型列的方式处理属性数组
@@ -444,7 +444,7 @@ Partial Public Class Dimension_Form
             colType = New DataColumn
 
             With colType
-                .ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, p_numColumn.ToString)
+                .ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, "0", p_numColumn.ToString)
                 .Caption = ResText.COLUMN_CAPTION_PROPERTY & i.ToString
             End With
 
@@ -456,7 +456,7 @@ Partial Public Class Dimension_Form
             colType = New DataColumn
 
             With colType
-                .ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, p_numColumn.ToString)
+                .ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, "0", p_numColumn.ToString)
                 .Caption = ResText.COLUMN_CAPTION_ATTRIBUTE & i.ToString
             End With
 
@@ -468,7 +468,7 @@ Partial Public Class Dimension_Form
             colType = New DataColumn
 
             With colType
-                .ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, p_numColumn.ToString)
+                .ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, "0", p_numColumn.ToString)
                 .Caption = ResText.COLUMN_CAPTION_TYPE & i.ToString
             End With
             g_dt.Columns.Add(colType)
@@ -479,7 +479,7 @@ Partial Public Class Dimension_Form
             colType = New DataColumn
 
             With colType
-                .ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, p_numColumn.ToString)
+                .ColumnName = ResText.FormatArray(ResText.TXT_DIMENSION_COLUMN, "0", p_numColumn.ToString)
                 .Caption = ResText.COLUMN_CAPTION_DATA & i.ToString
             End With
             g_dt.Columns.Add(colType)

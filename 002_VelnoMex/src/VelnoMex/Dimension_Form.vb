@@ -83,18 +83,18 @@ Partial Public Class Dimension_Form
                 tp.Tag = 0
             End If
         Next
-        LoadData()
+        DoTrans()
     End Sub
 
     Private Sub btnExport_Click(sender As Object, e As EventArgs) Handles btnExport.Click
         ' Data is loaded on first export if no preview was built. If it is still Nothing, there is
         ' nothing to write.
-        If arrData Is Nothing Then LoadData()
-        If arrData Is Nothing Then Return
+        If sData Is Nothing Then DoTrans()
+        If sData Is Nothing Then Return
         ' Row 0 of the grid can be edited on the cross-table tab, so the edited header values are
-        ' copied back into arrData before writing.
-        For i As Integer = 0 To dgColCount - 1
-            arrData(0, i) = dtCols.Rows(0)(i)
+        ' copied back into sData before writing.
+        For i As Integer = 0 To dtView.Columns.Count - 1
+            sData(0, i) = dtView.Rows(0)(i)
         Next
         Dim isComment As Boolean = If(TabControl1.SelectedIndex = 0, ckComment1.Checked, If(TabControl1.SelectedIndex = 1, ckComment2.Checked, ckComment3.Checked))
 
@@ -105,12 +105,12 @@ Partial Public Class Dimension_Form
         ' from it.
         xlRng = xlRng.Cells(1, 1)
         ' The whole result must fit inside the grid limits. For example, an anchor at row 10 with
-        ' 5 rows needs 15 <= gridMaxRow - 1.
-        If xlRng.Row + dtCols.Rows.Count > gridMaxRow - 1 Then
-            CommHelper.MSGTT(ResText.FormatArray(R.string_Msg_ResultRowOver, "", New Object() {gridMaxRow.ToString}), MsgBoxStyle.OkOnly, R.string_MsgBox_title)
+        ' 5 rows needs 15 <= lstRowCount - 1.
+        If xlRng.Row + dtView.Rows.Count > lstRowCount - 1 Then
+            CommHelper.MSGTT(ResText.FormatArray(R.string_Msg_ResultRowOver, "", New Object() {lstRowCount.ToString}), MsgBoxStyle.OkOnly, R.string_MsgBox_title)
             Return
-        ElseIf xlRng.Column + dtCols.Columns.Count > gridMaxCol - 1 Then
-            CommHelper.MSGTT(ResText.FormatArray(R.string_Msg_ResultColOver, "", New Object() {gridMaxCol.ToString}), MsgBoxStyle.OkOnly, R.string_MsgBox_title)
+        ElseIf xlRng.Column + dtView.Columns.Count > lstColCount - 1 Then
+            CommHelper.MSGTT(ResText.FormatArray(R.string_Msg_ResultColOver, "", New Object() {lstColCount.ToString}), MsgBoxStyle.OkOnly, R.string_MsgBox_title)
             Return
         End If
 
@@ -124,13 +124,13 @@ Partial Public Class Dimension_Form
         End With
 
 
-        RangeHelper.WriteTable(xlRng, dtCols, 0)
-        ' Each entry holds a source address on CommentRange's sheet and a row and column offset
+        RangeHelper.WriteTable(xlRng, dtView, 0)
+        ' Each entry holds a source address on rngSource's sheet and a row and column offset
         ' from the anchor. Entries without both offsets are skipped. Each copy goes through the
         ' clipboard.
-        If isComment And dtComment.Count > 0 Then
-            For Each ele() As String In dtComment
-                Dim xlSource As Range = CommentRange.Worksheet.Range(ele(0))
+        If isComment And lstComment.Count > 0 Then
+            For Each ele() As String In lstComment
+                Dim xlSource As Range = rngSource.Worksheet.Range(ele(0))
                 If ele(1) Is Nothing Or ele(2) Is Nothing Then
                     Continue For
                 Else

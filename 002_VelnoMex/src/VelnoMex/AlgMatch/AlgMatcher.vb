@@ -44,7 +44,7 @@ Namespace VelnoMex.AlgMatch
             For Each t In DoMatchMul(mode)
                 For i = 0 To SrcWrite.Count - 1
                     If res.Count <= i Then res.Add(New List(Of Object))
-                    res(i).Add(If(t.Rows > 0, t.GetValue(1, i + 1), Nothing))
+                    res(i).Add(If(t.Rows > 0, t.GetValue(0, i), Nothing))
                 Next
             Next
             Return res
@@ -64,7 +64,7 @@ Namespace VelnoMex.AlgMatch
             Dim tar = ReadValues(TarWrt)
             Dim res As New List(Of DataTableEx)
             For r = 1 To tar.GetLength(0)
-                Dim dt As New DataTableEx(0, SrcWrite.Count)
+                Dim dt As New DataTableEx(SrcWrite.Count)
                 Dim keys = WriteCond.Select(Function(c) CStr(If(tar(r, c), ""))).ToList()
                 If keys.Any(Function(k) k <> "") Then
                     For Each row In srcRows
@@ -115,12 +115,12 @@ Namespace VelnoMex.AlgMatch
 End Namespace
 
 Namespace VelnoMex
-    ''' <summary>A small 1-based table of values (rows x columns).</summary>
+    ''' <summary>A small table of values (rows x columns, 0-based); made with its number of columns.</summary>
     Public Class DataTableEx
         Private ReadOnly Data As New List(Of Object())
         Public ReadOnly Property Cols As Integer
 
-        Public Sub New(rows As Integer, Optional cols As Integer = 1)
+        Public Sub New(cols As Integer, Optional rows As Integer = 0)
             Me.Cols = cols
             For i = 1 To rows : Data.Add(New Object(cols - 1) {}) : Next
         End Sub
@@ -136,7 +136,7 @@ Namespace VelnoMex
         End Sub
 
         Public Function GetValue(row As Integer, col As Integer) As Object
-            Return Data(row - 1)(col - 1)
+            Return If(row < Data.Count AndAlso col < Data(row).Length, Data(row)(col), Nothing)
         End Function
 
         ''' <summary>The non-empty values of column i (0-based).</summary>
