@@ -347,7 +347,7 @@ Public Class PicSelect_Form : Inherits PicToolForm
         MyBase.New("选择图片") : FinishLayout()
     End Sub
     Public Overrides Sub DoWork()
-        Dim lst = ExcelPictureHelper.GetRangeShpList(If(chkAll.Checked, GLB.xlApp.ActiveSheet.UsedRange, Sel), False)
+        Dim lst = ExcelPictureHelper.GetRangeShpList(If(chkAll.Checked, GLB.xlApp.ActiveSheet.Cells, Sel), False)
         Dim first = True
         For Each s In lst : s.Select(first) : first = False : Next
         ResultText = "选择图片：" & lst.Count
@@ -644,9 +644,9 @@ Public Class QRCodeAddText : Inherits PicToolForm
 End Class
 
 Namespace CaptureImage
-    ''' <summary>Screen capture: the whole screen (or the given rectangle) onto the clipboard.</summary>
+    ''' <summary>Screen capture: the whole screen (or the given rectangle) onto the clipboard (and into a file when given).</summary>
     Public Class CaptureImageTool : Inherits PicToolForm
-        Public txtRect As TextBox = AddBox("区域 x,y,宽,高 (空=全屏)")
+        Public txtRect As TextBox = AddBox("区域 x,y,宽,高 (空=全屏)"), txtFile As TextBox = AddBox("同时保存为(可空)")
         Public Sub New()
             MyBase.New("截图") : FinishLayout()
         End Sub
@@ -660,6 +660,7 @@ Namespace CaptureImage
                 Me.Hide()
                 g.CopyFromScreen(r.Location, Point.Empty, r.Size)
                 Clipboard.SetImage(bmp)
+                If txtFile.Text <> "" Then bmp.Save(txtFile.Text, Imaging.ImageFormat.Png)
             End Using
         End Sub
     End Class

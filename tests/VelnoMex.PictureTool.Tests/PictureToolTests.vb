@@ -193,7 +193,8 @@ Public Class PictureToolTests
         ' Copied files arrive as a FileDrop string array (Mono's SetFileDropList stores a StringCollection instead).
         Clipboard.SetDataObject(New DataObject(DataFormats.FileDrop, New String() {a, b}))
         ws.Range("B2").Select()
-        PicPasteToCell.PasteToCell()
+        ' The paste hotkey as the add-in hands it to the plug-in (010's FunctionHotKey through PluginInvoker).
+        PluginInvoker.HotKey_Action(GetType(Main).Assembly.Location, "VelnoMex.PictureTool.Main", PicPasteToCell.FunName, "")
         Assert.Equal(2, ws.Shapes.Count)
         Assert.Equal("one", CStr(ws.Range("C2").Value))
         Assert.Equal("two", CStr(ws.Range("C3").Value))
@@ -361,5 +362,56 @@ Public Class PictureToolTests
         Finally
             l.Stop()
         End Try
+    End Sub
+
+    Private Shared Function AddPic(ws As Excel.Worksheet, cell As String, c As Color) As Excel.Shape
+        Return ws.Shapes.AddPicture(MakePng("p" & Guid.NewGuid.ToString("N"), c), Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, ws.Range(cell).Left, ws.Range(cell).Top)
+    End Function
+
+    <Fact>
+    Public Sub PicSelect_SelectsThePicturesOverTheSelectionOrTheSheet()
+        Dim ws = NewSheet()
+        Dim a = AddPic(ws, "B2", Color.Red), b = AddPic(ws, "H20", Color.Blue)
+        ws.Range("A1:C3").Select()
+        Run(New PicSelect_Form())
+        Dim sel = DirectCast(app.Selection, Object).ShapeRange
+        Assert.Equal(1, CInt(sel.Count))
+        Assert.Equal(a.Name, CStr(sel.Item(1).Name))
+        ws.Range("A1").Select()
+        Dim f As New PicSelect_Form()
+        f.chkAll.Checked = True
+        Run(f)
+        Assert.Equal(2, CInt(DirectCast(app.Selection, Object).ShapeRange.Count))
+    End Sub
+
+    <Fact>
+    Public Sub PictureHyperlinks_WrittenBesideEachLinkedPicture()
+        Dim ws = NewSheet()
+        Dim a = AddPic(ws, "B2", Color.Red)
+        AddPic(ws, "B4", Color.Blue)
+        ws.Hyperlinks.Add(a, "http://example.org/cat")
+        ws.Range("A1:C5").Select()
+        Run(New ExtractPictureHyperlink_Form())
+        Assert.Equal("http://example.org/cat", CStr(ws.Range("C2").Value))
+        Assert.Null(ws.Range("C4").Value)
+    End Sub
+
+    <Fact>
+    Public Sub ScreenCapture_TakesTheGivenAreaOfTheScreen()
+        ' A red window at the screen's corner is what the capture must see.
+        Using red As New Form With {.BackColor = Color.Red, .FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual,
+                                    .Location = New Point(0, 0), .Size = New Size(120, 120), .TopMost = True, .ShowInTaskbar = False}
+            red.Show() : red.Refresh() : Application.DoEvents()
+            Dim f As New CaptureImage.CaptureImageTool()
+            f.txtRect.Text = "10,10,40,30"
+            ' Mono's clipboard keeps no image in-process, so the copy saved beside it is checked.
+            f.txtFile.Text = Path.Combine(dir, "shot.png")
+            Run(f)
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+            Using bmp As New Bitmap(f.txtFile.Text)
+                Assert.Equal(New Size(40, 30), bmp.Size)
+                Assert.Equal(Color.Red.ToArgb, bmp.GetPixel(5, 5).ToArgb)
+            End Using
+        End Using
     End Sub
 End Class

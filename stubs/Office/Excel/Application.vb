@@ -111,6 +111,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Public ReadOnly Property Selection As Object Implements _Application.Selection
             Get
+                If ActiveBook IsNot Nothing AndAlso ActiveBook.ActiveWs.SelectedShapes.Count > 0 Then Return New ShapeRange(ActiveBook.ActiveWs.SelectedShapes)
                 Return ActiveBook?.ActiveWs.SelectionRange
             End Get
         End Property

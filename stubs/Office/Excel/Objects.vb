@@ -126,10 +126,21 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Hyperlink
         Private ReadOnly _ws As Impl.Worksheet
         Private ReadOnly _cell As ICell
+        Private ReadOnly _link As IHyperlink
         Friend Sub New(ws As Impl.Worksheet, cell As ICell)
             _ws = ws
             _cell = cell
         End Sub
+        ''' <summary>A shape's link, kept with the shape rather than in a cell.</summary>
+        Friend Sub New(ws As Impl.Worksheet, link As IHyperlink)
+            _ws = ws
+            _link = link
+        End Sub
+        Private ReadOnly Property H As IHyperlink
+            Get
+                Return If(_cell Is Nothing, _link, _cell.Hyperlink)
+            End Get
+        End Property
         Public ReadOnly Property Parent As Range
             Get
                 Return New Impl.Range(_ws, New Area(_cell.RowIndex + 1, _cell.ColumnIndex + 1, _cell.RowIndex + 1, _cell.ColumnIndex + 1))
@@ -143,28 +154,28 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>The target outside the workbook (file or URL); "" for a link inside it.</summary>
         Public Property Address As String
             Get
-                Dim h = _cell.Hyperlink
+                Dim h = Me.H
                 Return If(h Is Nothing OrElse h.Type = HyperlinkType.Document, "", h.Address)
             End Get
             Set(value As String)
-                _cell.Hyperlink.Address = value
+                H.Address = value
             End Set
         End Property
         Public Property SubAddress As String
             Get
-                Dim h = _cell.Hyperlink
+                Dim h = Me.H
                 Return If(h IsNot Nothing AndAlso h.Type = HyperlinkType.Document, h.Address, "")
             End Get
             Set(value As String)
-                _cell.Hyperlink.Address = value
+                H.Address = value
             End Set
         End Property
         Public Property ScreenTip As String
             Get
-                Return If(_cell.Hyperlink?.Label, "")
+                Return If(H?.Label, "")
             End Get
             Set(value As String)
-                _cell.Hyperlink.Label = value
+                H.Label = value
             End Set
         End Property
         Public Property TextToDisplay As String
@@ -208,12 +219,18 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
         ''' <summary>Links the top-left cell of Anchor to Address (file/URL) or SubAddress (a place in the workbook).</summary>
         Public Function Add(Anchor As Object, Address As String, Optional SubAddress As Object = Nothing, Optional ScreenTip As Object = Nothing, Optional TextToDisplay As Object = Nothing) As Object
-            Dim r = DirectCast(Anchor, Impl.Range)
-            Dim ce = r.Ws.GetCell(r.Row, r.Column, True)
+            Dim shp = TryCast(Anchor, Shape)
+            Dim ws = If(shp IsNot Nothing, shp.Ws, DirectCast(Anchor, Impl.Range).Ws)
             Dim internal = String.IsNullOrEmpty(Address) AndAlso Not IsNone(SubAddress)
-            Dim h = r.Ws.WB.Book.GetCreationHelper().CreateHyperlink(If(internal, HyperlinkType.Document, If(Address.Contains("://") OrElse Address.StartsWith("mailto:"), HyperlinkType.Url, HyperlinkType.File)))
+            Dim h = ws.WB.Book.GetCreationHelper().CreateHyperlink(If(internal, HyperlinkType.Document, If(Address.Contains("://") OrElse Address.StartsWith("mailto:"), HyperlinkType.Url, HyperlinkType.File)))
             h.Address = If(internal, CStr(SubAddress), Address & If(IsNone(SubAddress) OrElse CStr(SubAddress) = "", "", "#" & CStr(SubAddress)))
             If Not IsNone(ScreenTip) Then h.Label = CStr(ScreenTip)
+            If shp IsNot Nothing Then
+                shp.Hyperlink = New Hyperlink(ws, h)
+                Return shp.Hyperlink
+            End If
+            Dim r = DirectCast(Anchor, Impl.Range)
+            Dim ce = r.Ws.GetCell(r.Row, r.Column, True)
             ce.Hyperlink = h
             If Not IsNone(TextToDisplay) Then
                 r.WriteCell(r.Row, r.Column, CStr(TextToDisplay))
@@ -458,8 +475,13 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Delete()
             Ws.ShapeList.Remove(Me)
         End Sub
+        ''' <summary>Selects the shape (Replace False adds it to the shapes already selected).</summary>
         Public Sub [Select](Optional Replace As Object = Nothing)
+            If IsNone(Replace) OrElse CBool(Replace) Then Ws.SelectedShapes.Clear()
+            If Not Ws.SelectedShapes.Contains(Me) Then Ws.SelectedShapes.Add(Me)
         End Sub
+        ''' <summary>The shape's link (Hyperlinks.Add with the shape as anchor); Nothing when it has none.</summary>
+        Public Property Hyperlink As Hyperlink
         Public Sub CopyPicture(Optional Appearance As Object = Nothing, Optional Format As Object = Nothing)
             If Picture IsNot Nothing Then
                 Using ms As New Global.System.IO.MemoryStream(Picture.PictureData.Data)
@@ -491,6 +513,12 @@ Namespace Microsoft.Office.Interop.Excel
         Protected Overrides Function Items() As IList(Of Shape)
             Return _list
         End Function
+        ''' <summary>Selected shapes answer Selection.ShapeRange with themselves.</summary>
+        Public ReadOnly Property ShapeRange As ShapeRange
+            Get
+                Return Me
+            End Get
+        End Property
         Public Sub Delete()
             For Each s In _list
                 s.Delete()

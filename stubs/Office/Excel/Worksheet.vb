@@ -12,6 +12,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Friend Sh As ISheet
         Friend SelectionRange As Range
         Friend ActiveCellRange As Range
+        ''' <summary>The shapes selected (Shape.Select); while any are, they are the selection.</summary>
+        Friend ReadOnly SelectedShapes As New List(Of XL.Shape)
         Private _protectPassword As String
         ''' <summary>Each comment's box by cell address (Comment.Shape); a new comment starts a new one.</summary>
         Friend ReadOnly CommentShapes As New Dictionary(Of String, XL.Shape)
@@ -75,6 +77,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Function
 
         Friend Sub SetSelection(sel As Range, active As Range)
+            SelectedShapes.Clear()
             SelectionRange = sel
             ActiveCellRange = active
             If WB.ActiveWs IsNot Me Then Activate()
@@ -357,6 +360,13 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Sub
         Public Sub Paste(Optional Destination As Object = Nothing, Optional Link As Object = Nothing) Implements _Worksheet.Paste
             Dim dest = If(TryCast(Destination, Range), SelectionRange)
+            ' A picture on the clipboard goes in as a picture at the destination's corner (Mono's clipboard keeps no images).
+            If System.Windows.Forms.Clipboard.ContainsImage() Then
+                Dim fp = Global.System.IO.Path.Combine(Global.System.IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+                System.Windows.Forms.Clipboard.GetImage().Save(fp, System.Drawing.Imaging.ImageFormat.Png)
+                Shapes.AddPicture(fp, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, CSng(dest.Left), CSng(dest.Top))
+                Return
+            End If
             dest.PasteSpecial()
         End Sub
         Public Sub PasteSpecial(Optional Format As Object = Nothing, Optional Link As Object = Nothing, Optional DisplayAsIcon As Object = Nothing, Optional IconFileName As Object = Nothing, Optional IconIndex As Object = Nothing, Optional IconLabel As Object = Nothing, Optional NoHTMLFormatting As Object = Nothing) Implements _Worksheet.PasteSpecial
