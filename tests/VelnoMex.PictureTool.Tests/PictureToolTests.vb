@@ -414,4 +414,23 @@ Public Class PictureToolTests
             End Using
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PasteSettings_FixedSizeAndHotkey_TakeEffect()
+        Dim ws = NewSheet()
+        Dim a = MakePng("fix", Color.Red)
+        Dim f As New PicPasteToCellSetting_Form()
+        f.cboSize.SelectedItem = ExcelPictureSizeType.FixedSize.ToString
+        f.txtW.Text = "80" : f.txtH.Text = "40" : f.chkLock.Checked = False : f.chkResize.Checked = False : f.chkKey.Checked = True
+        Run(f)
+        Try
+            Clipboard.SetDataObject(New DataObject(DataFormats.FileDrop, New String() {a}))
+            ws.Range("B2").Select()
+            VelnoMex.Component.HotKeyManagr.GetHotKey(PicPasteToCell.FunName).msgHandler.Invoke(PicPasteToCell.FunName, "")
+            Dim s = ws.Shapes.Item(1)
+            Assert.Equal(2.0, s.Width / s.Height, 3)
+        Finally
+            PicPasteToCell.WritePasteKeyEnable(False) : PicPasteToCell.Init()
+        End Try
+    End Sub
 End Class
