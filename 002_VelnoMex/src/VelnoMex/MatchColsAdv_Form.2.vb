@@ -20,7 +20,7 @@ Partial Public Class MatchColsAdv_Form
                 Task.ShowError(LangText.txtNoSrcData, MsgBoxStyle.OkOnly, MsgTitle)
                 Return
             End If
-            If CheckXl.CheckIsMatch(srcRng, CheckCond.非数组, CheckCond.有合并单元格) Then
+            If CheckXl.CheckIsMatch(srcRng, CheckCond.HasPartArrayFormula, CheckCond.HasMergeCells) Then
                 Task.ShowError(ResText.FormatArray(LangText.匹配对象中, ArrayMsgSeparator, CheckXl.CheckMsg), MsgBoxStyle.OkOnly, MsgTitle)
                 Return
             End If
@@ -30,7 +30,7 @@ Partial Public Class MatchColsAdv_Form
                 Task.ShowError(LangText.txtNoCurWs, MsgBoxStyle.OkOnly, MsgTitle)
                 Return
             End If
-            If CheckXl.CheckIsMatch(curRng, CheckCond.空, CheckCond.内容太大) Then
+            If CheckXl.CheckIsMatch(curRng, CheckCond.IsBlank, CheckCond.MoreOneHundredMillion) Then
                 Task.ShowError(ResText.FormatArray(LangText.匹配对象中, ArrayMsgSeparator, CheckXl.CheckMsg), MsgBoxStyle.OkOnly, MsgTitle)
                 Return
             End If
@@ -88,7 +88,7 @@ Partial Public Class MatchColsAdv_Form
             End If
 
             ' The wait display is shown only when the row count is above GLB.WaitShowMinCount.
-            Task.Start(AppFastType.禁用, CLng(curRng.Rows.CountLarge) > GLB.WaitShowMinCount, True)
+            Task.Start(AppFastType.Fast, CLng(curRng.Rows.CountLarge) > GLB.WaitShowMinCount, True)
 
             Dim mAlgMatch = New AlgMatcher(curRng, srcRng, 0.2, Nothing) With {.WriteCond = writeColCond, .WriteRlt = writeColRlt, .WriteColName = writeColName, .SrcCond = srcColCond, .SrcWrite = srcColWrt}
 

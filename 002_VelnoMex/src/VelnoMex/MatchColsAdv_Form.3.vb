@@ -11,9 +11,6 @@ Namespace VelnoMex
 Partial Public Class MatchColsAdv_Form
     Inherits Component.MyForm
 
-    Private MatchColsAdvMulMode As String
-    Private MatchColsAdvList As List(Of Object())
-
     Private Sub btnMultiOk_Click(sender As Object, e As EventArgs) Handles btnMultiOk.Click
         '列匹配的结果默认是按行存放的，多行存储就会导致每个项目的内容放在不同行，这样的排列格式不理想
         Dim curSheets As List(Of Excel.Worksheet) = Me.txtCurSheets.GetSelectedAllWorkSheets()
@@ -57,18 +54,18 @@ Partial Public Class MatchColsAdv_Form
             Task.ShowError(AutoIncreaseModule.ResString("err007"), MsgBoxStyle.OkOnly, "")
             Exit Sub
         End If
-        If MatchColsAdvList.Count = 0 Then
+        If lstSelSrc_One.Count = 0 Then
             Task.ShowError(AutoIncreaseModule.ResString("err008"), MsgBoxStyle.OkOnly, "")
             Exit Sub
         End If
 
         Dim HasBlack As Boolean = False
         Dim HasWhite As Boolean = False
-        For a As Integer = 0 To MatchColsAdvList.Count - 1
+        For a As Integer = 0 To lstSelSrc_One.Count - 1
             ' Under Option Compare Text these object-to-string comparisons ignore case. Both a
             ' blacklist and a whitelist pair are required.
-            If MatchColsAdvList(a)(0) = AutoIncreaseModule.ResString("cell255") Then HasBlack = True
-            If MatchColsAdvList(a)(0) = AutoIncreaseModule.ResString("cell256") Then HasWhite = True
+            If lstSelSrc_One(a)(0) = AutoIncreaseModule.ResString("cell255") Then HasBlack = True
+            If lstSelSrc_One(a)(0) = AutoIncreaseModule.ResString("cell256") Then HasWhite = True
         Next
         If Not HasWhite Then
             Task.ShowError(AutoIncreaseModule.ResString("err009"), MsgBoxStyle.OkOnly, "")
@@ -110,10 +107,10 @@ Partial Public Class MatchColsAdv_Form
                 Dim listPair2 As New List(Of String())
                 ' cell311 takes the column pairs from the stored JSON lists, while cell312
                 ' resolves them from the header rows of each sheet.
-                If MatchColsAdvMulMode = AutoIncreaseModule.ResString("cell311") Then
-                    For a As Integer = 0 To MatchColsAdvList.Count - 1
+                If sSetCor_One = AutoIncreaseModule.ResString("cell311") Then
+                    For a As Integer = 0 To lstSelSrc_One.Count - 1
                         If Task.IsCancel Then Exit Sub
-                        Dim lst1 As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(MatchColsAdvList(a)(1).ToString)
+                        Dim lst1 As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(lstSelSrc_One(a)(1).ToString)
                         Dim src1 As String = String.Empty
                         For b As Integer = 0 To lst1.Count - 1
                             ' Each stored entry yields the text from its second character up to
@@ -124,15 +121,15 @@ Partial Public Class MatchColsAdv_Form
                         ' An empty list makes this Substring throw, which the Catch reports.
                         src1 = src1.Substring(0, src1.Length - 1)
 
-                        Dim lst2 As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(MatchColsAdvList(a)(2).ToString)
+                        Dim lst2 As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(lstSelSrc_One(a)(2).ToString)
                         Dim tgt1 As String = String.Empty
                         For b As Integer = 0 To lst2.Count - 1
                             tgt1 += lst2(b).Substring(1, lst2(b).IndexOf(AutoIncreaseModule.ResString("cell257")) - 1) + AutoIncreaseModule.ResString("cell258")
                         Next
                         tgt1 = tgt1.Substring(0, tgt1.Length - 1)
-                        If MatchColsAdvList(a)(0) = AutoIncreaseModule.ResString("cell255") Then
+                        If lstSelSrc_One(a)(0) = AutoIncreaseModule.ResString("cell255") Then
                             listPair1.Add({src1, tgt1})
-                        ElseIf MatchColsAdvList(a)(0) = AutoIncreaseModule.ResString("cell256") Then
+                        ElseIf lstSelSrc_One(a)(0) = AutoIncreaseModule.ResString("cell256") Then
                             listPair2.Add({src1, tgt1})
                         End If
                     Next
@@ -145,16 +142,16 @@ Partial Public Class MatchColsAdv_Form
                         Dim rngRead As Excel.Range = wsf.Range(rngUsed1.Cells(nbDataSrc1.Value + 1, 1), rngUsed1.Cells(rngUsed1.Rows.Count, rngUsed1.Columns.Count))
                         ACM1.FindInReadRng(rngRead, matchmode)
                     Next
-                ElseIf MatchColsAdvMulMode = AutoIncreaseModule.ResString("cell312") Then
+                ElseIf sSetCor_One = AutoIncreaseModule.ResString("cell312") Then
                     Dim rngHead1 As Excel.Range = ws.Range(rng1.Cells(nbCurWs1.Value, 1), rng1.Cells(nbCurWs1.Value, rng1.Columns.Count))
-                    SetReadCols(rngHead1, listPair1, listPair2, MatchColsAdvList)
+                    SingleArea2SearchRepl(rngHead1, listPair1, listPair2, lstSelSrc_One)
                     ACM1 = New AlgMatchCols(rngRes, listPair1, listPair2)
                     For Each wsf As Excel.Worksheet In listCheckWsSrc
                         If Task.IsCancel Then Exit Sub
                         Dim rngUsed1 As Excel.Range = wsf.UsedRange
                         Dim rngRead As Excel.Range = wsf.Range(rngUsed1.Cells(nbDataSrc1.Value + 1, 1), rngUsed1.Cells(rngUsed1.Rows.Count, rngUsed1.Columns.Count))
                         Dim rngHead2 As Excel.Range = wsf.Range(rngUsed1.Cells(nbDataSrc1.Value, 1), rngUsed1.Cells(nbDataSrc1.Value, rngUsed1.Columns.Count))
-                        SetSrcReadCols(rngHead2, rngHead1, listPair1, listPair2, MatchColsAdvList)
+                        SingleAreasBatchSearchRepl(rngHead2, rngHead1, listPair1, listPair2, lstSelSrc_One)
                         ACM1.FindInReadRng(rngRead, matchmode)
                     Next
                 End If

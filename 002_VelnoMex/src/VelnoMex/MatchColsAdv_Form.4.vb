@@ -10,12 +10,6 @@ Imports Task = VelnoMex.Component.Task
 Namespace VelnoMex
 Partial Public Class MatchColsAdv_Form
     Inherits Component.MyForm
-    Private compareMode As String
-    ''' <summary>
-    ''' Each entry holds the mode category at (0), a JSON list of key columns at (1) and a JSON list
-    ''' of result columns at (2).
-    ''' </summary>
-    Private mColLst As List(Of Object())
     '获取替换列及其条件
     Private Sub SingleArea2SearchRepl(descA As Excel.Range, ByRef srcSearch As List(Of String()), ByRef srcRepl As List(Of String()), mColLst As List(Of Object()))
         srcSearch.Clear()
@@ -31,7 +25,7 @@ Partial Public Class MatchColsAdv_Form
         For idx = 0 To mColLst.Count - 1
             ' List.Contains uses ordinal comparison, so Option Compare Text does not apply here
             ' and header names must match case exactly.
-            Dim srcCols As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(mColLst.Item(idx).Item(2))
+            Dim srcCols As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(mColLst.Item(idx)(2))
             Dim descCols As New List(Of Integer)
             For c = 1 To UBound(dataA, 2)
                 If dataA(1, c) Is Nothing Then Continue For
@@ -45,9 +39,9 @@ Partial Public Class MatchColsAdv_Form
                 ' This is reached only when at least one column matched, so there is always a
                 ' trailing comma to drop.
                 descStr = descStr.Substring(0, descStr.Length - 1)
-                If mColLst.Item(idx).Item(0) = EnumModeCate.Search Then
+                If mColLst.Item(idx)(0) = EnumModeCate.Search Then
                     srcSearch.Add({"A", descStr})
-                ElseIf mColLst.Item(idx).Item(0) = EnumModeCate.Replace Then
+                ElseIf mColLst.Item(idx)(0) = EnumModeCate.Replace Then
                     srcRepl.Add({"A", descStr})
                 End If
             End If
@@ -69,8 +63,8 @@ Partial Public Class MatchColsAdv_Form
         Dim descColOffset As Integer = descRng.Column - 1  '作用：数组的列号从1开始，不包括range的0列
 
         For idx = 0 To mColLst.Count - 1
-            Dim keyCols As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(mColLst.Item(idx).Item(1))
-            Dim srcCols As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(mColLst.Item(idx).Item(2))
+            Dim keyCols As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(mColLst.Item(idx)(1))
+            Dim srcCols As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(mColLst.Item(idx)(2))
 
             Dim keyCols2 As New List(Of Integer)
             ' Here r walks the columns of the header row, not the rows.
@@ -102,9 +96,9 @@ Partial Public Class MatchColsAdv_Form
                 Next
                 descStr = descStr.Substring(0, descStr.Length - 1)
 
-                If mColLst.Item(idx).Item(0) = EnumModeCate.Search Then
+                If mColLst.Item(idx)(0) = EnumModeCate.Search Then
                     srcSearch.Add({keyStr, descStr})
-                ElseIf mColLst.Item(idx).Item(0) = EnumModeCate.Replace Then
+                ElseIf mColLst.Item(idx)(0) = EnumModeCate.Replace Then
                     srcRepl.Add({keyStr, descStr})
                 End If
             End If
@@ -179,16 +173,16 @@ Partial Public Class MatchColsAdv_Form
             Exit Sub
         End If
 
-        If mColLst.Count = 0 Then
+        If lstSelSrc_Much.Count = 0 Then
             Task.ShowError(Lang.BatchNotSettingFinish, MsgBoxStyle.OkOnly)
             Exit Sub
         End If
 
         Dim hasSearch As Boolean = False
         Dim hasReplace As Boolean = False
-        For Each item In mColLst
-            If item.Item(0) = EnumModeCate.Search Then hasSearch = True
-            If item.Item(0) = EnumModeCate.Replace Then hasReplace = True
+        For Each item In lstSelSrc_Much
+            If item(0) = EnumModeCate.Search Then hasSearch = True
+            If item(0) = EnumModeCate.Replace Then hasReplace = True
         Next
         If Not hasReplace Then
             Task.ShowError(Lang.NeedAtLeastOneReplace, MsgBoxStyle.OkOnly)
@@ -229,11 +223,11 @@ Partial Public Class MatchColsAdv_Form
                 ws = descRng.Worksheet
 
                 Dim amc As AlgMatchCols = Nothing
-                If compareMode = RES_MODI_SINGLEBOOK Then
+                If sSetCor_Much = RES_MODI_SINGLEBOOK Then
                     Dim srcSearch As New List(Of String())
                     Dim srcRepl As New List(Of String())
-                    For idx = 0 To mColLst.Count - 1
-                        Dim clms1 As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(mColLst.Item(idx).Item(1).ToString)
+                    For idx = 0 To lstSelSrc_Much.Count - 1
+                        Dim clms1 As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(lstSelSrc_Much.Item(idx)(1).ToString)
                         Dim keyStr As String = String.Empty
                         For c = 0 To clms1.Count - 1
                             ' Skips the first character and keeps the text up to COL_INDEX_SEP: a
@@ -244,22 +238,22 @@ Partial Public Class MatchColsAdv_Form
                         keyStr = keyStr.Substring(0, keyStr.Length - 1)
 
 
-                        Dim clms2 As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(mColLst.Item(idx).Item(2).ToString)
+                        Dim clms2 As List(Of String) = JsonConvert.DeserializeObject(Of List(Of String))(lstSelSrc_Much.Item(idx)(2).ToString)
                         Dim descStr As String = String.Empty
                         For c As Integer = 0 To clms2.Count - 1
                             descStr &= clms2.Item(c).Substring(1, clms2.Item(c).IndexOf(COL_INDEX_SEP) - 1) & ","
                         Next
                         descStr = descStr.Substring(0, descStr.Length - 1)
 
-                        If mColLst.Item(idx).Item(0) = EnumModeCate.Search Then
+                        If lstSelSrc_Much.Item(idx)(0) = EnumModeCate.Search Then
                             srcSearch.Add({keyStr, descStr})
-                        ElseIf mColLst.Item(idx).Item(0) = EnumModeCate.Replace Then
+                        ElseIf lstSelSrc_Much.Item(idx)(0) = EnumModeCate.Replace Then
                             srcRepl.Add({keyStr, descStr})
                         End If
                     Next
                     amc = New AlgMatchCols(descRng, srcSearch, srcRepl)
                     amc.FindInReadRng(keyRng, mode)
-                ElseIf compareMode = RES_MODI_MULTISHEETS Then
+                ElseIf sSetCor_Much = RES_MODI_MULTISHEETS Then
                     usg = ws.UsedRange
                     '获取替换列及其条件
                     Dim rngKey As Excel.Range = ws.Range(usg.Cells(nbCurWs2.Value, 1), usg.Cells(nbCurWs2.Value, usg.Columns.Count))
@@ -267,13 +261,13 @@ Partial Public Class MatchColsAdv_Form
 
                     Dim srcSearch As New List(Of String())
                     Dim srcRepl As New List(Of String())
-                    SingleArea2SearchRepl(rngKey, srcSearch, srcRepl, mColLst)
+                    SingleArea2SearchRepl(rngKey, srcSearch, srcRepl, lstSelSrc_Much)
                     amc = New AlgMatchCols(descRng, srcSearch, srcRepl)
 
-                    SingleAreasBatchSearchRepl(rngFiles, rngKey, srcSearch, srcRepl, mColLst)
+                    SingleAreasBatchSearchRepl(rngFiles, rngKey, srcSearch, srcRepl, lstSelSrc_Much)
                     amc.FindInReadRng(keyRng, mode)
                 End If
-                AssignResult(descRng, amc)
+                WriteDataAdv(descRng, amc)
             Next
         Catch ex As Exception
             ' Any exception stops the remaining sheets, but the prompt, backup completion and

@@ -62,7 +62,7 @@ Partial Public Class MatchColsAdv_Form
                                             ' columns, so each match gets its own group of
                                             ' columns. Example: 2 write columns, ci=1 puts mi=1 in
                                             ' column 3 and mi=2 in column 5.
-                                            rlt.Cells(ri, ci + matchColsBll.GetWriteColCount().Count * mi).Value = colData(0, mi)
+                                            rlt.Cells(ri, ci + matchColsBll.GetWriteColCount() * mi).Value = colData(0, mi)
                                         End If
 
 

@@ -7,12 +7,13 @@ Partial Public Class MatchColsAdv_Form
 
     ''' <summary>
     ''' _One holds the single-match settings and _Much the batch ones. Each pair is the SetCor value
-    ''' and the list taken from the last OK in MatchSet_Form.
+    ''' and the list taken from the last OK in MatchSet_Form. Each entry holds the mode category at (0),
+    ''' a JSON list of key columns at (1) and a JSON list of result columns at (2).
     ''' </summary>
-    Dim sSetCor_One As String
-    Dim lstSelSrc_One As List(Of Object())
-    Dim sSetCor_Much As String
-    Dim lstSelSrc_Much As List(Of Object())
+    Dim sSetCor_One As String = ""
+    Dim lstSelSrc_One As New List(Of Object())
+    Dim sSetCor_Much As String = ""
+    Dim lstSelSrc_Much As New List(Of Object())
 
     Private Sub cmbMode_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbMode.SelectedIndexChanged
 
@@ -121,8 +122,8 @@ Partial Public Class MatchColsAdv_Form
     Private Sub tsDelAllMenuItem_Click(sender As Object, e As EventArgs) Handles tsDelAllMenuItem.Click
         dgvPre.Rows.Clear()
 
-        ControlHelper.CheckedListBoxHelper.SelectAll(ckLstCur, False)
-        ControlHelper.CheckedListBoxHelper.SelectAll(ckLstSrc, False)
+        Utils.ControlHelper.CheckedListBoxHelper.SelectAll(ckLstCur, False)
+        Utils.ControlHelper.CheckedListBoxHelper.SelectAll(ckLstSrc, False)
     End Sub
 
     Private Sub ckLstCur_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles ckLstCur.ItemCheck
@@ -401,8 +402,8 @@ Partial Public Class MatchColsAdv_Form
             ' Without rows on both sides, the second settings tab is hidden and the first tab is
             ' forced.
             If nbDataSrc1.Value > 0 And nbCurWs1.Value > 0 Then
-                UpdateCheckListBox2(txtSrcSheets, frm.CheckedListSrc2, nbDataSrc1.Value)
-                UpdateCheckListBox2(txtCurSheets, frm.CheckedListCur2, nbCurWs1.Value)
+                GetUniqueRowValuesAndAddToCheckedListBox(txtSrcSheets, frm.CheckedListSrc2, nbDataSrc1.Value)
+                GetUniqueRowValuesAndAddToCheckedListBox(txtCurSheets, frm.CheckedListCur2, nbCurWs1.Value)
             Else
                 frm.TabControl1.SelectedIndex = 0
                 frm.RadioButton2.Checked = True
@@ -453,8 +454,8 @@ Partial Public Class MatchColsAdv_Form
             UpdateCheckListBox(txtBatchSheets, frm.CheckedListCur1, nbCurWs2.Value)
 
             If nbCurWs2.Value > 0 And nbDataSrc2.Value > 0 Then
-                UpdateCheckListBox2(txtBatchSheets, frm.CheckedListSrc2, nbDataSrc2.Value)
-                UpdateCheckListBox2(txtBatchSheets, frm.CheckedListCur2, nbCurWs2.Value)
+                GetUniqueRowValuesAndAddToCheckedListBox(txtBatchSheets, frm.CheckedListSrc2, nbDataSrc2.Value)
+                GetUniqueRowValuesAndAddToCheckedListBox(txtBatchSheets, frm.CheckedListCur2, nbCurWs2.Value)
             Else
                 frm.TabControl1.SelectedIndex = 0
                 frm.RadioButton2.Checked = True

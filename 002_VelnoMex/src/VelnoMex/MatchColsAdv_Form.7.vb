@@ -6,15 +6,15 @@ Partial Public Class MatchColsAdv_Form
     Inherits VelnoMex.Component.MyForm
 
     Private Sub nbCurWs1_ValueChanged(sender As Object, e As EventArgs) Handles nbCurWs1.ValueChanged
-        FillCurrentColumnValues(txtCurSheets, ckLstCur1, Convert.ToInt32(nbCurWs1.Value))
+        GetWorksheetValues(txtCurSheets, ckLstCur1, Convert.ToInt32(nbCurWs1.Value))
     End Sub
 
     Private Sub nbDataSrc2_ValueChanged(sender As Object, e As EventArgs) Handles nbDataSrc2.ValueChanged
-        FillRowValues(txtBatchSheets, ckLstBatchSrc, Convert.ToInt32(nbDataSrc2.Value))
+        GetUniqueRowValuesAndAddToCheckedListBox(txtBatchSheets, ckLstBatchSrc, Convert.ToInt32(nbDataSrc2.Value))
     End Sub
 
     Private Sub nbCurWs2_ValueChanged(sender As Object, e As EventArgs) Handles nbCurWs2.ValueChanged
-        FillRowValues(txtBatchSheets, ckLstBatchCur, Convert.ToInt32(nbCurWs2.Value))
+        GetUniqueRowValuesAndAddToCheckedListBox(txtBatchSheets, ckLstBatchCur, Convert.ToInt32(nbCurWs2.Value))
     End Sub
 
     Private Sub GetWorksheetValues(TextBox_Sheets As Component.TextBox_Sheets, checkedListBox As CheckedListBox, rowIndex As Integer)

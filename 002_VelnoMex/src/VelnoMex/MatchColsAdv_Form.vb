@@ -66,10 +66,10 @@ Partial Public Class MatchColsAdv_Form
         ' Each Refresh call runs on every open, setting up both numbered option groups along with
         ' the batch and current sheet lists.
         RefreshMode1()
-        RefreshMode2()
+        ComboBoxInit()
         RefreshBatchSheets()
         RefreshCurSheets()
-        RefreshMulResult1()
+        CkMulRltChanged()
         RefreshMulResult2()
         RefreshResultLink()
     End Sub

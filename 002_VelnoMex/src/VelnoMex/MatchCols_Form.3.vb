@@ -71,5 +71,47 @@ Partial Public Class MatchCols_Form
         End Try
     End Sub
 
+    ''' <summary>Shows the clicked condition pair in the range boxes.</summary>
+    Private Sub lvConds_Click(sender As Object, e As EventArgs) Handles lvConds.Click
+        If lvConds.SelectedItems.Count = 0 Then Exit Sub
+        Dim pair = CType(lvConds.SelectedItems(0).Tag, Range())
+        txtCondRng1.SetRange(pair(0))
+        txtCondSourceRng1.SetRange(pair(1))
+    End Sub
+
+    ''' <summary>Each tab's OK is the Enter key target; the shared help button moves into that tab's group box.</summary>
+    Private Sub tabMultiFind_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabMultiFind.SelectedIndexChanged
+        Dim i = Math.Max(0, tabMultiFind.SelectedIndex)
+        AcceptButton = {btnOk, btnOk1, btnOk2}(i)
+        HelpButtonB1.Parent = {GroupBox4, GroupBox5, GroupBox6}(i)
+        HelpButtonB1.BringToFront()
+    End Sub
+
+    ''' <summary>Tab 3, a cross lookup: each result cell takes the data cell in the source row whose row key equals
+    ''' its row's condition and in the source column whose column key equals its column's.</summary>
+    Private Sub btnOk2_Click(sender As Object, e As EventArgs) Handles btnOk2.Click
+        Dim rngs = {tbRngRowCond, tbRngColCond, tbRngRowCondArea, tbRngColCondArea, tbRngDataArea, tbRngRltArea}.Select(Function(t) t.GetRange()).ToList()
+        If rngs.Any(Function(r) r Is Nothing) Then
+            Task.ShowError(ResKey.FailedMsg, MsgBoxStyle.OkOnly, Text)
+            Exit Sub
+        End If
+        Try
+            Dim keys = rngs.Take(4).Select(Function(r) AlgMatcher.ReadValues(r).Cast(Of Object).Select(Function(v) CStr(If(v, ""))).ToList()).ToList()
+            Dim data = rngs(4), rlt = rngs(5)
+            Backup.Backup_Rng(rlt)
+            For i = 0 To Math.Min(keys(0).Count, rlt.Rows.Count) - 1
+                For j = 0 To Math.Min(keys(1).Count, rlt.Columns.Count) - 1
+                    Dim rk = keys(0)(i), ck = keys(1)(j)
+                    Dim r = keys(2).FindIndex(Function(k) String.Equals(k, rk, StringComparison.OrdinalIgnoreCase))
+                    Dim c = keys(3).FindIndex(Function(k) String.Equals(k, ck, StringComparison.OrdinalIgnoreCase))
+                    rlt.Cells(i + 1, j + 1).Value = If(rk <> "" AndAlso r >= 0 AndAlso c >= 0, data.Cells(r + 1, c + 1).Value, Nothing)
+                Next
+            Next
+            Backup.Backup_DoOK(Text)
+        Catch ex As Exception
+            Log.Err("MatchCols_Form.btnOk2: " & ex.ToString())
+        End Try
+    End Sub
+
 End Class
 End Namespace

@@ -59,10 +59,6 @@ Partial Public Class MatchCols_Form
     Friend WithEvents Label5 As Label
     Friend WithEvents HelpButtonB1 As Component.HelpButtonB
 
-    ''' <summary>
-    ''' There is no Handles clause here, so this runs only if it is attached to Load with
-    ''' AddHandler.
-    ''' </summary>
     Private Sub Form_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Call InitLvConds()
     End Sub

@@ -9,10 +9,11 @@ Namespace VelnoMex
         End Function
     End Module
 
-    Friend Enum EnumModeCate
-        Search
-        Replace
-    End Enum
+    ''' <summary>The kinds of MatchColsAdv's column pairs (MatchSet_Form): keys to search, columns to fill.</summary>
+    Friend NotInheritable Class EnumModeCate
+        Friend Shared ReadOnly Property Search As String = "Search"
+        Friend Shared ReadOnly Property Replace As String = "Replace"
+    End Class
 
     ''' <summary>Names used by the custom sort-sequence file (FTCSortSerialNS.SortSerial).</summary>
     Friend NotInheritable Class AppCst
@@ -98,9 +99,31 @@ Namespace VelnoMex
             Friend Shared ReadOnly Property JuYouKu As String = "Ju you ku"
             Friend Shared ReadOnly Property NewLine As String = "New line"
         End Class
-        Friend Shared ReadOnly Property HelpText As String = "Help text"
-        Friend Shared ReadOnly Property ImgText As String = "Img text"
-        Friend Shared ReadOnly Property RegexPro As String = "Regex pro"
+        Friend NotInheritable Class HelpText
+            Friend Shared ReadOnly Property JingQueHelp As String = "Jing que help"
+            Friend Shared ReadOnly Property MoHuFirHelp As String = "Mo hu fir help"
+            Friend Shared ReadOnly Property MoHuSecHelp As String = "Mo hu sec help"
+            Friend Shared ReadOnly Property HangHuaHelp As String = "Hang hua help"
+        End Class
+        ''' <summary>The arrows of MatchColsAdv's pair grid (image column).</summary>
+        Friend NotInheritable Class ImgText
+            Friend Shared ReadOnly Property RightBtn As Drawing.Bitmap = New Drawing.Bitmap(16, 16)
+            Friend Shared ReadOnly Property LeftBtn As Drawing.Bitmap = New Drawing.Bitmap(16, 16)
+        End Class
+        ''' <summary>The compare modes (exact, fuzzy, shorter-in-longer, contains), the multi-result
+        ''' directions, and the pair grid's row kinds: imported (a result column) or a key.</summary>
+        Friend NotInheritable Class RegexPro
+            Friend Shared ReadOnly Property JingQueReg As String = "Jing que"
+            Friend Shared ReadOnly Property MoHuFirReg As String = "Mo hu fir"
+            Friend Shared ReadOnly Property MoHuSecReg As String = "Mo hu sec"
+            Friend Shared ReadOnly Property MoHuSecItem As String = MoHuSecReg
+            Friend Shared ReadOnly Property HangHuaReg As String = "Hang hua"
+            Friend Shared ReadOnly Property MulDirRow As String = "Mul dir row"
+            Friend Shared ReadOnly Property MulDirCol As String = "Mul dir col"
+            Friend Shared ReadOnly Property MulDirCell As String = "Mul dir cell"
+            Friend Shared ReadOnly Property DaoRuKey As String = msg.OrgData
+            Friend Shared ReadOnly Property CeXiaoKey As String = msg.CurData
+        End Class
         Friend Shared ReadOnly Property Text_MatchInfo2 As String = "Text match info 2"
     End Class
 
@@ -131,9 +154,9 @@ Namespace VelnoMex
         Friend Shared ReadOnly Property RowNotMatch As String = "Row not match"
         Friend Shared ReadOnly Property Text As String = "Text"
         Friend Shared ReadOnly Property txtColsNotMatch As String = "Txt cols not match"
-        Friend Shared ReadOnly Property txtCompareModeContain As String = "Txt compare mode contain"
-        Friend Shared ReadOnly Property txtCompareModeHulu As String = "Txt compare mode hulu"
-        Friend Shared ReadOnly Property txtCompareModeShorter As String = "Txt compare mode shorter"
+        Friend Shared ReadOnly Property txtCompareModeContain As String = Info.RegexPro.HangHuaReg
+        Friend Shared ReadOnly Property txtCompareModeHulu As String = Info.RegexPro.MoHuFirReg
+        Friend Shared ReadOnly Property txtCompareModeShorter As String = Info.RegexPro.MoHuSecReg
         Friend Shared ReadOnly Property txtNoCurWs As String = "Txt no cur ws"
         Friend Shared ReadOnly Property txtNoData As String = "Txt no data"
         Friend Shared ReadOnly Property txtNoDataRange As String = "Txt no data range"
@@ -143,7 +166,7 @@ Namespace VelnoMex
         Friend Shared ReadOnly Property 匹配对象中 As String = "匹配对象中"
         Friend Shared ReadOnly Property 处理遇到错误 As String = "处理遇到错误"
         Friend Shared ReadOnly Property 存放结果 As String = "存放结果"
-        Friend Shared ReadOnly Property 文本_完整 As String = "文本_完整"
+        Friend Shared ReadOnly Property 文本_完整 As String = Info.RegexPro.JingQueReg
         Friend Shared ReadOnly Property 最左上单元格 As String = "最左上单元格"
         Friend Shared ReadOnly Property 结果取值非法 As String = "结果取值非法"
         Friend Shared ReadOnly Property 谨慎运行 As String = "谨慎运行"

@@ -70,7 +70,7 @@ Namespace VelnoMex.AlgMatch
                     For Each row In srcRows
                         Dim ok = True
                         For k = 0 To keys.Count - 1
-                            If Not IsMatch(keys(k), CStr(If(row(SrcCond(k)), "")), mode) Then ok = False : Exit For
+                            If Not IsMatch(keys(k), CStr(If(row(SrcCond(k)), "")), mode, Rate) Then ok = False : Exit For
                         Next
                         If ok Then dt.AddRow(SrcWrite.Select(Function(c) row(c)).ToArray())
                     Next
@@ -80,14 +80,14 @@ Namespace VelnoMex.AlgMatch
             Return res
         End Function
 
-        Private Function IsMatch(tar As String, src As String, mode As MatchCompreMode) As Boolean
+        Friend Shared Function IsMatch(tar As String, src As String, mode As MatchCompreMode, rate As Double) As Boolean
             Select Case mode
                 Case MatchCompreMode.Contain : Return tar <> "" AndAlso src.IndexOf(tar, StringComparison.OrdinalIgnoreCase) >= 0
                 Case MatchCompreMode.Shorter
                     Return tar <> "" AndAlso src <> "" AndAlso (src.IndexOf(tar, StringComparison.OrdinalIgnoreCase) >= 0 OrElse tar.IndexOf(src, StringComparison.OrdinalIgnoreCase) >= 0)
                 Case MatchCompreMode.Mohu
                     Dim n = Math.Max(tar.Length, src.Length)
-                    Return n > 0 AndAlso Distance(tar.ToLower(), src.ToLower()) <= n * Rate
+                    Return n > 0 AndAlso Distance(tar.ToLower(), src.ToLower()) <= n * rate
                 Case Else : Return tar = src
             End Select
         End Function
@@ -104,7 +104,7 @@ Namespace VelnoMex.AlgMatch
             Return d(a.Length, b.Length)
         End Function
 
-        Private Shared Function ReadValues(rng As Range) As Object(,)
+        Friend Shared Function ReadValues(rng As Range) As Object(,)
             Dim v = rng.Value
             If TypeOf v Is Object(,) Then Return CType(v, Object(,))
             Dim one(,) As Object = CType(Array.CreateInstance(GetType(Object), {1, 1}, {1, 1}), Object(,))
