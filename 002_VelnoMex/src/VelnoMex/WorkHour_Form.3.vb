@@ -16,7 +16,7 @@ Partial Public Class WorkHour_Form
 
 
     Private Sub 保存此方案ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles 保存此方案ToolStripMenuItem3.Click
-        btnSave2_Click(sender, EventArgs.Empty)
+        btnSave3_Click(sender, EventArgs.Empty)
     End Sub
 
 
@@ -25,7 +25,7 @@ Partial Public Class WorkHour_Form
         ' With On Error Resume Next, a failing statement is skipped and the next line runs.
         On Error Resume Next
         a_selector = New WorkTimeItemSelect_Form
-        If a_selector.ShowDialog <> Windows.Forms.DialogResult.OK Then
+        If a_selector.ShowDialog <> System.Windows.Forms.DialogResult.OK Then
             Return
         End If
         Dim a_config_name As String = a_selector.m_SelectName
@@ -75,7 +75,7 @@ Partial Public Class WorkHour_Form
         End If
         Dim a_item As New WorkTimeItem
         a_item.name = a_config_name
-        a_item.lst.AddRange(ReadGradeItems(ListView2))
+        a_item.lst.AddRange(GetGradeItems(ListView3))
         Dim a_info As New List(Of WorkTimeItem)
 
         WorkTimeConfiger.ReadConfig(a_info)
@@ -147,14 +147,14 @@ Partial Public Class WorkHour_Form
     End Sub
 
     Private Sub ListView4_SizeChanged(sender As Object, e As EventArgs)
-        btnSave2_Click(sender, EventArgs.Empty)
+        btnSave4_Click(sender, EventArgs.Empty)
     End Sub
 
     Private Sub btnImport4_Click(sender As Object, e As EventArgs)
         Dim a_selector As WorkTimeItemSelect_Form
         On Error Resume Next
         a_selector = New WorkTimeItemSelect_Form
-        If a_selector.ShowDialog <> Windows.Forms.DialogResult.OK Then
+        If a_selector.ShowDialog <> System.Windows.Forms.DialogResult.OK Then
             Return
         End If
         Dim a_config_name As String = a_selector.m_SelectName
@@ -197,7 +197,7 @@ Partial Public Class WorkHour_Form
         End If
         Dim a_item As New WorkTimeItem
         a_item.name = a_config_name
-        a_item.lst.AddRange(ReadGradeItems(ListView2))
+        a_item.lst.AddRange(GetGradeItems(ListView4))
         Dim a_info As New List(Of WorkTimeItem)
 
         WorkTimeConfiger.ReadConfig(a_info)
@@ -235,7 +235,7 @@ Partial Public Class WorkHour_Form
 
         Dim wholerng As Range = a_check_rng.Worksheet.UsedRange
         Dim targetRng As Range = Nothing
-        If CheckRange(a_check_rng) And CheckRange(a_data_rng) Then
+        If TrimTail(a_check_rng) And TrimTail(a_data_rng) Then
             ' The cell counts must match so that each start cell pairs with the end cell on the
             ' same row.
             If a_check_rng.Cells.Count <> a_data_rng.Cells.Count Then
@@ -248,7 +248,7 @@ Partial Public Class WorkHour_Form
             Return
         End If
 
-        m_GradeItems = ReadGradeItems(ListView4)
+        m_GradeItems = GetGradeItems(ListView4)
         If m_GradeItems.Count <= 0 Then
             MSGTT(TIP_TEXT, MsgBoxStyle.OkOnly, TT_TITLE)
             Return

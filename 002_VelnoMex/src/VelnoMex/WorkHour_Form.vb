@@ -51,7 +51,7 @@ Partial Public Class WorkHour_Form
         SortTimeSheet(t_ws, a)
 
 
-        Dim T_His_dict As New Dictionary(Of String, List(Of lbrSol4TlG7Po5UEDf0))
+        Dim T_His_dict As New Dictionary(Of String, List(Of TimePeriod))
 
         Dim b As Object(,) = Nothing
 
@@ -174,14 +174,14 @@ Partial Public Class WorkHour_Form
     End Function
 
 
-    Private Sub DataCompute(ByVal a As Excel.Range, ByVal b As Object, ByRef c As Dictionary(Of String, List(Of lbrSol4TlG7Po5UEDf0)))
+    Private Sub DataCompute(ByVal a As Excel.Range, ByVal b As Object, ByRef c As Dictionary(Of String, List(Of TimePeriod)))
 
         On Error Resume Next
         '申请人、签到时间、签退时间（如果缺失或姓名为空白则不用计算，不再程序提示）
         Dim ds As Excel.Range = a
 
         '把所有的签到信息按人员归纳，然后按时间顺序排列
-        Dim d As New Dictionary(Of String, List(Of B4QCls4un7G5fjN7QsL))
+        Dim d As New Dictionary(Of String, List(Of DayMark))
 
 
         Dim c2 As String = ""
@@ -195,7 +195,7 @@ Partial Public Class WorkHour_Form
         Dim row_str As String
         Dim jgc1 As Object
         For i As Integer = 2 To ds.Rows.Count
-            Dim lst As New List(Of B4QCls4un7G5fjN7QsL)
+            Dim lst As New List(Of DayMark)
             c1 = b(i, 1) '姓名
             row_ind = i
             row_str = b(i, 2) '时间
@@ -215,15 +215,15 @@ Partial Public Class WorkHour_Form
             If NameTrim(jgc1) <> "" Then
 
 
-                Dim sb As New B4QCls4un7G5fjN7QsL
-                sb.NkmHgH5ngJ4 = row_ind
-                sb.aqSHgg3JRSo = RawString2Date(row_str, jgc1)
+                Dim sb As New DayMark
+                sb.Number = row_ind
+                sb.MarkTime = RawString2Date(row_str, jgc1)
 
                 If r_sgnin Then
-                    sb.SVGHgXZFsJv = 1
+                    sb.Kind = 1
                     r_sgnin = False
                 Else
-                    sb.SVGHgXZFsJv = 2
+                    sb.Kind = 2
                     r_sgnin = True
                 End If
                 lst.Add(sb)
@@ -242,11 +242,11 @@ Partial Public Class WorkHour_Form
         '每个人的数量
         '结果
         For Each key As String In d.Keys
-            Dim lst As List(Of B4QCls4un7G5fjN7QsL) = d.Item(key)
+            Dim lst As List(Of DayMark) = d.Item(key)
             ' With an odd count no pairs are built for this person, and a single note is put on
             ' their first kept row.
             If lst.Count Mod 2 <> 0 Then
-                YZ9LAnpOpNs.Add(key & XKGLAGwRmTJ & lst(0).NkmHgH5ngJ4, s4oLACt9N0u)
+                YZ9LAnpOpNs.Add(key & XKGLAGwRmTJ & lst(0).Number, s4oLACt9N0u)
                 '签到、签退数量不匹配用字典记录下这个元素的键值，错误代码
                 Continue For
             End If
@@ -259,28 +259,28 @@ Partial Public Class WorkHour_Form
             For j As Integer = 0 To cnt Step 2
                 Dim str_key As String = ""
 
-                str_key = key & XKGLAGwRmTJ & lst(j).NkmHgH5ngJ4
+                str_key = key & XKGLAGwRmTJ & lst(j).Number
 
-                If lst(j).SVGHgXZFsJv = lst(j + 1).SVGHgXZFsJv Then
+                If lst(j).Kind = lst(j + 1).Kind Then
                     ' After a same-flag pair, the rest of this person's pairs are skipped.
                     YZ9LAnpOpNs.Add(str_key, Tp4LAm1Mm3Z)
                     Exit For
                 End If
 
-                Dim DB1 As DateTime = lst(j).aqSHgg3JRSo
-                Dim de1 As DateTime = lst(j + 1).aqSHgg3JRSo
+                Dim DB1 As DateTime = lst(j).MarkTime
+                Dim de1 As DateTime = lst(j + 1).MarkTime
 
 
-                Dim t_bde As New lbrSol4TlG7Po5UEDf0
-                t_bde.sUUHHCmQTsl = DB1
-                t_bde.cmyHHmqOHxI = de1
+                Dim t_bde As New TimePeriod
+                t_bde.PeriodStart = DB1
+                t_bde.PeriodEnd = de1
 
                 If c.ContainsKey(str_key) Then
-                    Dim t_lst1 As List(Of lbrSol4TlG7Po5UEDf0) = c(str_key)
+                    Dim t_lst1 As List(Of TimePeriod) = c(str_key)
                     t_lst1.Add(t_bde)
 
                 Else
-                    Dim t_lst1 As New List(Of lbrSol4TlG7Po5UEDf0)
+                    Dim t_lst1 As New List(Of TimePeriod)
                     t_lst1.Add(t_bde)
                     c.Add(str_key, t_lst1)
 
@@ -400,7 +400,7 @@ Partial Public Class WorkHour_Form
     End Sub
 
     Private Sub 保存此方案ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles 保存此方案ToolStripMenuItem2.Click
-        Button2_Click(sender, EventArgs.Empty)
+        SavePlan_Click(sender, EventArgs.Empty)
     End Sub
 
     Private Sub LoadPlan_Click(sender As Object, e As EventArgs)
@@ -455,7 +455,7 @@ Partial Public Class WorkHour_Form
         m.name = InputBox(XPara.Text_NewEntryName, XPara.Text_WorkTime)
         ' A cancelled InputBox returns an empty string, and nothing is saved.
         If m.name = "" Then Exit Sub
-        m.lst.AddRange(GetGradeList(ListView2))
+        m.lst.AddRange(GetGradeItems(ListView2))
 
         Dim t As New List(Of WorkTimeNS.WorkTimeItem)
 

@@ -282,6 +282,17 @@ Namespace Microsoft.Office.Interop.Excel
                 If r.Ws IsNot first.Ws Then Throw New Global.System.Runtime.InteropServices.COMException("Method 'Union' of object '_Application' failed")
                 areas.AddRange(r.AreaList)
             Next
+            ' Like Excel, blocks side by side over the same rows (or columns) become one block: A1:A4 and B1:B4 give A1:B4.
+            For i = areas.Count - 1 To 1 Step -1
+                For j = 0 To i - 1
+                    Dim a = areas(j), b = areas(i)
+                    If (a.R1 = b.R1 AndAlso a.R2 = b.R2 AndAlso (a.C2 + 1 = b.C1 OrElse b.C2 + 1 = a.C1)) OrElse (a.C1 = b.C1 AndAlso a.C2 = b.C2 AndAlso (a.R2 + 1 = b.R1 OrElse b.R2 + 1 = a.R1)) Then
+                        areas(j) = New Area(Math.Min(a.R1, b.R1), Math.Min(a.C1, b.C1), Math.Max(a.R2, b.R2), Math.Max(a.C2, b.C2))
+                        areas.RemoveAt(i)
+                        Exit For
+                    End If
+                Next
+            Next
             Return New Impl.Range(first.Ws, areas)
         End Function
 

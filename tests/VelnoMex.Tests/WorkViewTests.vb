@@ -1,0 +1,65 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+Imports Excel = Microsoft.Office.Interop.Excel
+
+''' <summary>002's work-hour form and view tools, driven in the shared stand-in host (past the licence gate).</summary>
+<Collection("AddIn")>
+Public Class WorkViewTests
+    Private ReadOnly f As AddInFixture
+
+    Public Sub New(fixture As AddInFixture)
+        f = fixture
+    End Sub
+
+    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
+        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
+    End Function
+
+    Private Shared Sub SetRange(frm As Object, box As String, rng As Excel.Range)
+        CallByName(Ctl(Of Object)(frm, box), "SetRange", CallType.Method, rng)
+    End Sub
+
+    <Fact>
+    Public Sub WorkHourCountsHoursOfEachRecordAndPerson()
+        Dim ws = f.NewSheet("姓名", "a", "a", "b")
+        ws.Range("B1:C1").Value = New Object(,) {{"开始", "结束"}}
+        ws.Range("B2:C4").Value = New Object(,) {{"2026-01-05 08:00", "2026-01-05 11:30"}, {"2026-01-05 13:00", "2026-01-05 17:00"}, {"x", "2026-01-05 17:00"}}
+        Dim wb As Excel.Workbook = ws.Parent
+        Using frm As New Global.VelnoMex.WorkHour_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+            Ctl(Of TextBox)(frm, "TextBox9").Text = "上午"
+            Ctl(Of TextBox)(frm, "TextBox7").Text = "08:00"
+            Ctl(Of TextBox)(frm, "TextBox8").Text = "12:00"
+            Ctl(Of Button)(frm, "Button6").PerformClick()
+            SetRange(frm, "Textbox_rng2", ws.Range("A1"))
+            SetRange(frm, "Textbox_rng3", ws.Range("B1"))
+            SetRange(frm, "Textbox_rng4", ws.Range("C1"))
+            Ctl(Of Button)(frm, "Button5").PerformClick()
+        End Using
+        Assert.Equal(3, wb.Worksheets.Count)
+        Dim detail As Excel.Worksheet = wb.Worksheets(3), sums As Excel.Worksheet = wb.Worksheets(2)
+        Assert.Equal({3.5, 4.0}, {CDbl(detail.Range("D2").Value), CDbl(detail.Range("D3").Value)})
+        Assert.NotEqual("", CStr(detail.Range("G4").Value))
+        Assert.Equal({"a", "b"}, {CStr(sums.Range("A2").Value), CStr(sums.Range("A3").Value)})
+        Assert.Equal(7.5, CDbl(sums.Range("B2").Value))
+    End Sub
+
+    <Fact>
+    Public Sub WorkHourPairsEachPersonsClockRecords()
+        Dim ws = f.NewSheet("姓名", "b", "a", "a")
+        ws.Range("B1:C4").Value = New Object(,) {{"日期", "时间"}, {"2026-01-05", "09:00"}, {"2026-01-05", "12:30"}, {"2026-01-05", "08:00"}}
+        Dim wb As Excel.Workbook = ws.Parent
+        Using frm As New Global.VelnoMex.WorkHour_Form()
+            frm.Show()
+            SetRange(frm, "TR11", ws.Range("A1:C4"))
+            Ctl(Of Button)(frm, "Button4").PerformClick()
+        End Using
+        Dim res As Excel.Worksheet = wb.Worksheets(2)
+        ' The copy is sorted by name and time; a's two records make one pair, b's single record none.
+        Assert.Equal({"a", Nothing, Nothing}, {CStr(res.Range("D2").Value), CStr(res.Range("D3").Value), CStr(res.Range("D4").Value)})
+        Assert.Equal(4.5, CDbl(res.Range("F2").Value))
+        Assert.Equal("b", CStr(ws.Range("A2").Value))
+    End Sub
+End Class
