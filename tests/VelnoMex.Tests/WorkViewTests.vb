@@ -62,4 +62,21 @@ Public Class WorkViewTests
         Assert.Equal(4.5, CDbl(res.Range("F2").Value))
         Assert.Equal("b", CStr(ws.Range("A2").Value))
     End Sub
+
+    <Fact>
+    Public Sub ViewToolsHideAroundAndLockTheSelection()
+        Dim ws = f.NewSheet("a", "b", "c", "d")
+        ' A saved book: the tools back the book up first, and ask where to save an unsaved one.
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "WorkView_ViewTools.xlsx"))
+        ws.Range("B2:C3").Select()
+        Global.VelnoMex.ViewToolGroup.AreaHideOtherAct()
+        Assert.Equal({True, False, False, True}, {CBool(ws.Rows(1).Hidden), CBool(ws.Rows(2).Hidden), CBool(ws.Rows(3).Hidden), CBool(ws.Rows(4).Hidden)})
+        Assert.Equal({True, False, True}, {CBool(ws.Columns(1).Hidden), CBool(ws.Columns(2).Hidden), CBool(ws.Columns(4).Hidden)})
+        Global.VelnoMex.ViewToolGroup.AreaUnhideAct()
+        Assert.False(CBool(ws.Rows(1).Hidden))
+        Global.VelnoMex.ViewToolGroup.AreaLock()
+        Assert.True(ws.ProtectContents)
+        Assert.Equal({True, False}, {CBool(ws.Range("B2").Locked), CBool(ws.Range("A1").Locked)})
+        ws.Unprotect()
+    End Sub
 End Class

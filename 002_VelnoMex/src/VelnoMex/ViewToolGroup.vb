@@ -68,8 +68,7 @@ Public Class ViewToolGroup
     '工作表撤销隐藏
     Public Shared Sub WkUnhideAct()
         On Error Resume Next
-        Dim dlg As New UnhideWs_Form()
-        dlg.Show()
+        ExcelTools.ExcelMacros.ShowSheetUnhideForm()
     End Sub
     '工作表隐藏只隐藏当前sheet
     Public Shared Sub WkHideAct()
@@ -283,7 +282,7 @@ Public Class ViewToolGroup
 
 #Region "有效性窗体"
     Public Shared Sub ShowValidation()
-        Dim dlg As New Validation_Form()
+        Dim dlg As New InputListManager_Form()
         dlg.Show()
     End Sub
 #End Region
@@ -291,18 +290,18 @@ Public Class ViewToolGroup
 #Region "临时高亮"
 
     Public Shared Sub FocusFaceAct(control As IRibbonControl, pressed As Boolean)
-        HL.SetHL_Face(pressed)
+        SelectionHighlight.RibbonCommands.OnHighlightToggled(control, pressed)
     End Sub
 
     Public Shared Sub FocusOnAct(control As IRibbonControl)
-        HL.HL_Start()
+        SelectionHighlight.RibbonCommands.ClearHighlightedCells()
     End Sub
 
     Public Shared Sub FocusOffAct(control As IRibbonControl)
-        HL.HL_Stop()
+        SelectionHighlight.RibbonCommands.ClearHighlightedCells()
     End Sub
     Public Shared Sub FocusSetAct(control As IRibbonControl)
-        Dim dlg As New HLSetting_Form()
+        Dim dlg As New HL_Form()
         dlg.Show()
     End Sub
 
@@ -323,15 +322,15 @@ Public Class ViewToolGroup
 
 #Region "指针"
     Public Shared Sub PointerFaceAct(control As IRibbonControl, pressed As Boolean)
-        Pointer.SetPointer_Face(pressed)
+        ReferenceControl.ReferenceControlModule.SetReferenceToggle(pressed)
     End Sub
 
     Public Shared Sub PointerOnAct(control As IRibbonControl)
-        Pointer.Start()
+        ReferenceControl.ReferenceControlModule.UpdateReference()
     End Sub
 
     Public Shared Sub PointerOffAct(control As IRibbonControl)
-        Pointer.Stop()
+        ReferenceControl.ReferenceControlModule.ClearReference()
     End Sub
     Public Shared Sub PointerSetAct(control As IRibbonControl)
         '设置
@@ -340,10 +339,10 @@ Public Class ViewToolGroup
     End Sub
 
     Public Shared Sub PointerAnthorAct(control As IRibbonControl)
-        Pointer.PointerAnthor()
+        ReferenceControl.ReferenceControlModule.ClearAllTracesInSheet()
     End Sub
     Public Shared Sub PointerClearAct(control As IRibbonControl)
-        Pointer.PointerClear()
+        ReferenceControl.ReferenceControlModule.ClearAllTracesInBook()
     End Sub
 
 

@@ -683,12 +683,14 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Set(v As Object)
                 Dim b = CBool(v)
                 For Each a In AreaList
-                    If a.R1 = 1 AndAlso a.R2 = Ws.MaxRow Then
+                    If a.R1 = 1 AndAlso a.R2 = Ws.MaxRow AndAlso Not ByRows Then
                         For c = a.C1 To a.C2
                             Ws.Sh.SetColumnHidden(c - 1, b)
                         Next
-                    Else
-                        For r = a.R1 To a.R2
+                    End If
+                    ' Rows too for the Rows collection and for the whole sheet (Cells), whose rows past the last one in use hold nothing to show.
+                    If Not (a.R1 = 1 AndAlso a.R2 = Ws.MaxRow) OrElse ByRows OrElse (a.C1 = 1 AndAlso a.C2 = Ws.MaxCol) Then
+                        For r = a.R1 To If(b, a.R2, Math.Min(a.R2, Ws.Sh.LastRowNum + 1))
                             Dim row = If(Ws.Sh.GetRow(r - 1), If(b, Ws.Sh.CreateRow(r - 1), Nothing))
                             If row IsNot Nothing Then row.ZeroHeight = b
                         Next

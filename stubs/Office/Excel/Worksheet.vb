@@ -364,7 +364,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Sub
         Public Sub Protect(Optional Password As Object = Nothing, Optional DrawingObjects As Object = Nothing, Optional Contents As Object = Nothing, Optional Scenarios As Object = Nothing, Optional UserInterfaceOnly As Object = Nothing, Optional AllowFormattingCells As Object = Nothing, Optional AllowFormattingColumns As Object = Nothing, Optional AllowFormattingRows As Object = Nothing, Optional AllowInsertingColumns As Object = Nothing, Optional AllowInsertingRows As Object = Nothing, Optional AllowInsertingHyperlinks As Object = Nothing, Optional AllowDeletingColumns As Object = Nothing, Optional AllowDeletingRows As Object = Nothing, Optional AllowSorting As Object = Nothing, Optional AllowFiltering As Object = Nothing, Optional AllowUsingPivotTables As Object = Nothing) Implements _Worksheet.Protect
             _protectPassword = CStr(If(NoneToNull(Password), ""))
-            Sh.ProtectSheet(If(_protectPassword = "", Nothing, _protectPassword))
+            ' NPOI takes a null password as "unprotect"; Excel protects without one, so the empty password stands in.
+            Sh.ProtectSheet(_protectPassword)
         End Sub
         Public Sub Unprotect(Optional Password As Object = Nothing) Implements _Worksheet.Unprotect
             If Not String.IsNullOrEmpty(_protectPassword) AndAlso CStr(If(NoneToNull(Password), "")) <> _protectPassword Then Throw New Global.System.Runtime.InteropServices.COMException("The password you supplied is not correct.")
