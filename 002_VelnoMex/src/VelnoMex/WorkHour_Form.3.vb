@@ -168,9 +168,9 @@ Partial Public Class WorkHour_Form
             MSGTT(TIP_TEXT, MsgBoxStyle.OkOnly, TT_TITLE)
             Return
         End If
-        ListView3.Items.Clear()
+        ListView4.Items.Clear()
         For Each item As GradeItem In a_config.lst
-            Dim a_item = ListView3.Items.Add(item.grade)
+            Dim a_item = ListView4.Items.Add(item.grade)
             a_item.SubItems.Add(item.min)
             a_item.SubItems.Add(item.max)
             If item.jb Then

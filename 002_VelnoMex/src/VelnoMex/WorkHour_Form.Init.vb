@@ -21,6 +21,11 @@ Partial Public Class WorkHour_Form
     Friend WithEvents ch4 As System.Windows.Forms.CheckBox
     Friend WithEvents Button13 As System.Windows.Forms.Button
     Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
+    Friend WithEvents btnImport2 As System.Windows.Forms.Button
+    Friend WithEvents btnMag2 As System.Windows.Forms.Button
+    Friend WithEvents btnSave2 As System.Windows.Forms.Button
+    Friend WithEvents btnImport4 As System.Windows.Forms.Button
+    Friend WithEvents btnMag4 As System.Windows.Forms.Button
 
     Private Const TIP_TEXT As String = "Tip text"
     Private Const TT_TITLE As String = "TT title"
@@ -62,7 +67,14 @@ Partial Public Class WorkHour_Form
         Next
         Me.Button4.Text = "计算" : Me.Button5.Text = "计算" : Me.Button11.Text = "计算"
         Me.Button3.Text = "添加" : Me.Button6.Text = "添加" : Me.Button13.Text = "添加"
-        Me.btnImport3.Text = "载入方案" : Me.btnMag3.Text = "管理方案" : Me.btnSave3.Text = "保存方案" : Me.btnSave4.Text = "保存方案"
+        For Each b In {btnImport2, btnImport3, btnImport4} : b.Text = "载入方案" : b.AutoSize = True : Next
+        For Each b In {btnMag2, btnMag3, btnMag4} : b.Text = "管理方案" : b.AutoSize = True : Next
+        For Each b In {btnSave2, btnSave3, btnSave4} : b.Text = "保存方案" : b.AutoSize = True : Next
+        ' The plan buttons of the first and third tab, whose handlers stand without a Handles clause.
+        AddHandler btnImport2.Click, AddressOf LoadPlan_Click : AddHandler btnMag2.Click, AddressOf ManagePlan_Click : AddHandler btnSave2.Click, AddressOf SavePlan_Click
+        AddHandler btnImport4.Click, AddressOf btnImport4_Click : AddHandler btnMag4.Click, AddressOf btnMag4_Click
+        Me.Label17.Text = "打卡记录(姓名,日期,时间)" : Me.Label22.Text = "姓名" : Me.Label21.Text = "开始" : Me.Label20.Text = "结束"
+        Me.Label34.Text = "开始" : Me.Label33.Text = "结束" : Me.Label15.Text = "工时取值" : Me.Label42.Text = "工时取值"
         For Each t In {TR11, TR12, TR13, Textbox_rng1, Textbox_rng2, Textbox_rng3, Textbox_rng4, Textbox_rng5} : t.Width = 220 : Next
         Me.删除ToolStripMenuItem2.Text = "删除" : Me.保存此方案ToolStripMenuItem2.Text = "保存此方案"
         Me.删除ToolStripMenuItem3.Text = "删除" : Me.保存此方案ToolStripMenuItem3.Text = "保存此方案"
@@ -72,7 +84,7 @@ Partial Public Class WorkHour_Form
         Me.TabControl1.Controls.AddRange(New Control() {Me.TabPage1, Me.TabPage3, Me.TabPage4})
         Flow(Me.TabPage1, Me.GroupBox3, Me.GroupBox2, Me.ListView2, Me.ch1, Me.GroupBox8, Me.procbar, Me.lbl_stat)
         Flow(Me.GroupBox3, Me.PictureInfo5, Me.Label7, Me.Label17, Me.TR11, Me.CtlNum2, Me.Label16, Me.TR12, Me.CtlNum3, Me.Label8, Me.TR13, Me.CtlNum4)
-        Flow(Me.GroupBox2, Me.PictureInfo7, Me.Label6, Me.Label2, Me.TextBox4, Me.Label3, Me.TextBox5, Me.Label4, Me.TextBox6, Me.ch2, Me.Button3, Me.PictureInfo8, Me.Label18, Me.Label5, Me.PictureInfo2)
+        Flow(Me.GroupBox2, Me.PictureInfo7, Me.Label6, Me.Label2, Me.TextBox4, Me.Label3, Me.TextBox5, Me.Label4, Me.TextBox6, Me.ch2, Me.Button3, Me.PictureInfo8, Me.Label18, Me.Label5, Me.PictureInfo2, Me.btnImport2, Me.btnMag2, Me.btnSave2)
         Flow(Me.GroupBox8, Me.PictureBox1, Me.Button4)
         Flow(Me.TabPage3, Me.GroupBox9, Me.GroupBox13, Me.GroupBox10, Me.Label15, Me.ComboBox1, Me.Button5, Me.GroupBox11)
         Flow(Me.GroupBox9, Me.PictureInfo3, Me.Label19, Me.Label22, Me.Textbox_rng2, Me.CtlNum5, Me.Label21, Me.Textbox_rng3, Me.CtlNum10, Me.Label20, Me.Textbox_rng4, Me.CtlNum11)
@@ -81,7 +93,7 @@ Partial Public Class WorkHour_Form
         Flow(Me.GroupBox11, Me.PictureBox3, Me.Label25, Me.Label27, Me.Label28)
         Flow(Me.TabPage4, Me.GroupBox12, Me.GroupBox15, Me.Label42, Me.ComboBox2, Me.Button11, Me.GroupBox14)
         Flow(Me.GroupBox12, Me.PictureInfo11, Me.Label31, Me.Label34, Me.Textbox_rng5, Me.CtlNum12, Me.Label33, Me.Textbox_rng1, Me.CtlNum13, Me.PictureInfo12, Me.Label32)
-        Flow(Me.GroupBox15, Me.PictureInfo6, Me.Label35, Me.TextBox12, Me.TextBox10, Me.TextBox11, Me.ch4, Me.Button13, Me.ListView4, Me.btnSave4)
+        Flow(Me.GroupBox15, Me.PictureInfo6, Me.Label35, Me.TextBox12, Me.TextBox10, Me.TextBox11, Me.ch4, Me.Button13, Me.ListView4, Me.btnImport4, Me.btnMag4, Me.btnSave4)
         Flow(Me.GroupBox14, Me.PictureBox4)
         Me.Text = "工时统计" : Me.ClientSize = New Size(480, 600) : Me.TabControl1.Size = New Size(470, 590)
     End Sub
