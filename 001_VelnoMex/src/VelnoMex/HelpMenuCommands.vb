@@ -24,8 +24,11 @@ Namespace VelnoMex
             OpenPage("/readme.html")
         End Sub
 
+        ''' <summary>About us: the settings form opens on its about panel (version and the site's links).</summary>
         Public Sub OpenAboutUs(ByVal control As Microsoft.Office.Core.IRibbonControl)
-            OpenPage("/about.html")
+            Dim frm As New Setting_Form
+            frm.Show()
+            frm.ShowAbout()
         End Sub
 
         Public Sub OpenSoftwareUpdate(ByVal control As Microsoft.Office.Core.IRibbonControl)

@@ -1,0 +1,95 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+Imports Word = Microsoft.Office.Interop.Word
+
+''' <summary>001's Word template fill, help menu and settings form, in the shared stand-in host.</summary>
+<Collection("AddIn")>
+Public Class AddIn3Tests
+    Private ReadOnly f As AddInFixture
+
+    Public Sub New(fixture As AddInFixture)
+        f = fixture
+    End Sub
+
+    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
+        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
+    End Function
+
+    ''' <summary>Runs the click while every other window that opens (the tool's report box) is closed as soon as it shows.</summary>
+    Private Shared Sub ClickClosingBoxes(keep As Form, click As Action)
+        Dim closer As EventHandler = Sub(s, e)
+                                         For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                             If box IsNot keep Then box.Close()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, closer
+        Try
+            click()
+        Finally
+            RemoveHandler Application.Idle, closer
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GenWordFillsTheTemplateBookmarksFromTheWorkbook()
+        Dim ws = f.NewSheet("x", " 张三 ")
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "AddIn3_GenWord")
+        IO.Directory.CreateDirectory(dir)
+        Dim tpl = IO.Path.Combine(dir, "offer.docx")
+        IO.File.Delete(IO.Path.Combine(dir, "offer_1.docx"))
+        ' The template: "姓名：XX。" with XX under a bookmark that names the sheet and cell A2.
+        Dim word As New Word.ApplicationClass
+        Dim doc = word.Documents.Add()
+        doc.Range(0, 0).Text = "姓名：XX。"
+        doc.Bookmarks.Add("BM4T" & ws.Name & "_A2_1", doc.Range(3, 5))
+        doc.SaveAs(tpl)
+        word.Quit()
+        Using frm As New Global.VelnoMex.GenWord_Form()
+            frm.Show()
+            Ctl(Of TextBox)(frm, "TextBoxWord").Text = tpl
+            Ctl(Of TextBox)(frm, "tbPath").Text = dir
+            ClickClosingBoxes(frm, Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
+            frm.Close()
+        End Using
+        word = New Word.ApplicationClass
+        doc = word.Documents.Open(IO.Path.Combine(dir, "offer_1.docx"))
+        Dim text = doc.Range().Text
+        Dim marks = doc.Bookmarks.Count
+        word.Quit()
+        Assert.Equal("姓名：张三。" & vbCr, text)
+        Assert.Equal(0, marks)
+    End Sub
+
+    <Fact>
+    Public Sub HelpMenuHandsItsPageAddressToTheShell()
+        ' Mono's Process.Start first runs a file standing under the address's own name below the current folder (its
+        ' browser hand-off is never reached under Mono 6.8), so a script standing there records what the menu opened.
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "AddIn3_Help")
+        Dim url = "http://www.tools-site.example/readme.html"
+        Dim script = IO.Path.Combine(dir, url.Replace("//", "/"))
+        Dim opened = IO.Path.Combine(dir, "opened.txt")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(script))
+        IO.File.Delete(opened)
+        IO.File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$0"" > """ & opened & """" & vbLf)
+        Process.Start("chmod", "+x """ & script & """").WaitForExit()
+        Dim cwd = Environment.CurrentDirectory
+        Environment.CurrentDirectory = dir
+        Try
+            f.Host.Click("btnHelpBookReadme")
+            Threading.SpinWait.SpinUntil(Function() IO.File.Exists(opened) AndAlso New IO.FileInfo(opened).Length > 0, 5000)
+        Finally
+            Environment.CurrentDirectory = cwd
+        End Try
+        Assert.Equal(IO.Path.Combine(dir, url), IO.File.ReadAllText(opened).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub AboutUsOpensTheSettingsFormOnItsAboutPanel()
+        f.Host.Click("btnHelpBookUs")
+        Dim frm = Application.OpenForms.OfType(Of Global.VelnoMex.Setting_Form)().Single()
+        Dim tab = Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex
+        frm.Close()
+        Assert.Equal(2, tab)
+    End Sub
+End Class
