@@ -62,6 +62,32 @@ Public Class AddIn3Tests
     End Sub
 
     <Fact>
+    Public Sub WordSheetNameManagerSavesTheEditedShortNames()
+        Dim store = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "AuditTemplate", "WordSheetNameConfig.settings")
+        Dim saved = If(IO.File.Exists(store), IO.File.ReadAllBytes(store), Nothing)
+        Dim item As New Global.VelnoMex.WordSheetNameItem With {.name = "报表"}
+        item.SheetNameMap.Add("Sheet1", "AA")
+        Global.VelnoMex.WordSheetNameConfiger.SaveConfig(New List(Of Global.VelnoMex.WordSheetNameItem) From {item})
+        Try
+            Using gen As New Global.VelnoMex.GenWord_Form()
+                gen.Show()
+                ' GenWord_Form's 对象管理 button opens the manager.
+                Ctl(Of ToolStripButton)(gen, "ToolStripButton3").PerformClick()
+                Dim mag = Application.OpenForms.OfType(Of Global.VelnoMex.WordSheetNameMag_Form)().Single()
+                Ctl(Of ListView)(mag, "ListView1").Items(0).Selected = True
+                Ctl(Of DataGridView)(mag, "DataGridView1").Rows(0).Cells(1).Value = "BB"
+                ClickClosingBoxes(mag, Sub() Ctl(Of ToolStripButton)(mag, "ToolStripButton1").PerformClick())
+                mag.Close()
+            End Using
+            Dim ls As New List(Of Global.VelnoMex.WordSheetNameItem)
+            Global.VelnoMex.WordSheetNameConfiger.ReadConfig(ls)
+            Assert.Equal("BB", ls.Single().SheetNameMap("Sheet1"))
+        Finally
+            If saved Is Nothing Then IO.File.Delete(store) Else IO.File.WriteAllBytes(store, saved)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub HelpMenuHandsItsPageAddressToTheShell()
         ' Mono's Process.Start first runs a file standing under the address's own name below the current folder (its
         ' browser hand-off is never reached under Mono 6.8), so a script standing there records what the menu opened.
