@@ -37,7 +37,8 @@ Public Class AddIn3Tests
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "AddIn3_GenWord")
         IO.Directory.CreateDirectory(dir)
         Dim tpl = IO.Path.Combine(dir, "offer.docx")
-        IO.File.Delete(IO.Path.Combine(dir, "offer_1.docx"))
+        Dim outDir = IO.Path.Combine(dir, "out")
+        If IO.Directory.Exists(outDir) Then IO.Directory.Delete(outDir, True)
         ' The template: "姓名：XX。" with XX under a bookmark that names the sheet and cell A2.
         Dim word As New Word.ApplicationClass
         Dim doc = word.Documents.Add()
@@ -48,12 +49,12 @@ Public Class AddIn3Tests
         Using frm As New Global.VelnoMex.GenWord_Form()
             frm.Show()
             Ctl(Of TextBox)(frm, "TextBoxWord").Text = tpl
-            Ctl(Of TextBox)(frm, "tbPath").Text = dir
+            Ctl(Of TextBox)(frm, "tbPath").Text = outDir
             ClickClosingBoxes(frm, Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
             frm.Close()
         End Using
         word = New Word.ApplicationClass
-        doc = word.Documents.Open(IO.Path.Combine(dir, "offer_1.docx"))
+        doc = word.Documents.Open(IO.Path.Combine(outDir, "offer_1.docx"))
         Dim text = doc.Range().Text
         Dim marks = doc.Bookmarks.Count
         word.Quit()

@@ -578,9 +578,8 @@ Public Class GenWord_Form
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function GetNakeFileName(ByVal fp As String) As String
-        ' Splits only on backslashes and keeps the text before the first dot of the last segment.
-        ' "C:\a\b.c.docx" gives "b".
-        Dim ary() As String = Split(fp, "\")
+        ' Keeps the text before the first dot of the file name: "C:\a\b.c.docx" gives "b".
+        Dim ary() As String = Split(Path.GetFileName(fp), "\")
         ary = Split(ary(UBound(ary, 1)), ".")
         Return ary(LBound(ary, 1))
     End Function
