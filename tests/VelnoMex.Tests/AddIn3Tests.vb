@@ -13,7 +13,9 @@ Public Class AddIn3Tests
     End Sub
 
     Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
+        Const flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim p = frm.GetType().GetProperty(name, flags)
+        Return CType(If(p IsNot Nothing, p.GetValue(frm), frm.GetType().GetField(name, flags).GetValue(frm)), T)
     End Function
 
     ''' <summary>Runs the click while every other window that opens (the tool's report box) is closed as soon as it shows.</summary>
@@ -86,6 +88,49 @@ Public Class AddIn3Tests
         Finally
             If saved Is Nothing Then IO.File.Delete(store) Else IO.File.WriteAllBytes(store, saved)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub FastInputAddDialogPutsTheTypedEntriesInTheMenu()
+        f.Host.Click("btn_FastInput_StopLoadScript")
+        Dim answer As EventHandler = Sub(s, e)
+                                         For Each dlg In Application.OpenForms.OfType(Of Global.VelnoMex.FastInputAdd_Form)().ToList()
+                                             Ctl(Of TextBox)(dlg, "txtItems").Lines = {"甲", "乙"}
+                                             Ctl(Of Button)(dlg, "btnOK").PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        Try
+            f.Host.Click("btn_FastInputAdd")
+        Finally
+            RemoveHandler Application.Idle, answer
+        End Try
+        Dim labels = f.Host.Ribbon.Content(f.Host.Ribbon.Find("dmFastInput")).Elements().Where(Function(x) CStr(x.Attribute("id")).StartsWith("btnFastInputItem")).Select(Function(x) CStr(x.Attribute("label"))).ToArray()
+        f.Host.Click("btn_FastInput_StopLoadScript")
+        Assert.Equal({"甲", "乙"}, labels)
+    End Sub
+
+    <Fact>
+    Public Sub InputListManagerAddsAListThatTheSwitchPutsOnTheSheet()
+        Dim ws = f.NewSheet("x")
+        ws.Range("C1:C3").Select()
+        Dim store = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "VelnoMex", "InputLists.txt")
+        If IO.File.Exists(store) Then IO.File.Delete(store)
+        f.Run("VelnoMex.InputListService", "Initialize")
+        ' Opened as the ribbon's 列表管理 opens it (past the licence gate); the selection is its address.
+        Using frm As New Global.VelnoMex.InputListManager_Form()
+            frm.Show()
+            Ctl(Of TextBox)(frm, "txtEntries").Text = "是,否"
+            Ctl(Of Button)(frm, "btnAdd").PerformClick()
+        End Using
+        f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", True)
+        Dim type = ws.Range("C3").Validation.Type
+        f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", False)
+        Dim saved = IO.File.ReadAllText(store)
+        IO.File.Delete(store)
+        f.Run("VelnoMex.InputListService", "Initialize")
+        Assert.Equal(CInt(Microsoft.Office.Interop.Excel.XlDVType.xlValidateList), type)
+        Assert.Equal("C1:C3" & vbTab & "是,否", saved.Trim())
     End Sub
 
     <Fact>
