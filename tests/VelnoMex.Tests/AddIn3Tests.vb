@@ -18,18 +18,19 @@ Public Class AddIn3Tests
         Return CType(If(p IsNot Nothing, p.GetValue(frm), frm.GetType().GetField(name, flags).GetValue(frm)), T)
     End Function
 
-    ''' <summary>Runs the click while every other window that opens (the tool's report box) is closed as soon as it shows.</summary>
-    Private Shared Sub ClickClosingBoxes(keep As Form, click As Action)
-        Dim closer As EventHandler = Sub(s, e)
-                                         For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                             If box IsNot keep Then box.Close()
-                                         Next
-                                     End Sub
-        AddHandler Application.Idle, closer
+    ''' <summary>Runs the click while every message box that opens (the tools' reports, on whichever thread) is closed as soon as it shows.</summary>
+    Private Shared Sub ClickClosingBoxes(click As Action)
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                        If box.IsHandleCreated Then box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
+                                    Next
+                                End Sub
+        closer.Start()
         Try
             click()
         Finally
-            RemoveHandler Application.Idle, closer
+            closer.Stop()
         End Try
     End Sub
 
@@ -52,7 +53,7 @@ Public Class AddIn3Tests
             frm.Show()
             Ctl(Of TextBox)(frm, "TextBoxWord").Text = tpl
             Ctl(Of TextBox)(frm, "tbPath").Text = outDir
-            ClickClosingBoxes(frm, Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
+            ClickClosingBoxes(Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
             frm.Close()
         End Using
         word = New Word.ApplicationClass
@@ -62,6 +63,52 @@ Public Class AddIn3Tests
         word.Quit()
         Assert.Equal("姓名：张三。" & vbCr, text)
         Assert.Equal(0, marks)
+    End Sub
+
+    <Fact>
+    Public Sub GenWordHasBookmarksMadeInATemplateThatHasNone()
+        Dim tpl = IO.Path.Combine(IO.Path.GetTempPath(), "AddIn3_AddBookmarks.docx")
+        Dim word As New Word.ApplicationClass
+        Dim doc = word.Documents.Add()
+        doc.Range(0, 0).Text = "姓名：____name____。"
+        doc.SaveAs(tpl)
+        word.Quit()
+        ' GenWord_Form hands a template without BM4T bookmarks to AddBookmarks_Form, whose worker marks each ____x____
+        ' run, saves the template, reports and closes the dialog.
+        Using frm As New Global.VelnoMex.GenWord_Form()
+            frm.Show()
+            Ctl(Of TextBox)(frm, "TextBoxWord").Text = tpl
+            Ctl(Of TextBox)(frm, "tbPath").Text = IO.Path.GetTempPath()
+            ClickClosingBoxes(Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
+        End Using
+        word = New Word.ApplicationClass
+        doc = word.Documents.Open(tpl)
+        Dim marks = doc.Bookmarks.Cast(Of Word.Bookmark)().Select(Function(b) b.Name & "=" & b.Range.Text).ToArray()
+        word.Quit()
+        Assert.Equal({"_-name--一=____name____"}, marks)
+    End Sub
+
+    <Fact>
+    Public Sub DelBookmarksDeletesTheFillBookmarksAndSavesTheDocument()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "AddIn3_DelBookmarks.docx")
+        Dim word As New Word.ApplicationClass
+        Dim doc = word.Documents.Add()
+        doc.Range(0, 0).Text = "甲乙丙"
+        doc.Bookmarks.Add("BM4T_A1_1", doc.Range(0, 1))
+        doc.Bookmarks.Add("keep", doc.Range(1, 2))
+        doc.SaveAs(file)
+        word.Quit()
+        word = New Word.ApplicationClass
+        ' As GenWord_Form's 删除书签 link hands it the document it opened; its worker deletes, saves, reports and closes it.
+        Using frm As New Global.VelnoMex.DelBookmarks_Form With {.myDoc = word.Documents.Open(file)}
+            ClickClosingBoxes(Sub() frm.ShowDialog())
+        End Using
+        word.Quit()
+        word = New Word.ApplicationClass
+        doc = word.Documents.Open(file)
+        Dim names = doc.Bookmarks.Cast(Of Word.Bookmark)().Select(Function(b) b.Name).ToArray()
+        word.Quit()
+        Assert.Equal({"keep"}, names)
     End Sub
 
     <Fact>
@@ -79,7 +126,7 @@ Public Class AddIn3Tests
                 Dim mag = Application.OpenForms.OfType(Of Global.VelnoMex.WordSheetNameMag_Form)().Single()
                 Ctl(Of ListView)(mag, "ListView1").Items(0).Selected = True
                 Ctl(Of DataGridView)(mag, "DataGridView1").Rows(0).Cells(1).Value = "BB"
-                ClickClosingBoxes(mag, Sub() Ctl(Of ToolStripButton)(mag, "ToolStripButton1").PerformClick())
+                ClickClosingBoxes(Sub() Ctl(Of ToolStripButton)(mag, "ToolStripButton1").PerformClick())
                 mag.Close()
             End Using
             Dim ls As New List(Of Global.VelnoMex.WordSheetNameItem)

@@ -59,8 +59,8 @@ Public Class AddBookmarks_Form
     Private Sub AddBookmarks_Form_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If thread IsNot Nothing Then
             ' Bookmarks are added and the document is saved on that thread, so closing is
-            ' cancelled until it finishes.
-            If thread.IsAlive Then
+            ' cancelled until it finishes; the thread itself closes the form when it is done.
+            If thread.IsAlive And Threading.Thread.CurrentThread IsNot thread Then
                 Dialogs.MessageDialogs.MsgBoxEx("线程正在运行，不能停止，等待它结束...", MsgBoxStyle.OkOnly, "提示")
                 e.Cancel = True
             Else
@@ -153,7 +153,7 @@ Public Class AddBookmarks_Form
                 ' Four or more underscores, a name of word characters, slashes or hyphens, then
                 ' four or more underscores. Since \w also matches underscore, surplus underscores
                 ' before the closing run end up in bn.
-                Dim matches As MatchCollection = Regex.Matches(paraText, "(?<bf>\_\_\_\_+)(?<bn>[\w/-]+)(?<bl>\_\_\_\_+)", RegexOptions.None)
+                Dim matches As MatchCollection = Regex.Matches(paraText, "(?<bf>____+)(?<bn>[\w/-]+)(?<bl>____+)", RegexOptions.None)
                 Dim paraStart As Integer = para.Range.Start
                 tempDelCount = tempDelCount + matches.Count
                 For Each match As Match In matches

@@ -39,8 +39,9 @@ Public Class DelBookmarks_Form
 
         If (Not MyThread Is Nothing) Then
 
-            ' Closing is refused while the worker runs, so the document is not left mid-deletion.
-            If (MyThread.IsAlive()) Then
+            ' Closing is refused while the worker runs, so the document is not left mid-deletion; the
+            ' worker itself closes the dialog when it is done.
+            If (MyThread.IsAlive()) And Thread.CurrentThread IsNot MyThread Then
                 MsgBox("外工程 正在打开或导出中，请稍候")
                 e.Cancel = True
             Else
