@@ -181,6 +181,42 @@ Public Class AddIn3Tests
     End Sub
 
     <Fact>
+    Public Sub GenWordLoadsTheShortNamesOfTheSchemePicked()
+        Dim ws = f.NewSheet("x")
+        Dim store = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "AuditTemplate", "WordSheetNameConfig.settings")
+        Dim saved = If(IO.File.Exists(store), IO.File.ReadAllBytes(store), Nothing)
+        Dim schemes As New List(Of Global.VelnoMex.WordSheetNameItem)
+        For Each n In {"甲", "乙"}
+            Dim item As New Global.VelnoMex.WordSheetNameItem With {.name = n}
+            item.SheetNameMap.Add(ws.Name, n & "表")
+            schemes.Add(item)
+        Next
+        Global.VelnoMex.WordSheetNameConfiger.SaveConfig(schemes)
+        Dim pick As New Timer With {.Interval = 100}
+        AddHandler pick.Tick, Sub()
+                                  For Each dlg In Application.OpenForms.OfType(Of Global.VelnoMex.WordSheetNameSelect_Form)().ToList()
+                                      Ctl(Of ListBox)(dlg, "ListBox1").SelectedIndex = 1
+                                      Ctl(Of Button)(dlg, "btnOK").PerformClick()
+                                  Next
+                              End Sub
+        Try
+            Using gen As New Global.VelnoMex.GenWord_Form()
+                gen.Show()
+                pick.Start()
+                ' GenWord_Form's 获取配置 button.
+                Ctl(Of ToolStripButton)(gen, "ToolStripButton2").PerformClick()
+                pick.Stop()
+                Dim grid = Ctl(Of DataGridView)(gen, "DataGridView1")
+                Assert.Equal(ws.Name, CStr(grid.Rows(0).Cells(0).Value))
+                Assert.Equal("乙表", CStr(grid.Rows(0).Cells(1).Value))
+            End Using
+        Finally
+            pick.Stop()
+            If saved Is Nothing Then IO.File.Delete(store) Else IO.File.WriteAllBytes(store, saved)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub HelpMenuHandsItsPageAddressToTheShell()
         ' Mono's Process.Start first runs a file standing under the address's own name below the current folder (its
         ' browser hand-off is never reached under Mono 6.8), so a script standing there records what the menu opened.
