@@ -69,10 +69,10 @@ Public Class VipGolden
             End If
             If ss.IndexOf("异常信息：") > 0 Then
                 rlt = ss.Substring(ss.IndexOf("异常信息：") + 1)
-                Return True
+                Return False
             Else
                 rlt = ss
-                Return False
+                Return True
             End If
         Catch ex As Exception
             rlt = "错误：" + ex.Message
@@ -81,7 +81,7 @@ Public Class VipGolden
     End Function
 
     Private Class VipGoldenOperate
-        Private ServiceUrl As String = "http://vip.example/Web/Service/DoVipGoldenOperate.ashx"
+        Private ServiceUrl As String = If(System.Configuration.ConfigurationManager.AppSettings("VipGolden.Url"), "http://vip.example/Web/Service/DoVipGoldenOperate.ashx")
         '购买保存
         Public Function AddVipGolden(ByVal appKey As String, ByVal userName As String, ByVal enpwd As String, ByVal remainGolden As Double, ByVal costGolden As Double, ByVal count As Integer, ByVal remark As String) As String
             Dim paraData As String = "action=add&appKey=" + System.Web.HttpUtility.UrlEncode(appKey, System.Text.Encoding.UTF8)

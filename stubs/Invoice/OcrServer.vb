@@ -66,6 +66,8 @@ Namespace Invoice
                 With res.data
                     .invoiceType = f(1) : .invoiceCode = f(2) : .invoiceNum = f(3)
                     .totalAmount = Val(f(4)) : .invoiceDate = f(5) : .checkCode = f(6)
+                    ' A roll invoice (kind 11) prints its number by machine again: 机打号码.
+                    If f(1) = "11" Then .machineNum = f(3)
                 End With
             End Using
             Return res

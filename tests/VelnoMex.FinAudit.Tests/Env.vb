@@ -15,6 +15,9 @@ Module Env
             GLB.AppPath = IO.Path.Combine(IO.Path.GetTempPath(), "vmx-finaudit-" & Guid.NewGuid().ToString("N"))
             IO.Directory.CreateDirectory(IO.Path.Combine(GLB.AppPath, "Config"))
             GLB.xlApp = New Excel.Application
+            ' Mono's System.Web looks its encoder up in web configuration on first use (HttpUtility),
+            ' which puts that in place of this App.config's settings; a plain encoder set first keeps them.
+            System.Web.Util.HttpEncoder.Current = New System.Web.Util.HttpEncoder()
             _ready = True
         End If
         Excel.ApplicationClass.InputBoxHandler = Nothing
