@@ -1031,7 +1031,10 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Public Function PasteSpecial(Optional Paste As XlPasteType = XlPasteType.xlPasteAll, Optional Operation As XlPasteSpecialOperation = XlPasteSpecialOperation.xlPasteSpecialOperationNone, Optional SkipBlanks As Object = Nothing, Optional Transpose As Object = Nothing) As Object Implements XL.Range.PasteSpecial
             Dim src = Book.App.ClipRange
             If src Is Nothing Then Throw New COMException("PasteSpecial method of Range class failed")
-            PasteFrom(src, Me, Paste, Operation, Not IsNone(SkipBlanks) AndAlso CBool(SkipBlanks), Not IsNone(Transpose) AndAlso CBool(Transpose))
+            Dim tr = Not IsNone(Transpose) AndAlso CBool(Transpose)
+            PasteFrom(src, Me, Paste, Operation, Not IsNone(SkipBlanks) AndAlso CBool(SkipBlanks), tr)
+            ' As Excel, the pasted block becomes the selection of the sheet shown.
+            If Book.App.ActiveBook Is Book AndAlso Book.ActiveWs Is Ws Then DirectCast(Resize(If(tr, src.A0.Cols, src.A0.Rows), If(tr, src.A0.Rows, src.A0.Cols)), Range).Select()
             Return True
         End Function
         Private Shared Sub PasteFrom(src As Range, dest As Range, what As XlPasteType, op As XlPasteSpecialOperation, skipBlanks As Boolean, transpose As Boolean)
