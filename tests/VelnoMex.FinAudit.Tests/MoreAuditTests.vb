@@ -85,4 +85,15 @@ Public Class MoreAuditTests
         Assert.True(IO.File.Exists(IO.Path.Combine(dir, "b.txt")))
         Assert.False(IO.File.Exists(IO.Path.Combine(dir, "a.txt")))
     End Sub
+    <Fact>
+    Public Sub RoundValuesInPlace()
+        Dim ws = NewSheet()
+        ws.Range("A1:A2").Value = New Object(,) {{2.345}, {"x"}}
+        Sel(ws.Range("A1:A2"))
+        AnswerInputBox("1")
+        Audit("btn_round_real")
+        Assert.Equal(2.3, CDbl(ws.Range("A1").Value), 9)
+        Assert.Equal("0.0", CStr(ws.Range("A1").NumberFormat))
+        Assert.Equal("x", CStr(ws.Range("A2").Value))
+    End Sub
 End Class
