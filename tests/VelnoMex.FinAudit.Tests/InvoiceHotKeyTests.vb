@@ -77,7 +77,9 @@ Public Class InvoiceHotKeyTests
 
     <Fact>
     Public Sub CtrlQAndCtrlDReachThePluginFromTheAddInsHotKeyWindow()
-        NewSheet()
+        Dim ws = NewSheet()
+        ws.Range("A1").Value = 0.25
+        ws.Range("A1").NumberFormat = "0.00%"
         ' The add-in's start (ThisAddIn): hotkeys read, the hotkey window shown; the two switched on as
         ' the hotkey settings do, under the plug-in's own names.
         HotKeyManager.Init()
@@ -94,10 +96,17 @@ Public Class InvoiceHotKeyTests
             Assert.Equal("Ctrl+D", KeyCombine.ToText(HotKeyManager.GetHotKey(PasteNumFmt.FunName).kc), ignoreCase:=True)
             Assert.False(VelnoMex.Constant.PluginInvoker.IsLoaded("VelnoMex.FinAudit.dll", "VelnoMex.FinAudit.Main"))
             ' Each message goes through 010's handler to PluginInvoker and the plug-in's HotKey_Action.
-            ' (The tools then ask user32 whether Excel's window is the active one, which Mono cannot answer.)
+            Sel(ws.Range("B2:C3"))
             PressHotKey(HighLightArea.FunName)
             Assert.True(VelnoMex.Constant.PluginInvoker.IsLoaded("VelnoMex.FinAudit.dll", "VelnoMex.FinAudit.Main"))
+            ws.Range("A1").Copy()
+            Sel(ws.Range("E5"))
             PressHotKey(PasteNumFmt.FunName)
+            ' The tools first ask user32 whether Excel's window is the active one, which Mono cannot answer.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then Return
+            Assert.Equal(HighLightArea.hlColor, CLng(ws.Range("B2:C3").Interior.Color))
+            Assert.Equal(0.25, CDbl(ws.Range("E5").Value))
+            Assert.Equal("0.00%", CStr(ws.Range("E5").NumberFormat))
         Finally
             HotKeyManager.SetEnable(HighLightArea.FunName, False)
             HotKeyManager.SetEnable(PasteNumFmt.FunName, False)
