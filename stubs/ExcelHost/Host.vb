@@ -14,6 +14,9 @@ Public Class Host
 
     Public Sub New(Optional app As Excel.ApplicationClass = Nothing)
         Me.App = If(app, New Excel.ApplicationClass())
+        ' Mono's System.Web reads web configuration in place of the host's App.config settings at the first
+        ' HttpUtility call unless an encoder is set first.
+        System.Web.Util.HttpEncoder.Current = New System.Web.Util.HttpEncoder()
         ' As Excel: an automation add-in installed through Application.AddIns offers its functions to formulas.
         Excel.AutomationAddIns.Attach(Me.App)
     End Sub
