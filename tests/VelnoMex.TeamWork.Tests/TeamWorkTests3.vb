@@ -1,0 +1,252 @@
+Imports System.IO
+Imports System.Collections
+Imports System.Reflection
+Imports VelnoMex.Constant
+Imports VelnoMex.TeamWork
+Imports Excel = Microsoft.Office.Interop.Excel
+Imports System.Windows.Forms
+Imports Xunit
+
+Module Env3
+    ''' <summary>
+    ''' Runs act; each modal form or message box that shows is handed to reply, which answers it
+    ''' (returns True) or not; those not answered are noted and closed.
+    ''' </summary>
+    Function Replying(reply As Func(Of Form, Boolean), act As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim h As EventHandler = Sub(s, e)
+                                    For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If Not f.Visible OrElse Not (f.Modal OrElse f.GetType().Name.Contains("MessageBox")) Then Continue For
+                                        If f.DialogResult <> DialogResult.None Then Continue For
+                                        If reply(f) Then
+                                            ' A message wakes the dialog's loop, which then sees its answer.
+                                            f.BeginInvoke(New MethodInvoker(Sub()
+                                                                            End Sub))
+                                            Continue For
+                                        End If
+                                        seen.Add(f.Text)
+                                        f.Close()
+                                    Next
+                                End Sub
+        AddHandler Application.Idle, h
+        Try
+            act()
+        Finally
+            RemoveHandler Application.Idle, h
+        End Try
+        Return seen
+    End Function
+
+    ''' <summary>Answers Mono's open-file or folder dialog (a CommonDialog's form) with path, through its own OK button.</summary>
+    Function PickPath(f As Form, path As String) As Boolean
+        If f.GetType().Name <> "DialogForm" Then Return False
+        Dim bf = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim owner = f.GetType().GetField("owner", bf).GetValue(f)
+        If TypeOf owner Is FolderBrowserDialog Then
+            CType(owner, FolderBrowserDialog).SelectedPath = path
+            CType(GetType(FolderBrowserDialog).GetField("okButton", bf).GetValue(owner), Button).PerformClick()
+        Else
+            CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(owner), ComboBox).Text = path
+            CType(GetType(FileDialog).GetField("openSaveButton", bf).GetValue(owner), Button).PerformClick()
+        End If
+        Return True
+    End Function
+
+    ''' <summary>Answers the message box whose text holds part with result.</summary>
+    Function AnswerBox(f As Form, part As String, result As DialogResult) As Boolean
+        If Not f.GetType().Name.Contains("MessageBox") OrElse Not CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)).Contains(part) Then Return False
+        f.DialogResult = result
+        Return True
+    End Function
+
+    ''' <summary>The cloud pane of a signed-in user, shown once its cloud list holds the files uploaded first.</summary>
+    Function ShowCloudPane(user As String, host As Form, ParamArray files() As String) As CloudFilePane
+        SignIn(user)
+        Dim ctl As New OSSControl()
+        ' The local mirror (My Documents\<user>) outlives the run; this run's store starts empty.
+        If Directory.Exists(Path.Combine(OSSControl.LocalDirectory, user)) Then Directory.Delete(Path.Combine(OSSControl.LocalDirectory, user), True)
+        For Each f In files
+            OSSControl.UpdataObject(user & "/云端文件夹/" & Path.GetFileName(f), f)
+        Next
+        Dim pane As New CloudFilePane
+        host.Controls.Add(pane)
+        host.Show()
+        Dim lv = Field(Of ListView)(pane, "lvCloundFolder")
+        Dim until = DateTime.Now.AddSeconds(10)
+        While lv.Items.Count < files.Length AndAlso DateTime.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Return pane
+    End Function
+
+    Sub SelectOnly(lv As ListView, text As String)
+        For Each i As ListViewItem In lv.Items
+            i.Selected = (i.Text = text)
+        Next
+    End Sub
+End Module
+
+Public Class TeamWorkTests3
+    Public Sub New()
+        Env.Init()
+    End Sub
+
+    <Fact>
+    Sub CloudPane_RenameAFile()
+        Dim f = Path.Combine(Root, "old-name.txt")
+        File.WriteAllText(f, "r")
+        Using host As New Form
+            Dim pane = ShowCloudPane("tw_ren", host, f)
+            Dim lv = Field(Of ListView)(pane, "lvCloundFolder")
+            SelectOnly(lv, "old-name.txt")
+            Dim answered = False
+            Dim shown = Replying(Function(d)
+                                     ' Answered once: if it asked again, it would be closed (cancelled).
+                                     If TypeOf d IsNot ReNameInput OrElse answered Then Return False
+                                     answered = True
+                                     CType(d, ReNameInput).TextBox1.Text = "new-name.txt"
+                                     d.DialogResult = DialogResult.OK
+                                     Return True
+                                 End Function, Sub() Field(Of ToolStripMenuItem)(pane, "ToolStripMenuItemRename").PerformClick())
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+            Assert.Contains(lv.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "new-name.txt")
+        End Using
+        Assert.True(OSSControl.DoseObjectExits("tw_ren/云端文件夹/new-name.txt"))
+        Assert.False(OSSControl.DoseObjectExits("tw_ren/云端文件夹/old-name.txt"))
+    End Sub
+
+    <Fact>
+    Sub CloudPane_SaveAsIntoAFolder()
+        Dim f = Path.Combine(Root, "keep.txt")
+        File.WriteAllText(f, "saved")
+        Dim target = Path.Combine(Root, "saveas")
+        Directory.CreateDirectory(target)
+        Using host As New Form
+            Dim pane = ShowCloudPane("tw_sav", host, f)
+            SelectOnly(Field(Of ListView)(pane, "lvCloundFolder"), "keep.txt")
+            Dim shown = Replying(Function(d) PickPath(d, target) OrElse AnswerBox(d, "成功", DialogResult.OK),
+                                 Sub() Field(Of ToolStripMenuItem)(pane, "另存为ToolStripMenuItem").PerformClick())
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        End Using
+        Assert.Equal("saved", File.ReadAllText(Path.Combine(target, "keep.txt")))
+    End Sub
+
+    <Fact>
+    Sub CloudPane_ImportAFile()
+        Dim f = Path.Combine(Root, "first.txt")
+        File.WriteAllText(f, "1")
+        Dim imp = Path.Combine(Root, "imported.txt")
+        File.WriteAllText(imp, "in")
+        Using host As New Form
+            Dim pane = ShowCloudPane("tw_imp", host, f)
+            Dim shown = Replying(Function(d) PickPath(d, imp), Sub() Field(Of ToolStripMenuItem)(pane, "导入文件ToolStripMenuItem").PerformClick())
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+            Assert.Contains(Field(Of ListView)(pane, "lvCloundFolder").Items.Cast(Of ListViewItem)(), Function(i) i.Text = "imported.txt")
+        End Using
+        Assert.True(OSSControl.DoseObjectExits("tw_imp/云端文件夹/imported.txt"))
+    End Sub
+
+    ''' <summary>Adds a favourite through the manager's 新建 (FavEdit), then shows it selected in the manager.</summary>
+    Private Function ManagerWithFavourite(name As String, target As String) As Favorite
+        CallBack.btnFav_act(New Ctl("btn_Favorite"))
+        Dim frm = Application.OpenForms.OfType(Of Favorite)().Single()
+        Dim shown = Replying(Function(d)
+                                 If TypeOf d IsNot FavEdit Then Return False
+                                 Field(Of TextBox)(d, "tb_name").Text = name
+                                 Field(Of TextBox)(d, "tb_path").Text = target
+                                 Field(Of Button)(d, "Button1").PerformClick()
+                                 Return True
+                             End Function, Sub() Field(Of ToolStripButton)(frm, "toolNew").PerformClick())
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        SelectOnly(Field(Of ListView)(frm, "Lv_Item"), name)
+        Return frm
+    End Function
+
+    <Fact>
+    Sub Favourites_OpenFromTheManager()
+        Dim book = Path.Combine(Root, "favbook.xlsx")
+        Dim wb = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        CType(wb.Worksheets(1), Excel.Worksheet).Range("A1").Value = "fav"
+        wb.SaveAs(book) : wb.Close()
+        Dim frm = ManagerWithFavourite("月报簿", book)
+        Dim shown = Replying(Function(d) False, Sub() Field(Of ToolStripButton)(frm, "toolOpen").PerformClick())
+        shown.AddRange(Replying(Function(d) AnswerBox(d, "确认删除", DialogResult.Yes), Sub() Field(Of ToolStripButton)(frm, "toolDel").PerformClick()))
+        frm.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Dim opened = GLB.xlApp.Workbooks.Cast(Of Excel.Workbook)().Single(Function(w) w.FullName = book)
+        Assert.Equal("fav", CStr(CType(opened.Worksheets(1), Excel.Worksheet).Range("A1").Value))
+        opened.Close(False)
+        ' 删除 took it out of the saved favourites.
+        Run("FavManager", "Fav_Init")
+        Assert.DoesNotContain(CType(Run("FavManager", "Fav_GetFavList"), IList).Cast(Of Object)(), Function(x) CStr(x.GetType().GetField("m_name").GetValue(x)) = "月报簿")
+    End Sub
+
+    ''' <summary>Names a group in the group dialog (new or rename).</summary>
+    Private Function GroupName(d As Form, name As String) As Boolean
+        If TypeOf d IsNot FavAddGroup_Form Then Return False
+        CType(d, FavAddGroup_Form).TextBox1.Text = name
+        d.DialogResult = DialogResult.OK
+        Return True
+    End Function
+
+    Private Function SavedGroups() As List(Of String)
+        Run("FavManager", "Fav_Init")
+        Return CType(Run("FavManager", "Fav_GetGroupList"), IList).Cast(Of String)().ToList()
+    End Function
+
+    <Fact>
+    Sub Favourites_ManageGroups_NewRenameDelete()
+        CallBack.btnFav_act(New Ctl("btn_Favorite"))
+        Dim frm = Application.OpenForms.OfType(Of Favorite)().Single()
+        Dim tree = Field(Of TreeView)(frm, "TreeView1")
+        Dim shown = Replying(Function(d) GroupName(d, "报表组"), Sub() Field(Of ToolStripMenuItem)(frm, "新建分组ToolStripMenuItem").PerformClick())
+        tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "报表组")
+        shown.AddRange(Replying(Function(d) GroupName(d, "月报组"), Sub() Field(Of ToolStripMenuItem)(frm, "重命名分组ToolStripMenuItem").PerformClick()))
+        Dim renamed = SavedGroups()
+        tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "月报组")
+        shown.AddRange(Replying(Function(d) False, Sub() Field(Of ToolStripMenuItem)(frm, "删除分组ToolStripMenuItem").PerformClick()))
+        frm.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Contains("月报组", renamed)
+        Assert.DoesNotContain("报表组", renamed)
+        Assert.DoesNotContain("月报组", SavedGroups())
+    End Sub
+
+    <Fact>
+    Sub Publish_FromTheSheetThenManage()
+        SignIn("tw_pub")
+        Dim ws = CType(CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Worksheets(1), Excel.Worksheet)
+        ws.Range("A1:B1").Value = New Object() {"姓名", "成绩"}
+        ws.Range("A2:B2").Value = New Object() {"张三", "90"}
+        ws.Range("A3:B3").Value = New Object() {"李四", "85"}
+        ws.Range("A1:B3").Select()
+        Dim send As New DtbSend_Form
+        send.Show()
+        Field(Of TextBox)(send, "TextTitle").Text = "成绩查询"
+        Field(Of CheckedListBox)(send, "ckbCondition").SetItemChecked(0, True)
+        Field(Of CheckedListBox)(send, "ckbConditionVal").SetItemChecked(1, True)
+        Dim shown = Replying(Function(d) AnswerBox(d, "成功2个", DialogResult.OK), Sub() Field(Of Button)(send, "Button1").PerformClick())
+        send.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        ' The preview shows the publication's query page; it answers a query by 姓名.
+        Dim preview = Application.OpenForms.OfType(Of DtbPeview_Form)().Single()
+        Dim url = preview.Controls.OfType(Of TextBox)().Single().Text
+        preview.Close()
+        Dim page = New Net.WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString(url & "&q=" & Uri.EscapeDataString("张三;"))
+        Assert.Contains("<td>90</td>", page)
+
+        ' The manager lists it (query address, title) and deletes it.
+        Dim mng As New DtbManage_Form
+        mng.Show()
+        Dim lv = Field(Of ListView)(mng, "DtbListView")
+        Assert.Equal(url & "|成绩查询", String.Join(";", lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "|" & i.SubItems(1).Text)))
+        lv.Items(0).Selected = True
+        shown = Replying(Function(d) AnswerBox(d, "是否删除", DialogResult.OK), Sub() Field(Of ToolStripMenuItem)(mng, "删除记录ToolStripMenuItem").PerformClick())
+        Dim left = lv.Items.Count
+        mng.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Equal(0, left)
+        Assert.Equal("[]", Newtonsoft.Json.Linq.JArray.Parse(ServerHelp.GetDstInfo("tw_pub")).ToString(Newtonsoft.Json.Formatting.None))
+    End Sub
+End Class
