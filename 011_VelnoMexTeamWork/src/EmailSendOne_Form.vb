@@ -120,7 +120,7 @@ Public Class EmailSendOne_Form
             If CommHelper.MSGTT("即将关闭附件列表中的处于打开状态的文件，确认关闭？", MsgBoxStyle.YesNo, "calvevo") = MsgBoxResult.No Then
                 Exit Sub
             Else
-                Dim attachList As List(Of String) = attachsStr.Split(";"c).ToList()
+                Dim attachList As List(Of String) = attachsStr.Split(";"c).Select(Function(a) a.Trim()).ToList()
                 For Each wb As Excel.Workbook In Constant.GLB.xlApp.Workbooks
                     ' Only workbooks that exist on disk and whose full path matches an attachment
                     ' entry exactly are closed. Close(True) saves pending edits first, so the file

@@ -24,7 +24,7 @@ Module Env3
                                                                             End Sub))
                                             Continue For
                                         End If
-                                        seen.Add(f.Text)
+                                        seen.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
                                         f.Close()
                                     Next
                                 End Sub
@@ -248,5 +248,88 @@ Public Class TeamWorkTests3
         Assert.True(shown.Count = 0, String.Join(" | ", shown))
         Assert.Equal(0, left)
         Assert.Equal("[]", Newtonsoft.Json.Linq.JArray.Parse(ServerHelp.GetDstInfo("tw_pub")).ToString(Newtonsoft.Json.Formatting.None))
+    End Sub
+    ''' <summary>A sender of the sender book pointed at the local SMTP server.</summary>
+    Private Sub AddSender(mail As String)
+        Dim senders As New List(Of MailSender)
+        MailSenderHelper.ReadAllbSetting(senders)
+        If MailSenderHelper.GetSender(senders, mail) IsNot Nothing Then Return
+        senders.Add(New MailSender With {.name = "me", .mail = mail, .pwd = "pw", .smtp = "127.0.0.1", .port = "2525"})
+        MailSenderHelper.WriteAllbSetting(senders)
+    End Sub
+
+    <Fact>
+    Sub SendActiveWorkbook_WithAnotherOpenBookAttached_ThroughSmtp()
+        Dim box = Path.Combine(Root, "onebox")
+        Dim smtp = StartSmtp(box)
+        Try
+            AddSender("one@mail.test")
+            Dim other = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+            other.SaveAs(Path.Combine(Root, "other-book.xlsx"))
+            Dim active = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+            active.SaveAs(Path.Combine(Root, "active-book.xlsx"))
+            active.Activate()
+            Dim frm As New EmailSendOne_Form
+            frm.Show()
+            Application.DoEvents()
+            Field(Of ComboBox)(frm, "cmbAccountName").Text = "one@mail.test"
+            Field(Of ComboBox)(frm, "cmbMailTo").Text = "老板<boss@mail.test>;"
+            Field(Of TextBox)(frm, "TextBox2").Text = "报表"
+            Field(Of TextBox)(frm, "TextBox3").Text = "请查收"
+            Dim shown = Replying(Function(d) PickPath(d, other.FullName), Sub() Field(Of Button)(frm, "Button4").PerformClick())
+            Dim attached = Field(Of TextBox)(frm, "TextBox4").Text
+            shown.AddRange(Replying(Function(d) AnswerBox(d, "即将关闭", DialogResult.Yes) OrElse AnswerBox(d, "发送成功", DialogResult.OK),
+                                    Sub() Field(Of Button)(frm, "Button1").PerformClick()))
+            frm.Close()
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+            Assert.Equal(active.FullName & ";" & vbCrLf & other.FullName, attached)
+            ' Both attached books were open: each is closed (saved) before it is sent.
+            Assert.DoesNotContain(GLB.xlApp.Workbooks.Cast(Of Excel.Workbook)(), Function(w) w.Name = "active-book.xlsx" OrElse w.Name = "other-book.xlsx")
+            Dim sent = File.ReadAllText(Directory.GetFiles(Path.Combine(box, "new")).Single())
+            Assert.Contains("boss@mail.test", sent)
+            Assert.Contains("active-book.xlsx", sent)
+            Assert.Contains("other-book.xlsx", sent)
+        Finally
+            smtp.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub MailMerge_FromTheSheet_WithPickedAttachments_ThroughSmtp()
+        Dim box = Path.Combine(Root, "multibox")
+        Dim smtp = StartSmtp(box)
+        Try
+            AddSender("team@mail.test")
+            Dim a1 = Path.Combine(Root, "att-one.txt"), a2 = Path.Combine(Root, "att-two.txt")
+            File.WriteAllText(a1, "1") : File.WriteAllText(a2, "2")
+            CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Activate()
+            Dim pane As New EmailMulti_Pane
+            Dim host As New Form
+            host.Controls.Add(pane)
+            host.Show()
+            pane.DoInit()
+            Field(Of VelnoMex.Component.TextBox_Num)(pane, "TextBox_Num1").SetNum(0)
+            Dim ws = CType(GLB.xlApp.ActiveWorkbook.Worksheets("邮件群发"), Excel.Worksheet)
+            ws.Range("A3:G3").Value = New Object() {"team@mail.test", "zs@mail.test,ls@mail.test", "", "", "", "通知", "见附件"}
+            ' 单个附件 writes each picked file into the selected cell and moves right: H3, then I3.
+            ws.Range("H3").Select()
+            Dim pick As New SelectOneAttach_Form
+            pick.Show()
+            Field(Of RadioButton)(pick, "RadioButton1").Checked = False
+            Dim shown = Replying(Function(d) PickPath(d, a1), Sub() Field(Of Button)(pick, "Button1").PerformClick())
+            shown.AddRange(Replying(Function(d) PickPath(d, a2), Sub() Field(Of Button)(pick, "Button1").PerformClick()))
+            pick.Close()
+            shown.AddRange(Replying(Function(d) AnswerBox(d, "全部完成", DialogResult.OK), Sub() Field(Of Button)(pane, "Button1").PerformClick()))
+            host.Close()
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+            Assert.Equal(a1 & "|" & a2, CStr(ws.Range("H3").Value) & "|" & CStr(ws.Range("I3").Value))
+            Assert.Equal("已发送", CStr(ws.Range("N3").Value))
+            Dim sent = File.ReadAllText(Directory.GetFiles(Path.Combine(box, "new")).Single())
+            Assert.Contains("ls@mail.test", sent)
+            Assert.Contains("att-one.txt", sent)
+            Assert.Contains("att-two.txt", sent)
+        Finally
+            smtp.Kill()
+        End Try
     End Sub
 End Class
