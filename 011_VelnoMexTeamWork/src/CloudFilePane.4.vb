@@ -365,7 +365,7 @@ Partial Public Class CloudFilePane
             CommHelper.MSGTT("文件不存在", vbOKOnly, "数据助手")
             Return True
         End If
-        Dim ossrpath As String = clfile.Substring(OSSControl.LocalDirectory.Length + 1)
+        Dim ossrpath As String = clfile.Substring(OSSControl.LocalDirectory.Length + 1).Replace("\", "/")
         Dim allVersion As IEnumerable(Of ObjectVersionSummary)
         Try
             allVersion = OSSControl.GetObjectVersionList(ossrpath)

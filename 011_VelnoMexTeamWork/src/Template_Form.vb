@@ -105,6 +105,8 @@ Public Class Template_Form
         On Error Resume Next
         Dim TemplateItemNew As New TemplateItemAdd_Form()
         If TemplateItemNew.ShowDialog() = DialogResult.OK Then
+            ' The add dialog saves to the registry; the list is read again from there.
+            Template.Template_Init()
             RefreshLv_Item()
         End If
     End Sub

@@ -327,6 +327,10 @@ Public Class TeamWorkTests
         Assert.True(shown.Count = 0, String.Join(" | ", shown))
         Assert.Equal("项目", CStr(target.Range("A1").Value))
         Assert.Equal(42.0, CDbl(target.Range("B2").Value))
+        ' Templates live in the registry (at most 30), which outlives the run: this one goes.
+        Dim list = CType(Run("Template", "Template_GetList"), IList)
+        list.Remove(list.Cast(Of Object)().Single(Function(t) CStr(t.GetType().GetField("fp").GetValue(t)) = fp))
+        Run("Template", "Template_SaveSetting", list)
     End Sub
 
     <Fact>

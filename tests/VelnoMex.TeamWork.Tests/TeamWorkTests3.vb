@@ -9,24 +9,23 @@ Imports Xunit
 
 Module Env3
     ''' <summary>
-    ''' Runs act; each modal form or message box that shows is handed to reply, which answers it
+    ''' Runs act; the topmost modal form or message box is handed to reply, which answers it
     ''' (returns True) or not; those not answered are noted and closed.
     ''' </summary>
     Function Replying(reply As Func(Of Form, Boolean), act As Action) As List(Of String)
         Dim seen As New List(Of String)
         Dim h As EventHandler = Sub(s, e)
-                                    For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-                                        If Not f.Visible OrElse Not (f.Modal OrElse f.GetType().Name.Contains("MessageBox")) Then Continue For
-                                        If f.DialogResult <> DialogResult.None Then Continue For
-                                        If reply(f) Then
-                                            ' A message wakes the dialog's loop, which then sees its answer.
-                                            f.BeginInvoke(New MethodInvoker(Sub()
-                                                                            End Sub))
-                                            Continue For
-                                        End If
-                                        seen.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
-                                        f.Close()
-                                    Next
+                                    ' Only the topmost dialog takes input: one shown from another's button comes later.
+                                    Dim f = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso (x.Modal OrElse x.GetType().Name.Contains("MessageBox")))
+                                    If f Is Nothing OrElse f.DialogResult <> DialogResult.None Then Return
+                                    If reply(f) Then
+                                        ' A message wakes the dialog's loop, which then sees its answer.
+                                        f.BeginInvoke(New MethodInvoker(Sub()
+                                                                        End Sub))
+                                        Return
+                                    End If
+                                    seen.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
+                                    f.Close()
                                 End Sub
         AddHandler Application.Idle, h
         Try
@@ -145,6 +144,48 @@ Public Class TeamWorkTests3
             Assert.Contains(Field(Of ListView)(pane, "lvCloundFolder").Items.Cast(Of ListViewItem)(), Function(i) i.Text = "imported.txt")
         End Using
         Assert.True(OSSControl.DoseObjectExits("tw_imp/云端文件夹/imported.txt"))
+    End Sub
+
+    <Fact>
+    Sub CloudPane_DeleteAFile()
+        Dim f = Path.Combine(Root, "gone.txt")
+        File.WriteAllText(f, "d")
+        Using host As New Form
+            Dim pane = ShowCloudPane("tw_del", host, f)
+            Dim lv = Field(Of ListView)(pane, "lvCloundFolder")
+            SelectOnly(lv, "gone.txt")
+            Dim shown = Replying(Function(d) AnswerBox(d, "确定要删除吗", DialogResult.Yes), Sub() Field(Of ToolStripMenuItem)(pane, "删除ToolStripMenuItem2").PerformClick())
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+            Assert.DoesNotContain(lv.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "gone.txt")
+        End Using
+        Assert.False(OSSControl.DoseObjectExits("tw_del/云端文件夹/gone.txt"))
+    End Sub
+
+    <Fact>
+    Sub CloudPane_VersionsListThenRestoreTheFirst()
+        Dim f = Path.Combine(Root, "ver.txt")
+        File.WriteAllText(f, "v1")
+        Dim key = "tw_ver/云端文件夹/ver.txt"
+        Using host As New Form
+            Dim pane = ShowCloudPane("tw_ver", host, f)
+            File.WriteAllText(f, "v2")
+            OSSControl.UpdataObject(key, f)
+            SelectOnly(Field(Of ListView)(pane, "lvCloundFolder"), "ver.txt")
+            Field(Of ToolStripMenuItem)(pane, "查看历史版本ToolStripMenuItem").PerformClick()
+            Dim frm = Application.OpenForms.OfType(Of ObjectVersions_Form)().Single()
+            Dim lv = Field(Of ListView)(frm, "ListView1")
+            Assert.Equal(2, lv.Items.Count)
+            ' Version 1 (the first upload) is set as the latest: a third version with its content.
+            lv.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(1).Text = "1").Selected = True
+            Dim shown = Replying(Function(d) False, Sub() Field(Of Button)(frm, "Button2").PerformClick())
+            Dim listed = lv.Items.Count
+            frm.Close()
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+            Assert.Equal(3, listed)
+        End Using
+        Dim back = Path.Combine(Root, "ver-back.txt")
+        OSSControl.GetObject(key, back)
+        Assert.Equal("v1", File.ReadAllText(back))
     End Sub
 
     ''' <summary>Adds a favourite through the manager's 新建 (FavEdit), then shows it selected in the manager.</summary>
