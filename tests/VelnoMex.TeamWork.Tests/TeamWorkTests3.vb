@@ -290,6 +290,74 @@ Public Class TeamWorkTests3
         Assert.Equal(0, left)
         Assert.Equal("[]", Newtonsoft.Json.Linq.JArray.Parse(ServerHelp.GetDstInfo("tw_pub")).ToString(Newtonsoft.Json.Formatting.None))
     End Sub
+    <Fact>
+    Sub FriendsAndMessages_FromTheirRibbonButtons()
+        SignIn("tw_fr2")
+        SignIn("tw_fr1")
+        ' 我的好友 → 添加好友: search, pick, add.
+        CallBack.btn_MyAccount_act(New Ctl("btn_MyFriends"))
+        Dim friendsForm = Application.OpenForms.OfType(Of userFriendsForm)().Single()
+        Field(Of ToolStripMenuItem)(friendsForm, "ToolStripMenuItem1").PerformClick()
+        Dim add = Application.OpenForms.OfType(Of AddFriendForm)().Single()
+        Fld(Of TextBox)(add, "txtKey").Text = "tw_fr2"
+        add.Controls.OfType(Of Button)().First(Function(b) b.Text = "搜索").PerformClick()
+        Fld(Of ListBox)(add, "lst").SelectedItem = "tw_fr2"
+        Dim shown = Replying(Function(d) AnswerBox(d, "已添加", DialogResult.OK), Sub() add.Controls.OfType(Of Button)().First(Function(b) b.Text = "添加").PerformClick())
+        friendsForm.Close()
+        Assert.Contains(Newtonsoft.Json.Linq.JArray.Parse(ServerHelp.GetFriends(Nothing)), Function(f) CStr(f("friendName")) = "tw_fr2")
+
+        ' A file shared to the friend brings a message: 我的消息 lists it (read from then on) and deletes it.
+        Dim ctl As New OSSControl()
+        Dim local = Path.Combine(Root, "msg.txt")
+        File.WriteAllText(local, "m")
+        OSSControl.UpdataObject("tw_fr1/云端文件夹/msg.txt", local)
+        ServerHelp.SharedToFriends(New Newtonsoft.Json.Linq.JArray("tw_fr1/云端文件夹/msg.txt"), New Newtonsoft.Json.Linq.JArray("tw_fr2"))
+        SignIn("tw_fr2")
+        CallBack.btn_MyAccount_act(New Ctl("btn_MyMessages"))
+        Dim msgForm = Application.OpenForms.OfType(Of MyMessageForm)().Single()
+        Dim lv = Fld(Of ListView)(msgForm, "lv")
+        ' The friend request and the share.
+        Dim from = String.Join(",", lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+        Dim unread = UserStatus.HaveNewMessages
+        For Each it As ListViewItem In lv.Items
+            it.Selected = True
+        Next
+        msgForm.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().Single().PerformClick()
+        Dim left = lv.Items.Count
+        msgForm.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Equal("tw_fr1,tw_fr1", from)
+        Assert.False(unread)
+        Assert.Equal(0, left)
+        Assert.Equal("[]", Newtonsoft.Json.Linq.JArray.Parse(ServerHelp.GetMessages(Nothing)).ToString(Newtonsoft.Json.Formatting.None))
+    End Sub
+
+    <Fact>
+    Sub ManyAttachments_MatchedToTheNamesInTheSheet()
+        Dim dir = Path.Combine(Root, "atts")
+        Directory.CreateDirectory(dir)
+        Dim zs = Path.Combine(dir, "张三.txt"), ls = Path.Combine(dir, "李四.pdf")
+        File.WriteAllText(zs, "z") : File.WriteAllText(ls, "l")
+        Dim ws = CType(CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Worksheets(1), Excel.Worksheet)
+        ws.Range("A3:A5").Value = New Object(,) {{"李四"}, {"王五"}, {"张三"}}
+        ws.Range("A3:A5").Select()
+        Dim frm As New SelectAttachs_Form
+        frm.Show()
+        ' Two files added through 添加 (the file dialog), matched by name (not fuzzy) against A3:A5.
+        Dim shown = Replying(Function(d) PickPath(d, zs), Sub() Field(Of Button)(frm, "btnAdd").PerformClick())
+        shown.AddRange(Replying(Function(d) PickPath(d, ls), Sub() Field(Of Button)(frm, "btnAdd").PerformClick()))
+        Field(Of CheckBox)(frm, "CheckBox1").Checked = True
+        Excel.ApplicationClass.InputBoxHandler = Function(prompt, title, def) "H3"
+        Try
+            shown.AddRange(Replying(Function(d) False, Sub() Field(Of Button)(frm, "Button1").PerformClick()))
+        Finally
+            Excel.ApplicationClass.InputBoxHandler = Nothing
+        End Try
+        frm.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Equal(ls & "||" & zs, CStr(ws.Range("H3").Value) & "|" & CStr(ws.Range("H4").Value) & "|" & CStr(ws.Range("H5").Value))
+    End Sub
+
     ''' <summary>A sender of the sender book pointed at the local SMTP server.</summary>
     Private Sub AddSender(mail As String)
         Dim senders As New List(Of MailSender)
