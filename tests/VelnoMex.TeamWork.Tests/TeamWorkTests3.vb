@@ -358,6 +358,44 @@ Public Class TeamWorkTests3
         Assert.Equal(ls & "||" & zs, CStr(ws.Range("H3").Value) & "|" & CStr(ws.Range("H4").Value) & "|" & CStr(ws.Range("H5").Value))
     End Sub
 
+    <Fact>
+    Sub Templates_Manage_MoveUpThenDelete()
+        Dim src = CType(CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Worksheets(1), Excel.Worksheet)
+        src.Range("A1").Value = "甲"
+        CType(src.Parent, Excel.Workbook).SaveAs(Path.Combine(Root, "tmpl-manage.xlsx"))
+        Dim shown As New List(Of String)
+        For Each name In {"管理底稿甲", "管理底稿乙"}
+            Dim add As New TemplateItemAdd_Form
+            add.Show()
+            Field(Of TextBox)(add, "tb_name").Text = name
+            Field(Of VelnoMex.Component.Textbox_rng)(add, "Textbox_rng1").SetRange(src.Range("A1:B2"))
+            shown.AddRange(Replying(Function(d) AnswerBox(d, "已添加", DialogResult.OK), Sub() Field(Of Button)(add, "Button1").PerformClick()))
+            add.Close()
+        Next
+        ' 管理: the manager lists both; 上移 moves 乙 above 甲 (saved), 删除 removes each.
+        CallBack.btn_Template_act(New TagCtl("btn_TemplateItem003", "Manage"))
+        Dim frm = Application.OpenForms.OfType(Of Template_Form)().Single()
+        Dim lv = Field(Of ListView)(frm, "Lv_Item")
+        Dim names = Function() String.Join(",", lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).Where(Function(n) n.StartsWith("管理底稿")))
+        Dim listed = names()
+        SelectOnly(lv, "管理底稿乙")
+        Field(Of ToolStripButton)(frm, "toolUp").PerformClick()
+        Dim moved = names()
+        Run("Template", "Template_Init")
+        Dim saved = String.Join(",", CType(Run("Template", "Template_GetList"), IList).Cast(Of Object)().Select(Function(t) CStr(t.GetType().GetField("showName").GetValue(t))).Where(Function(n) n.StartsWith("管理底稿")))
+        For Each name In {"管理底稿甲", "管理底稿乙"}
+            SelectOnly(lv, name)
+            shown.AddRange(Replying(Function(d) AnswerBox(d, "确认删除", DialogResult.Yes), Sub() Field(Of ToolStripButton)(frm, "toolDel").PerformClick()))
+        Next
+        Dim left = names()
+        frm.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Equal("管理底稿甲,管理底稿乙", listed)
+        Assert.Equal("管理底稿乙,管理底稿甲", moved)
+        Assert.Equal(moved, saved)
+        Assert.Equal("", left)
+    End Sub
+
     ''' <summary>A sender of the sender book pointed at the local SMTP server.</summary>
     Private Sub AddSender(mail As String)
         Dim senders As New List(Of MailSender)
