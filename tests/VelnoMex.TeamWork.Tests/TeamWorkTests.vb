@@ -322,12 +322,15 @@ Public Class TeamWorkTests
 
         Dim target = CType(GLB.xlApp.Workbooks.Add().Worksheets(1), Excel.Worksheet)
         target.Activate()
+        ' As the ribbon's 添加 does once its dialog says OK (the list may have been read already).
+        Run("Template", "Template_Init")
         Assert.Contains("底稿一", CallBack.dmTemplate_getContent(New Ctl("dm_Template")))
         shown = Dismissing(Sub() CallBack.btn_TemplateItem_act(New TagCtl("btn_TemplateItem1", "底稿一")))
         Assert.True(shown.Count = 0, String.Join(" | ", shown))
         Assert.Equal("项目", CStr(target.Range("A1").Value))
         Assert.Equal(42.0, CDbl(target.Range("B2").Value))
         ' Templates live in the registry (at most 30), which outlives the run: this one goes.
+        Run("Template", "Template_Init")
         Dim list = CType(Run("Template", "Template_GetList"), IList)
         list.Remove(list.Cast(Of Object)().Single(Function(t) CStr(t.GetType().GetField("fp").GetValue(t)) = fp))
         Run("Template", "Template_SaveSetting", list)
