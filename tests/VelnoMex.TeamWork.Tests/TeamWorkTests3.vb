@@ -162,6 +162,31 @@ Public Class TeamWorkTests3
     End Sub
 
     <Fact>
+    Sub CloudPane_ShareAFileToAFriend()
+        SignIn("tw_sh2")
+        SignIn("tw_sh1")
+        ServerHelp.AddFriends(New Newtonsoft.Json.Linq.JArray("tw_sh2"), Nothing, "")
+        Dim f = Path.Combine(Root, "for-friend.txt")
+        File.WriteAllText(f, "s")
+        Using host As New Form
+            Dim pane = ShowCloudPane("tw_sh1", host, f)
+            SelectOnly(Field(Of ListView)(pane, "lvCloundFolder"), "for-friend.txt")
+            ' 分享: the friend is ticked in the friend picker, then OK.
+            Dim shown = Replying(Function(d)
+                                     If TypeOf d Is SelecteFriend Then
+                                         Field(Of CheckedListBox)(d, "FriendsCKB").SetItemChecked(0, True)
+                                         d.DialogResult = DialogResult.OK
+                                         Return True
+                                     End If
+                                     Return AnswerBox(d, "分享成功", DialogResult.OK)
+                                 End Function, Sub() Field(Of ToolStripMenuItem)(pane, "分享ToolStripMenuItem").PerformClick())
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        End Using
+        SignIn("tw_sh2")
+        Assert.Contains(OSSControl.GetDirectoryFormOSS("tw_sh2/收件夹"), Function(k) k.EndsWith("/for-friend.txt"))
+    End Sub
+
+    <Fact>
     Sub CloudPane_VersionsListThenRestoreTheFirst()
         Dim f = Path.Combine(Root, "ver.txt")
         File.WriteAllText(f, "v1")
