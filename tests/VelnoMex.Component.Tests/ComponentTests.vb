@@ -25,11 +25,13 @@ Public Class ComponentTests
         Task.AddWarning("over limit", ws.Range("B2"))
         Assert.Equal(4L, Task.GetDealCount())
 
-        ' The user cancels in the progress window (it runs on its own thread).
+        ' The user cancels in the progress window (it runs on its own thread). The form is listed,
+        ' with a handle, while that thread is still creating its window; until the window is its
+        ' thread's (InvokeRequired), Invoke would click on this thread and close it from here.
         Dim wait As WaitForm = Nothing
-        For i = 1 To 100
+        For i = 1 To 600
             wait = Application.OpenForms.OfType(Of WaitForm)().FirstOrDefault()
-            If wait IsNot Nothing AndAlso wait.IsHandleCreated Then Exit For
+            If wait IsNot Nothing AndAlso wait.InvokeRequired Then Exit For
             Threading.Thread.Sleep(50)
         Next
         Dim cancel = DirectCast(wait.Controls.Find("btnCancel", True)(0), Button)
