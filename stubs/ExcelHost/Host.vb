@@ -19,7 +19,24 @@ Public Class Host
         System.Web.Util.HttpEncoder.Current = New System.Web.Util.HttpEncoder()
         ' As Excel: an automation add-in installed through Application.AddIns offers its functions to formulas.
         Excel.AutomationAddIns.Attach(Me.App)
+        ' As in Excel, user32's active window is the host's window while it is in front: under Mono the user32
+        ' stand-in (stubs/User32) asks this process for it. Windows' own user32 has no such entry.
+        Try
+            SetActiveWindowSource(ActiveWindow)
+        Catch ex As Exception
+        End Try
     End Sub
+
+    Private Delegate Function ActiveWindowSource() As Integer
+    Private Declare Sub SetActiveWindowSource Lib "user32" (source As ActiveWindowSource)
+    ''' <summary>The active form's handle, 0 when none: the form Mono reports active (a window manager tells it); on
+    ''' an X display without one (as under Xvfb), the form holding the keyboard focus, else the newest one shown, as
+    ''' the window last opened comes to the front. Kept here for as long as the native side may call it.</summary>
+    Private Shared ReadOnly ActiveWindow As ActiveWindowSource = Function()
+                                                                     Dim shown = System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(x) x.Visible).ToList()
+                                                                     Dim f = If(System.Windows.Forms.Form.ActiveForm, If(shown.FirstOrDefault(Function(x) x.ContainsFocus), shown.LastOrDefault()))
+                                                                     Return If(f Is Nothing, 0, f.Handle.ToInt32())
+                                                                 End Function
 
     ''' <summary>Loads the add-in assembly, creates the class marked StartupObject and starts it as Excel does.</summary>
     Public Function LoadAddIn(path As String) As AddInBase

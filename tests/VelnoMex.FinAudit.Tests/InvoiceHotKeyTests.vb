@@ -102,8 +102,8 @@ Public Class InvoiceHotKeyTests
             ws.Range("A1").Copy()
             Sel(ws.Range("E5"))
             PressHotKey(PasteNumFmt.FunName)
-            ' The tools first ask user32 whether Excel's window is the active one, which Mono cannot answer.
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then Return
+            ' The tools first ask user32 whether Excel's window is the active one: with no window shown (Hwnd 0)
+            ' none is active (under Mono the stand-in stubs/User32).
             Assert.Equal(HighLightArea.hlColor, CLng(ws.Range("B2:C3").Interior.Color))
             Assert.Equal(0.25, CDbl(ws.Range("E5").Value))
             Assert.Equal("0.00%", CStr(ws.Range("E5").NumberFormat))
