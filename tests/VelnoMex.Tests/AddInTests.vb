@@ -85,6 +85,8 @@ Public Class AddInTests
         Dim ws = f.NewSheet(0, 5)
         f.Host.Click("btn_ShowLog")
         Assert.Equal(0.0, CDbl(ws.Range("A1").Value))
+        ' The gate showed the registration dialog instead; it is closed, as the user would.
+        Application.OpenForms.OfType(Of SoftRegAPIVI.SoftReg_Form)().Single().Close()
     End Sub
 
     <Fact>
