@@ -19,7 +19,8 @@ Public Class AI_DeepSeek_Pane
         InitializeComponent()
 
         '在 InitializeComponent() 调用之后添加任何初始化。
-        Init()
+        ' Init is left to the host pane (AI_Pane.ChangeView), so the browser starts once and each
+        ' posted code runs once.
     End Sub
 
     Private Const ChatUrl As String = "https://chat.deepseek.com/"

@@ -91,19 +91,20 @@ Public Class SynOtherWs_Form
         On Error Resume Next
         ' The target is the same address as the source, on the target sheet.
         Dim t_rng As Excel.Range = ws.Range(rng.Address)
+        ' All, values, formats, all with column widths, styles (formats), column widths.
         If Me.RadioButton3.Checked Then
             rng.Copy(t_rng)
 
         ElseIf Me.RadioButton4.Checked Then
-            rng.Copy(t_rng)
+            rng.Copy() : t_rng.PasteSpecial(Excel.XlPasteType.xlPasteValues)
         ElseIf Me.RadioButton5.Checked Then
-            rng.Copy(t_rng)
+            rng.Copy() : t_rng.PasteSpecial(Excel.XlPasteType.xlPasteFormats)
         ElseIf Me.RadioButton6.Checked Then
-            rng.Copy(t_rng)
+            rng.Copy(t_rng) : rng.Copy() : t_rng.PasteSpecial(Excel.XlPasteType.xlPasteColumnWidths)
         ElseIf Me.RadioButton1.Checked Then
-            rng.Copy(t_rng)
+            rng.Copy() : t_rng.PasteSpecial(Excel.XlPasteType.xlPasteFormats)
         ElseIf Me.RadioButton2.Checked Then
-            rng.Copy(t_rng)
+            rng.Copy() : t_rng.PasteSpecial(Excel.XlPasteType.xlPasteColumnWidths)
         End If
         GLB.xlApp.CutCopyMode = 0
     End Sub

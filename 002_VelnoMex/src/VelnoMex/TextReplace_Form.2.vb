@@ -96,7 +96,9 @@ Partial Public Class TextReplace_Form
 
     Private Sub dgReplace_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgReplace.CellFormatting
         ' The third column shows the delete label on every row except the placeholder new row.
-        dgReplace.Rows(e.RowIndex).Cells(2).Value = If(dgReplace.Rows(e.RowIndex).IsNewRow, "", My.Resources.删除)
+        ' Written only when it differs: each write repaints the row, which formats it again.
+        Dim label As String = If(dgReplace.Rows(e.RowIndex).IsNewRow, "", My.Resources.删除)
+        If Not Equals(dgReplace.Rows(e.RowIndex).Cells(2).Value, label) Then dgReplace.Rows(e.RowIndex).Cells(2).Value = label
     End Sub
 
     Private Function getFromRng(ByVal rngOriginal As Excel.Range, ByVal rngNew As Excel.Range, ByVal isFont As Boolean) As List(Of ReplaceRule)

@@ -41,6 +41,10 @@ Partial Public Class TextReplace_Form
     ''' the others put each text cell through the tab's own transform, the one its preview shows.
     ''' </summary>
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOkCustom.Click, btnOkSpecial.Click, btnOkSpace.Click, btnOkPH.Click, btnOkType.Click, btnOkRE.Click, btnOKTF.Click
+        If TabControl1.SelectedIndex = 6 Then
+            ReplaceInTextBoxes()
+            Exit Sub
+        End If
         Dim rng As Range = TargetRange()
         If rng Is Nothing Then
             MSGTT(My.Resources.RangeEmptyMsg, MsgBoxStyle.OkOnly, Text)
@@ -57,6 +61,8 @@ Partial Public Class TextReplace_Form
             Else
                 rules = GetReplaceRule()
             End If
+            ' The rule replace checks Task.IsCancel, which holds only while a task runs.
+            Task.Start(AppFastType.Normal, False, True)
             Dim dr As New MultiAreaDatar
             dr.Read(rng)
             If ckReplaceFont.Checked Then
@@ -65,19 +71,37 @@ Partial Public Class TextReplace_Form
                 replaceText(dr, rules)
                 dr.Write(rng)
             End If
+            ' The report also confirms the backup.
+            Task.ShowReport()
+            Exit Sub
         Else
             Dim sample As String = RtBox1.Text
             For Each cell As Range In rng.Cells
-                If cell.HasFormula OrElse Not TypeOf cell.Value Is String Then Continue For
+                If cell.HasFormula OrElse Not (TypeOf cell.Value Is String OrElse TypeOf cell.Value Is Double) Then Continue For
                 RtBox1.Text = CStr(cell.Value)
                 RtBox2.Text = ""
                 Sampling()
-                ' A transform that leaves nothing (no key, no pattern) keeps the cell as it was.
-                If RtBox2.Text <> "" Then cell.Value = RtBox2.Text
+                ' A transform that leaves nothing (no key, no pattern) or changes nothing keeps the cell as it was.
+                If RtBox2.Text <> "" AndAlso RtBox2.Text <> RtBox1.Text Then cell.Value = RtBox2.Text
             Next
             RtBox1.Text = sample
         End If
         Backup.Backup_DoOK(TabControl1.SelectedTab.Text)
+    End Sub
+
+    ''' <summary>Text box tab: the text of each text box on the chosen sheet, through the tab's transform.</summary>
+    Private Sub ReplaceInTextBoxes()
+        Dim ws As Worksheet = tbWS.GetSheet()
+        If ws Is Nothing Then Exit Sub
+        Dim sample As String = RtBox1.Text
+        For Each sp As Shape In ws.Shapes
+            If sp.Type <> Microsoft.Office.Core.MsoShapeType.msoTextBox Then Continue For
+            RtBox1.Text = sp.TextFrame2.TextRange.Text
+            RtBox2.Text = ""
+            Sampling()
+            If RtBox2.Text <> "" Then sp.TextFrame2.TextRange.Text = RtBox2.Text
+        Next
+        RtBox1.Text = sample
     End Sub
 
     ''' <summary>Space tab links: blank lines out (1), or line ends and indents tidied (3).</summary>

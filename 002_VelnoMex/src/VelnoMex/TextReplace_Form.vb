@@ -209,7 +209,8 @@ Partial Public Class TextReplace_Form
                 End If
 
                 If ts <> "" Then
-                    ts = ts.Replace("", "").Replace("", "")
+                    ' The two escape replacements that stood here searched for hidden (blank) texts, which
+                    ' String.Replace refuses, so they are left out.
                     restr = txt.Replace(ts, rplText)
                 End If
 
