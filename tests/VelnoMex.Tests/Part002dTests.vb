@@ -134,6 +134,30 @@ Public Class Part002dTests
         End Try
     End Sub
 
+    ''' <summary>SameDel's third and fourth tabs keep the first of each repeated value within each row, or each column.</summary>
+    <Fact>
+    Public Sub SameDelRemovesRepeatsWithinEachRowOrColumn()
+        For Each byRow In {True, False}
+            Dim ws = f.NewSheet("a", "a")
+            ws.Range("B1").Value = "b" : ws.Range("C1").Value = "a" : ws.Range("B2").Value = "c" : ws.Range("C2").Value = "c"
+            Using frm As New Global.VelnoMex.SameDel_Form()
+                frm.Show()
+                Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = If(byRow, 2, 3)
+                SetRange(frm, If(byRow, "Textbox_rng3", "Textbox_rng4"), ws.Range("A1:C2"))
+                Ctl(Of ComboBox)(frm, If(byRow, "cmbCount3", "cmbCount4")).SelectedIndex = 0
+                Ctl(Of Button)(frm, If(byRow, "Button6", "Button8")).PerformClick()
+            End Using
+            Dim texts = {"A1", "B1", "C1", "A2", "B2", "C2"}.Select(Function(x) CStr(ws.Range(x).Value) & "").ToArray()
+            Assert.Equal(If(byRow, {"a", "b", "", "a", "c", ""}, {"a", "b", "a", "", "c", "c"}), texts)
+        Next
+        ' The form remembers its last tab; leave it on the first, where the other SameDel test works.
+        Using frm As New Global.VelnoMex.SameDel_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
+            frm.Close()
+        End Using
+    End Sub
+
     ''' <summary>Amounts without a partner (equal when rounded, or a group adding up to it) are marked; on the second tab pairs share the key.</summary>
     <Fact>
     Public Sub ConditionAccountCheckMarksTheUnmatchedAmounts()
