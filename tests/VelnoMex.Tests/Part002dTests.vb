@@ -186,11 +186,16 @@ Public Class Part002dTests
     <Fact>
     Public Sub AutoFilterShowsTheRowsOfTheSelectedValue()
         Dim ws = f.NewSheet("k", "a", "b", "a")
+        ws.Range("B1").Value = "n" : ws.Range("B2").Value = 1 : ws.Range("B3").Value = 1 : ws.Range("B4").Value = 2
         ws.Range("A2").Select()
         f.Run("ExcelAutoFilterTools.AutoFilterCommands", "ApplySelectionFilter")
         Assert.Equal({False, True, False}, {2, 3, 4}.Select(Function(r) CBool(ws.Rows(r).Hidden)).ToArray())
         f.Run("ExcelAutoFilterTools.AutoFilterCommands", "ClearActiveFilter")
         Assert.False(CBool(ws.Rows(3).Hidden))
+        ' Each selected column filters by its own selected values.
+        ws.Range("A2:B2").Select()
+        f.Run("ExcelAutoFilterTools.AutoFilterCommands", "FilterEachColumnBySelection")
+        Assert.Equal({False, True, True}, {2, 3, 4}.Select(Function(r) CBool(ws.Rows(r).Hidden)).ToArray())
     End Sub
 
     <Fact>

@@ -1203,6 +1203,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Dim area = If(A0.Rows = 1, DirectCast(CurrentRegion, Range).A0, A0)
             Ws.AutoFilterRange = New Range(Ws, area)
             Dim col = area.C1 + CInt(Field) - 1
+            Dim mine As New HashSet(Of Integer)
+            Ws.FieldHidden(col) = mine
             Dim crit1 = If(TypeOf Criteria1 Is Array, DirectCast(Criteria1, Array).Cast(Of Object)().Select(Function(o) CStr(o)).ToList(), Nothing)
             For r = area.R1 + 1 To area.R2
                 Dim text = CStr(Sub1(r, col).Text)
@@ -1215,6 +1217,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                     Dim k1 = Matches(text, CStr(Criteria1)), k2 = IsNone(Criteria2) OrElse Matches(text, CStr(Criteria2))
                     keep = If([Operator] = XlAutoFilterOperator.xlOr AndAlso Not IsNone(Criteria2), k1 OrElse Matches(text, CStr(Criteria2)), k1 AndAlso k2)
                 End If
+                If Not keep Then mine.Add(r)
+                keep = Not Ws.FieldHidden.Values.Any(Function(h) h.Contains(r))
                 Dim row = If(Ws.Sh.GetRow(r - 1), Ws.Sh.CreateRow(r - 1))
                 row.ZeroHeight = Not keep
                 If keep Then Ws.FilteredRows.Remove(r) Else Ws.FilteredRows.Add(r)

@@ -292,6 +292,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             End Get
         End Property
         Friend ReadOnly FilteredRows As New HashSet(Of Integer)
+        ''' <summary>The rows each filtered column hides; a row shows only when no column hides it.</summary>
+        Friend ReadOnly FieldHidden As New Dictionary(Of Integer, HashSet(Of Integer))
         Public ReadOnly Property Tab As New Tab Implements _Worksheet.Tab
 
         Public Sub Activate() Implements _Worksheet.Activate
@@ -387,6 +389,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                 If row IsNot Nothing Then row.ZeroHeight = False
             Next
             FilteredRows.Clear()
+            FieldHidden.Clear()
         End Sub
         Public Sub ResetAllPageBreaks() Implements _Worksheet.ResetAllPageBreaks
             HPageBreaks.Items1.Clear()
