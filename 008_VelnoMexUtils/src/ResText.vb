@@ -35,5 +35,10 @@ Public Class ResText
 
 		Return result
 	End Function
+
+	''' <summary>The key's text in the resource manager, its {0}, {1}... filled with the values in order.</summary>
+	Public Shared Function FormatArray(rm As System.Resources.ResourceManager, key As String, ParamArray values() As Object)
+		Return FormatArray(rm.GetString(key), String.Join(",", Enumerable.Range(0, values.Length)), values)
+	End Function
 End Class
 End Namespace

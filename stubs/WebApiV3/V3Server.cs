@@ -58,6 +58,19 @@ namespace WebApiV3
             var body = new StreamReader(ctx.Request.InputStream, Encoding.UTF8).ReadToEnd();
             T In<T>() => JsonConvert.DeserializeObject<T>(body);
             var res = ctx.Response;
+            // The address 002's LKE chat posts to (its AI.LkeProxyUrl), with no login: the request gets the LKE bot key
+            // and goes on to the vendor's SSE address (015's VendorUrls.LkeSse); the vendor's reply streams back unchanged.
+            if (ctx.Request.Url.AbsolutePath == "/v1/qbot/chat/sse")
+            {
+                var b = JObject.Parse(body); b["bot_app_key"] = App("LkeBotKey");
+                using (var c = new System.Net.Http.HttpClient { Timeout = Timeout.InfiniteTimeSpan })
+                using (var r = c.SendAsync(new System.Net.Http.HttpRequestMessage(System.Net.Http.HttpMethod.Post, WebApi.AIComponent.VendorUrls.LkeSse) { Content = new System.Net.Http.StringContent(b.ToString(Formatting.None), Encoding.UTF8, "application/json") }, System.Net.Http.HttpCompletionOption.ResponseHeadersRead).Result)
+                {
+                    res.StatusCode = (int)r.StatusCode; res.ContentType = r.Content.Headers.ContentType?.ToString(); res.SendChunked = true;
+                    r.Content.ReadAsStreamAsync().Result.CopyTo(res.OutputStream);
+                }
+                return;
+            }
             if (string.IsNullOrEmpty(ctx.Request.Headers["UserCert"])) { Send(res, new ApiResponseBase { StatusCode = ApiCodes.LoginFailed, Code = ApiCodes.QueLoginFailed, Message = "请先登录", Extra = "" }); return; }
             switch (ctx.Request.Url.AbsolutePath)
             {

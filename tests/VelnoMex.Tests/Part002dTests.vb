@@ -168,8 +168,10 @@ Public Class Part002dTests
         Dim marked = Function(a As String) CInt(ws.Range(a).Interior.Color) = 65535
         Using frm As New Global.VelnoMex.ConditionAccountCheck_Form()
             frm.Show()
-            SetRange(frm, "TextboxRngExist1", ws.Range("A1:A4"))
+            CallByName(Ctl(Of Object)(frm, "TextboxRngExist1"), "Init", CallType.Method, ws.Range("A1:A4"))
             SetRange(frm, "TextboxRngExist2", ws.Range("B1:B4"))
+            ' The picked range's label: Msg's FmtReadRangeDesc text with the row count and the sum.
+            Assert.Equal("Fmt read range desc 4 240.00", Ctl(Of Label)(frm, "lbl_r1").Text)
             Ctl(Of Button)(frm, "BtAccountCheck").PerformClick()
             Assert.Equal({False, True, False, False, False, False, False, False}, {"A1", "A2", "A3", "A4", "B1", "B2", "B3", "B4"}.Select(marked).ToArray())
             Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
@@ -247,11 +249,11 @@ Public Class Part002dTests
         End Try
     End Sub
 
-    ''' <summary>The LKE pane sends the question to the service its setting names (the LKE stand-in) and shows the answer on its page.</summary>
+    ''' <summary>The LKE pane sends the question to the maker's server its setting names (the v3 stand-in), which adds the bot key and forwards it to the LKE stand-in; the pane shows the answer on its page.</summary>
     <Fact>
     Public Sub LkePaneShowsTheServicesAnswer()
-        ' The tests' App.config points AI.LkeSseUrl at this port.
-        Using vendor As New AIVendors.VendorServer(5181)
+        ' The tests' App.config points AI.LkeProxyUrl and AI.LkeSseUrl at these ports.
+        Using proxy As New WebApiV3.V3Server(5180), vendor As New AIVendors.VendorServer(5181)
             Using host As New Global.VelnoMex.AI_Pane()
                 host.Init()
                 host.GetType().GetMethod("lkLke_LinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(host, {Nothing, Nothing})
@@ -263,8 +265,9 @@ Public Class Part002dTests
                 Dim sent As Threading.Tasks.Task(Of String) = client.SendMsg("visitor", "session", "hello")
                 WaitFor(Function() sent.IsCompleted AndAlso CType(wv.CoreWebView2.PostedMessages, List(Of String)).Count > 0)
                 Assert.Equal("", sent.Result)
-                ' The pane sends no app key (its address was the vendor's proxy), so the service's answer is its refusal, shown on the page.
-                Assert.Contains(CType(wv.CoreWebView2.PostedMessages, List(Of String)), Function(m) m.Contains("[ANS]") AndAlso m.Contains("bot_app_key is empty"))
+                Dim posted = CType(wv.CoreWebView2.PostedMessages, List(Of String))
+                Assert.Contains(posted, Function(m) m.Contains("""reply""") AndAlso m.Contains("hello"))
+                Assert.DoesNotContain(posted, Function(m) m.Contains("bot_app_key is empty"))
             End Using
         End Using
     End Sub

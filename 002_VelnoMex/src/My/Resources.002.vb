@@ -356,7 +356,7 @@ Namespace My.Resources
         End Property
     End Module
     Friend Module Msg
-        Friend ReadOnly Property ResourceManager As String = "{FmtReadRangeDesc}"
+        Friend ReadOnly Property ResourceManager As New Global.System.Resources.ResourceManager("VelnoMex.Msg", GetType(Msg).Assembly)
     End Module
     Friend Module MyImages
         Friend ReadOnly Property Format_Find As Bitmap

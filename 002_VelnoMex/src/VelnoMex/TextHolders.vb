@@ -348,7 +348,7 @@ Namespace VelnoMex
     End Class
 
     Friend NotInheritable Class ResMain
-        Friend Shared ReadOnly Property ResourceManager As String = "Resource manager"
+        Friend Shared ReadOnly Property ResourceManager As New Global.System.Resources.ResourceManager("VelnoMex.ResMain", GetType(ResMain).Assembly)
     End Class
 
     Friend NotInheritable Class CHARSET宋体

@@ -48,7 +48,7 @@ Namespace VelnoMex.TencentAI.Lke
 
                     Dim jsonContent = Newtonsoft.Json.JsonConvert.SerializeObject(payload)
                     Dim content = New StringContent(jsonContent, Encoding.UTF8, "application/json")
-                    Dim request As HttpRequestMessage = New HttpRequestMessage(HttpMethod.Post, If(System.Configuration.ConfigurationManager.AppSettings("AI.LkeSseUrl"), "http://api.example/v1/qbot/chat/sse"))
+                    Dim request As HttpRequestMessage = New HttpRequestMessage(HttpMethod.Post, If(System.Configuration.ConfigurationManager.AppSettings("AI.LkeProxyUrl"), "http://api.example/v1/qbot/chat/sse"))
                     request.Content = content
                     ' ResponseHeadersRead lets the body be read while it streams, so events reach
                     ' listeners before the whole reply has arrived.

@@ -2,7 +2,6 @@ Imports Newtonsoft.Json
 
 Namespace VelnoMex.TencentAI.Lke
 
-<JsonObject(MemberSerialization.OptIn)>
 Public Class Payload_Reply
 
     Public Property request_id As String
