@@ -38,7 +38,8 @@ Partial Public Class TextReplace_Form
 
     ''' <summary>
     ''' The OK button of every tab. The rule table tab replaces by its rules (with fonts when asked);
-    ''' the others put each text cell through the tab's own transform, the one its preview shows.
+    ''' the keyword and regex tabs run their range replace; the others put each text cell through the
+    ''' tab's own transform, the one its preview shows.
     ''' </summary>
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOkCustom.Click, btnOkSpecial.Click, btnOkSpace.Click, btnOkPH.Click, btnOkType.Click, btnOkRE.Click, btnOKTF.Click
         If TabControl1.SelectedIndex = 6 Then
@@ -72,6 +73,26 @@ Partial Public Class TextReplace_Form
                 dr.Write(rng)
             End If
             ' The report also confirms the backup.
+            Task.ShowReport()
+            Exit Sub
+        ElseIf (TabControl1.SelectedIndex = 4 AndAlso cmbKeyWord.Text.Trim <> "" AndAlso (cmbArea.SelectedIndex = 0 OrElse txtRngReplace.GetRange() IsNot Nothing)) OrElse
+               (TabControl1.SelectedIndex = 5 AndAlso tbRE.Text.Trim <> "" AndAlso (cmbArea1.SelectedIndex = 0 OrElse tbRngReplaceRE.GetRange() IsNot Nothing)) Then
+            ' Keyword and regex tabs: with a replacement range (second choice), each row takes the text on its own row.
+            Dim rule As Regex = Nothing
+            If TabControl1.SelectedIndex = 5 Then
+                Try
+                    rule = New Regex(tbRE.Text.Trim)
+                Catch ex As ArgumentException
+                    CommHelper.MSGTT(ResText.FormatArray(RS.CUT_NUM_UNMATCH, RS.REPLACENAME_ERROR, ex.Message), MsgBoxStyle.OkOnly, RS.REPLACENAME_TEXT)
+                    Exit Sub
+                End Try
+            End If
+            Task.Start(AppFastType.Normal, False, True)
+            If rule Is Nothing Then
+                ReplaceInRange(rng, txtRngReplace.GetRange(), cmbReplace.Text, cmbKeyWord.Text.Trim, cmbArea.SelectedIndex)
+            Else
+                RegexReplaceInRange(rule, rng, tbRngReplaceRE.GetRange(), cmbReplaceRE.Text, cmbArea1.SelectedIndex)
+            End If
             Task.ShowReport()
             Exit Sub
         Else

@@ -1,0 +1,45 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+Imports Excel = Microsoft.Office.Interop.Excel
+
+''' <summary>TextReplace's regex tab with a replacement range, past the licence gate.</summary>
+<Collection("AddIn")>
+Public Class TextReplaceRowTests
+    Private ReadOnly f As AddInFixture
+
+    Public Sub New(fixture As AddInFixture)
+        f = fixture
+    End Sub
+
+    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
+        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
+    End Function
+
+    ''' <summary>With a replacement range, each row's match is replaced by the text on its own row.</summary>
+    <Fact>
+    Public Sub RegexTabTakesEachRowsReplacementFromTheRange()
+        Dim ws = f.NewSheet("a1", "b2")
+        ws.Range("B1").Value = "X" : ws.Range("B2").Value = "Y"
+        Using frm As New Global.VelnoMex.TextReplace_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 5
+            Ctl(Of TextBox)(frm, "tbRE").Text = "\d"
+            Ctl(Of ComboBox)(frm, "cmbArea1").SelectedIndex = 1
+            CallByName(Ctl(Of Object)(frm, "tbRngFindRE"), "SetRange", CallType.Method, ws.Range("A1:A2"))
+            CallByName(Ctl(Of Object)(frm, "tbRngReplaceRE"), "SetRange", CallType.Method, ws.Range("B1:B2"))
+            Dim closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
+                                    End Sub
+            closer.Start()
+            Try
+                Ctl(Of Button)(frm, "btnOkRE").PerformClick()
+            Finally
+                closer.Stop()
+            End Try
+        End Using
+        Assert.Equal("aX", CStr(ws.Range("A1").Value))
+        Assert.Equal("bY", CStr(ws.Range("A2").Value))
+    End Sub
+End Class
