@@ -586,9 +586,9 @@ Partial Public Class UDF
 
             Dim rltArr As Object(,)
             Dim row, col As Integer
-            ' The loops treat arr as 1-based with GetLength rows and columns.
-            For row = 1 To arr.GetLength(0)
-                For col = 1 To arr.GetLength(1)
+            ' The loops treat arr as 1-based up to its upper bounds (one cell comes as data(1, 1)).
+            For row = 1 To UBound(arr, 1)
+                For col = 1 To UBound(arr, 2)
                     allValues.Add(arr(row, col))
                 Next
             Next

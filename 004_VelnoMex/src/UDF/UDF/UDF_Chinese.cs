@@ -457,8 +457,8 @@ namespace VelnoMex.UDF.UDF
 
         [ExcelFunction(Name = "FF.ZhPinYin", IsVolatile = false, Description = "获取汉字的拼音", Category = "数据助手-扩展函数")]
         public static object ZhPinYin([ExcelArgument(Name = "中文文本", Description = "输入文本或选一个单元格")] object orgValue,
-            [ExcelArgument(Name = "是否只提取首字母", Description = "输入true，则只提取首字母。默认为false")] bool bFirst = false, string sepor = "",
-            [ExcelArgument(Name = "汉字分隔符号", Description = "默认为空，即不分隔开每个汉字（当提取全部字母时才有效）")] int format = 1)
+            [ExcelArgument(Name = "是否只提取首字母", Description = "输入true，则只提取首字母。默认为false")] bool bFirst = false,
+            [ExcelArgument(Name = "汉字分隔符号", Description = "默认为空，即不分隔开每个汉字（当提取全部字母时才有效）")] string sepor = "", int format = 1)
         {
             // The pinyin dictionary is loaded on every call before conversion. The format argument
             // is cast directly to the jpinyin PinyinFormat enum, so its values follow that
