@@ -38,6 +38,7 @@ Public Class AuditSetting_Form
     End Sub
 
     Private Sub HotKeyEdited(name As String, tag As String, kc As KeyCombine)
+        If name <> PasteNumFmt.FunName Then Return
         If kc Is Nothing Then Return
         PasteNumFmt.pasteKc = kc
         PasteNumFmt.SaveKC(kc)

@@ -743,7 +743,7 @@ Partial Class Fin_PersonTaxNew_Form
         Me.trngDeduct.Name = "trngDeduct"
         Me.trngDeduct.Size = New System.Drawing.Size(140, 26)
         Me.trngDeduct.TabIndex = 45
-        Me.trngDeduct.Tag = "累计免征"
+        Me.trngDeduct.Tag = "本期扣减"
         '
         'trngTotalTaxed
         '

@@ -67,7 +67,7 @@ Public Class HighLightArea
         ' When GLB.IsWPS is set, the host window is looked up by class "OpusApp" and a title built
         ' from the workbook name.
         If GLB.IsWPS Then
-            Dim bookName As String = GLB.xlApp.ThisWorkbook.Name
+            Dim bookName As String = GLB.xlApp.ActiveWorkbook.Name
             Dim w = bookName & " - WPS Office"
             If WinAPI.GetActiveWindow <> WinAPI.FindWindow("OpusApp", w) Then
                 Return False
