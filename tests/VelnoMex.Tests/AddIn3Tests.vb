@@ -12,12 +12,6 @@ Public Class AddIn3Tests
         f = fixture
     End Sub
 
-    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Const flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-        Dim p = frm.GetType().GetProperty(name, flags)
-        Return CType(If(p IsNot Nothing, p.GetValue(frm), frm.GetType().GetField(name, flags).GetValue(frm)), T)
-    End Function
-
     ''' <summary>Runs the click while every message box that opens (the tools' reports, on whichever thread) is closed as soon as it shows.</summary>
     Private Shared Sub ClickClosingBoxes(click As Action)
         Dim closer As New Timer With {.Interval = 100}

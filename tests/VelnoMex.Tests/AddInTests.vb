@@ -41,6 +41,33 @@ Public Class AddInCollection
     Implements ICollectionFixture(Of AddInFixture)
 End Class
 
+''' <summary>Driving the add-in's forms: their controls by name, range boxes, the tools' modal report boxes.</summary>
+Module FormDriving
+    Function Ctl(Of T)(frm As Object, name As String) As T
+        Const flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim p = frm.GetType().GetProperty(name, flags)
+        Return CType(If(p IsNot Nothing, p.GetValue(frm), frm.GetType().GetField(name, flags).GetValue(frm)), T)
+    End Function
+
+    Sub SetRange(frm As Object, box As String, rng As Excel.Range)
+        CallByName(Ctl(Of Object)(frm, box), "SetRange", CallType.Method, rng)
+    End Sub
+
+    ''' <summary>Runs an action whose tool ends with a modal report box, closing the box as soon as it shows.</summary>
+    Sub ClosingReports(act As Action)
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
+                                End Sub
+        closer.Start()
+        Try
+            act()
+        Finally
+            closer.Stop()
+        End Try
+    End Sub
+End Module
+
 <Collection("AddIn")>
 Public Class AddInTests
 

@@ -12,22 +12,12 @@ Public Class AreaDimTests
         f = fixture
     End Sub
 
-    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
-    End Function
-
     ''' <summary>Runs a click whose tool ends with a modal report box, answering the result-cell box with cell.</summary>
     Private Shared Sub ClickInto(btn As Button, cell As String)
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
-                                End Sub
         Excel.ApplicationClass.InputBoxHandler = Function(prompt As String, title As String, def As String) cell
-        closer.Start()
         Try
-            btn.PerformClick()
+            ClosingReports(AddressOf btn.PerformClick)
         Finally
-            closer.Stop()
             Excel.ApplicationClass.InputBoxHandler = Nothing
         End Try
     End Sub

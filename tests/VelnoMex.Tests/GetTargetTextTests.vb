@@ -12,32 +12,18 @@ Public Class GetTargetTextTests
         f = fixture
     End Sub
 
-    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
-    End Function
-
-    Private Shared Sub SetRange(frm As Object, box As String, rng As Excel.Range)
-        CallByName(Ctl(Of Object)(frm, box), "SetRange", CallType.Method, rng)
-    End Sub
-
     ''' <summary>Opens the form on its tab, lets set() fill it, clicks the tab's OK with the result range
     ''' answered B1 and any report box closed.</summary>
     Private Shared Sub RunTab(tab As Integer, ok As String, [set] As Action(Of Global.VelnoMex.GetTargetText_Form))
         Excel.ApplicationClass.InputBoxHandler = Function(p As String, t As String, d As String) "B1"
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
-                                End Sub
         Try
             Using frm As New Global.VelnoMex.GetTargetText_Form()
                 frm.Show()
                 Ctl(Of TabControl)(frm, "tabMain").SelectedIndex = tab
                 [set](frm)
-                closer.Start()
-                Ctl(Of Button)(frm, ok).PerformClick()
+                ClosingReports(Sub() Ctl(Of Button)(frm, ok).PerformClick())
             End Using
         Finally
-            closer.Stop()
             Excel.ApplicationClass.InputBoxHandler = Nothing
         End Try
     End Sub

@@ -12,10 +12,6 @@ Public Class MatchAdvTests
         f = fixture
     End Sub
 
-    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
-    End Function
-
     Private Shared Sub Raise(frm As Object, handler As String, e As EventArgs)
         frm.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {Nothing, e})
     End Sub

@@ -12,21 +12,6 @@ Public Class P002WsTests
         f = fixture
     End Sub
 
-    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
-    End Function
-
-    ''' <summary>Runs a click whose tool ends with a modal report box, closing the box as soon as it shows.</summary>
-    Private Shared Sub ClickClosingReports(btn As Button)
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
-                                End Sub
-        closer.Start()
-        btn.PerformClick()
-        closer.Stop()
-    End Sub
-
     <Fact>
     Public Sub WsSplitMakesOneSheetPerKey()
         Dim ws = f.NewSheet("name", "a", "a", "b")
@@ -38,7 +23,7 @@ Public Class P002WsTests
             frm.Show()
             Ctl(Of NumericUpDown)(frm, "nb1").Value = 1
             Ctl(Of ComboBox)(frm, "CmbFields").SelectedIndex = 0
-            ClickClosingReports(Ctl(Of Button)(frm, "Button1"))
+            ClosingReports(Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
         End Using
         Dim a As Excel.Worksheet = wb.Worksheets("a"), b As Excel.Worksheet = wb.Worksheets("b")
         Dim texts = Function(sh As Excel.Worksheet, addrs As String()) addrs.Select(Function(x) CStr(sh.Range(x).Value) & "").ToArray()
@@ -56,7 +41,7 @@ Public Class P002WsTests
         Using frm As New Global.VelnoMex.MultiReplace_Form()
             frm.Show()
             Ctl(Of TextBox)(frm, "tbWbWsName").Text = "[" & CType(rules.Parent, Excel.Workbook).Name & "]" & rules.Name
-            ClickClosingReports(Ctl(Of Button)(frm, "btnOk"))
+            ClosingReports(Sub() Ctl(Of Button)(frm, "btnOk").PerformClick())
         End Using
         Assert.Equal({"a dog", "cow"}, {CStr(ws.Range("A1").Value), CStr(ws.Range("A2").Value)})
         Assert.Equal("cat", CStr(rules.Range("A7").Value))

@@ -13,14 +13,6 @@ Public Class Part002Tests
     End Sub
 
     ''' <summary>A control (Friend WithEvents) of a form.</summary>
-    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
-    End Function
-
-    Private Shared Sub SetRange(frm As Object, box As String, rng As Excel.Range)
-        CallByName(Ctl(Of Object)(frm, box), "SetRange", CallType.Method, rng)
-    End Sub
-
     <Fact>
     Public Sub BankIDHidePartMasksTheMiddle()
         Dim ws = f.NewSheet("11010519491231002X", "1234")

@@ -12,14 +12,6 @@ Public Class Part002bTests
         f = fixture
     End Sub
 
-    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
-    End Function
-
-    Private Shared Sub SetRange(frm As Object, box As String, rng As Excel.Range)
-        CallByName(Ctl(Of Object)(frm, box), "SetRange", CallType.Method, rng)
-    End Sub
-
     <Fact>
     Public Sub MatchOneColWritesTheMatchedValues()
         Dim ws = f.NewSheet("b", "x", "a")

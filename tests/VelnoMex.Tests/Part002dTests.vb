@@ -12,28 +12,6 @@ Public Class Part002dTests
         f = fixture
     End Sub
 
-    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
-    End Function
-
-    Private Shared Sub SetRange(frm As Object, box As String, rng As Excel.Range)
-        CallByName(Ctl(Of Object)(frm, box), "SetRange", CallType.Method, rng)
-    End Sub
-
-    ''' <summary>Runs an action whose tool ends with a modal report box, closing the box as soon as it shows.</summary>
-    Private Shared Sub ClosingReports(act As Action)
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
-                                End Sub
-        closer.Start()
-        Try
-            act()
-        Finally
-            closer.Stop()
-        End Try
-    End Sub
-
     ''' <summary>Each tab's OK runs its own transform over its range (tab 6: the sheet's text boxes).</summary>
     <Theory>
     <InlineData(0, "a cat", "a dog")>

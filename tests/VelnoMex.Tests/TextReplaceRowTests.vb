@@ -12,10 +12,6 @@ Public Class TextReplaceRowTests
         f = fixture
     End Sub
 
-    Private Shared Function Ctl(Of T)(frm As Object, name As String) As T
-        Return CType(frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), T)
-    End Function
-
     ''' <summary>With a replacement range, each row's match is replaced by the text on its own row.</summary>
     <Fact>
     Public Sub RegexTabTakesEachRowsReplacementFromTheRange()
@@ -26,18 +22,9 @@ Public Class TextReplaceRowTests
             Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 5
             Ctl(Of TextBox)(frm, "tbRE").Text = "\d"
             Ctl(Of ComboBox)(frm, "cmbArea1").SelectedIndex = 1
-            CallByName(Ctl(Of Object)(frm, "tbRngFindRE"), "SetRange", CallType.Method, ws.Range("A1:A2"))
-            CallByName(Ctl(Of Object)(frm, "tbRngReplaceRE"), "SetRange", CallType.Method, ws.Range("B1:B2"))
-            Dim closer As New Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
-                                    End Sub
-            closer.Start()
-            Try
-                Ctl(Of Button)(frm, "btnOkRE").PerformClick()
-            Finally
-                closer.Stop()
-            End Try
+            SetRange(frm, "tbRngFindRE", ws.Range("A1:A2"))
+            SetRange(frm, "tbRngReplaceRE", ws.Range("B1:B2"))
+            ClosingReports(Sub() Ctl(Of Button)(frm, "btnOkRE").PerformClick())
         End Using
         Assert.Equal("aX", CStr(ws.Range("A1").Value))
         Assert.Equal("bY", CStr(ws.Range("A2").Value))
