@@ -111,6 +111,9 @@ Public Class InvoiceHotKeyTests
             HotKeyManager.SetEnable(HighLightArea.FunName, False)
             HotKeyManager.SetEnable(PasteNumFmt.FunName, False)
             HotKeyManager.StopWatch()
+            ' Under Mono the window that failed in Show leaves messages queued that end the next modal loop;
+            ' they are handled here, before the next test opens a dialog.
+            Application.DoEvents()
         End Try
     End Sub
 
