@@ -68,7 +68,7 @@ Public Class VipGolden
                 Return False
             End If
             If ss.IndexOf("异常信息：") > 0 Then
-                rlt = ss.Substring(ss.IndexOf("异常信息：") + 1)
+                rlt = ss.Substring(ss.IndexOf("异常信息：") + "异常信息：".Length)
                 Return False
             Else
                 rlt = ss

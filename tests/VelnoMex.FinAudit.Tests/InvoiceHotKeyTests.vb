@@ -42,6 +42,10 @@ Public Class InvoiceHotKeyTests
                 NewMem.UserGoldPanel.Balance = 0
                 AnsweringYes(Sub() Click(f, "BtnOK"))
                 Assert.Equal(1, wb.Worksheets.Count)
+                ' Refused by the billing server itself, the reason it gives is what the form shows.
+                Dim reason = ""
+                Assert.False(VipGolden.GetAppCodeAndCost_VATInvoice(0, 0.06, 1, reason))
+                Assert.Equal("财富值不足", reason)
                 ' Paid by the test: charged 0.06, the OCR service reads the invoice into a new sheet.
                 NewMem.UserGoldPanel.Balance = 1
                 AnsweringYes(Sub()
