@@ -11,14 +11,14 @@ Imports VelnoMex.Component
 Public Class AcctNumDiff_Form
     Inherits VelnoMex.Component.MyForm
 
-    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择科目和金额两列", .Title = "在Excel中选取"}
-    Friend WithEvents Textbox_rng2 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 85), .Size = New Size(212, 26), .Prompt = "选择科目和金额两列", .Title = "在Excel中选取"}
-    Friend WithEvents TextBox_Diff As New TextBox With {.Location = New Point(100, 125), .Size = New Size(80, 26), .Text = "0"}
-    Friend WithEvents Button1 As New Button With {.Location = New Point(13, 165), .Size = New Size(116, 41), .Text = "确定"}
-    Friend WithEvents Button2 As New Button With {.Location = New Point(173, 165), .Size = New Size(116, 41), .Text = "退出"}
+    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Name = "Textbox_rng1", .Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择科目和金额两列", .Title = "在Excel中选取"}
+    Friend WithEvents Textbox_rng2 As New VelnoMex.Component.Textbox_rng With {.Name = "Textbox_rng2", .Location = New Point(20, 85), .Size = New Size(212, 26), .Prompt = "选择科目和金额两列", .Title = "在Excel中选取"}
+    Friend WithEvents TextBox_Diff As New TextBox With {.Name = "TextBox_Diff", .Location = New Point(100, 125), .Size = New Size(80, 26), .Text = "0"}
+    Friend WithEvents Button1 As New Button With {.Name = "Button1", .Location = New Point(13, 165), .Size = New Size(116, 41), .Text = "确定"}
+    Friend WithEvents Button2 As New Button With {.Name = "Button2", .Location = New Point(173, 165), .Size = New Size(116, 41), .Text = "退出"}
 
     Public Sub New()
-        Text = "科目金额差异"
+        Name = "AcctNumDiff_Form" : Text = "科目金额差异"
         ClientSize = New Size(310, 220)
         Controls.AddRange({New Label With {.Text = "区域一（科目、金额）：", .Location = New Point(13, 10), .AutoSize = True}, Textbox_rng1,
                            New Label With {.Text = "区域二（科目、金额）：", .Location = New Point(13, 65), .AutoSize = True}, Textbox_rng2,

@@ -10,13 +10,13 @@ Imports VelnoMex.Component
 Public Class ColsSum_Form
     Inherits VelnoMex.Component.MyForm
 
-    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
-    Friend WithEvents CheckBox1 As New CheckBox With {.Location = New Point(20, 70), .AutoSize = True, .Text = "写入数值（不写公式）"}
-    Friend WithEvents Button1 As New Button With {.Location = New Point(13, 110), .Size = New Size(116, 41), .Text = "确定"}
-    Friend WithEvents Button2 As New Button With {.Location = New Point(173, 110), .Size = New Size(116, 41), .Text = "退出"}
+    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Name = "Textbox_rng1", .Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
+    Friend WithEvents CheckBox1 As New CheckBox With {.Name = "CheckBox1", .Location = New Point(20, 70), .AutoSize = True, .Text = "写入数值（不写公式）"}
+    Friend WithEvents Button1 As New Button With {.Name = "Button1", .Location = New Point(13, 110), .Size = New Size(116, 41), .Text = "确定"}
+    Friend WithEvents Button2 As New Button With {.Name = "Button2", .Location = New Point(173, 110), .Size = New Size(116, 41), .Text = "退出"}
 
     Public Sub New()
-        Text = "多列求和"
+        Name = "ColsSum_Form" : Text = "多列求和"
         ClientSize = New Size(310, 170)
         Controls.AddRange({New Label With {.Text = "求和区域：", .Location = New Point(13, 10), .AutoSize = True}, Textbox_rng1, CheckBox1, Button1, Button2})
     End Sub

@@ -12,13 +12,13 @@ Public Class FinMoneySplit_Form
 
     Public Shared ReadOnly Heads() As String = {"亿", "仟", "佰", "拾", "万", "仟", "佰", "拾", "元", "角", "分"}
 
-    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
-    Friend WithEvents CheckBox1 As New CheckBox With {.Location = New Point(20, 70), .AutoSize = True, .Text = "首位数字前加￥"}
-    Friend WithEvents Button1 As New Button With {.Location = New Point(13, 110), .Size = New Size(116, 41), .Text = "确定"}
-    Friend WithEvents Button2 As New Button With {.Location = New Point(173, 110), .Size = New Size(116, 41), .Text = "退出"}
+    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Name = "Textbox_rng1", .Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
+    Friend WithEvents CheckBox1 As New CheckBox With {.Name = "CheckBox1", .Location = New Point(20, 70), .AutoSize = True, .Text = "首位数字前加￥"}
+    Friend WithEvents Button1 As New Button With {.Name = "Button1", .Location = New Point(13, 110), .Size = New Size(116, 41), .Text = "确定"}
+    Friend WithEvents Button2 As New Button With {.Name = "Button2", .Location = New Point(173, 110), .Size = New Size(116, 41), .Text = "退出"}
 
     Public Sub New()
-        Text = "金额分列"
+        Name = "FinMoneySplit_Form" : Text = "金额分列"
         ClientSize = New Size(310, 170)
         Controls.AddRange({New Label With {.Text = "金额区域（单列）：", .Location = New Point(13, 10), .AutoSize = True}, Textbox_rng1, CheckBox1, Button1, Button2})
     End Sub

@@ -10,15 +10,15 @@ Imports VelnoMex.Component
 Public Class Fin_AnJie
     Inherits VelnoMex.Component.MyForm
 
-    Friend WithEvents TextBox_Money As New TextBox With {.Location = New Point(120, 15), .Size = New Size(120, 26), .Text = "1000000"}
-    Friend WithEvents TextBox_Rate As New TextBox With {.Location = New Point(120, 50), .Size = New Size(120, 26), .Text = "4.9"}
-    Friend WithEvents TextBox_Years As New TextBox With {.Location = New Point(120, 85), .Size = New Size(120, 26), .Text = "30"}
-    Friend WithEvents CheckBox1 As New CheckBox With {.Location = New Point(20, 120), .AutoSize = True, .Text = "等额本金（不选为等额本息）"}
-    Friend WithEvents Button1 As New Button With {.Location = New Point(13, 155), .Size = New Size(116, 41), .Text = "确定"}
-    Friend WithEvents Button2 As New Button With {.Location = New Point(173, 155), .Size = New Size(116, 41), .Text = "退出"}
+    Friend WithEvents TextBox_Money As New TextBox With {.Name = "TextBox_Money", .Location = New Point(120, 15), .Size = New Size(120, 26), .Text = "1000000"}
+    Friend WithEvents TextBox_Rate As New TextBox With {.Name = "TextBox_Rate", .Location = New Point(120, 50), .Size = New Size(120, 26), .Text = "4.9"}
+    Friend WithEvents TextBox_Years As New TextBox With {.Name = "TextBox_Years", .Location = New Point(120, 85), .Size = New Size(120, 26), .Text = "30"}
+    Friend WithEvents CheckBox1 As New CheckBox With {.Name = "CheckBox1", .Location = New Point(20, 120), .AutoSize = True, .Text = "等额本金（不选为等额本息）"}
+    Friend WithEvents Button1 As New Button With {.Name = "Button1", .Location = New Point(13, 155), .Size = New Size(116, 41), .Text = "确定"}
+    Friend WithEvents Button2 As New Button With {.Name = "Button2", .Location = New Point(173, 155), .Size = New Size(116, 41), .Text = "退出"}
 
     Public Sub New()
-        Text = "按揭计算"
+        Name = "Fin_AnJie" : Text = "按揭计算"
         ClientSize = New Size(310, 210)
         Controls.AddRange({New Label With {.Text = "贷款总额(元)：", .Location = New Point(13, 18), .AutoSize = True}, TextBox_Money,
                            New Label With {.Text = "年利率(%)：", .Location = New Point(13, 53), .AutoSize = True}, TextBox_Rate,

@@ -10,13 +10,13 @@ Imports VelnoMex.Component
 Public Class Fin_ChaZhi_Form
     Inherits VelnoMex.Component.MyForm
 
-    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择被减数区域", .Title = "在Excel中选取"}
-    Friend WithEvents Textbox_rng2 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 85), .Size = New Size(212, 26), .Prompt = "选择减数区域", .Title = "在Excel中选取"}
-    Friend WithEvents Button1 As New Button With {.Location = New Point(13, 130), .Size = New Size(116, 41), .Text = "确定"}
-    Friend WithEvents Button2 As New Button With {.Location = New Point(173, 130), .Size = New Size(116, 41), .Text = "退出"}
+    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Name = "Textbox_rng1", .Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择被减数区域", .Title = "在Excel中选取"}
+    Friend WithEvents Textbox_rng2 As New VelnoMex.Component.Textbox_rng With {.Name = "Textbox_rng2", .Location = New Point(20, 85), .Size = New Size(212, 26), .Prompt = "选择减数区域", .Title = "在Excel中选取"}
+    Friend WithEvents Button1 As New Button With {.Name = "Button1", .Location = New Point(13, 130), .Size = New Size(116, 41), .Text = "确定"}
+    Friend WithEvents Button2 As New Button With {.Name = "Button2", .Location = New Point(173, 130), .Size = New Size(116, 41), .Text = "退出"}
 
     Public Sub New()
-        Text = "差值计算"
+        Name = "Fin_ChaZhi_Form" : Text = "差值计算"
         ClientSize = New Size(310, 190)
         Controls.AddRange({New Label With {.Text = "被减数区域：", .Location = New Point(13, 10), .AutoSize = True}, Textbox_rng1,
                            New Label With {.Text = "减数区域：", .Location = New Point(13, 65), .AutoSize = True}, Textbox_rng2, Button1, Button2})

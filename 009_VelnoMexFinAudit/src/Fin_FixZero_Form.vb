@@ -10,14 +10,14 @@ Imports VelnoMex.Constant
 Public Class Fin_FixZero_Form
     Inherits VelnoMex.Component.MyForm
 
-    Friend WithEvents rng01 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
-    Friend WithEvents CB_Right As New CheckBox With {.Location = New Point(20, 70), .AutoSize = True, .Text = "后面补0（不选为前面补0）"}
-    Friend WithEvents NUD_Len As New NumericUpDown With {.Location = New Point(100, 100), .Size = New Size(80, 26), .Minimum = 1, .Maximum = 255, .Value = 6}
-    Friend WithEvents B_ENT As New Button With {.Location = New Point(13, 140), .Size = New Size(116, 41), .Text = "确定"}
-    Friend WithEvents B_ESC As New Button With {.Location = New Point(173, 140), .Size = New Size(116, 41), .Text = "退出"}
+    Friend WithEvents rng01 As New VelnoMex.Component.Textbox_rng With {.Name = "rng01", .Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
+    Friend WithEvents CB_Right As New CheckBox With {.Name = "CB_Right", .Location = New Point(20, 70), .AutoSize = True, .Text = "后面补0（不选为前面补0）"}
+    Friend WithEvents NUD_Len As New NumericUpDown With {.Name = "NUD_Len", .Location = New Point(100, 100), .Size = New Size(80, 26), .Minimum = 1, .Maximum = 255, .Value = 6}
+    Friend WithEvents B_ENT As New Button With {.Name = "B_ENT", .Location = New Point(13, 140), .Size = New Size(116, 41), .Text = "确定"}
+    Friend WithEvents B_ESC As New Button With {.Name = "B_ESC", .Location = New Point(173, 140), .Size = New Size(116, 41), .Text = "退出"}
 
     Public Sub New()
-        Text = "补齐前、后导0"
+        Name = "Fin_FixZero_Form" : Text = "补齐前、后导0"
         ClientSize = New Size(310, 200)
         Controls.AddRange({New Label With {.Text = "区域：", .Location = New Point(13, 10), .AutoSize = True}, rng01, CB_Right,
                            New Label With {.Text = "总长度：", .Location = New Point(20, 103), .AutoSize = True}, NUD_Len, B_ENT, B_ESC})

@@ -9,13 +9,13 @@ Imports VelnoMex.Component
 Public Class Fin_MoneyToNum_Form
     Inherits VelnoMex.Component.MyForm
 
-    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
-    Friend WithEvents PictureBox1 As New PictureBox With {.Location = New Point(306, 13), .Size = New Size(226, 195), .BackColor = Color.White, .Image = My.Resources.Samples.MoneyToNum}
-    Friend WithEvents Button1 As New Button With {.Location = New Point(13, 146), .Size = New Size(116, 41), .Text = "确定"}
-    Friend WithEvents Button2 As New Button With {.Location = New Point(173, 146), .Size = New Size(116, 41), .Text = "退出"}
+    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Name = "Textbox_rng1", .Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
+    Friend WithEvents PictureBox1 As New PictureBox With {.Name = "PictureBox1", .Location = New Point(306, 13), .Size = New Size(226, 195), .BackColor = Color.White, .Image = My.Resources.Samples.MoneyToNum}
+    Friend WithEvents Button1 As New Button With {.Name = "Button1", .Location = New Point(13, 146), .Size = New Size(116, 41), .Text = "确定"}
+    Friend WithEvents Button2 As New Button With {.Name = "Button2", .Location = New Point(173, 146), .Size = New Size(116, 41), .Text = "退出"}
 
     Public Sub New()
-        Text = "大写金额转数字"
+        Name = "Fin_MoneyToNum_Form" : Text = "大写金额转数字"
         ClientSize = New Size(550, 221)
         Controls.AddRange({New Label With {.Text = "区域：", .Location = New Point(13, 10), .AutoSize = True}, Textbox_rng1, PictureBox1, Button1, Button2})
     End Sub

@@ -12,14 +12,14 @@ Public Class Fin_NumberNeg_Form
 
     Public Shared ReadOnly NegParts() As String = {"-{0}", "[Red]-{0}", "({0})", "[Red]({0})", "▲{0}"}
 
-    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
-    Friend WithEvents ListBox1 As New ListBox With {.Location = New Point(20, 65), .Size = New Size(212, 100)}
-    Friend WithEvents NUD_Dec As New NumericUpDown With {.Location = New Point(100, 175), .Size = New Size(60, 26), .Minimum = 0, .Maximum = 10, .Value = 2}
-    Friend WithEvents Button1 As New Button With {.Location = New Point(13, 215), .Size = New Size(116, 41), .Text = "确定"}
-    Friend WithEvents Button2 As New Button With {.Location = New Point(173, 215), .Size = New Size(116, 41), .Text = "退出"}
+    Friend WithEvents Textbox_rng1 As New VelnoMex.Component.Textbox_rng With {.Name = "Textbox_rng1", .Location = New Point(20, 30), .Size = New Size(212, 26), .Prompt = "选择单元格", .Title = "在Excel中选取"}
+    Friend WithEvents ListBox1 As New ListBox With {.Name = "ListBox1", .Location = New Point(20, 65), .Size = New Size(212, 100)}
+    Friend WithEvents NUD_Dec As New NumericUpDown With {.Name = "NUD_Dec", .Location = New Point(100, 175), .Size = New Size(60, 26), .Minimum = 0, .Maximum = 10, .Value = 2}
+    Friend WithEvents Button1 As New Button With {.Name = "Button1", .Location = New Point(13, 215), .Size = New Size(116, 41), .Text = "确定"}
+    Friend WithEvents Button2 As New Button With {.Name = "Button2", .Location = New Point(173, 215), .Size = New Size(116, 41), .Text = "退出"}
 
     Public Sub New()
-        Text = "负数格式"
+        Name = "Fin_NumberNeg_Form" : Text = "负数格式"
         ClientSize = New Size(310, 270)
         ListBox1.Items.AddRange({"-1,234.10", "-1,234.10（红色）", "(1,234.10)", "(1,234.10)（红色）", "▲1,234.10"})
         ListBox1.SelectedIndex = 1

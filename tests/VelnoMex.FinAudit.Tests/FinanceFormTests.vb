@@ -132,40 +132,33 @@ Public Class FinanceFormTests
         Sel(ws.Range("B1:C2"))
         Using f As New ColsSum_Form
             f.Show()
-            SetBox(f, ws.Range("B1:C2"))
             Ctl(Of CheckBox)(f, "CheckBox1").Checked = False
             Click(f, "Button1")
         End Using
         Assert.Equal("=SUM(B1:B2)", CStr(ws.Range("B3").Formula))
         Assert.Equal(30.0, CDbl(ws.Range("C3").Value))
         Assert.Equal("合计", ws.Range("A3").Value)
-
-        Sel(ws.Range("B1:C2"))
-        AnswerInputBox("E1")
-        Using f As New Fin_ChaZhi_Form
-            f.Show()
-            SetBox(f, ws.Range("B1:C2"))
-            Ctl(Of VelnoMex.Component.Textbox_rng)(f, "Textbox_rng2").SetRange(ws.Range("C1:D2"))
-            Click(f, "Button1")
-        End Using
-        Assert.Equal(-9.0, CDbl(ws.Range("E1").Value))
-        Assert.Equal(20.0, CDbl(ws.Range("F2").Value))
-    End Sub
-
-    <Fact>
-    Public Sub ZeroPadding()
-        Dim ws = NewSheet()
+        ' The next form acts on its own selection, not the last one's.
         ws.Range("H1:H2").Value = New Object(,) {{"123"}, {"45"}}
         Sel(ws.Range("H1:H2"))
         Using f As New Fin_FixZero_Form
             f.Show()
-            SetBox(f, ws.Range("H1:H2"))
             Ctl(Of NumericUpDown)(f, "NUD_Len").Value = 5
             Ctl(Of CheckBox)(f, "CB_Right").Checked = False
             Click(f, "B_ENT")
         End Using
         Assert.Equal("00123", CStr(ws.Range("H1").Value))
         Assert.Equal("00045", CStr(ws.Range("H2").Value))
+
+        Sel(ws.Range("B1:C2"))
+        AnswerInputBox("E1")
+        Using f As New Fin_ChaZhi_Form
+            f.Show()
+            Ctl(Of VelnoMex.Component.Textbox_rng)(f, "Textbox_rng2").SetRange(ws.Range("C1:D2"))
+            Click(f, "Button1")
+        End Using
+        Assert.Equal(-9.0, CDbl(ws.Range("E1").Value))
+        Assert.Equal(20.0, CDbl(ws.Range("F2").Value))
     End Sub
 
     <Fact>
