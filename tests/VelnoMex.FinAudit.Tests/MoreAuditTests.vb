@@ -4,15 +4,16 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Public Class MoreAuditTests
 
     <Fact>
-    Public Sub KeepFiltersDropLettersDigitsOrChinese()
+    Public Sub KeepFiltersDoWhatTheirLabelsSay()
         Dim ws = NewSheet()
         Dim ids = {"btn_letter_clear", "btn_num_del", "btn_notnum_del", "btn_chinese_del", "btn_notchinese_del"}
-        Dim kept = {"-1.5中文", "ab中文", "-1.5", "ab-1.5", "中文"}
+        Dim kept As New Dictionary(Of String, String) From {{"清除字母", "-1.5中文"}, {"清除数值", "ab中文"}, {"保留数值", "-1.5"}, {"清除中文", "ab-1.5"}, {"保留中文", "中文"}}
+        Dim ui = XDocument.Parse(VelnoMex.FinAudit.Main.GetCustomUI())
         For i = 0 To ids.Length - 1
             ws.Cells(i + 1, 1).Value = "ab-1.5中文"
             Sel(ws.Cells(i + 1, 1))
             Audit(ids(i))
-            Assert.Equal(kept(i), CStr(ws.Cells(i + 1, 1).Value))
+            Assert.Equal(kept(ui.Descendants().Single(Function(x) CStr(x.Attribute("id")) = ids(i)).Attribute("label").Value), CStr(ws.Cells(i + 1, 1).Value))
         Next
     End Sub
 
