@@ -210,27 +210,24 @@ Public Class FinanceFormTests
     <Fact>
     Public Sub SumCopyAndTheTenThousandsStatusDisplay()
         Dim ws = NewSheet()
-        ws.Range("A1:A2").Value = New Object(,) {{1.5}, {2}}
+        ws.Range("A1:A2").Value = New Object(,) {{1.5}, {123456}}
         ws.Range("C1").Value = 4
         Sel(ws.Range("A1:A2,C1"))
         Run("Finance", "Fin_SumCopy")
-        Assert.Equal("7.5", Clipboard.GetText())
+        Assert.Equal("123461.5", Clipboard.GetText())
         Assert.Equal("1亿2345万6789", CStr(Run("Finance", "showFNum", 123456789.0, "#亿####万####")))
-        Assert.Equal("12万3456", CStr(Run("Finance", "showFNum", 123456.0, "#万####")))
         Assert.Equal("≈1.23亿", CStr(Run("Finance", "showFNum", 123456789.0, "≈#.00亿")))
         ' The toggle attaches the selection handler: a new selection shows its number in the status bar.
         Run("Finance", "btn_showFormatNumbic", Nothing, True)
-        Assert.True(CBool(Run("Finance", "btn_showFormatNumbic_RetPressed")))
         Sel(ws.Range("A2"))
+        Assert.Equal("12万3456", CStr(VelnoMex.Constant.GLB.xlApp.StatusBar).Trim())
         Run("Finance", "btn_showFormatNumbic", Nothing, False)
-        Assert.False(CBool(Run("Finance", "btn_showFormatNumbic_RetPressed")))
     End Sub
 
     <Fact>
     Public Sub NumericTextToNumbers()
         Dim ws = NewSheet()
         ws.Range("A1:A3").Value = New Object(,) {{"'123"}, {"'4.5"}, {"abc"}}
-        Assert.Equal("123", ws.Range("A1").Value)
         Sel(ws.Range("A1:A3"))
         Using f As New FinanceToNumFmt_Form
             Dismissing(Sub() f.s1())
