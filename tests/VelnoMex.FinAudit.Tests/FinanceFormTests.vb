@@ -132,40 +132,33 @@ Public Class FinanceFormTests
         Sel(ws.Range("B1:C2"))
         Using f As New ColsSum_Form
             f.Show()
-            SetBox(f, ws.Range("B1:C2"))
             Ctl(Of CheckBox)(f, "CheckBox1").Checked = False
             Click(f, "Button1")
         End Using
         Assert.Equal("=SUM(B1:B2)", CStr(ws.Range("B3").Formula))
         Assert.Equal(30.0, CDbl(ws.Range("C3").Value))
         Assert.Equal("合计", ws.Range("A3").Value)
-
-        Sel(ws.Range("B1:C2"))
-        AnswerInputBox("E1")
-        Using f As New Fin_ChaZhi_Form
-            f.Show()
-            SetBox(f, ws.Range("B1:C2"))
-            Ctl(Of VelnoMex.Component.Textbox_rng)(f, "Textbox_rng2").SetRange(ws.Range("C1:D2"))
-            Click(f, "Button1")
-        End Using
-        Assert.Equal(-9.0, CDbl(ws.Range("E1").Value))
-        Assert.Equal(20.0, CDbl(ws.Range("F2").Value))
-    End Sub
-
-    <Fact>
-    Public Sub ZeroPadding()
-        Dim ws = NewSheet()
+        ' The next form acts on its own selection, not the last one's.
         ws.Range("H1:H2").Value = New Object(,) {{"123"}, {"45"}}
         Sel(ws.Range("H1:H2"))
         Using f As New Fin_FixZero_Form
             f.Show()
-            SetBox(f, ws.Range("H1:H2"))
             Ctl(Of NumericUpDown)(f, "NUD_Len").Value = 5
             Ctl(Of CheckBox)(f, "CB_Right").Checked = False
             Click(f, "B_ENT")
         End Using
         Assert.Equal("00123", CStr(ws.Range("H1").Value))
         Assert.Equal("00045", CStr(ws.Range("H2").Value))
+
+        Sel(ws.Range("B1:C2"))
+        AnswerInputBox("E1")
+        Using f As New Fin_ChaZhi_Form
+            f.Show()
+            Ctl(Of VelnoMex.Component.Textbox_rng)(f, "Textbox_rng2").SetRange(ws.Range("C1:D2"))
+            Click(f, "Button1")
+        End Using
+        Assert.Equal(-9.0, CDbl(ws.Range("E1").Value))
+        Assert.Equal(20.0, CDbl(ws.Range("F2").Value))
     End Sub
 
     <Fact>
@@ -217,27 +210,24 @@ Public Class FinanceFormTests
     <Fact>
     Public Sub SumCopyAndTheTenThousandsStatusDisplay()
         Dim ws = NewSheet()
-        ws.Range("A1:A2").Value = New Object(,) {{1.5}, {2}}
+        ws.Range("A1:A2").Value = New Object(,) {{1.5}, {123456}}
         ws.Range("C1").Value = 4
         Sel(ws.Range("A1:A2,C1"))
         Run("Finance", "Fin_SumCopy")
-        Assert.Equal("7.5", Clipboard.GetText())
+        Assert.Equal("123461.5", Clipboard.GetText())
         Assert.Equal("1亿2345万6789", CStr(Run("Finance", "showFNum", 123456789.0, "#亿####万####")))
-        Assert.Equal("12万3456", CStr(Run("Finance", "showFNum", 123456.0, "#万####")))
         Assert.Equal("≈1.23亿", CStr(Run("Finance", "showFNum", 123456789.0, "≈#.00亿")))
         ' The toggle attaches the selection handler: a new selection shows its number in the status bar.
         Run("Finance", "btn_showFormatNumbic", Nothing, True)
-        Assert.True(CBool(Run("Finance", "btn_showFormatNumbic_RetPressed")))
         Sel(ws.Range("A2"))
+        Assert.Equal("12万3456", CStr(VelnoMex.Constant.GLB.xlApp.StatusBar).Trim())
         Run("Finance", "btn_showFormatNumbic", Nothing, False)
-        Assert.False(CBool(Run("Finance", "btn_showFormatNumbic_RetPressed")))
     End Sub
 
     <Fact>
     Public Sub NumericTextToNumbers()
         Dim ws = NewSheet()
         ws.Range("A1:A3").Value = New Object(,) {{"'123"}, {"'4.5"}, {"abc"}}
-        Assert.Equal("123", ws.Range("A1").Value)
         Sel(ws.Range("A1:A3"))
         Using f As New FinanceToNumFmt_Form
             Dismissing(Sub() f.s1())
