@@ -211,7 +211,7 @@ Partial Public Class UDF
     End Function
 
     ''' <summary>
-    ''' Two-byte characters in the machine's ANSI code page give a four-digit code: 160 is
+    ''' Two-byte characters in GB2312 (code page 936) give a four-digit code: 160 is
     ''' subtracted from each byte. Bytes 0xB0 and 0xA1 give 16 and 1, shown as "1601". Single-byte
     ''' characters are skipped. Output is "char code " pairs.
     ''' </summary>
@@ -220,7 +220,7 @@ Partial Public Class UDF
         Dim rlt As String = String.Empty
         For i As Integer = 0 To chinese.Length - 1
             Dim ch As String = chinese.Substring(i, 1)
-            Dim bytes As Byte() = System.Text.Encoding.Default.GetBytes(ch)
+            Dim bytes As Byte() = System.Text.Encoding.GetEncoding(936).GetBytes(ch)
             If bytes.Length = 2 Then
                 Dim areaCode As Integer = bytes(0) - 160
                 Dim posCode As Integer = bytes(1) - 160
@@ -241,7 +241,7 @@ Partial Public Class UDF
         Dim posCode As String = coding.Substring(2, 2)
         bytes(0) = CByte(Convert.ToInt16(areaCode) + 160)
         bytes(1) = CByte(Convert.ToInt16(posCode) + 160)
-        rlt = System.Text.Encoding.Default.GetString(bytes)
+        rlt = System.Text.Encoding.GetEncoding(936).GetString(bytes)
         Return rlt
     End Function
 

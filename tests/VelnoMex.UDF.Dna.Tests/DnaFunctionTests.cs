@@ -74,6 +74,7 @@ public class DnaFunctionTests
         Assert.Equal(12.5, Convert.ToDouble(Eval(ws, "=FF.ZhMoneyToNum(\"壹拾贰元伍角\")")));
         Assert.Equal("甲辰年正月初一", Eval(ws, "=FF.ZhLunarDate(\"2024-02-10\")"));
         Assert.Equal("zg", Eval(ws, "=FF.ZhPinYin(\"中国\",TRUE)"));
+        Assert.Equal("中 5448 国 2590 ", Eval(ws, "=FF.ZhCode(\"中国\")"));
         Assert.Equal(12.0, Convert.ToDouble(Eval(ws, "=FF.ZhBiHua(\"中国\")")));
     }
 

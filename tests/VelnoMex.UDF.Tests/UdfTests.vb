@@ -71,6 +71,7 @@ Public Class UdfTests
         Assert.Equal(12.5, CDbl(udf.ZhMoneyToNum("壹拾贰元伍角")))
         Assert.Equal("甲辰年正月初一", udf.ZhLunarDate("2024-02-10"))
         Assert.Equal("zg", udf.PinYin("中国", True))
+        Assert.Equal("中 5448 国 2590 ", udf.ZhCode("中国"))
     End Sub
 
     <Fact>

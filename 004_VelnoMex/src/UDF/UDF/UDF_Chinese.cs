@@ -441,7 +441,7 @@ namespace VelnoMex.UDF.UDF
             for (int i = 0; i < chinese.Length; i++)//循环统计字符  
             {
                 string tempStr = chinese.Substring(i, 1);
-                byte[] bytes = System.Text.Encoding.Default.GetBytes(tempStr);
+                byte[] bytes = System.Text.Encoding.GetEncoding(936).GetBytes(tempStr);
                 if (bytes.Length == 2)//双字节，即汉字  
                 {
                     int i1 = (short)(bytes[0] - 160);
