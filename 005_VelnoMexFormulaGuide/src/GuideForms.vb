@@ -128,7 +128,7 @@ Public Class Form_AutoFill : Inherits Parameter_Extract_Form
 End Class
 Public Class Form_Text_Regex : Inherits Parameter_Extract_Form
     Public Sub New()
-        MyBase.New("正则表达式", "=RegexRlt({文本},{表达式},{操作})", P("文本", "", ""), V("表达式", "带引号", ""), V("操作", "1提取 2替换 3判断 4拆分", "1"))
+        MyBase.New("正则表达式", "=RegexRlt({文本},{表达式},{操作})", P("文本", "", ""), V("表达式", "带引号", ""), V("操作", "1替换为空 2判断 3提取 4捕获组", "3"))
     End Sub
 End Class
 Public Class Form_ColsIndex : Inherits Parameter_Extract_Form
@@ -168,7 +168,7 @@ Public Class Form_Find2 : Inherits Parameter_Extract_Form
 End Class
 Public Class Form_Find3 : Inherits Parameter_Extract_Form
     Public Sub New()
-        MyBase.New("双条件查找", "=INDEX({结果列},MATCH(1,({条件列1}={条件1})*({条件列2}={条件2}),0))", P("结果列", "", "", True, True), P("条件列1", "", "", True, True), P("条件1", "", ""), P("条件列2", "", "", True, True), P("条件2", "", ""))
+        MyBase.New("双条件查找", "=SUMIFS({结果列},{条件列1},{条件1},{条件列2},{条件2})", P("结果列", "", "", True, True), P("条件列1", "", "", True, True), P("条件1", "", ""), P("条件列2", "", "", True, True), P("条件2", "", ""))
     End Sub
 End Class
 Public Class Form_Math_SumIf : Inherits Parameter_Extract_Form

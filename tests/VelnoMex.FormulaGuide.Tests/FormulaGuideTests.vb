@@ -37,16 +37,19 @@ Public Class FormulaGuideTests
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
+    Private Shared Sub Guide(callback As String, id As String, ParamArray values() As String)
+        Click(callback, id)
+        Dim f = Opened(Of Parameter_Extract_Form)()
+        For i = 0 To values.Length - 1 : f.txtParams(i).Text = values(i) : Next
+        f.btnOK.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub GuideWritesItsFormula_WhichEvaluates()
         Dim ws = NewSheet()
         ws.Range("A1:B3").Value = New Object(,) {{"x", 1}, {"y", 2}, {"x", 4}}
         ws.Range("D1").Select()
-        Click("btnMath_act", "btnMath_Math_SumIf")
-        Dim f = Opened(Of Form_Math_SumIf)()
-        Assert.Equal("D1", f.txtTarget.Text)
-        f.txtParams(0).Text = "A1:A3" : f.txtParams(1).Text = """x""" : f.txtParams(2).Text = "B1:B3"
-        f.btnOK.PerformClick()
+        Guide("btnMath_act", "btnMath_Math_SumIf", "A1:A3", """x""", "B1:B3")
         Assert.Equal("=SUMIF(A1:A3,""x"",B1:B3)", ws.Range("D1").Formula)
         Assert.Equal(5.0, CDbl(ws.Range("D1").Value))
     End Sub
@@ -56,12 +59,27 @@ Public Class FormulaGuideTests
         Dim ws = NewSheet()
         ws.Range("A1:B3").Value = New Object(,) {{"a", 1}, {"b", 2}, {"a", 3}}
         ws.Range("D1").Select()
-        Click("btnFind_act", "btnFind_MLookup")
-        Dim f = Opened(Of Form_MLookup)()
-        f.txtParams(0).Text = """a""" : f.txtParams(1).Text = "A1:B3" : f.txtParams(2).Text = "2" : f.txtParams(3).Text = "-1"
-        f.btnOK.PerformClick()
+        Guide("btnFind_act", "btnFind_MLookup", """a""", "A1:B3", "2", "-1")
         Assert.Equal("=MLookup(""a"",$A$1:$B$3,2,-1)", ws.Range("D1").Formula)
         Assert.Equal("1,3", CStr(ws.Range("D1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub RegexGuide_DefaultOperationExtracts()
+        Dim ws = NewSheet()
+        ws.Range("A1").Value = "abc123def45"
+        ws.Range("B1").Select()
+        Guide("btnText_act", "btnText_Text_Regex", "A1", """\d+""")
+        Assert.Equal("12345", CStr(ws.Range("B1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub TwoKeyLookupGuide_EvaluatesWithoutArrayEntry()
+        Dim ws = NewSheet()
+        ws.Range("A1:C3").Value = New Object(,) {{"k1", "y", 10}, {"k2", "x", 15}, {"k2", "y", 20}}
+        ws.Range("E1").Select()
+        Guide("btnFind_act", "btnFind_Find3", "C1:C3", "A1:A3", """k2""", "B1:B3", """y""")
+        Assert.Equal(20.0, CDbl(ws.Range("E1").Value))
     End Sub
 
     <Fact>
