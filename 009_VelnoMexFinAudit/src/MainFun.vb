@@ -372,7 +372,7 @@ Module MainFun
         End If
         ' Type 1 makes Excel accept only a number. The default is 2 decimal places.
         Dim fcnt = GLB.xlApp.InputBox("要保留小数位数", "真正的四舍五入", 2, Type:=1) '2位数字类
-        If fcnt Is Nothing Then Exit Sub
+        If fcnt Is Nothing OrElse TypeOf fcnt Is Boolean Then Exit Sub
         ' A negative entry is taken as positive. Example: -2 rounds to 2 places.
         Dim DecimalDigit As Integer = Math.Abs(Convert.ToInt32(fcnt))
 

@@ -91,7 +91,7 @@ Public Module EasyDeal
 
 
         Dim fcnt = GLB.xlApp.InputBox("要保留小数位数", "添加Round函数，四舍五入", 2, Type:=1) '2位数字类
-        If fcnt Is Nothing Then Exit Sub
+        If fcnt Is Nothing OrElse TypeOf fcnt Is Boolean Then Exit Sub
         Dim DecimalDigit As Integer = Math.Abs(Convert.ToInt32(fcnt))
 
         Dim arrayf As New UnUseExcelDatar

@@ -90,6 +90,9 @@ Public Class MoreAuditTests
         Dim ws = NewSheet()
         ws.Range("A1:A2").Value = New Object(,) {{2.345}, {"x"}}
         Sel(ws.Range("A1:A2"))
+        AnswerInputBox(Nothing)
+        Audit("btn_round_real")
+        Assert.Equal(2.345, CDbl(ws.Range("A1").Value), 9)
         AnswerInputBox("1")
         Audit("btn_round_real")
         Assert.Equal(2.3, CDbl(ws.Range("A1").Value), 9)

@@ -83,21 +83,26 @@ Public Class FormulaGuideTests
     End Sub
 
     <Fact>
-    Public Sub EasyDeal_IfErrorAndRoundAddedAndRemoved_FormulasToValues()
+    Public Sub EasyDeal_RoundAddedAndRemoved_IfErrorRemoved_FormulasToValues()
         Dim ws = NewSheet()
-        ws.Range("A1").Formula = "=1/0"
-        ws.Range("A2").Formula = "=IF(1,2,3)/4"
+        ws.Range("A1").Formula = "=IFERROR(2,"""")"
+        ws.Range("A2").Formula = "=A1*3.14159"
         ws.Range("A1:A2").Select()
-        Click("btnLg_act", "btnLg_AddIferror")
-        Assert.Equal("=IFERROR(1/0,"""")", ws.Range("A1").Formula)
-        Assert.Equal("", CStr(ws.Range("A1").Value))
+        ' Cancel (InputBox answers False) changes nothing.
+        Dim answer As String = Nothing
+        Excel.ApplicationClass.InputBoxHandler = Function(p, t, d) answer
+        Click("btnLg_act", "btnLg_AddRound")
+        Assert.Equal("=A1*3.14159", ws.Range("A2").Formula)
+        answer = "2"
+        Click("btnLg_act", "btnLg_AddRound")
+        Assert.Equal(6.28, CDbl(ws.Range("A2").Value))
+        Click("btnLg_act", "btnLg_DelRound")
+        Assert.Equal("=A1*3.14159", ws.Range("A2").Formula)
         Click("btnLg_act", "btnLg_DelIferror")
-        Assert.Equal("=1/0", ws.Range("A1").Formula)
-        Assert.Equal("=IF(1,2,3)/4", ws.Range("A2").Formula)
-        ws.Range("A2").Select()
+        Assert.Equal("=2", ws.Range("A1").Formula)
         Click("btnLg_act", "btnLg_FormulaDel")
         Assert.False(CBool(ws.Range("A2").HasFormula))
-        Assert.Equal(0.5, CDbl(ws.Range("A2").Value))
+        Assert.Equal(6.28318, CDbl(ws.Range("A2").Value))
     End Sub
 
     <Fact>
