@@ -167,11 +167,13 @@ Public Class AddIn3Tests
         f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", True)
         Dim type = ws.Range("C3").Validation.Type
         f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", False)
+        Dim taken = ws.Range("C3").Validation.Type
         Dim saved = IO.File.ReadAllText(store)
         IO.File.Delete(store)
         f.Run("VelnoMex.InputListService", "Initialize")
         Assert.Equal(CInt(Microsoft.Office.Interop.Excel.XlDVType.xlValidateList), type)
         Assert.Equal("C1:C3" & vbTab & "是,否", saved.Trim())
+        Assert.Equal(0, taken)
     End Sub
 
     <Fact>

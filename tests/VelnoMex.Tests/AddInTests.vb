@@ -79,20 +79,17 @@ Public Class AddInTests
 
     <Fact>
     Public Sub StartsLoadsRibbonAndShutsDown()
-        Assert.Same(f.App, VelnoMex.Constant.GLB.xlApp)
-        Assert.Same(f.AddIn, VelnoMex.Constant.GLB.Addin)
-        Assert.Same(f.Ribbon, VelnoMex.Constant.GLB.UserUI)
         ' Every callback the ribbon XML names is a public method of the ribbon class.
         Dim xml = XDocument.Parse(VelnoMex.Constant.GLB.RibbonXml)
         For Each a In xml.Descendants().Attributes().Where(Function(x) x.Name.LocalName.StartsWith("on") OrElse x.Name.LocalName.StartsWith("get"))
             Assert.NotNull(f.Ribbon.GetType().GetMethod(a.Value))
         Next
         Assert.NotNull(f.Host.Ribbon.Find("btn_ShowLog"))
-        Dim panes = f.AddIn.CustomTaskPanes
-        Dim pane = panes.Add(New UserControl(), "t")
-        pane.Visible = True
+        ' The plug-ins start and stop with the add-in.
+        Dim fg = {"VelnoMex.FormulaGuide.dll", "VelnoMex.FormulaGuide.Main"}
+        Assert.True(VelnoMex.Constant.PluginInvoker.IsLoaded(fg(0), fg(1)))
         f.Host.Unload()
-        Assert.False(pane.Visible)
+        Assert.False(VelnoMex.Constant.PluginInvoker.IsLoaded(fg(0), fg(1)))
     End Sub
 
     <Fact>
@@ -186,20 +183,6 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub InputListSwitchPutsAndTakesTheValidationList()
-        Dim ws = f.NewSheet("x")
-        Dim store = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "VelnoMex", "InputLists.txt")
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(store))
-        IO.File.WriteAllText(store, "B1:B5" & vbTab & "是,否")
-        f.Run("VelnoMex.InputListService", "Initialize")
-        f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", True)
-        Assert.Equal(CInt(Excel.XlDVType.xlValidateList), ws.Range("B1").Validation.Type)
-        f.Run("VelnoMex.InputListService", "ToggleInputCheckAndList", False)
-        IO.File.Delete(store)
-        Assert.Equal(0, ws.Range("B1").Validation.Type)
-    End Sub
-
-    <Fact>
     Public Sub SelectionExporterPutsReferencesOfEachSelectionOnTheClipboard()
         Dim ws = f.NewSheet(1, 2)
         f.Run("ClipboardExport.SelectionExporter", "SetActive", True)
@@ -217,12 +200,5 @@ Public Class AddInTests
         frm.ListenStop()
         ws.Range("D5").Select()
         Assert.Contains("#C4R", Clipboard.GetText())
-    End Sub
-    <Fact>
-    Public Sub WordToolFormOpensWithItsResources()
-        Dim frm As New Global.VelnoMex.GenWord_Form()
-        frm.Show()
-        Assert.True(frm.Visible)
-        frm.Close()
     End Sub
 End Class

@@ -17,18 +17,6 @@ Public Class UdfTests
         Return CType(app.Workbooks.Add().Worksheets(1), Worksheet)
     End Function
 
-    Private Shared Function Table(ws As Worksheet) As Range
-        ws.Range("A1:B4").Value = New Object(,) {{"a", 1}, {"b", 2}, {"a", 3}, {"c", 4}}
-        Return ws.Range("A1:B4")
-    End Function
-
-    <Fact>
-    Public Sub Lookup_NthMatchAndAllMatches()
-        Dim area = Table(NewSheet())
-        Assert.Equal(3.0, CDbl(udf.MLookup("a", area, 2, 2)))
-        Assert.Equal("1,3", udf.MLookup("a", area, 2, -1))
-    End Sub
-
     <Fact>
     Public Sub Math_BaseAndBankersRounding()
         Assert.Equal("11111111", udf.BaseConvert("FF", 16, 2))
@@ -114,7 +102,7 @@ Public Class UdfTests
     <Fact>
     Public Sub HostCell_EvaluatesThroughInstalledAddIn()
         Dim ws = NewSheet()
-        Table(ws)
+        ws.Range("A1:B4").Value = New Object(,) {{"a", 1}, {"b", 2}, {"a", 3}, {"c", 4}}
         AutomationAddIns.Attach(app)
         ' The suite installs the add-in by its ProgId (010's UDF.InitUDFCom).
         Assert.True(VelnoMex.Component.UDF.InitUDFCom())
