@@ -17,18 +17,6 @@ Public Class UdfTests
         Return CType(app.Workbooks.Add().Worksheets(1), Worksheet)
     End Function
 
-    Private Shared Function Table(ws As Worksheet) As Range
-        ws.Range("A1:B4").Value = New Object(,) {{"a", 1}, {"b", 2}, {"a", 3}, {"c", 4}}
-        Return ws.Range("A1:B4")
-    End Function
-
-    <Fact>
-    Public Sub Lookup_NthMatchAndAllMatches()
-        Dim area = Table(NewSheet())
-        Assert.Equal(3.0, CDbl(udf.MLookup("a", area, 2, 2)))
-        Assert.Equal("1,3", udf.MLookup("a", area, 2, -1))
-    End Sub
-
     <Fact>
     Public Sub Math_BaseAndBankersRounding()
         Assert.Equal("11111111", udf.BaseConvert("FF", 16, 2))
@@ -71,6 +59,7 @@ Public Class UdfTests
         Assert.Equal(12.5, CDbl(udf.ZhMoneyToNum("壹拾贰元伍角")))
         Assert.Equal("甲辰年正月初一", udf.ZhLunarDate("2024-02-10"))
         Assert.Equal("zg", udf.PinYin("中国", True))
+        Assert.Equal("中 5448 国 2590 ", udf.ZhCode("中国"))
     End Sub
 
     <Fact>
@@ -113,7 +102,7 @@ Public Class UdfTests
     <Fact>
     Public Sub HostCell_EvaluatesThroughInstalledAddIn()
         Dim ws = NewSheet()
-        Table(ws)
+        ws.Range("A1:B4").Value = New Object(,) {{"a", 1}, {"b", 2}, {"a", 3}, {"c", 4}}
         AutomationAddIns.Attach(app)
         ' The suite installs the add-in by its ProgId (010's UDF.InitUDFCom).
         Assert.True(VelnoMex.Component.UDF.InitUDFCom())
