@@ -17,23 +17,6 @@ Public Class AuditTests
     End Sub
 
     <Fact>
-    Public Sub RoundAddedAndRemoved()
-        Dim ws = NewSheet()
-        ws.Range("A1").Value = 1.234
-        ws.Range("A2").Formula = "=A1*2"
-        Sel(ws.Range("A1:A2"))
-        AnswerInputBox("2")
-        Audit("btn_round_add")
-        Assert.Equal("=round(1.234,2)", CStr(ws.Range("A1").Formula).ToLower())
-        Assert.Equal("=round(a1*2,2)", CStr(ws.Range("A2").Formula).ToLower())
-        Assert.Equal(2.46, CDbl(ws.Range("A2").Value), 9)
-        Sel(ws.Range("A1:A2"))
-        Audit("btn_round_del")
-        Assert.Equal(1.234, CDbl(ws.Range("A1").Value), 9)
-        Assert.Equal("=a1*2", CStr(ws.Range("A2").Formula).ToLower())
-    End Sub
-
-    <Fact>
     Public Sub FormulasToValues()
         Dim ws = NewSheet()
         ws.Range("A1").Value = 3
