@@ -476,7 +476,8 @@ Module FavManager
         Next
         root.AppendChild(element)
 
-        ' No error handling here: a missing folder or a locked file throws to the caller.
+        ' No error handling here: a locked file throws to the caller.
+        Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(GLB.AppPath, FAVORITE_SETTING_XML)))
         xmlDoc.Save(Path.Combine(GLB.AppPath, FAVORITE_SETTING_XML))
         Return True
     End Function

@@ -116,6 +116,7 @@ Public Class MailRecverHelper
         ' Seed an empty EmailTool/Items skeleton so the load and the node lookup below have
         ' something to find.
         If Not IO.File.Exists(IO.Path.Combine(GLB.AppPath, RECVER_XML)) Then
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.Combine(GLB.AppPath, RECVER_XML)))
             Dim doc0 As New XmlDocument()
             Dim eleRoot As XmlElement = doc0.CreateElement("EmailTool")
             doc0.AppendChild(eleRoot)

@@ -78,6 +78,7 @@ Public Class MailSenderHelper
 
         ' Writes an empty EmailTool/Items skeleton so the Items lookup below finds a node.
         If Not File.Exists(Path.Combine(GLB.AppPath, SENDER_XML)) Then
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(GLB.AppPath, SENDER_XML)))
             Dim tmpdoc As New XmlDocument
             Dim tmproot = tmpdoc.CreateElement("EmailTool")
             tmpdoc.AppendChild(tmproot)

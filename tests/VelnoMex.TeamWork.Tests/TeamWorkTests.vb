@@ -55,7 +55,8 @@ Module Env
         If server IsNot Nothing Then Return
         Environment.SetEnvironmentVariable("ALIYUN_OSS_ROOT", Path.Combine(Root, "oss"))
         GLB.AppPath = Path.Combine(Root, "addin")
-        Directory.CreateDirectory(Path.Combine(GLB.AppPath, "Config", "TeamworkConfig"))
+        ' Config as the build lays it (010 ships a file there), without TeamworkConfig.
+        Directory.CreateDirectory(Path.Combine(GLB.AppPath, "Config"))
         GLB.xlApp = New Excel.Application
         GLB.xlRibbonUI = New Ribbon
         server = New TeamWorkServer.Server("http://127.0.0.1:18765/", Path.Combine(Root, "server"))

@@ -34,6 +34,15 @@ Module Env2
         Threading.Thread.Sleep(1500)
         Return p
     End Function
+
+    ''' <summary>A sender of the sender book pointed at the local SMTP server.</summary>
+    Sub AddSender(mail As String)
+        Dim senders As New List(Of MailSender)
+        MailSenderHelper.ReadAllbSetting(senders)
+        If MailSenderHelper.GetSender(senders, mail) IsNot Nothing Then Return
+        senders.Add(New MailSender With {.name = "me", .mail = mail, .pwd = "pw", .smtp = "127.0.0.1", .port = "2525"})
+        MailSenderHelper.WriteAllbSetting(senders)
+    End Sub
 End Module
 
 Public Class TeamWorkTests2
@@ -87,10 +96,7 @@ Public Class TeamWorkTests2
         Dim box = Path.Combine(Root, "splitbox")
         Dim smtp = StartSmtp(box)
         Try
-            Dim senders As New List(Of MailSender)
-            MailSenderHelper.ReadAllbSetting(senders)
-            senders.Add(New MailSender With {.name = "me", .mail = "hr@mail.test", .pwd = "pw", .smtp = "127.0.0.1", .port = "2525"})
-            MailSenderHelper.WriteAllbSetting(senders)
+            AddSender("hr@mail.test")
             CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Activate()
             Dim pane As New EmailSplit_Pane
             Dim host As New Form

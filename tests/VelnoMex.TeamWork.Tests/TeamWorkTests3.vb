@@ -421,15 +421,6 @@ Public Class TeamWorkTests3
         Assert.Equal("", left)
     End Sub
 
-    ''' <summary>A sender of the sender book pointed at the local SMTP server.</summary>
-    Private Sub AddSender(mail As String)
-        Dim senders As New List(Of MailSender)
-        MailSenderHelper.ReadAllbSetting(senders)
-        If MailSenderHelper.GetSender(senders, mail) IsNot Nothing Then Return
-        senders.Add(New MailSender With {.name = "me", .mail = mail, .pwd = "pw", .smtp = "127.0.0.1", .port = "2525"})
-        MailSenderHelper.WriteAllbSetting(senders)
-    End Sub
-
     <Fact>
     Sub SendActiveWorkbook_WithAnotherOpenBookAttached_ThroughSmtp()
         Dim box = Path.Combine(Root, "onebox")
