@@ -818,7 +818,7 @@ Public Class FilePane
     Public Function isExcelFile(fp As String)
         ' A Static local in an instance method is built once per FilePane instance, not on every
         ' call.
-        Static excelFileExts = {".xls", ".xlsm", ".xlsx", ".xlsb", ".xla", ".xlam", ".xlt", ".xltx", ".xltm"}
+        Static excelFileExts() As String = {".xls", ".xlsm", ".xlsx", ".xlsb", ".xla", ".xlam", ".xlt", ".xltx", ".xltm"}
         Dim fname As String = System.IO.Path.GetFileName(fp)
         If fname.Length >= 2 Then
             ' Names starting with "~$" are Office lock files, not real workbooks.
@@ -839,7 +839,7 @@ Public Class FilePane
     End Function
 
     Public Function isExcelDataFile(fp As String)
-        Static excelFileExts = {".xls", ".xlsx", ".xlsb"}
+        Static excelFileExts() As String = {".xls", ".xlsx", ".xlsb"}
         Dim fname As String = System.IO.Path.GetFileName(fp)
         If fname.Length >= 2 Then
             If fname.Substring(0, 2) = "~$" Then

@@ -179,10 +179,11 @@ Public Class TeamWorkTests2
     End Function
 
     <Fact>
-    Sub FilePane_BrowseThenExtensionFilter()
+    Sub FilePane_BrowseFilterThenOpenAWorkbook()
         Dim dir = Path.Combine(Root, "pane1")
         Directory.CreateDirectory(Path.Combine(dir, "sub"))
-        File.WriteAllText(Path.Combine(dir, "a.xlsx"), "x")
+        Dim wb = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        wb.SaveAs(Path.Combine(dir, "a.xlsx")) : wb.Close()
         File.WriteAllText(Path.Combine(dir, "b.txt"), "x")
         Dim host As Form = Nothing
         Dim pane = ShowFilePane(dir, host)
@@ -190,9 +191,13 @@ Public Class TeamWorkTests2
         ' 显示 turns the filter on: the checked ".xls.xlsx" entry keeps only Excel files.
         Field(Of ToolStripSplitButton)(pane, "tsMenu").PerformButtonClick()
         Dim filtered = Names(pane)
+        ' 打开 opens a workbook in the host.
+        Field(Of ListView)(pane, "listView1").Items(0).Selected = True
+        Dismissing(Sub() Field(Of ToolStripMenuItem)(pane, "打开ToolStripMenuItem1").PerformClick())
         host.Close()
         Assert.Equal("a.xlsx,b.txt,sub", listed)
         Assert.Equal("a.xlsx", filtered)
+        Assert.Contains(GLB.xlApp.Workbooks.Cast(Of Excel.Workbook)(), Function(w) w.Name = "a.xlsx")
     End Sub
 
     <Fact>
