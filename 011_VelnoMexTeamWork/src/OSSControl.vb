@@ -151,7 +151,7 @@ Public Class OSSControl
                     End If
                     ' This creates an empty placeholder. Uploads skip zero-length files, so
                     ' placeholders are never sent back.
-                    IO.File.Create(path) '创建文件
+                    IO.File.Create(path).Dispose() '创建文件
                 End If
             End If
 
@@ -526,8 +526,8 @@ Public Class OSSControl
             ' skipped.
             Dim s As String = result(i).Remove(0, ServerHelp.GetuserName().Length + 1)
             If s.Length > 0 Then
-                If s.StartsWith("收件夹/") Or s.StartsWith("协同文件夹/") Then
-                    '不管理这两个文件夹
+                If s.StartsWith("收件夹/") Or s.StartsWith("协同文件夹/") Or s.StartsWith("云端文件夹/") Then
+                    '不管理这几个文件夹
                 Else
                     Dim newKey As String = ServerHelp.GetuserName & "/云端文件夹/" & s
                     ' Originals are copied, not moved, so the old keys stay in place.

@@ -152,23 +152,13 @@ Public Class TeamWorkTests
 
     <Fact>
     Sub CloudPane_OpensWithTheUsersCloudFolderListed()
-        SignIn("tw_cara")
         Dim local = Path.Combine(Root, "plan.xlsx")
         File.WriteAllText(local, "x")
-        Dim ctl As New OSSControl()
-        OSSControl.UpdataObject("tw_cara/云端文件夹/plan.xlsx", local)
-        Dim pane As New CloudFilePane
-        Dim host As New Form
-        host.Controls.Add(pane)
-        host.Show()
-        Dim lv = Field(Of ListView)(pane, "lvCloundFolder")
-        Dim until = DateTime.Now.AddSeconds(10)
-        While lv.Items.Count = 0 AndAlso DateTime.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        End While
-        host.Close()
-        Assert.Contains(lv.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "plan.xlsx" AndAlso CStr(i.Tag) = "File")
+        Using host As New Form
+            ' A new user's: only the file uploaded, no 云端文件夹 copied into itself.
+            Dim lv = Field(Of ListView)(ShowCloudPane("tw_cara", host, local), "lvCloundFolder")
+            Assert.Equal("plan.xlsx|File", String.Join(",", lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "|" & CStr(i.Tag))))
+        End Using
     End Sub
 
     <Fact>
