@@ -351,7 +351,7 @@ Public Class TeamWorkTests
         File.WriteAllText(f, New String("x"c, 2048))
         Dim fa As New FormAttributes(f)
         Assert.Equal("attr.txt", fa.FileName)
-        Assert.Equal(TeamworkCommon.ToFriendlyLength(2048), fa.FileLength)
+        Assert.Equal("2.00KB", fa.FileLength)
         fa.Close()
     End Sub
 End Class
