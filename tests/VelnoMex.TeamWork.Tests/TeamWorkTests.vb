@@ -57,6 +57,8 @@ Module Env
         GLB.AppPath = Path.Combine(Root, "addin")
         ' Config as the build lays it (010 ships a file there), without TeamworkConfig.
         Directory.CreateDirectory(Path.Combine(GLB.AppPath, "Config"))
+        ' The cloud mirror (My Documents: $HOME under Mono) in this run's folder; a sync while no user is signed in sweeps the whole folder.
+        GetType(OSSControl).GetField("mLocalDirectory", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, Path.Combine(Root, "docs"))
         GLB.xlApp = New Excel.Application
         GLB.xlRibbonUI = New Ribbon
         server = New TeamWorkServer.Server("http://127.0.0.1:18765/", Path.Combine(Root, "server"))

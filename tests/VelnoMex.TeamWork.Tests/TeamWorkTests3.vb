@@ -62,8 +62,6 @@ Module Env3
     Function ShowCloudPane(user As String, host As Form, ParamArray files() As String) As CloudFilePane
         SignIn(user)
         Dim ctl As New OSSControl()
-        ' The local mirror (My Documents\<user>) outlives the run; this run's store starts empty.
-        If Directory.Exists(Path.Combine(OSSControl.LocalDirectory, user)) Then Directory.Delete(Path.Combine(OSSControl.LocalDirectory, user), True)
         For Each f In files
             OSSControl.UpdataObject(user & "/云端文件夹/" & Path.GetFileName(f), f)
         Next
