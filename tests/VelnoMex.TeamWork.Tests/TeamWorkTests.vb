@@ -55,7 +55,10 @@ Module Env
         If server IsNot Nothing Then Return
         Environment.SetEnvironmentVariable("ALIYUN_OSS_ROOT", Path.Combine(Root, "oss"))
         GLB.AppPath = Path.Combine(Root, "addin")
-        Directory.CreateDirectory(Path.Combine(GLB.AppPath, "Config", "TeamworkConfig"))
+        ' Config as the build lays it (010 ships a file there), without TeamworkConfig.
+        Directory.CreateDirectory(Path.Combine(GLB.AppPath, "Config"))
+        ' The cloud mirror (My Documents: $HOME under Mono) in this run's folder; a sync while no user is signed in sweeps the whole folder.
+        GetType(OSSControl).GetField("mLocalDirectory", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, Path.Combine(Root, "docs"))
         GLB.xlApp = New Excel.Application
         GLB.xlRibbonUI = New Ribbon
         server = New TeamWorkServer.Server("http://127.0.0.1:18765/", Path.Combine(Root, "server"))
@@ -151,23 +154,13 @@ Public Class TeamWorkTests
 
     <Fact>
     Sub CloudPane_OpensWithTheUsersCloudFolderListed()
-        SignIn("tw_cara")
         Dim local = Path.Combine(Root, "plan.xlsx")
         File.WriteAllText(local, "x")
-        Dim ctl As New OSSControl()
-        OSSControl.UpdataObject("tw_cara/云端文件夹/plan.xlsx", local)
-        Dim pane As New CloudFilePane
-        Dim host As New Form
-        host.Controls.Add(pane)
-        host.Show()
-        Dim lv = Field(Of ListView)(pane, "lvCloundFolder")
-        Dim until = DateTime.Now.AddSeconds(10)
-        While lv.Items.Count = 0 AndAlso DateTime.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        End While
-        host.Close()
-        Assert.Contains(lv.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "plan.xlsx" AndAlso CStr(i.Tag) = "File")
+        Using host As New Form
+            ' A new user's: only the file uploaded, no 云端文件夹 copied into itself.
+            Dim lv = Field(Of ListView)(ShowCloudPane("tw_cara", host, local), "lvCloundFolder")
+            Assert.Equal("plan.xlsx|File", String.Join(",", lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "|" & CStr(i.Tag))))
+        End Using
     End Sub
 
     <Fact>
@@ -360,7 +353,7 @@ Public Class TeamWorkTests
         File.WriteAllText(f, New String("x"c, 2048))
         Dim fa As New FormAttributes(f)
         Assert.Equal("attr.txt", fa.FileName)
-        Assert.Equal(TeamworkCommon.ToFriendlyLength(2048), fa.FileLength)
+        Assert.Equal("2.00KB", fa.FileLength)
         fa.Close()
     End Sub
 End Class

@@ -62,8 +62,6 @@ Module Env3
     Function ShowCloudPane(user As String, host As Form, ParamArray files() As String) As CloudFilePane
         SignIn(user)
         Dim ctl As New OSSControl()
-        ' The local mirror (My Documents\<user>) outlives the run; this run's store starts empty.
-        If Directory.Exists(Path.Combine(OSSControl.LocalDirectory, user)) Then Directory.Delete(Path.Combine(OSSControl.LocalDirectory, user), True)
         For Each f In files
             OSSControl.UpdataObject(user & "/云端文件夹/" & Path.GetFileName(f), f)
         Next
@@ -419,15 +417,6 @@ Public Class TeamWorkTests3
         Assert.Equal("管理底稿乙,管理底稿甲", moved)
         Assert.Equal(moved, saved)
         Assert.Equal("", left)
-    End Sub
-
-    ''' <summary>A sender of the sender book pointed at the local SMTP server.</summary>
-    Private Sub AddSender(mail As String)
-        Dim senders As New List(Of MailSender)
-        MailSenderHelper.ReadAllbSetting(senders)
-        If MailSenderHelper.GetSender(senders, mail) IsNot Nothing Then Return
-        senders.Add(New MailSender With {.name = "me", .mail = mail, .pwd = "pw", .smtp = "127.0.0.1", .port = "2525"})
-        MailSenderHelper.WriteAllbSetting(senders)
     End Sub
 
     <Fact>
