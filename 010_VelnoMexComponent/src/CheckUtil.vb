@@ -316,26 +316,15 @@ Public Class CheckUtil
     ''' <returns></returns>
     Public Shared Function HasFormulaCells(ByVal range As Range) As Boolean
         Dim hasFormula As Boolean = False
-        Dim findedRange As Range = Nothing
-        Try
-            ' A single cell is tested with HasFormula directly. Larger ranges use Find, which
-            ' returns Nothing when no cell matches.
-            If range.Count = 1 Then
-                If range.HasFormula IsNot Nothing AndAlso CBool(range.HasFormula) Then
-                    hasFormula = True
-                End If
-            Else
-                findedRange = range.Find("*", Type.Missing, XlFindLookIn.xlFormulas, XlLookAt.xlWhole, XlSearchOrder.xlByRows, XlSearchDirection.xlNext, True)
-                If (findedRange IsNot Nothing) Then
-                    hasFormula = True
-                End If
+        ' A single cell is tested with HasFormula directly. A larger range's HasFormula is True
+        ' when every cell holds a formula and Null when only some do.
+        If range.Count = 1 Then
+            If range.HasFormula IsNot Nothing AndAlso CBool(range.HasFormula) Then
+                hasFormula = True
             End If
-        Finally
-            If findedRange IsNot Nothing Then
-                Marshal.ReleaseComObject(findedRange)
-                findedRange = Nothing
-            End If
-        End Try
+        Else
+            hasFormula = Not False.Equals(range.HasFormula)
+        End If
         Return hasFormula
     End Function
 

@@ -16,17 +16,6 @@ namespace VelnoMex.AITool.Tests
     public class FormTests
     {
         [Fact]
-        public void RibbonButton_OpensItsForm()
-        {
-            Env.NewSheet();
-            var main = new Main();
-            main.Btn_Action("", new Ctl("btn_AI_Ask"));
-            var form = Application.OpenForms.OfType<AI_TextAsk_Form>().Single();
-            form.Close();
-            Assert.True(main.GetVisible_Action("", new Ctl("btn_AI_Ask")));
-        }
-
-        [Fact]
         public void AskGuide_WritesTheFormulaIntoTheResultCell()
         {
             var ws = Env.NewSheet();

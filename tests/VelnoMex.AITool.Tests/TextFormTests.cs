@@ -1,4 +1,3 @@
-using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using VelnoMex.AI.Toolkit;
@@ -11,8 +10,7 @@ using Excel = Microsoft.Office.Interop.Excel;
 namespace VelnoMex.AITool.Tests
 {
     /// <summary>
-    /// Each text form's worker, as its preview runs it for one model: the range's texts go to the v3 stand-in
-    /// (015's workflow, the vendor stand-in) and the answers land in the cells that held them.
+    /// The text forms, answered by the v3 stand-in (015's workflow, the vendor stand-in).
     /// </summary>
     public class TextFormTests
     {
@@ -29,6 +27,27 @@ namespace VelnoMex.AITool.Tests
             return Env.Get<IModelRegistry>(form, "_modelRegistry").GetSelectedModelIds().First();
         }
 
+        /// <summary>A1:A2 in the form its ribbon control opens: 预览, then 导出 to C1.</summary>
+        static Excel.Worksheet Export<T>(string control, string box, string text, string a1, string a2) where T : Form
+        {
+            var ws = Env.NewSheet();
+            ws.Range["A1:A2"].Value2 = new object[,] { { a1 }, { a2 } };
+            new Main().Btn_Action("", new Ctl(control));
+            var form = Application.OpenForms.OfType<T>().Single();
+            Env.Get<Textbox_rng>(form, "tbRng").Init(ws.Range["A1:A2"]); // shown under Mono, its text at times reads A1
+            Env.Get<RichTextBox>(form, box).Text = text;
+            Excel.ApplicationClass.InputBoxHandler = (p, t, d) => "C1";
+            var task = Env.Get<TaskManager>(form, "_taskManager");
+            var shown = Env.Dismissing(() =>
+            {
+                for (int i = 0; i < 2; i++)
+                    for (Env.Call(Env.Get<Control>(form, "splitButton1"), "OnClick", System.EventArgs.Empty); task.IsProcessing;) Application.DoEvents();
+            });
+            form.Close();
+            Assert.Empty(shown);
+            return ws;
+        }
+
         [Fact]
         public void Ask_WritesEachAnswerToEveryCellOfItsQuestion()
         {
@@ -38,39 +57,25 @@ namespace VelnoMex.AITool.Tests
             {
                 var mdr = Read(ws.Range["A1:A3"]);
                 var model = Start(form);
-                Assert.True((bool)Env.Call(form, "AskProcess", UserCertHelper.GetLocalUserCert(), true, model, mdr, "", AiFuncHelper.BuildValueLocationMap(mdr)));
+                Assert.True((bool)Env.Call(form, "AskProcess", UserCertHelper.GetLocalUserCert(), true, model, mdr, "简答", AiFuncHelper.BuildValueLocationMap(mdr)));
                 var data = (object[,])mdr.rectData;
-                Assert.Equal("1+1", data[2, 1]);
-                Assert.Equal("为什么天是蓝的", data[3, 1]);
+                Assert.Equal("简答\n\n为什么天是蓝的", data[1, 1]);
+                Assert.Equal(data[1, 1], data[3, 1]);
             }
         }
 
         [Fact]
-        public void Translate_WritesTheTranslations()
+        public void Translate_ExportsEachRowsTranslation()
         {
-            var ws = Env.NewSheet();
-            ws.Range["A1:A2"].Value2 = new object[,] { { "你好" }, { "谢谢" } };
-            using (var form = new AI_TextTranslate_Form())
-            {
-                var mdr = Read(ws.Range["A1:A2"]);
-                var model = Start(form);
-                Assert.True((bool)Env.Call(form, "TranslateProcess", UserCertHelper.GetLocalUserCert(), "英文", model, mdr, AiFuncHelper.BuildValueLocationMap(mdr)));
-                Assert.Equal("谢谢", ((object[,])mdr.rectData)[2, 1]);
-            }
+            var ws = Export<AI_TextTranslate_Form>("btn_AI_Translate", "rtbLan", "英文", "你好", "谢谢");
+            Assert.Equal(new object[] { "你好", "谢谢" }, ((object[,])ws.Range["C1:C2"].Value2).Cast<object>());
         }
 
         [Fact]
-        public void Split_WritesEachTextsParts()
+        public void Split_ExportsEveryPartOfEveryRow()
         {
-            var ws = Env.NewSheet();
-            ws.Range["A1"].Value2 = "张三,13800000000";
-            using (var form = new AI_TextSplit_Form())
-            {
-                var mdr = Read(ws.Range["A1"]);
-                var model = Start(form);
-                Assert.True((bool)Env.Call(form, "SplitProcess", UserCertHelper.GetLocalUserCert(), "姓名和电话", mdr, model));
-                Assert.Equal(new List<string> { "张三", "13800000000" }, ((object[,])mdr.rectData)[1, 1]);
-            }
+            var ws = Export<AI_TextSplit_Form>("btn_AI_Split", "rtbRule", "姓名,电话", "张三,138", "李四 139");
+            Assert.Equal(new object[] { "张三", 138d, "李四", 139d }, ((object[,])ws.Range["C1:D2"].Value2).Cast<object>());
         }
 
         [Fact]

@@ -749,7 +749,7 @@ namespace VelnoMex.AITool.Part_AIText
                 _taskManager.CreateBackup(backupRange);
 
                 // ===== 写入数据 =====
-                SingleAreaDatar.WriteOuterData(targetRange, targetData);
+                SingleAreaDatar.WriteOuterData(targetRange, targetData, targetData.GetLowerBound(0));
                 // The backup is completed only after a successful write. If the write throws, this
                 // line is skipped.
                 _taskManager.CompleteBackup();
