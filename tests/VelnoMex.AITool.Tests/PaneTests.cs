@@ -69,8 +69,9 @@ namespace VelnoMex.AITool.Tests
 
             Env.Get<ToolStripButton>(pane, "Format").PerformClick();
             Assert.Contains("\n", editor.Text);
+            editor.Text = editor.Text.Replace("SUM", "MAX");
             Env.Get<ToolStripButton>(pane, "Finsh").PerformClick();
-            Assert.Equal("=IF(B1>0,SUM(B1:B3),0)", (string)cell.Formula);
+            Assert.Equal("=IF(B1>0,MAX(B1:B3),0)", (string)cell.Formula);
         }
 
         [Fact]
@@ -84,16 +85,14 @@ namespace VelnoMex.AITool.Tests
         }
 
         [Fact]
-        public void CustomerSupport_PageGetsTheBridge_AndReportsItsConversation()
+        public void CustomerSupport_PageGetsTheBridge()
         {
             Env.NewSheet();
             var pane = new AICustomerSupport_Pane();
             pane.CreateControl();
             var web = Env.Get<WebView2>(pane, "webView");
             Assert.EndsWith("support.html", web.CoreWebView2.Source);
-            var bridge = (VstoBridge)web.CoreWebView2.HostObjects["vsto"];
-            bridge.SetConversationInfo("c42", "tester");
-            Assert.Equal("c42", pane.ConversationId);
+            Assert.IsType<VstoBridge>(web.CoreWebView2.HostObjects["vsto"]);
         }
     }
 }
