@@ -160,4 +160,22 @@ Public Class MoreJobTests
         Assert.Equal("名称", CStr(dst.Range("E1").Value))
         Assert.Equal(7.0, CDbl(dst.Range("F2").Value))
     End Sub
+
+    <Fact>
+    Public Sub ExtractSheetsByLinkReadsTheWholeSheetOfEachFile()
+        Dim fp = SourceFile(), fp2 = SourceFile()
+        Sel(NewSheet().Range("A1"))
+        Audit("btn_extract_ws")
+        Dim f = Application.OpenForms.OfType(Of ExtractSheet_Form)().Single()
+        Ctl(Of ListBox)(f, "ListBox1").Items.Add(fp2)
+        ' Link mode and the whole sheet are the defaults.
+        WizardToOptions(f, fp)
+        Dismissing(Sub() Click(Ctl(Of AuditWizard)(f, "MyWizard1"), "btnNext"))
+        f.Close()
+        Dim wb = VelnoMex.Constant.GLB.xlApp.ActiveWorkbook
+        For Each i In {2, 3}
+            Assert.Equal("名称", CStr(wb.Worksheets(i).Range("A1").Value))
+            Assert.Equal(7.0, CDbl(wb.Worksheets(i).Range("B2").Value))
+        Next
+    End Sub
 End Class

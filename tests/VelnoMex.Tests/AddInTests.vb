@@ -225,4 +225,34 @@ Public Class AddInTests
         Assert.True(frm.Visible)
         frm.Close()
     End Sub
+
+    ''' <summary>A1 = a(x1)b(y2), selected, as programs other than Excel write it: an inline string, its fill a bare patternFill.</summary>
+    Private Function OtherProgramsBook() As Excel.Worksheet
+        Dim wb As New NPOI.XSSF.Streaming.SXSSFWorkbook()
+        Dim fill As New NPOI.XSSF.UserModel.Extensions.XSSFCellFill()
+        fill.GetCTFill().AddNewPatternFill()
+        Dim ce = wb.CreateSheet("Sheet1").CreateRow(0).CreateCell(0)
+        ce.SetCellValue("a(x1)b(y2)")
+        ce.CellStyle = wb.CreateCellStyle()
+        DirectCast(ce.CellStyle, NPOI.XSSF.UserModel.XSSFCellStyle).GetCoreXf().fillId = CUInt(wb.XssfWorkbook.GetStylesSource().PutFill(fill))
+        Dim fp = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+        Using s = IO.File.Create(fp) : wb.Write(s) : End Using
+        Dim ws As Excel.Worksheet = f.App.Workbooks.Open(fp).Worksheets(1)
+        ws.Range("A1").Select()
+        Return ws
+    End Function
+
+    <Fact>
+    Public Sub BracketExtractionOverwritesAnInlineString()
+        Dim ws = OtherProgramsBook()
+        f.Run("ExcelTools.ExcelMacros", "ApplyRegexPassThree")
+        Assert.Equal("x1y2", CStr(ws.Range("A1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub HighlightToggleFillsAtOnceAFillWithoutPatternType()
+        Dim ws = OtherProgramsBook()
+        f.Host.Click("btn_toggle_FillColor", True)
+        Assert.Equal(CDbl(ColorTranslator.ToOle(Color.Yellow)), CDbl(ws.Range("A1").Interior.Color))
+    End Sub
 End Class

@@ -47,7 +47,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Color As Object
             Get
                 Dim st = _r.FirstStyle()
-                If st.FillPattern = FillPattern.NoFill Then Return 16777215.0
+                If Pattern = XlPattern.xlPatternNone Then Return 16777215.0
                 If TypeOf st Is XSSFCellStyle Then
                     Dim c = DirectCast(st, XSSFCellStyle).FillForegroundXSSFColor
                     If c IsNot Nothing AndAlso c.RGB IsNot Nothing Then Return CDbl(XlColor.ToBgr(c.RGB))
@@ -68,7 +68,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Public Property ColorIndex As Object
             Get
-                If _r.FirstStyle().FillPattern = FillPattern.NoFill Then Return CInt(XlColorIndex.xlColorIndexNone)
+                If Pattern = XlPattern.xlPatternNone Then Return CInt(XlColorIndex.xlColorIndexNone)
                 Return XlColor.BgrToIndex(CInt(Color))
             End Get
             Set(value As Object)
@@ -82,12 +82,17 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Public Property Pattern As Object
             Get
-                Return If(_r.FirstStyle().FillPattern = FillPattern.NoFill, CInt(XlPattern.xlPatternNone), CInt(XlPattern.xlPatternSolid))
+                ' A fill without a pattern type (<patternFill/>, as programs other than Excel write it) is no fill; NPOI throws on it.
+                Try
+                    Return If(_r.FirstStyle().FillPattern = FillPattern.NoFill, CInt(XlPattern.xlPatternNone), CInt(XlPattern.xlPatternSolid))
+                Catch ex As InvalidOperationException
+                    Return CInt(XlPattern.xlPatternNone)
+                End Try
             End Get
             Set(value As Object)
                 If CInt(value) = XlPattern.xlPatternNone Then
                     _r.ApplyStyle("nofill", Sub(st) st.FillPattern = FillPattern.NoFill)
-                ElseIf _r.FirstStyle().FillPattern = FillPattern.NoFill Then
+                ElseIf Pattern = XlPattern.xlPatternNone Then
                     _r.ApplyStyle("solid", Sub(st) st.FillPattern = FillPattern.SolidForeground)
                 End If
             End Set

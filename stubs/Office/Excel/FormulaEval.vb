@@ -4,10 +4,74 @@ Imports NPOI.SS.UserModel
 Imports NPOI.SS.Formula
 Imports NPOI.SS.Formula.Eval
 Imports NPOI.SS.Formula.Functions
+Imports NPOI.XSSF.UserModel
 Imports System.Text.RegularExpressions
 
 Namespace Microsoft.Office.Interop.Excel
     Friend Module FormulaEval
+        Sub New()
+            WorkbookEvaluator.RegisterFunction("DATEDIF", New DateDif())
+        End Sub
+
+        ''' <summary>A workbook's evaluator; an .xlsx book's reads the sheets of the files its formulas link to.</summary>
+        Public Function NewEvaluator(book As IWorkbook) As IFormulaEvaluator
+            If TypeOf book Is XSSFWorkbook Then Return New LinkEvaluator(book)
+            Return book.GetCreationHelper().CreateFormulaEvaluator()
+        End Function
+
+        Friend ReadOnly QuotedSheetRx As New Regex("'((?:[^']|'')+)'!")
+
+        ''' <summary>The file of a sheet named as Excel names another workbook's sheet in a link ('dir\[book.xlsx]Sheet1'!A1), else Nothing.</summary>
+        Friend Function LinkedFile(sheetName As String) As String
+            Dim m = Regex.Match(If(sheetName, ""), "^(.*[\\/])\[(.+)\].+$")
+            If Not m.Success Then Return Nothing
+            Return (m.Groups(1).Value & m.Groups(2).Value).Replace("\"c, System.IO.Path.DirectorySeparatorChar)
+        End Function
+
+        Private Class LinkBook
+            Inherits XSSFEvaluationWorkbook
+            Implements IEvaluationWorkbook
+            Public Sub New(book As XSSFWorkbook)
+                MyBase.New(book)
+            End Sub
+            ''' <summary>A linked file's sheet is in that workbook (WorkbookClass.LinkFiles reads it), other sheets where NPOI finds them.</summary>
+            Private Function ExternalSheetOf(first As String, last As String, n As Integer) As ExternalSheet Implements IEvaluationWorkbook.GetExternalSheet
+                Dim file = LinkedFile(first)
+                If n > 0 OrElse file Is Nothing Then Return GetExternalSheet(first, last, n)
+                Return New ExternalSheet(file, first.Substring(first.LastIndexOf("]"c) + 1))
+            End Function
+        End Class
+
+        Private Class LinkEvaluator
+            Inherits XSSFFormulaEvaluator
+            Public Sub New(book As XSSFWorkbook)
+                MyBase.New(book, New WorkbookEvaluator(New LinkBook(book), Nothing, Nothing))
+            End Sub
+        End Class
+
+        ''' <summary>Excel's DATEDIF(start, end, unit), which NPOI lacks: whole years (Y), months (M) or days (D) from start to end.</summary>
+        Private Class DateDif
+            Implements [Function]
+            Public Function Evaluate(args As ValueEval(), srcRow As Integer, srcCol As Integer) As ValueEval Implements [Function].Evaluate
+                If args.Length <> 3 Then Return ErrorEval.VALUE_INVALID
+                Try
+                    Dim s = Math.Floor(OperandResolver.CoerceValueToDouble(OperandResolver.GetSingleValue(args(0), srcRow, srcCol)))
+                    Dim e = Math.Floor(OperandResolver.CoerceValueToDouble(OperandResolver.GetSingleValue(args(1), srcRow, srcCol)))
+                    If e < s Then Return ErrorEval.NUM_ERROR
+                    Dim d1 = DateUtil.GetJavaDate(s), d2 = DateUtil.GetJavaDate(e)
+                    Dim months = (d2.Year - d1.Year) * 12 + d2.Month - d1.Month - If(d2.Day < d1.Day, 1, 0)
+                    Select Case OperandResolver.CoerceValueToString(OperandResolver.GetSingleValue(args(2), srcRow, srcCol)).ToUpperInvariant()
+                        Case "Y" : Return New NumberEval(months \ 12)
+                        Case "M" : Return New NumberEval(months)
+                        Case "D" : Return New NumberEval(e - s)
+                    End Select
+                    Return ErrorEval.NUM_ERROR
+                Catch ex As EvaluationException
+                    Return ex.GetErrorEval()
+                End Try
+            End Function
+        End Class
+
         ''' <summary>The value a formula cell shows; a function NPOI cannot evaluate leaves the result saved with the file.</summary>
         Public Function CellResult(wb As WorkbookClass, ce As ICell, asValue2 As Boolean) As Object
             Dim cv As CellValue
@@ -56,7 +120,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Try
         End Function
 
-        Private ReadOnly RefRx As New Regex("(""[^""]*"")|(?<![A-Za-z_\d\.!$])(\$?)([A-Za-z]{1,3})(\$?)(\d+)(?![\d(A-Za-z_])")
+        Private ReadOnly RefRx As New Regex("(""[^""]*""|'[^']*')|(?<![A-Za-z_\d\.$])(\$?)([A-Za-z]{1,3})(\$?)(\d+)(?![\d(A-Za-z_])")
 
         ''' <summary>Moves the relative references of a formula by dr rows and dc columns, as a copy does.</summary>
         Public Function Shift(formula As String, dr As Integer, dc As Integer) As String

@@ -80,6 +80,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                 Return
             End If
             Dim ce = Ws.GetCell(r, c, True)
+            ' A text cell stored inline (as programs other than Excel write it) keeps that text under NPOI's SetCellValue: it is emptied first.
+            If ce.CellType = CellType.String Then ce.SetBlank()
             ' A value written over a formula replaces it, as in Excel (NPOI would only set the cached result).
             If ce.CellType = CellType.Formula AndAlso Not (TypeOf v Is String AndAlso CStr(v).StartsWith("=") AndAlso CStr(v).Length > 1) Then ce.SetCellFormula(Nothing)
             If TypeOf v Is String Then
@@ -114,6 +116,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Sub
 
         Private Sub SetFormula(ce As ICell, f As String)
+            Book.LinkFiles(f)
             Try
                 ce.SetCellFormula(f)
             Catch ex As Exception
@@ -1044,12 +1047,19 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             ' Read first, so a paste onto an overlapping block uses the old cells.
             Dim cells As New List(Of Tuple(Of Integer, Integer, ICell, Object))
             Dim tmp As New NPOI.XSSF.UserModel.XSSFWorkbook()
+            ' As Excel, a block pasted onto a selection that is a whole multiple of it in both directions fills it, repeated.
+            Dim h = If(transpose, s.Cols, s.Rows), w = If(transpose, s.Rows, s.Cols)
+            Dim tiled = d.Rows Mod h = 0 AndAlso d.Cols Mod w = 0
             For r = s.R1 To Math.Min(s.R2, s.R1 + Math.Max(0, src.Ws.Sh.LastRowNum + 1 - s.R1))
                 For c = s.C1 To s.C2
                     Dim ce = src.Ws.GetCell(r, c)
                     If skipBlanks AndAlso IsBlank(ce) Then Continue For
-                    Dim dr = If(transpose, c - s.C1, r - s.R1), dc = If(transpose, r - s.R1, c - s.C1)
-                    cells.Add(Tuple.Create(d.R1 + dr, d.C1 + dc, ce, src.ReadCell(ce, True)))
+                    Dim dr = If(transpose, c - s.C1, r - s.R1), dc = If(transpose, r - s.R1, c - s.C1), v = src.ReadCell(ce, True)
+                    For i = 0 To If(tiled, d.Rows \ h - 1, 0)
+                        For j = 0 To If(tiled, d.Cols \ w - 1, 0)
+                            cells.Add(Tuple.Create(d.R1 + i * h + dr, d.C1 + j * w + dc, ce, v))
+                        Next
+                    Next
                 Next
             Next
             If what = XlPasteType.xlPasteColumnWidths Then

@@ -106,6 +106,7 @@ Namespace Microsoft.Office.Interop.Excel
         Friend IsReadOnly As Boolean
         Private _fullName As String
         Private _evaluator As IFormulaEvaluator
+        Private ReadOnly _linked As New Dictionary(Of String, IFormulaEvaluator)
         Private ReadOnly _styleCache As New Dictionary(Of String, ICellStyle)
         Private ReadOnly _fontCache As New Dictionary(Of String, IFont)
         Private ReadOnly _sheets As Sheets
@@ -167,10 +168,20 @@ Namespace Microsoft.Office.Interop.Excel
 
         Friend ReadOnly Property Evaluator As IFormulaEvaluator
             Get
-                If _evaluator Is Nothing Then _evaluator = Book.GetCreationHelper().CreateFormulaEvaluator()
+                If _evaluator Is Nothing Then _evaluator = FormulaEval.NewEvaluator(Book)
                 Return _evaluator
             End Get
         End Property
+
+        ''' <summary>Reads the files a formula links to ('dir\[book.xlsx]Sheet1'!A1), as Excel does when it is entered: their cells as saved.</summary>
+        Friend Sub LinkFiles(formula As String)
+            For Each m As Text.RegularExpressions.Match In FormulaEval.QuotedSheetRx.Matches(formula)
+                Dim linked = FormulaEval.LinkedFile(m.Groups(1).Value.Replace("''", "'"))
+                If linked Is Nothing OrElse _linked.ContainsKey(linked) OrElse Not File.Exists(linked) Then Continue For
+                _linked(linked) = WorkbookFactory.Create(New MemoryStream(File.ReadAllBytes(linked))).GetCreationHelper().CreateFormulaEvaluator()
+                Evaluator.SetupReferencedWorkbooks(New Dictionary(Of String, IFormulaEvaluator)(_linked) From {{"", Evaluator}})
+            Next
+        End Sub
 
         ''' <summary>Called after any cell write: formulas are evaluated afresh on the next read.</summary>
         Friend Sub Changed()
