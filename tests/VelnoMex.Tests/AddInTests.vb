@@ -201,6 +201,7 @@ Public Class AddInTests
         ws.Range("D5").Select()
         Assert.Contains("#C4R", Clipboard.GetText())
     End Sub
+
     ''' <summary>A1 = a(x1)b(y2), selected, as programs other than Excel write it: an inline string, its fill a bare patternFill.</summary>
     Private Function OtherProgramsBook() As Excel.Worksheet
         Dim wb As New NPOI.XSSF.Streaming.SXSSFWorkbook()
