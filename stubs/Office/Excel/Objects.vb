@@ -416,13 +416,58 @@ Namespace Microsoft.Office.Interop.Excel
             _nextId += 1
             TextFrame = New TextFrame(TextFrame2)
         End Sub
-        Public Property Name As String = ""
+        Private _name As String = "", _left, _top, _width, _height As Double
+        Public Property Name As String
+            Get
+                Return _name
+            End Get
+            Set(value As String)
+                _name = value : Persist()
+            End Set
+        End Property
         Public Property Type As MsoShapeType = MsoShapeType.msoAutoShape
         Public Property AutoShapeType As MsoAutoShapeType = MsoAutoShapeType.msoShapeRectangle
         Public Property Left As Double
+            Get
+                Return _left
+            End Get
+            Set(value As Double)
+                _left = value : Persist()
+            End Set
+        End Property
         Public Property Top As Double
+            Get
+                Return _top
+            End Get
+            Set(value As Double)
+                _top = value : Persist()
+            End Set
+        End Property
         Public Property Width As Double
+            Get
+                Return _width
+            End Get
+            Set(value As Double)
+                _width = value : Persist()
+            End Set
+        End Property
         Public Property Height As Double
+            Get
+                Return _height
+            End Get
+            Set(value As Double)
+                _height = value : Persist()
+            End Set
+        End Property
+        ''' <summary>Carries the name, and the cells the shape covers, into its picture in the saved workbook (an edge on a cell border ends there, one inside a cell takes in that cell).</summary>
+        Friend Sub Persist()
+            If Picture Is Nothing Then Return
+            Dim a = Picture.ClientAnchor, tl = TopLeftCell, br = BottomRightCell
+            a.Col1 = tl.Column - 1 : a.Row1 = tl.Row - 1
+            a.Col2 = br.Column - If(Math.Abs(CDbl(br.Left) - _left - _width) < 0.001, 1, 0)
+            a.Row2 = br.Row - If(Math.Abs(CDbl(br.Top) - _top - _height) < 0.001, 1, 0)
+            CObj(Picture).Name = _name
+        End Sub
         Public Property Visible As MsoTriState = MsoTriState.msoTrue
         Public Property LockAspectRatio As MsoTriState = MsoTriState.msoTrue
         Public Property Locked As Boolean = True
@@ -474,6 +519,10 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
         Public Sub Delete()
             Ws.ShapeList.Remove(Me)
+            ' The picture leaves the saved drawing too.
+            Dim xp = TryCast(Picture, NPOI.XSSF.UserModel.XSSFPicture)
+            If xp IsNot Nothing Then xp.GetDrawing().GetCTDrawing().CellAnchors.RemoveAll(Function(a) a.picture Is xp.GetCTPicture())
+            If TypeOf Picture Is NPOI.HSSF.UserModel.HSSFShape Then DirectCast(Ws.Sh.DrawingPatriarch, NPOI.HSSF.UserModel.HSSFPatriarch).RemoveShape(Picture)
         End Sub
         ''' <summary>Selects the shape (Replace False adds it to the shapes already selected).</summary>
         Public Sub [Select](Optional Replace As Object = Nothing)
@@ -560,11 +609,8 @@ Namespace Microsoft.Office.Interop.Excel
             Dim ext = Global.System.IO.Path.GetExtension(Filename).ToLowerInvariant()
             Dim pt = If(ext = ".png", PictureType.PNG, If(ext = ".gif", PictureType.GIF, If(ext = ".bmp", PictureType.BMP, PictureType.JPEG)))
             Dim idx = _ws.WB.Book.AddPicture(bytes, pt)
-            Dim anchor = _ws.WB.Book.GetCreationHelper().CreateClientAnchor()
-            Dim tl = s.TopLeftCell, br = s.BottomRightCell
-            anchor.Col1 = tl.Column - 1 : anchor.Row1 = tl.Row - 1
-            anchor.Col2 = br.Column : anchor.Row2 = br.Row
-            s.Picture = _ws.Sh.CreateDrawingPatriarch().CreatePicture(anchor, idx)
+            s.Picture = _ws.Sh.CreateDrawingPatriarch().CreatePicture(_ws.WB.Book.GetCreationHelper().CreateClientAnchor(), idx)
+            s.Persist()
             Return s
         End Function
         Public Function AddShape(Type As MsoAutoShapeType, Left As Single, Top As Single, Width As Single, Height As Single) As Shape

@@ -99,8 +99,9 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                         Dim an = p.ClientAnchor
                         Dim tl = New Range(Me, New Area(an.Row1 + 1, an.Col1 + 1, an.Row1 + 1, an.Col1 + 1))
                         Dim br = New Range(Me, New Area(an.Row2 + 1, an.Col2 + 1, an.Row2 + 1, an.Col2 + 1))
-                        Dim shp As New Shape(Me) With {.Type = Microsoft.Office.Core.MsoShapeType.msoPicture, .Picture = p, .Name = If(p.Name, "Picture"),
+                        Dim shp As New Shape(Me) With {.Type = Microsoft.Office.Core.MsoShapeType.msoPicture, .Name = If(p.Name, "Picture"),
                             .Left = CDbl(tl.Left), .Top = CDbl(tl.Top), .Width = Math.Max(1, CDbl(br.Left) - CDbl(tl.Left)), .Height = Math.Max(1, CDbl(br.Top) - CDbl(tl.Top))}
+                        shp.Picture = p
                         _shapes.Add(shp)
                     Next
                 End If
