@@ -361,7 +361,8 @@ Public Class PicTransparentImport_Form : Inherits PicToolForm
         MyBase.New("透明图片导入") : FinishLayout()
     End Sub
     Public Overrides Sub DoWork()
-        Using bmp As New Bitmap(txtFile.Text)
+        ' Mono's GDI+ makes no colour transparent on a bitmap read straight from its file, so a copy is used.
+        Using src As New Bitmap(txtFile.Text), bmp As New Bitmap(src)
             Dim col = If(txtColor.Text = "", bmp.GetPixel(0, 0), ColorTranslator.FromHtml("#" & txtColor.Text))
             bmp.MakeTransparent(col)
             InsertPic(Sel.Cells(1, 1), SaveTemp(bmp))
@@ -392,7 +393,7 @@ Public Class PicMainColor_Form : Inherits PicToolForm
             Dim fp = CStr(c.Text).Trim
             If Not File.Exists(fp) Then Continue For
             Dim m = MainColor(fp)
-            c.Offset(0, 1).Value = m.R.ToString("X2") & m.G.ToString("X2") & m.B.ToString("X2")
+            c.Offset(0, 1).Value = "'" & m.R.ToString("X2") & m.G.ToString("X2") & m.B.ToString("X2")
             c.Offset(0, 1).Interior.Color = RGB(m.R, m.G, m.B)
         Next
     End Sub
@@ -657,7 +658,8 @@ Namespace CaptureImage
                 r = New Rectangle(v(0), v(1), v(2), v(3))
             End If
             Using bmp As New Bitmap(r.Width, r.Height), g = Graphics.FromImage(bmp)
-                Me.Hide()
+                ' The windows under this one repaint before the screen is copied.
+                Me.Hide() : Global.System.Windows.Forms.Application.DoEvents() : Threading.Thread.Sleep(200) : Global.System.Windows.Forms.Application.DoEvents()
                 g.CopyFromScreen(r.Location, Point.Empty, r.Size)
                 Clipboard.SetImage(bmp)
                 If txtFile.Text <> "" Then bmp.Save(txtFile.Text, Imaging.ImageFormat.Png)

@@ -326,7 +326,8 @@ Public Class PicPasteToCell
     End Sub
 
     Private Shared Sub picPasteFromClipboardPath(first As Excel.Range, rng As Excel.Range, iData As System.Windows.Forms.IDataObject)
-        Dim paths() As String = iData.GetData(DataFormats.FileDrop)
+        ' A String() from Windows, a StringCollection from Mono's SetFileDropList.
+        Dim paths As IEnumerable = iData.GetData(DataFormats.FileDrop)
 
         ' This is the fixed anchor of the grid; first is recomputed from it for each file.
         Dim ptRng As Excel.Range = first.Cells(1, 1)

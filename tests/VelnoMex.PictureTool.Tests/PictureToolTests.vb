@@ -47,25 +47,20 @@ Public Class PictureToolTests
     End Sub
 
     <Fact>
-    Public Sub QrCodesGenerated_ThenDecodedFromTheSheet()
+    Public Sub QrAndBarcode_DecodedBesideEachPicture()
         Dim ws = NewSheet()
-        ws.Range("A1").Value = "hello 007"
-        ws.Range("A1").Select()
-        Run(New QRGenList_Form())
-        Assert.Equal(1, ws.Shapes.Count)
+        ws.Range("D5").Value = "hello 007"
         ws.Range("D5").Select()
-        Run(New QrDecodeMul_ZXing_Form())
-        Dim found = ws.UsedRange.Cells.Cast(Of Excel.Range).Count(Function(c) CStr(c.Value) = "hello 007")
-        Assert.Equal(2, found)
-    End Sub
-
-    <Fact>
-    Public Sub BarcodeKinds_RoundTrip()
+        Run(New QRGenList_Form())
+        ws.Range("D9").Value = "ABC-123"
+        ws.Range("D9").Select()
         Dim f As New QrCodeMul_ZXing_Form()
         f.cboType.SelectedIndex = 1
-        Using bmp = f.Generate("ABC-123")
-            Assert.Equal("ABC-123", QrCodeZXingNs.QrCoder.Decode(bmp))
-        End Using
+        Run(f)
+        Run(New QrDecodeMul_ZXing_Form())
+        ' Anchored E5:F6 and E9:F10.
+        Assert.Equal("hello 007", ws.Range("G6").Value)
+        Assert.Equal("ABC-123", ws.Range("G10").Value)
     End Sub
 
     <Fact>
@@ -110,23 +105,30 @@ Public Class PictureToolTests
         Dim imp As New PicImport_Form()
         imp.txtFolder.Text = dir
         Run(imp)
+        AddPic(ws, "D5", Color.Red) : AddPic(ws, "D9", Color.Blue)
         ws.Range("D1").Select()
         Run(New PictureInfo_Form())
-        Assert.Equal("dog.png", CStr(ws.Range("D2").Value))
-        Assert.Equal("B1", CStr(ws.Range("E2").Value))
+        Assert.Equal("dog.png", ws.Range("D2").Value)
+        Assert.Equal("B1", ws.Range("E2").Value)
         Dim outDir = Path.Combine(dir, "out")
         Dim ex As New PicExport_Form()
         ex.txtFolder.Text = outDir
         Run(ex)
         Assert.True(File.Exists(Path.Combine(outDir, "dog.png")))
+        Assert.Equal(3, Directory.GetFiles(outDir).Length)
         ws.Range("A1:C3").Select()
         Dim sz As New PicSize_Form()
-        sz.txtW.Text = "60" : sz.txtH.Text = "20"
+        sz.txtW.Text = "150" : sz.txtH.Text = "40"
         Run(sz)
-        Assert.Equal(60.0, CDbl(ws.Shapes.Item(1).Width), 3)
-        ws.Range("A1:C3").Select()
+        ws.Range("C4:E12").Select()
         Run(New PicDel_Form())
-        Assert.Equal(0, ws.Shapes.Count)
+        Dim saved = Path.Combine(dir, "s.xlsx")
+        app.ActiveWorkbook.SaveCopyAs(saved)
+        Dim kept = app.Workbooks.Open(saved).Worksheets(1).Shapes
+        Assert.Equal(1, kept.Count)
+        Assert.Equal("dog.png", kept.Item(1).Name)
+        ' Read back over the whole cells B1:E3.
+        Assert.Equal("F4", kept.Item(1).BottomRightCell.Address(False, False))
     End Sub
     Private Shared Function MakePng(name As String, c As Color) As String
         Dim fp = Path.Combine(dir, name & ".png")
@@ -190,8 +192,7 @@ Public Class PictureToolTests
         Dim ws = NewSheet()
         Dim a = MakePng("one", Color.Blue), b = MakePng("two", Color.Green)
         PicPasteToCell.WriteSettings(ExcelPictureSizeType.CellSize, 200, 200, False, False, False, True, 2, 3, 1, 0, 0)
-        ' Copied files arrive as a FileDrop string array (Mono's SetFileDropList stores a StringCollection instead).
-        Clipboard.SetDataObject(New DataObject(DataFormats.FileDrop, New String() {a, b}))
+        Clipboard.SetFileDropList(New Specialized.StringCollection From {a, b})
         ws.Range("B2").Select()
         ' The paste hotkey as the add-in hands it to the plug-in (010's FunctionHotKey through PluginInvoker).
         PluginInvoker.HotKey_Action(GetType(Main).Assembly.Location, "VelnoMex.PictureTool.Main", PicPasteToCell.FunName, "")
@@ -204,26 +205,21 @@ Public Class PictureToolTests
     Public Sub QrWithCaption_DecodedFromItsFile()
         Dim ws = NewSheet()
         Dim gen As New QRCodeAddText()
-        gen.txtText.Text = "caption test"
-        gen.txtCaption.Text = "below"
-        Dim fp = Path.Combine(dir, "qrcap.png")
-        Using bmp = gen.Generate()
-            bmp.Save(fp, Imaging.ImageFormat.Png)
-        End Using
-        ws.Range("A1").Select()
+        gen.txtText.Text = "caption test" : gen.txtCaption.Text = "below"
         Dim dec As New QRDecode_Form()
-        dec.txtFile.Text = fp
+        dec.txtFile.Text = Path.Combine(dir, "qrcap.png")
+        gen.Generate().Save(dec.txtFile.Text, Imaging.ImageFormat.Png)
         Run(dec)
-        Assert.Equal("caption test", CStr(ws.Range("A1").Value))
+        Assert.Equal("caption test", ws.Range("A1").Value)
     End Sub
 
     <Fact>
     Public Sub MainColour_WrittenBesideEachPicturePath()
         Dim ws = NewSheet()
-        ws.Range("A1").Value = MakePng("red", Color.Red)
+        ws.Range("A1").Value = MakePng("g", Color.FromArgb(0, &H33, 0))
         ws.Range("A1").Select()
         Run(New PicMainColor_Form())
-        Assert.Equal("FF0000", CStr(ws.Range("B1").Value))
+        Assert.Equal("003300", ws.Range("B1").Value)
     End Sub
 
     <Fact>
@@ -295,10 +291,10 @@ Public Class PictureToolTests
     <Fact>
     Public Sub TransparentImport_ClearsTheCornerColour()
         Dim ws = NewSheet()
-        Dim fp = Path.Combine(dir, "tr.png")
+        Dim fp = Path.Combine(dir, "tr.bmp")
         Using bmp As New Bitmap(20, 20), g = Graphics.FromImage(bmp)
             g.Clear(Color.White) : g.FillRectangle(Brushes.Red, 5, 5, 10, 10)
-            bmp.Save(fp, Imaging.ImageFormat.Png)
+            bmp.Save(fp, Imaging.ImageFormat.Bmp)
         End Using
         ws.Range("B2").Select()
         Dim f As New PicTransparentImport_Form()

@@ -169,11 +169,11 @@ Namespace NPOIHelperNS
                             Dim picture = CType(shape, XSSFPicture)
                             Dim anchor As NPOI.SS.UserModel.IClientAnchor = picture.ClientAnchor
 
-                            ' Nothing converts to 0 for these Integer parameters, so XSSF entries
-                            ' always carry MaxRow, MaxCol and Id of 0. Only the top-left cell is
-                            ' recorded. Every picture is added whatever the range and onlyInternal
-                            ' arguments are.
-                            pictures.Add(New PicturesInfo(anchor.Row1, Nothing, anchor.Col1, Nothing, picture.PictureData.Data, Nothing))
+                            ' MaxRow/MaxCol are the anchor's far corner (the cell after when it ends on a
+                            ' cell border); Id is the picture's shape id, one per picture of the drawing.
+                            If (IsInternalOrIntersect(minRow, maxRow, minCol, maxCol, anchor.Row1, anchor.Row2, anchor.Col1, anchor.Col2, onlyInternal)) Then
+                                pictures.Add(New PicturesInfo(anchor.Row1, anchor.Row2, anchor.Col1, anchor.Col2, picture.PictureData.Data, picture.ID))
+                            End If
 
                         End If
 
