@@ -1079,6 +1079,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                 End If
             Next
             If what = XlPasteType.xlPasteAll OrElse what = XlPasteType.xlPasteFormats Then
+                ' As Excel, the pasted block's merges replace those of the cells it covers.
+                DirectCast(dest.Resize(If(tiled, d.Rows, h), If(tiled, d.Cols, w)), Range).UnMerge()
                 For i = 0 To src.Ws.Sh.NumMergedRegions - 1
                     Dim m = src.Ws.Sh.GetMergedRegion(i)
                     Dim ma As New Area(m.FirstRow + 1, m.FirstColumn + 1, m.LastRow + 1, m.LastColumn + 1), x As Area
