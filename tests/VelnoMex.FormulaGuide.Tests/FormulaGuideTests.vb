@@ -157,10 +157,7 @@ Public Class FormulaGuideTests
         Dim ws = NewSheet()
         ws.Range("A1:B1").Value = New Object(,) {{#1/1/2024#, #3/6/2024#}}
         ws.Range("C1").Select()
-        Click("btnDate_act", "btnDate_DateTimeCount")
-        Dim f = Opened(Of Form_DateTimeCount)()
-        f.txtParams(0).Text = "A1" : f.txtParams(1).Text = "B1"
-        f.btnOK.PerformClick()
+        Guide("btnDate_act", "btnDate_DateTimeCount", "A1", "B1")
         Assert.Equal(65.0, CDbl(ws.Range("C1").Value))
     End Sub
 End Class
