@@ -59,6 +59,8 @@ Module Env
         Directory.CreateDirectory(Path.Combine(GLB.AppPath, "Config"))
         ' The cloud mirror (My Documents: $HOME under Mono) in this run's folder; a sync while no user is signed in sweeps the whole folder.
         GetType(OSSControl).GetField("mLocalDirectory", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, Path.Combine(Root, "docs"))
+        ' Mono's file dialogs open on $HOME/Desktop and refuse a picked file while it is missing (a fresh machine's case).
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop, Environment.SpecialFolderOption.DoNotVerify))
         GLB.xlApp = New Excel.Application
         GLB.xlRibbonUI = New Ribbon
         server = New TeamWorkServer.Server("http://127.0.0.1:18765/", Path.Combine(Root, "server"))
