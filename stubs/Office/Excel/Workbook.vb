@@ -175,12 +175,13 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>Reads the files a formula links to ('dir\[book.xlsx]Sheet1'!A1), as Excel does when it is entered: their cells as saved.</summary>
         Friend Sub LinkFiles(formula As String)
+            Dim known = _linked.Count
             For Each m As Text.RegularExpressions.Match In FormulaEval.QuotedSheetRx.Matches(formula)
                 Dim linked = FormulaEval.LinkedFile(m.Groups(1).Value.Replace("''", "'"))
                 If linked Is Nothing OrElse _linked.ContainsKey(linked) OrElse Not File.Exists(linked) Then Continue For
                 _linked(linked) = WorkbookFactory.Create(New MemoryStream(File.ReadAllBytes(linked))).GetCreationHelper().CreateFormulaEvaluator()
-                Evaluator.SetupReferencedWorkbooks(New Dictionary(Of String, IFormulaEvaluator)(_linked) From {{"", Evaluator}})
             Next
+            If _linked.Count > known Then Evaluator.SetupReferencedWorkbooks(New Dictionary(Of String, IFormulaEvaluator)(_linked) From {{"", Evaluator}})
         End Sub
 
         ''' <summary>Called after any cell write: formulas are evaluated afresh on the next read.</summary>

@@ -101,6 +101,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                         Dim br = New Range(Me, New Area(an.Row2 + 1, an.Col2 + 1, an.Row2 + 1, an.Col2 + 1))
                         Dim shp As New Shape(Me) With {.Type = Microsoft.Office.Core.MsoShapeType.msoPicture, .Name = If(p.Name, "Picture"),
                             .Left = CDbl(tl.Left), .Top = CDbl(tl.Top), .Width = Math.Max(1, CDbl(br.Left) - CDbl(tl.Left)), .Height = Math.Max(1, CDbl(br.Top) - CDbl(tl.Top))}
+                        ' Set last: the picture already holds this name and anchor, which Persist would otherwise rewrite from each half-set property.
                         shp.Picture = p
                         _shapes.Add(shp)
                     Next
