@@ -45,14 +45,25 @@ namespace VelnoMex.AITool.AIChat
         protected override CustomTaskPane CreatePane(Window wnd)
         {
             CustomTaskPane ctp = base.CreatePane(wnd);
-            // Init runs at creation only when the base returns an already visible pane; a hidden
-            // new pane is not initialised here.
+            // Init runs at creation when the base returns an already visible pane; a hidden
+            // new pane is initialised the first time it is shown.
             if (ctp.Visible)
             {
                 // The cast throws InvalidCastException if the hosted control is not an
                 // AIChat_Pane.
                 AIChat_Pane pane = (AIChat_Pane)(object)CustomPanesMag.GetUserControl(ctp);
                 pane.Init();
+            }
+            else
+            {
+                EventHandler onShown = null;
+                onShown = (s, e) =>
+                {
+                    if (!ctp.Visible) return;
+                    ctp.VisibleChanged -= onShown;
+                    ((AIChat_Pane)(object)CustomPanesMag.GetUserControl(ctp)).Init();
+                };
+                ctp.VisibleChanged += onShown;
             }
             return ctp;
         }
