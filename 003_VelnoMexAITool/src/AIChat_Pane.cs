@@ -303,7 +303,14 @@ namespace VelnoMex.AITool
                 e.SuppressKeyPress = true;
                 // The typed text is used as the address as it is.
                 serverUrl = tbUrl.Text;
-                webView?.CoreWebView2?.Navigate(serverUrl);
+                try
+                {
+                    webView?.CoreWebView2?.Navigate(serverUrl);
+                }
+                catch (ArgumentException ex)
+                {
+                    AutoCloseToolTip.ShowError("LKE", "打开网址出错: " + ex.Message, 3000);
+                }
             }
         }
 
