@@ -131,7 +131,16 @@ namespace VelnoMex.AITool.AIGenFormula
                         {
                             try
                             {
+                                if (!IsAssistantPage(e.Source))
+                                {
+                                    AutoCloseToolTip.ShowError("AIAssistant", "不允许来自此页面的执行请求", 3000);
+                                    return;
+                                }
                                 var vba = JsonConvert.DeserializeObject<string>(textToken.ToString());
+                                if (MessageBox.Show("确定要执行以下VBA代码吗？\n\n" + vba, "执行VBA代码", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) != DialogResult.Yes)
+                                {
+                                    return;
+                                }
                                 var sMsg="";
 
                                 if (!VBAExcuter.ExecVBA(vba, ref sMsg))
@@ -199,6 +208,20 @@ namespace VelnoMex.AITool.AIGenFormula
             catch (Exception ex)
             {
                 PostToWeb(Guid.NewGuid().ToString(), "error", "出错了："+ex.ToString());
+            }
+        }
+
+        private bool IsAssistantPage(string source)
+        {
+            try
+            {
+                var htmlPath = Path.Combine(GLB.AppPath, "Part_AIGenFormula", "AIFormulaAssistant", "Pages", "Assistant.html");
+                var uri = new Uri(source);
+                return uri.IsFile && string.Equals(Path.GetFullPath(uri.LocalPath), Path.GetFullPath(htmlPath), StringComparison.OrdinalIgnoreCase);
+            }
+            catch
+            {
+                return false;
             }
         }
 
