@@ -107,6 +107,10 @@ namespace VelnoMex.AITool
                         }
                         break;
                     case "executeVba":
+                        if (!IsLocalPageSource(e.Source))
+                        {
+                            break;
+                        }
                         try
                         {
                             string strVBA = JsonConvert.DeserializeObject<string>(textToken.ToString());
@@ -147,6 +151,16 @@ namespace VelnoMex.AITool
             {
                 PostToWeb(Guid.NewGuid().ToString(), "error", "出错了：" + ex.ToString(), false);
             }
+        }
+        private bool IsLocalPageSource(string source)
+        {
+            Uri uri;
+            if (!Uri.TryCreate(source, UriKind.Absolute, out uri) || !uri.IsFile)
+            {
+                return false;
+            }
+            string htmlPath = Path.Combine(GLB.AppPath, "Part_AILke\\Pages\\lke.html");
+            return string.Equals(Path.GetFullPath(uri.LocalPath), Path.GetFullPath(htmlPath), StringComparison.OrdinalIgnoreCase);
         }
         private string HtmlEncode(string text)
         {
