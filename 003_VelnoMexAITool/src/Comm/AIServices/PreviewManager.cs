@@ -494,7 +494,12 @@ namespace VelnoMex.AITool.Comm.AIServices
             {
                 return _differences[(row, col)].Values.First();
             }
-            // Any position without a choice or a difference returns "", not the model's value.
+            // Any position without a choice or a difference returns the first model's value, or ""
+            // when there are no models.
+            if (_modelResults.Count > 0)
+            {
+                return _valueExtractor(_modelResults.Values.First(), row, col) ?? "";
+            }
             return "";
         }
 
