@@ -711,6 +711,15 @@ namespace VelnoMex.AITool.Part_AIText
                 {
                     _taskManager.AddError(ex.Message);
                     Log.Err(ex.ToString());
+
+                    // 恢复按钮状态
+                    this.UIInvoke(() =>
+                    {
+                        splitButton1.Enabled = true;
+                        tbRngTar.Enabled = true;
+                        tbRngFind.Enabled = true;
+                        splitButton1.Text = "预览";
+                    });
                 }
             }
         }
