@@ -519,6 +519,12 @@ namespace VelnoMex.AITool.Part_AIText
                 {
                     _taskManager.AddError(ex.Message);
                     Log.Err(ex.ToString());
+                    this.UIInvoke(() => {
+                        splitButton1.Enabled = true;
+                        rtbRule.Enabled = true;
+                        tbRng.Enabled = true;
+                        splitButton1.Text = "预览";
+                    });
                 }
                 // On any exception the cached preview table is dropped.
                 _rlt2DList = null;
