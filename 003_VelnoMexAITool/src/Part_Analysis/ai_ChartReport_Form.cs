@@ -32,7 +32,7 @@ namespace VelnoMex.AITool.Part_Analysis
 
         private void AI_ChartReport_Form_Load(object sender, EventArgs e)
         {
-            tbRng.Init((Excel.Range)GLB.xlApp.Selection);
+            tbRng.Init(GLB.xlApp.Selection as Excel.Range);
             UpdateEmbedRangeVisibility();
             InitListView();
             RefreshPicture();
