@@ -18,6 +18,8 @@ namespace VelnoMex
         static extern IntPtr GetDC(HandleRef hWnd);
         [DllImport("gdi32.dll")]
         static extern int GetDeviceCaps(IntPtr hdc, int nIndex);
+        [DllImport("user32.dll")]
+        static extern int ReleaseDC(IntPtr hWnd, IntPtr hDC);
 
         public static int DpiX
         {
@@ -30,7 +32,9 @@ namespace VelnoMex
                 }
                 // A null window handle gives the device context of the whole screen.
                 IntPtr hdc = GetDC(new HandleRef(null, IntPtr.Zero));
-                return GetDeviceCaps(hdc, LOGPIXELSX);
+                int dpi = GetDeviceCaps(hdc, LOGPIXELSX);
+                ReleaseDC(IntPtr.Zero, hdc);
+                return dpi;
             }
         }
 
@@ -43,7 +47,9 @@ namespace VelnoMex
                     SetProcessDPIAware();
                 }
                 IntPtr hdc = GetDC(new HandleRef(null, IntPtr.Zero));
-                return GetDeviceCaps(hdc, LOGPIXELSY);
+                int dpi = GetDeviceCaps(hdc, LOGPIXELSY);
+                ReleaseDC(IntPtr.Zero, hdc);
+                return dpi;
             }
         }
     }
