@@ -20,7 +20,7 @@ namespace VelnoMex.UDF.UDF
          Name = "FF.AITranslate",
          IsVolatile = false,
          IsMacroType = true,
-         IsThreadSafe = true,
+         IsThreadSafe = false,
          Description = "AI翻译函数，支持多语言翻译",
          Category = "表格助手-扩展函数"
      )]
@@ -112,7 +112,7 @@ namespace VelnoMex.UDF.UDF
         Name = "FF.AIExtract",
         IsVolatile = false,
         IsMacroType = true,
-        IsThreadSafe = true,
+        IsThreadSafe = false,
         Description = "AI文本提取函数，支持根据规则提取文本内容",
         Category = "表格助手-扩展函数"
     )]
@@ -195,7 +195,7 @@ namespace VelnoMex.UDF.UDF
        Name = "FF.AIAsk",
        IsVolatile = false,
        IsMacroType = true,
-       IsThreadSafe = true,
+       IsThreadSafe = false,
        Description = "AI提问函数，支持自然语言问答",
        Category = "表格助手-扩展函数"
    )]
@@ -298,7 +298,7 @@ namespace VelnoMex.UDF.UDF
        Name = "FF.AIGenData",
        IsVolatile = false,
        IsMacroType = true,
-       IsThreadSafe = true,
+       IsThreadSafe = false,
        Description = "AI生成数据函数，支持根据规则生成文本内容",
        Category = "表格助手-扩展函数"
    )]
@@ -372,7 +372,7 @@ namespace VelnoMex.UDF.UDF
    Name = "FF.AISplit",
    IsVolatile = false,
    IsMacroType = true,
-   IsThreadSafe = true,
+   IsThreadSafe = false,
    Description = "AI拆分函数，支持根据规则拆分文本内容",
    Category = "表格助手-扩展函数"
 )]
@@ -463,7 +463,7 @@ namespace VelnoMex.UDF.UDF
         Name = "FF.AIChoice",
         IsVolatile = false,
         IsMacroType = true,
-        IsThreadSafe = true,
+        IsThreadSafe = false,
         Description = "AI选择题函数，支持从多个选项中选择最佳答案",
         Category = "表格助手-扩展函数"
     )]
