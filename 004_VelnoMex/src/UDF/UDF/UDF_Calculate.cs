@@ -546,7 +546,7 @@ namespace VelnoMex.UDF.UDF
                     object aryV = ary[i, c];
                     // Values are compared as text, so the number 1 and the text "1" count as the
                     // same item; blanks are dropped.
-                    string strv = aryV?.ToString();
+                    string strv = (aryV is ExcelEmpty || aryV is ExcelError) ? null : aryV?.ToString();
                     if (!string.IsNullOrEmpty(strv))
                     {
                         allList.Add(strv);
