@@ -80,7 +80,7 @@ namespace VelnoMex.UDF.UDF
             }
         }
 
-        [ExcelFunction(Name = "FF.ZhMoney", IsVolatile = false, Description = "将金额数字转成中文大写金额", Category = "数据助手-扩展函数")]
+        [ExcelFunction(Name = "FF.ZhMoney", IsVolatile = false, Description = "将金额数字转成中文大写金额", IsMacroType = true, Category = "数据助手-扩展函数")]
         public static object ZhMoney([ExcelArgument(Name = "数字金额", Description = "输入数值或选一个单元格，如98。但不能超过一亿", AllowReference = true)] object orgValue)
         {
             if (DnaHelper.IsMissOrEmpty(orgValue))
@@ -509,7 +509,7 @@ namespace VelnoMex.UDF.UDF
             }
         }
 
-        [ExcelFunction(Name = "FF.ZhBiHua", Category = "数据助手-扩展函数", Description = "获取汉字笔画数")]
+        [ExcelFunction(Name = "FF.ZhBiHua", Category = "数据助手-扩展函数", Description = "获取汉字笔画数", IsMacroType = true)]
         public static object ZhBiHua([ExcelArgument(Name = "中文文本", Description = "输入文本或选一个单元格", AllowReference = true)] object orgValue)
         {
             if (DnaHelper.IsMissOrEmpty(orgValue)) { return ExcelError.ExcelErrorNA; }
