@@ -83,7 +83,7 @@ namespace VelnoMex.UDF.UDF
             if (!string.IsNullOrWhiteSpace(keywordsStr))
             {
                 keywordArray = keywordsStr.Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries)
-                                          .Select(k => k.Trim()).ToArray();
+                                          .Select(k => k.Trim()).Where(k => k.Length > 0).ToArray();
             }
 
             List<string> resultList = new List<string>();
