@@ -333,7 +333,7 @@ namespace VelnoMex.UDF.UDF
                     resDouble = Math.Round(resDouble, 8);   //0.0123456789*16结果2.197530864719999E-05 类似结果
                     // Only the digits after the point are kept and appended to the exact integer
                     // part taken from resLong.
-                    res = resLong + "." + resDouble.ToString().Split('.')[1];
+                    res = resLong + "." + resDouble.ToString("0.0#######").Split('.')[1];
                 }
                 return res;
             }
@@ -433,11 +433,11 @@ namespace VelnoMex.UDF.UDF
                 decimal tempValueDecimal = tempValue - tempValueInteger;
 
                 // 取小数部分的数字
-                string tempValueDecString = tempValueDecimal.ToString("G17").TrimStart('0').TrimStart('.');
+                string tempValueDecString = tempValueDecimal.ToString().TrimStart('0').TrimStart('.');
                 if (tempValueDecString.Length == 0)
                 {
                     // 小数部分为零，直接四舍五入
-                    return Math.Round(input, decimals, MidpointRounding.ToEven);
+                    return Math.Round(input, Math.Max(decimals, 0), MidpointRounding.ToEven);
                 }
                 
                 if (tempValueDecString[0] < '5')
