@@ -778,8 +778,8 @@ namespace VelnoMex.UDF.UDF
 
             if (DnaHelper.IsMissOrEmpty(start_txt))
             {
-                // With no start text, the position is the 1-based character index itself.
-                p1 = start_index - 1; // 0-based, this is the char *at* this index
+                // With no start text, the position is the 1-based character index, counted from the right when negative.
+                p1 = searchStartFromRight ? str.Length - start_index : start_index - 1; // 0-based, this is the char *at* this index
             }
             else
             {
@@ -796,7 +796,7 @@ namespace VelnoMex.UDF.UDF
 
             if (DnaHelper.IsMissOrEmpty(end_txt))
             {
-                p2 = end_index - 1; // 0-based, this is the char *at* this index
+                p2 = searchEndFromRight ? str.Length - end_index : end_index - 1; // 0-based, this is the char *at* this index
             }
             else
             {
