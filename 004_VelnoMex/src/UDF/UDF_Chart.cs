@@ -69,16 +69,16 @@ namespace VelnoMex.UDF
             {
                 // valueArray is 0-based, so i runs to rows-1 and the last column sits at
                 // columns-1.
-                for (i = 2; i <= rows; i++)
+                for (i = 1; i < rows; i++)
                 {
-                    total += double.Parse(Convert.ToString(valueArray[i, columns]));
+                    total += double.Parse(Convert.ToString(valueArray[i, columns - 1]));
                 }
-                for (i = 2; i <= rows; i++)
+                for (i = 1; i < rows; i++)
                 {
-                    percent += double.Parse(Convert.ToString(valueArray[i, columns]))  / total;
+                    percent += double.Parse(Convert.ToString(valueArray[i, columns - 1]))  / total;
                     // Running share of the total: values 1, 1, 2 give boundaries at 90, 180 and
                     // 360 degrees.
-                    angles[i-1] = percent * 360;
+                    angles[i] = percent * 360;
                 }
             }
 
@@ -99,7 +99,7 @@ namespace VelnoMex.UDF
                         // wedge.
                         if (j > angles[i - 2] && j <= angles[i - 1]) 
                         {
-                            result[i - 1, j - 1] = double.Parse(Convert.ToString(valueArray[i, 2]));
+                            result[i - 1, j - 1] = double.Parse(Convert.ToString(valueArray[i - 1, 1]));
                         }
                         else
                         {
@@ -161,11 +161,11 @@ namespace VelnoMex.UDF
                 {
                     if (i == 2)
                     {
-                        array[i - 1,j-1] = double.Parse(Convert.ToString(valueArray[i, j]));
+                        array[i - 1,j-1] = double.Parse(Convert.ToString(valueArray[i - 1, j - 1]));
                     }
                     else
                     {
-                        array[i - 1, j-1] = array[i - 2 , j -1] + double.Parse(Convert.ToString(valueArray[i, j]));
+                        array[i - 1, j-1] = array[i - 2 , j -1] + double.Parse(Convert.ToString(valueArray[i - 1, j - 1]));
                     }
                     
                 }
