@@ -268,9 +268,9 @@ namespace VelnoMex.UDF
                 // 处理查找值（单元格引用或单个值）
                 List<string> lookupList = new List<string>();
                 ExcelReference refLookup = lookupValues as ExcelReference;
-                if (refLookup != null)
+                if (refLookup != null || lookupValues is object[,])
                 {
-                    object lookupValue = refLookup.GetValue();
+                    object lookupValue = refLookup != null ? refLookup.GetValue() : lookupValues;
                     object[,] lookupArray = lookupValue as object[,];
                     if (lookupArray != null)
                     {
