@@ -180,7 +180,9 @@ namespace VelnoMex.UDF
                 Common.PR("EvaluateExp: " + strFlaTemp);
                 // Evaluate runs the text with Excel's own parser; any failure, including a null
                 // GLB.XlApp, becomes #NULL!.
-                return GLB.XlApp.Evaluate(strFlaTemp);
+                object evalResult = GLB.XlApp.Evaluate(strFlaTemp);
+                if (evalResult is int) return ExcelError.ExcelErrorNull;
+                return evalResult;
             }
             catch
             {
@@ -230,9 +232,11 @@ namespace VelnoMex.UDF
                 object result;
                 try
                 {
-                    // xlfEvaluate resolves the address text against the active sheet, not the
-                    // sheet holding the formula.
+                    // xlfEvaluate resolves the address text against the active sheet, so the
+                    // reference is moved onto the sheet holding the formula.
                     ExcelReference cellRef = (ExcelReference)XlCall.Excel(XlCall.xlfEvaluate, inputAddress);
+                    if (XlCall.Excel(XlCall.xlfCaller) is ExcelReference caller)
+                        cellRef = new ExcelReference(cellRef.RowFirst, cellRef.RowLast, cellRef.ColumnFirst, cellRef.ColumnLast, caller.SheetId);
                     result = cellRef.GetValue();
 
                 }
@@ -272,9 +276,9 @@ namespace VelnoMex.UDF
                         
             foreach (var kvp in replacements)
             {
-                // The \b boundaries stop A1 from matching inside A10 or AA1, so the replacement
+                // The boundaries stop A1 from matching inside A10, AA1 or $A1, so the replacement
                 // order does not change the result.
-                sFormula = Regex.Replace(sFormula, @"\b" + Regex.Escape(kvp.Key) + @"\b", kvp.Value);
+                sFormula = Regex.Replace(sFormula, @"(?<![\w$])" + Regex.Escape(kvp.Key) + @"\b", kvp.Value);
             }
             
             return sFormula;
@@ -284,7 +288,7 @@ namespace VelnoMex.UDF
         {
             // Matches one to three letters and then up to seven digits, each part with an optional
             // $, such as $B$12 or xfd1048576; names like LOG10 also match.
-            Regex reg = new Regex(@"\b([$]?[A-Za-z]{1,3}[$]?[0-9]{1,7})\b");
+            Regex reg = new Regex(@"(?<![\w$])([$]?[A-Za-z]{1,3}[$]?[0-9]{1,7})\b");
 
             var mc = reg.Matches(str);
             foreach (Match item in mc)
