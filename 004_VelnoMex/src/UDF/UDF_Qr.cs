@@ -141,25 +141,30 @@ namespace VelnoMex.UDF
                     // 4.插入图片，插入后显示的大小，可能会变大
                     Excel.Shape newShape = ws.Shapes.AddPicture(tempImagePath, MsoTriState.msoFalse, MsoTriState.msoTrue,
                                                             fLeft, fTop, fImgWidth, fImgHeight);
-                    // ScreenUpdating is only turned back on if nothing throws between here and the
-                    // reset below.
+                    // ScreenUpdating is turned back on in the finally block below, even if
+                    // something throws.
                     GLB.XlApp.Application.ScreenUpdating = false;
-
-                    if (newShape != null)
+                    try
                     {
-                        double fRcRow, fRcCol;
-                        //5.单元格的显示大小也修正为与插入的图片大小一致
-                        fRcRow = Convert.ToDouble(newShape.Height + 2);
-                        // Column width is set in character units, not points, so the picture width
-                        // is converted before the margin is added.
-                        fRcCol = Convert.ToDouble(UnitHelper.Pound2ColumnWidth(newShape.Width) + 2);
-                        targetCell.EntireRow.RowHeight = fRcRow;
-                        targetCell.EntireColumn.ColumnWidth = fRcCol;
-                        // 6.设置图片位置模式，使其随单元格移动和缩放
-                        newShape.Placement = XlPlacement.xlMoveAndSize;
-                        Marshal.ReleaseComObject(newShape);
+                        if (newShape != null)
+                        {
+                            double fRcRow, fRcCol;
+                            //5.单元格的显示大小也修正为与插入的图片大小一致
+                            fRcRow = Convert.ToDouble(newShape.Height + 2);
+                            // Column width is set in character units, not points, so the picture width
+                            // is converted before the margin is added.
+                            fRcCol = Convert.ToDouble(UnitHelper.Pound2ColumnWidth(newShape.Width) + 2);
+                            targetCell.EntireRow.RowHeight = fRcRow;
+                            targetCell.EntireColumn.ColumnWidth = fRcCol;
+                            // 6.设置图片位置模式，使其随单元格移动和缩放
+                            newShape.Placement = XlPlacement.xlMoveAndSize;
+                            Marshal.ReleaseComObject(newShape);
+                        }
                     }
-                    GLB.XlApp.Application.ScreenUpdating = true;
+                    finally
+                    {
+                        GLB.XlApp.Application.ScreenUpdating = true;
+                    }
                 }
                 else
                 {
