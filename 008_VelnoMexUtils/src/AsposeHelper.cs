@@ -114,7 +114,7 @@ namespace VelnoMex.Utils
                     wb = new Workbook(wbFp, opt);
 
                 }
-                else
+                else if (pwd == "")
                 {
                     wb = new Workbook(wbFp);
                 }
@@ -217,6 +217,13 @@ namespace VelnoMex.Utils
                     {
                         ms = CompressPic(pic, zipdpi);
                         ReplacePic(pic, ms);
+                        if (pic.FormatPicture != null)
+                        {
+                            pic.FormatPicture.LeftCrop = 0;
+                            pic.FormatPicture.RightCrop = 0;
+                            pic.FormatPicture.TopCrop = 0;
+                            pic.FormatPicture.BottomCrop = 0;
+                        }
                     }
                     if (Dtype.Contains("3"))
                     {
