@@ -56,6 +56,7 @@ namespace VelnoMex.Utils.ChineseNumber
                 {
                     // Any non-digit ends fraction mode, so digits read after a unit are whole
                     // numbers again.
+                    bool bfrac = bfloat;
                     bfloat = false;
                     switch (scent.ToString())
                     {
@@ -84,9 +85,9 @@ namespace VelnoMex.Utils.ChineseNumber
                             break;
                         case "千":
                         case "仟":
-                            // bfloat is always false at this point because it was cleared above,
-                            // so only the else branch runs; a bare 千 counts as 1000.
-                            if (bfloat)
+                            // bfrac keeps whether a "." came before, so a fraction such as 1.5 is
+                            // scaled as a whole; a bare 千 counts as 1000.
+                            if (bfrac)
                             {
                                 Itmp2 = Itmp2 + Itmp1;
 
@@ -98,7 +99,7 @@ namespace VelnoMex.Utils.ChineseNumber
                             break;
                         case "百":
                         case "佰":
-                            if (bfloat)
+                            if (bfrac)
                             {
                                 Itmp2 = Itmp2 + Itmp1;
                                 Itmp2 = Itmp2 == 0 ? 10 : Itmp2 * 100;
@@ -109,7 +110,7 @@ namespace VelnoMex.Utils.ChineseNumber
                             break;
                         case "十":
                         case "拾":
-                            if (bfloat)
+                            if (bfrac)
                             {
                                 Itmp2 = Itmp2 + Itmp1;
                                 Itmp2 = Itmp2 == 0 ? 10 : Itmp2 * 10;
