@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 
@@ -28,14 +29,14 @@ namespace VelnoMex.Utils.ChineseNumber
             // decimal after each pass.
             while (i >= 0)
             {
-                num = Conversions.ToDecimal(Conversions.ToString(num).Replace(",", ""));
-                num = Conversions.ToDecimal(Conversions.ToString(num).Replace(" ", ""));
+                num = decimal.Parse(num.ToString(CultureInfo.InvariantCulture).Replace(",", ""), CultureInfo.InvariantCulture);
+                num = decimal.Parse(num.ToString(CultureInfo.InvariantCulture).Replace(" ", ""), CultureInfo.InvariantCulture);
                 i = i - 1;
             }
 
             // The integer part is num_arr[0]; num_arr[1] exists only when the text form has a
             // decimal point.
-            num_arr = Conversions.ToString(num).Split('.');
+            num_arr = num.ToString(CultureInfo.InvariantCulture).Split('.');
             str = "";
             if (decimal.Compare(num, 0) < 0)
                 return "负" + NumToChn(Math.Abs(num));
