@@ -23,7 +23,7 @@ namespace VelnoMex.Utils
             if (isFull) name = Path.GetFileName(FileName);
             // Besides the characters invalid in file names, spaces are removed too, and with
             // isFull set only the name part is cleaned.
-            var 非法字符表达式 = new Regex("[\\/:*?\"<>| ]");
+            var 非法字符表达式 = new Regex("[\\\\/:*?\"<>| ]");
             name = 非法字符表达式.Replace(name, "");
             // With isFull set, the directory part is kept as it was.
             if (isFull) name =  Path.Combine(Path.GetDirectoryName(FileName), name);
