@@ -175,7 +175,8 @@ namespace VelnoMex.Utils
                 {
                     // 如果已存在（含在集合中）
                     // 重命名
-                    newWsName = baseName + "-" + Convert.ToString(i);
+                    string suffix = "-" + Convert.ToString(i);
+                    newWsName = baseName.Substring(0, Math.Min(baseName.Length, 31 - suffix.Length)) + suffix;
                     i = i + 1;
                 }
                 result = newWsName;
