@@ -50,7 +50,7 @@ namespace VelnoMex.Utils
                 if (string.IsNullOrEmpty(targeXml))
                 {
                     bNotFirstLoop = true;
-                    doc = (XmlDocument)xmlFiles.FirstOrDefault();
+                    doc = (XmlDocument)xmlFiles.FirstOrDefault() ?? doc;
                 }
                 else
                     doc.LoadXml(targeXml);
@@ -97,11 +97,14 @@ namespace VelnoMex.Utils
                     // match may sit in a different branch than the current parent.
                     XmlNode GetNode = targeXml.SelectSingleNode(Xpath_Expression);
 
-                    // A matched node is merged into child by child; an unmatched one is
+                    // A matched node is merged into child by child; unmatched text replaces existing
+                    // text, an XML declaration is skipped, and any other unmatched node is
                     // deep-imported and appended under the current parent.
                     if (GetNode != null)
                         MergedNodes(mainNs, targeXml, GetNode, xmlNode.ChildNodes);
-                    else
+                    else if (xmlNode.NodeType == XmlNodeType.Text && targeNode.SelectSingleNode("text()") != null)
+                        targeNode.SelectSingleNode("text()").Value = xmlNode.Value;
+                    else if (xmlNode.NodeType != XmlNodeType.XmlDeclaration)
                     {
                         XmlNode node = targeXml.ImportNode(xmlNode, true);
                         targeNode.AppendChild(node);
