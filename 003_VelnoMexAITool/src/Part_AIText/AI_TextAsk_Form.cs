@@ -311,7 +311,7 @@ namespace VelnoMex.AITool.Part_AIText
         private void AI_TextAsk_Form_Load(object sender, EventArgs e)
         {
             UpdateCheckComboBoxText();
-            tbRng.Init((Excel.Range)GLB.xlApp.Selection);
+            tbRng.Init(GLB.xlApp.Selection as Excel.Range);
             // _isPreviewMode already starts true, so on first load this assignment changes nothing
             // and raises no refresh.
             IsPreviewMode = true;
@@ -530,6 +530,13 @@ namespace VelnoMex.AITool.Part_AIText
                 {
                     _taskManager.AddError(ex.Message);
                     Log.Err(ex.ToString());
+                    this.UIInvoke(() =>
+                    {
+                        splitButton1.Enabled = true;
+                        tbRng.Enabled = true;
+                        gbOptions.Enabled = true;
+                        splitButton1.Text = "预览";
+                    });
                 }
                 // A null _mdr keeps a half-built result from being treated as valid.
                 _mdr = null;

@@ -646,6 +646,13 @@ namespace VelnoMex.AITool.Part_AIText
                 {
                     _taskManager.AddError(ex.Message);
                     Log.Err(ex.ToString());
+                    this.UIInvoke(() =>
+                    {
+                        splitButton1.Enabled = true;
+                        tbRngQuestion.Enabled = true;
+                        tbRngAnswer.Enabled = true;
+                        splitButton1.Text = "预览";
+                    });
                 }
                 _mdrRlt = null;
             }

@@ -401,7 +401,7 @@ namespace VelnoMex.AITool.Part_AIText
         {
             UpdateCheckComboBoxText();
             // The range box starts with the Excel selection that was active when the form loaded.
-            tbRng.Init((Excel.Range)VelnoMex.Constant.GLB.xlApp.Selection);
+            tbRng.Init(VelnoMex.Constant.GLB.xlApp.Selection as Excel.Range);
             IsPreviewMode = true;
         }
 
@@ -559,6 +559,13 @@ namespace VelnoMex.AITool.Part_AIText
             {
                 _taskManager.AddError(ex.Message);
                 Err(ex.ToString());
+                this.UIInvoke(() =>
+                {
+                    this.rtbLan.Enabled = true;
+                    this.tbRng.Enabled = true;
+                    this.splitButton1.Enabled = true;
+                    this.splitButton1.Text = "预览";
+                }, false);
                 _mdr = null;
             }
         }
