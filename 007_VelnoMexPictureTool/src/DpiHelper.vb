@@ -18,6 +18,10 @@ Public Class DpiHelper
     Private Shared Function GetDeviceCaps(hdc As IntPtr, nIndex As Integer) As Integer
     End Function
 
+    <DllImport("user32.dll", EntryPoint:="ReleaseDC")>
+    Private Shared Function ReleaseDC(hWnd As IntPtr, hDC As IntPtr) As Integer
+    End Function
+
     Public Shared ReadOnly Property DpiX As Integer
         Get
             ' SetProcessDPIAware exists only from major version 6, so older systems skip the call.
@@ -27,7 +31,9 @@ Public Class DpiHelper
             End If
             ' A zero window handle gives the screen's device context.
             Dim hdc As IntPtr = GetDC(New HandleRef(Nothing, IntPtr.Zero))
-            Return GetDeviceCaps(hdc, LOGPIXELSX)
+            Dim dpi As Integer = GetDeviceCaps(hdc, LOGPIXELSX)
+            ReleaseDC(IntPtr.Zero, hdc)
+            Return dpi
         End Get
     End Property
 
@@ -37,7 +43,9 @@ Public Class DpiHelper
                 SetProcessDPIAware()
             End If
             Dim hdc As IntPtr = GetDC(New HandleRef(Nothing, IntPtr.Zero))
-            Return GetDeviceCaps(hdc, LOGPIXELSY)
+            Dim dpi As Integer = GetDeviceCaps(hdc, LOGPIXELSY)
+            ReleaseDC(IntPtr.Zero, hdc)
+            Return dpi
         End Get
     End Property
 End Class

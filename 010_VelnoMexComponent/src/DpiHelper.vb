@@ -72,6 +72,10 @@ Public Class DpiHelper
     ByVal hdc As IntPtr, ByVal nIndex As Integer) As Integer
     End Function
 
+    <DllImport("user32.dll", EntryPoint:="ReleaseDC")>
+    Private Shared Function ReleaseDC(ByVal hWnd As IntPtr, ByVal hDC As IntPtr) As Integer
+    End Function
+
     Public Shared ReadOnly Property DpiX() As Integer
         Get
             ' Without DPI awareness on Vista and later, GetDeviceCaps can report a scaled 96
@@ -81,6 +85,7 @@ Public Class DpiHelper
             Dim hdc As IntPtr = GetDC(New HandleRef(Nothing, IntPtr.Zero))
 
             Dim dpiValue As Integer = GetDeviceCaps(hdc, LOGPIXELSX)
+            ReleaseDC(IntPtr.Zero, hdc)
 
             Return dpiValue
         End Get
@@ -92,6 +97,7 @@ Public Class DpiHelper
             Dim hdc As IntPtr = GetDC(New HandleRef(Nothing, IntPtr.Zero))
             Dim dpiValue As Integer = GetDeviceCaps(
                 hdc, LOGPIXELSY)
+            ReleaseDC(IntPtr.Zero, hdc)
 
             Return dpiValue
         End Get
