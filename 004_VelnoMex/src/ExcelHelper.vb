@@ -1233,7 +1233,7 @@ err:
             ' truncated base: Data, then Data-1, then Data-2. On any error the sheet's current
             ' name is returned.
             While allList.Contains(org)
-                org = nm & "-" & idx
+                org = Strings.Left(nm, 31 - Len("-" & idx)) & "-" & idx
                 idx = idx + 1
             End While
             Return org

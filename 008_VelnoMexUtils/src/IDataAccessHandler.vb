@@ -297,7 +297,7 @@ L1:
             Dim t_name As String = newWsName
             ' Adds SymBar and a counter, starting at 1, until the lowercased name is unused.
             While ws_names.Contains(newWsName.ToLower)
-                newWsName = t_name & SymBar & CStr(i)
+                newWsName = Strings.Left(t_name, 31 - Len(SymBar & CStr(i))) & SymBar & CStr(i)
                 i += 1
             End While
             Return newWsName
