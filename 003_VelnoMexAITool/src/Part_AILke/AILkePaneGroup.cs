@@ -133,12 +133,23 @@ namespace VelnoMex.AITool.Part_AILke
                 ctp.DockPosition = _currentDockPosition;
             }
 
-            // Only visible panes are initialized. The cast relies on the group being built with
-            // AILKE_Pane as its control type, as AILKEMag does.
+            // A visible pane is initialized here, a hidden one the first time it is shown. The cast
+            // relies on the group being built with AILKE_Pane as its control type, as AILKEMag does.
             if (ctp != null && ctp.Visible)
             {
                 AILKE_Pane pane = (AILKE_Pane)CustomPanesMag.GetUserControl(ctp);
                 pane.Init();
+            }
+            else if (ctp != null)
+            {
+                EventHandler onShown = null;
+                onShown = (s, e) =>
+                {
+                    if (!ctp.Visible) return;
+                    ctp.VisibleChanged -= onShown;
+                    ((AILKE_Pane)CustomPanesMag.GetUserControl(ctp)).Init();
+                };
+                ctp.VisibleChanged += onShown;
             }
 
             return ctp;
