@@ -553,7 +553,9 @@ Partial Public Class UDF
         End If
 
         Dim exp As String = orgValue
-        Return GLB.xlApp.Evaluate(exp)
+        Dim evalResult As Object = GLB.xlApp.Evaluate(exp)
+        If TypeOf evalResult Is Integer Then Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNull)
+        Return evalResult
     End Function
 
     ''' <summary>
