@@ -36,6 +36,7 @@ public class DnaFunctionTests
         var ws = NewSheet();
         ws.Range["A1:B4"].Value2 = new object[,] { { "a", 1 }, { "b", 2 }, { "a", 3 }, { "c", 4 } };
         Assert.Equal(3.0, Eval(ws, "=FF.MLookup(\"a\",A1:B4,2,2)"));
+        Assert.Equal(3.0, Eval(ws, "=FF.MLookup({\"a\"},A1:B4,2,2)"));
     }
 
     [Fact]
@@ -46,6 +47,9 @@ public class DnaFunctionTests
         // A custom symbol X for the digit 18 (I): 1I in base 20 is 1*20+18.
         Assert.Equal("38", Eval(ws, "=FF.Base(\"1I\",20,10,0,\"X\",\"O\")"));
         Assert.Equal(2.0, Eval(ws, "=FF.RoundBank(2.5,0)"));
+        // A remainder far under the midpoint rounds down; a multiple of 100 stays as it is.
+        Assert.Equal(2.0, Eval(ws, "=FF.RoundBank(2.0000007,0)"));
+        Assert.Equal(1200.0, Eval(ws, "=FF.RoundBank(1200,-2)"));
     }
 
     [Fact]
@@ -88,6 +92,7 @@ public class DnaFunctionTests
         Assert.Equal("x,y", Eval(ws, "=FF.TextJoin(A1:A3,\",\",TRUE,TRUE,FALSE,TRUE)"));
         Assert.Equal("[b]", Eval(ws, "=FF.TextCut(\"a[b]c\",1,\"[\",1,\"]\")"));
         Assert.Equal("aef", Eval(ws, "=FF.TextDel(\"abcdef\",2,\"\",4,\"\")"));
+        Assert.Equal("abc", Eval(ws, "=FF.TextDel(\"abcdef\",-3,\"\",-1,\"\")"));
         Assert.Equal("ab-c", Eval(ws, "=FF.TextInsert(\"abc\",1,\"b\",\"-\")"));
         Assert.Equal("apple", Eval(ws, "=FF.TextMatch(\"appel\",B1:B3)"));
         Assert.Equal("1|22", Eval(ws, "=FF.Regexp(\"a1b22\",\"\\d+\",3,\"\",0,\"|\")"));
@@ -97,6 +102,19 @@ public class DnaFunctionTests
     public void Evaluate_Expression()
     {
         Assert.Equal(7.0, Convert.ToDouble(Eval(NewSheet(), "=FF.EvaluateExp(\"1+2*3\")")));
+        // The cells named are read on the formula's own sheet, while another book is active.
+        var ws = NewSheet();
+        ws.Range["A1"].Value2 = 3;
+        NewSheet().Range["A1"].Value2 = 9;
+        Assert.Equal("3+2", Eval(ws, "=FF.EvaluateRange(\"$A$1+2\")"));
+    }
+
+    [Fact]
+    public void Calculate_RandomSamplingOfTheFilledCells()
+    {
+        var ws = NewSheet();
+        ws.Range["A1:A3"].Value2 = new object[,] { { "x" }, { null }, { "y" } };
+        Assert.Equal("x,y", Eval(ws, "=FF.RandomSampling(A1:A3,5,FALSE)"));
     }
 
     [Fact]

@@ -200,6 +200,17 @@ Namespace Microsoft.Office.Interop.Excel
         End Class
 
         Private Shared Function ToObject(v As ValueEval, wb As WorkbookClass, ec As OperationEvaluationContext) As Object
+            ' An array constant ({"a";"b"}) reaches the function as its values, as Excel hands it on.
+            If TypeOf v Is CacheAreaEval Then
+                Dim ce = DirectCast(v, CacheAreaEval)
+                Dim arr(ce.Height - 1, ce.Width - 1) As Object
+                For r = 0 To ce.Height - 1
+                    For c = 0 To ce.Width - 1
+                        arr(r, c) = ToObject(ce.GetRelativeValue(r, c), wb, ec)
+                    Next
+                Next
+                Return arr
+            End If
             If TypeOf v Is RefEval OrElse TypeOf v Is AreaEval Then
                 Dim sr = DirectCast(v, ISheetRange)
                 Dim ws = If(wb Is Nothing, Nothing, wb.SheetByName(ec.GetWorkbook().GetSheetName(sr.FirstSheetIndex)))
