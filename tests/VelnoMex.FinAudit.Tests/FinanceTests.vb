@@ -113,16 +113,17 @@ Public Class FinanceTests
     <Fact>
     Public Sub TextAmountsToNumbers()
         Dim ws = NewSheet()
-        ws.Range("A1:A2").Value = New Object(,) {{"一百二十三"}, {"三千零五"}}
-        Sel(ws.Range("A1:A2"))
+        ws.Range("A1:A3").Value = New Object(,) {{"一百二十三"}, {"三千零五"}, {"1.5千"}}
+        Sel(ws.Range("A1:A3"))
         AnswerInputBox("B1")
         Using f As New Fin_StrToNum_Form
             f.Show()
-            SetBox(f, ws.Range("A1:A2"))
+            SetBox(f, ws.Range("A1:A3"))
             Click(f, "Button1")
         End Using
         Assert.Equal(123.0, CDbl(ws.Range("B1").Value))
         Assert.Equal(3005.0, CDbl(ws.Range("B2").Value))
+        Assert.Equal(1500.0, CDbl(ws.Range("B3").Value))
     End Sub
 
     <Fact>
