@@ -361,8 +361,7 @@ Public Class ExcelHelper
         ' Only the first area is used. Example: B2:D5 gives B3:D5, and a single row gives Nothing.
         If rng.Areas.Count > 1 Then rng = rng.Areas(1)
         If rng.Rows.Count = 1 Then Return Nothing
-        Dim n As Excel.Range = rng.Worksheet.Range(rng.Cells(2, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count))
-        Return n
+        Return rng.Worksheet.Range(rng.Cells(2, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count))
     End Function
 
     ''' <summary>
@@ -1350,8 +1349,7 @@ err:
         If rng.Areas.Count > 1 Then rng = rng.Areas(1)
         If rng.Columns.Count = 1 Then Return Nothing
 
-        Dim n As Excel.Range = rng.Worksheet.Range(rng.Cells(1, 2), rng.Cells(rng.Rows.Count, rng.Columns.Count))
-        Return n
+        Return rng.Worksheet.Range(rng.Cells(1, 2), rng.Cells(rng.Rows.Count, rng.Columns.Count))
     End Function
 
     Public Shared Function GetWithoutLastRow(rng As Excel.Range) As Excel.Range
@@ -1360,8 +1358,7 @@ err:
         If rng.Areas.Count > 1 Then rng = rng.Areas(1)
         If rng.Rows.Count = 1 Then Return Nothing
 
-        Dim n As Excel.Range = rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count - 1, rng.Columns.Count))
-        Return n
+        Return rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count - 1, rng.Columns.Count))
     End Function
 
     Public Shared Function GetWithoutLastCol(rng As Excel.Range) As Excel.Range
@@ -1370,8 +1367,7 @@ err:
         If rng.Areas.Count > 1 Then rng = rng.Areas(1)
         If rng.Columns.Count = 1 Then Return Nothing
 
-        Dim n As Excel.Range = rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count - 1))
-        Return n
+        Return rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count - 1))
 
     End Function
 

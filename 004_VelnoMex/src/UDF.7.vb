@@ -313,8 +313,7 @@ Partial Public Class UDF
     Private Shared Function TestMatchValue(ByVal s1 As String, ByVal s2 As String, ByVal ch As Integer) As Double
         On Error Resume Next
         If ch = 1 Then
-            Dim rate As Double = GetMohuMatchRate(s1, s2)
-            Return rate
+            Return GetMohuMatchRate(s1, s2)
         End If
 
         If ch = 102 Then
@@ -483,8 +482,7 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim rlt As String = AdvText_Exp(orgValue)
-        Return rlt
+        Return AdvText_Exp(orgValue)
     End Function
 
     ''' <summary>
@@ -518,8 +516,7 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim rlt As String = AdvText_Value(orgValue)
-        Return rlt
+        Return AdvText_Value(orgValue)
     End Function
 
     ''' <summary>
@@ -635,8 +632,7 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim rlt As String = CutMidChar(str, start_index, start_txt, end_index, end_txt)
-        Return rlt
+        Return CutMidChar(str, start_index, start_txt, end_index, end_txt)
     End Function
 
     Private Shared Function CutMidChar(ByVal str As String, ByVal start_index As Integer, ByVal start_txt As String, ByVal end_index As Integer, ByVal end_txt As String) As String
@@ -687,8 +683,7 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim rlt As String = CutMidChar2(str, start_index, start_txt, num_chars)
-        Return rlt
+        Return CutMidChar2(str, start_index, start_txt, num_chars)
     End Function
 
     Private Shared Function CutMidChar2(ByVal str As String, ByVal start_index As Integer, ByVal start_txt As String, ByVal num_chars As Integer) As String
@@ -802,8 +797,7 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim rlt As String = DelMidChar(str, start_index, start_txt, end_index, end_txt)
-        Return rlt
+        Return DelMidChar(str, start_index, start_txt, end_index, end_txt)
     End Function
 
     Private Shared Function DelMidChar(ByVal str As String, ByVal start_index As Integer, ByVal start_txt As String, ByVal end_index As Integer, ByVal end_txt As String) As String
@@ -856,8 +850,7 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim rlt As String = DelLength(str, start_index, start_txt, num_chars)
-        Return rlt
+        Return DelLength(str, start_index, start_txt, num_chars)
     End Function
 
     Private Shared Function DelLength(ByVal str As String, ByVal start_index As Integer, ByVal start_txt As String, ByVal num_chars As Integer) As String
@@ -929,8 +922,7 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim rlt As String = InsertMidChar(str, start_index, start_txt, insTxt, isRight)
-        Return rlt
+        Return InsertMidChar(str, start_index, start_txt, insTxt, isRight)
     End Function
 
     Private Shared Function InsertMidChar(ByVal str As String, ByVal start_index As Integer, ByVal start_txt As String, ByVal insTxt As String, ByVal isRight As Boolean) As String

@@ -10,8 +10,7 @@ Public Class TextModel
     ''' </summary>
     ReadOnly Property FontData As Font
         Get
-            Dim font1 = New Font(FontType1, FontSize1, FontStyle.Regular)
-            Return font1
+            Return New Font(FontType1, FontSize1, FontStyle.Regular)
         End Get
     End Property
     Property IsRow1 As Boolean

@@ -325,8 +325,7 @@ Module UdfCharts
         If num < 1 Then Return Nothing
         Dim uuid = System.Guid.NewGuid().ToString("N").ToUpper
         ' The "N" format gives 32 hex characters, so num must be 1 to 32 for Substring to succeed.
-        Dim nuuid As String = uuid.Substring(0, num)
-        Return nuuid
+        Return uuid.Substring(0, num)
     End Function
 
 

@@ -145,8 +145,7 @@ Public Class AsposeHelper
             If R1 <= -1 Or c1 <= -1 Or R2 <= -1 Or c2 <= -1 Then
                 Return ws.Cells.CreateRange("A1")
             Else
-                Dim rng As Range = ws.Cells.CreateRange(R1, c1, R2 - R1 + 1, c2 - c1 + 1)
-                Return rng
+                Return ws.Cells.CreateRange(R1, c1, R2 - R1 + 1, c2 - c1 + 1)
             End If
         Else
             ' MaxDisplayRange also covers cells that only carry formatting.

@@ -29,8 +29,7 @@ namespace VelnoMex.Utils
             string parId = XmlHelper.GetParentId(xml, "tab", id);//id不需要写"id"
             // Takes the part after the first underscore, so tab_hot gives hot; an id with no
             // underscore throws.
-            string btnTypeParId_mhot = parId.Split('_')[1];
-            return btnTypeParId_mhot;
+            return parId.Split('_')[1];
         }
 
         /// <summary>
@@ -41,8 +40,7 @@ namespace VelnoMex.Utils
         /// <returns></returns>
         public static string GetGroupID(string xml, string id)
         {
-            string groupId = XmlHelper.GetParentId(xml, "group", id);
-            return groupId;
+            return XmlHelper.GetParentId(xml, "group", id);
         }
 
         /// <summary>

@@ -20,8 +20,7 @@ Public Class CoustomUIUtil
     End Function
 
     Public Shared Function GetGroupID(xml As String, id As String) As String
-        Dim parentID As String = XmlHelper.GetParentId(xml, "box", id)
-        Return parentID
+        Return XmlHelper.GetParentId(xml, "box", id)
     End Function
 
     Public Shared Function GetCoustomUIXml(xmlPath As String, Optional coustomXml As String = "") As String

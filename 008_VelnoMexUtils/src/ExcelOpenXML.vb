@@ -156,8 +156,7 @@ Namespace VelnoMex.Utils
         End Sub
 
         Public Function GetXmlValue(xlmnt As XElement, ByVal node As String) As String
-            Dim value As String = ""
-            Return value
+            Return ""
         End Function
 
         Private Sub GetRichText()

@@ -39,8 +39,7 @@ namespace VelnoMex.Utils
             string pattern = "[\\\\/:*?\"<>|]";
             
             // 使用正则表达式替换匹配到的非法字符
-            string result = Regex.Replace(input, pattern, "");
-            return result;
+            return Regex.Replace(input, pattern, "");
         }
 
         public static bool SplitFilePath(string fullpath, ref string path, ref string name)

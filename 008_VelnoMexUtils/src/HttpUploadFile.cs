@@ -88,8 +88,7 @@ namespace VelnoMex.Utils
             HttpWebResponse WebResp = (HttpWebResponse)httpReq.GetResponse();
             Stream s = WebResp.GetResponseStream();
             StreamReader sr = new StreamReader(s, Encoding.UTF8);
-            string sReturnString = sr.ReadToEnd();
-            return sReturnString;
+            return sr.ReadToEnd();
         }
 
         public static string UploadFile(string url, string path)
@@ -135,8 +134,7 @@ namespace VelnoMex.Utils
             HttpWebResponse WebResp = (HttpWebResponse)httpReq.GetResponse();
             Stream s = WebResp.GetResponseStream();
             StreamReader sr = new StreamReader(s, Encoding.UTF8);
-            string sReturnString = sr.ReadToEnd();
-            return sReturnString;
+            return sr.ReadToEnd();
         }
 
         /// <summary>
@@ -188,8 +186,7 @@ namespace VelnoMex.Utils
             #endregion
             // 获取返回值
             StreamReader reader = new StreamReader(request.GetResponse().GetResponseStream());
-            string reader2 = reader.ReadToEnd();
-            return reader2;
+            return reader.ReadToEnd();
         }
 
         /// <summary>

@@ -53,8 +53,7 @@ Public Class HttpUploadFile
         Dim responseStr As IO.Stream = response.GetResponseStream
         ' The reply is always decoded as UTF-8, whatever charset the server declares.
         Dim sr As StreamReader = New StreamReader(responseStr, System.Text.Encoding.UTF8)
-        Dim result As String = sr.ReadToEnd
-        Return result
+        Return sr.ReadToEnd
     End Function
     ''' <summary>
     ''' Sends only the file part, with no path or credential fields.
@@ -88,8 +87,7 @@ Public Class HttpUploadFile
         Dim response As HttpWebResponse = TryCast(request.GetResponse, HttpWebResponse)
         Dim responseStr As IO.Stream = response.GetResponseStream
         Dim sr As StreamReader = New StreamReader(responseStr, System.Text.Encoding.UTF8) '防止乱码
-        Dim result As String = sr.ReadToEnd
-        Return result
+        Return sr.ReadToEnd
     End Function
     ''' <summary>
     ''' Sends the same three fields as the first overload, but the body is built by PostFileStream.

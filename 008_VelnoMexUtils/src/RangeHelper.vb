@@ -396,8 +396,7 @@ Public Class RangeHelper
         If String.IsNullOrEmpty(cellAddress) Then Return ""
         If cellAddress.IndexOf("!") >= 0 Then Return ""
         Dim pattern As String = RegexHelper.PatternLetters
-        Dim iResult As String = RegexHelper.PickText(cellAddress, pattern)
-        Return iResult
+        Return RegexHelper.PickText(cellAddress, pattern)
     End Function
 
     ''' <summary>
@@ -818,8 +817,7 @@ Public Class RangeHelper
                 resultEnd = resultEnd.End(XlDirection.xlUp)
             End If
         End If
-        Dim r = all.Worksheet.Range(resultBegin, resultEnd)
-        Return r
+        Return all.Worksheet.Range(resultBegin, resultEnd)
     End Function
 
     '-------------------计算行号
@@ -869,8 +867,7 @@ Public Class RangeHelper
         If rng.Rows.Count = 1 Then
             Return Nothing
         End If
-        Dim result As Range = rng.Worksheet.Range(rng.Cells(2, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count))
-        Return result
+        Return rng.Worksheet.Range(rng.Cells(2, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count))
     End Function
 
     Shared Function GetWithoutFirstCol(rng As Range) As Range
@@ -882,8 +879,7 @@ Public Class RangeHelper
         If rng.Columns.Count = 1 Then
             Return Nothing
         End If
-        Dim result As Range = rng.Worksheet.Range(rng.Cells(1, 2), rng.Cells(rng.Rows.Count, rng.Columns.Count))
-        Return result
+        Return rng.Worksheet.Range(rng.Cells(1, 2), rng.Cells(rng.Rows.Count, rng.Columns.Count))
     End Function
 
     Shared Function GetWithoutLastRow(rng As Range) As Range
@@ -895,8 +891,7 @@ Public Class RangeHelper
         If rng.Rows.Count = 1 Then
             Return Nothing
         End If
-        Dim result As Range = rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count - 1, rng.Columns.Count))
-        Return result
+        Return rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count - 1, rng.Columns.Count))
     End Function
 
     Shared Function GetWithoutLastCol(rng As Range) As Range
@@ -908,8 +903,7 @@ Public Class RangeHelper
         If rng.Columns.Count = 1 Then
             Return Nothing
         End If
-        Dim result As Range = rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count - 1))
-        Return result
+        Return rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count - 1))
     End Function
 
     '*************************************************************************
@@ -941,8 +935,7 @@ Public Class RangeHelper
                 ce = bCol + cols - 1
             End If
             Dim ee As Range = tar.Cells(re, ce)
-            Dim resu As Range = sh.Range(aa, ee)
-            Return resu
+            Return sh.Range(aa, ee)
         Catch ex As Exception
             Return Nothing
         End Try
@@ -982,8 +975,7 @@ Public Class RangeHelper
             tr = sh.Range(astr1)
             rngs.Add(tr)
         Next
-        Dim result1 As Range = RangeMergeHelper.UnionRange(rngs)
-        Return result1
+        Return RangeMergeHelper.UnionRange(rngs)
     End Function
 
     ''' <summary>
@@ -1021,8 +1013,7 @@ Public Class RangeHelper
             tr = sh.Range(astr1)
             lstRanges.Add(tr)
         Next
-        Dim result As Range = RangeMergeHelper.UnionRange(lstRanges)
-        Return result
+        Return RangeMergeHelper.UnionRange(lstRanges)
     End Function
 
     '*************************************************************************

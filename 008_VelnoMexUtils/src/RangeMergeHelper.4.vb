@@ -31,14 +31,12 @@ Namespace VelnoMex.Utils
                 Dim allRngs As New List(Of Excel.Range)
                 allRngs.AddRange(group1)
                 allRngs.AddRange(group2)
-                Dim unoinR = NoRepeatRange(allRngs, MergeRangeStyle.Union)
-                Return unoinR
+                Return NoRepeatRange(allRngs, MergeRangeStyle.Union)
             ElseIf eachGroupMergeStyle = MergeRangeStyle.Intersect Then
                 Dim g1 = IntersectRange(group1)
                 Dim g2 = IntersectRange(group2)
                 Dim list As New List(Of Excel.Range) From {g1, g2}
-                Dim unoinR = NoRepeatRange(list, MergeRangeStyle.Union)
-                Return unoinR
+                Return NoRepeatRange(list, MergeRangeStyle.Union)
             End If
             ' Any style other than Union or Intersect gives Nothing.
             Return Nothing
@@ -58,14 +56,12 @@ Namespace VelnoMex.Utils
                 Dim allRngs As New List(Of Excel.Range)
                 allRngs.AddRange(group1)
                 allRngs.AddRange(group2)
-                Dim unoinR = NoRepeatRanges(allRngs, MergeRangeStyle.Union)
-                Return unoinR
+                Return NoRepeatRanges(allRngs, MergeRangeStyle.Union)
             ElseIf eachGroupMergeStyle = MergeRangeStyle.Intersect Then
                 Dim g1 = IntersectRange(group1)
                 Dim g2 = IntersectRange(group2)
                 Dim list As New List(Of Excel.Range) From {g1, g2}
-                Dim unoinR = NoRepeatRanges(list, MergeRangeStyle.Union)
-                Return unoinR
+                Return NoRepeatRanges(list, MergeRangeStyle.Union)
             End If
             Return Nothing
         End Function
@@ -86,14 +82,12 @@ Namespace VelnoMex.Utils
                 Dim g1 = NoRepeatRange(group1, MergeRangeStyle.Union)
                 Dim g2 = NoRepeatRange(group2, MergeRangeStyle.Union)
                 Dim list As New List(Of Excel.Range) From {g1, g2}
-                Dim intersectR = NoRepeatRange(list, MergeRangeStyle.Intersect)
-                Return intersectR
+                Return NoRepeatRange(list, MergeRangeStyle.Intersect)
             ElseIf eachGroupMergeStyle = MergeRangeStyle.Intersect Then
                 Dim g1 = IntersectRange(group1)
                 Dim g2 = IntersectRange(group2)
                 Dim list As New List(Of Excel.Range) From {g1, g2}
-                Dim intersectR = NoRepeatRange(list, MergeRangeStyle.Intersect)
-                Return intersectR
+                Return NoRepeatRange(list, MergeRangeStyle.Intersect)
             End If
             Return Nothing
         End Function
@@ -112,14 +106,12 @@ Namespace VelnoMex.Utils
                 Dim g1 = NoRepeatRange(group1, MergeRangeStyle.Union)
                 Dim g2 = NoRepeatRange(group2, MergeRangeStyle.Union)
                 Dim list As New List(Of Excel.Range) From {g1, g2}
-                Dim intersectR = NoRepeatRanges(list, MergeRangeStyle.Intersect)
-                Return intersectR
+                Return NoRepeatRanges(list, MergeRangeStyle.Intersect)
             ElseIf eachGroupMergeStyle = MergeRangeStyle.Intersect Then
                 Dim g1 = IntersectRange(group1)
                 Dim g2 = IntersectRange(group2)
                 Dim list As New List(Of Excel.Range) From {g1, g2}
-                Dim intersectR = NoRepeatRanges(list, MergeRangeStyle.Intersect)
-                Return intersectR
+                Return NoRepeatRanges(list, MergeRangeStyle.Intersect)
             End If
             Return Nothing
         End Function
@@ -216,8 +208,7 @@ Namespace VelnoMex.Utils
             Dim ms As New Block
             ' The returned rectangles stay in the 1-based grid of bigRectRng. To get sheet
             ' numbers, add Row - 1 to rows and Column - 1 to columns.
-            Dim mrects = ms.Search(array, 0)
-            Return mrects
+            Return ms.Search(array, 0)
         End Function
 
 

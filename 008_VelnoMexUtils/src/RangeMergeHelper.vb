@@ -33,8 +33,7 @@ Partial Public Class RangeMergeHelper
                 If c2 < y2 Then c2 = y2
             Next
             Dim sheet = rng.Worksheet
-            Dim rect As Range = sheet.Range(sheet.Cells(r1, c1), sheet.Cells(r2, c2))
-            Return rect
+            Return sheet.Range(sheet.Cells(r1, c1), sheet.Cells(r2, c2))
 
         Catch ex As Exception
             ' Any COM or range error is logged, and the caller receives Nothing.
@@ -78,8 +77,7 @@ Partial Public Class RangeMergeHelper
             ' The result is built on the first range's sheet, so all ranges in the list are
             ' expected to be on that sheet.
             Dim sheet = t.Worksheet
-            Dim rect As Range = sheet.Range(sheet.Cells(r1, c1), sheet.Cells(r2, c2))
-            Return rect
+            Return sheet.Range(sheet.Cells(r1, c1), sheet.Cells(r2, c2))
 
         Catch ex As Exception
             Log.Err(ex.ToString & vbCrLf & ex.StackTrace.ToString)
@@ -162,8 +160,7 @@ Partial Public Class RangeMergeHelper
             lst.Add(nr)
 
         Next
-        Dim rt = UnionRange(lst)
-        Return rt
+        Return UnionRange(lst)
     End Function
 
 
@@ -270,8 +267,7 @@ Partial Public Class RangeMergeHelper
 
         Next
 
-        Dim rt = UnionRange(mlst)
-        Return rt
+        Return UnionRange(mlst)
 
     End Function
 

@@ -121,8 +121,7 @@ Merged:
                 doc.LoadXml(szXml)
                 ' Returns Nothing when no node has this id, but an empty string when the XML fails
                 ' to parse.
-                Dim name = doc.SelectSingleNode(String.Format(WordXml.Nodes.XpathByNodeNameId, id))?.Name
-                Return name
+                Return doc.SelectSingleNode(String.Format(WordXml.Nodes.XpathByNodeNameId, id))?.Name
             Catch ex As Exception
                 Log.Err(NameOf(GetNodeName) & "=" & ex.ToString)
                 Return ""

@@ -128,8 +128,7 @@ namespace VelnoMex.Utils
             {
                 XmlDocument xmlDocument = new XmlDocument();
                 xmlDocument.LoadXml(szXml);
-                string name = xmlDocument.SelectSingleNode($"//*[@id='{id}']")?.Name;
-                return name;
+                return xmlDocument.SelectSingleNode($"//*[@id='{id}']")?.Name;
             }
             catch (Exception ex)
             {

@@ -250,8 +250,7 @@ Partial Public Class OSSControl
 	''' <param name="objectName">对象名称</param>
 	Public Shared Function GetObjectMeta(objectName As String) As ObjectMetadata
 		Dim client = New OssClient(endpoint, accessKeyId, accessKeySecret, securityToken)
-		Dim Meta As ObjectMetadata = client.GetObjectMetadata(bucketName, objectName)
-		Return Meta
+		Return client.GetObjectMetadata(bucketName, objectName)
 	End Function
 
 	Public Shared Sub UpdataObject(objectName As String, Optional localObjectName As String = Nothing)

@@ -284,8 +284,7 @@ Public Class OSSControl
 
     Public Shared Function GetObjectMeta(objectName As String) As ObjectMetadata
         Dim client As New OssClient(endpoint, accessKeyId, accessKeySecret, securityToken)
-        Dim meta As ObjectMetadata = client.GetObjectMetadata(bucketName, objectName)
-        Return meta
+        Return client.GetObjectMetadata(bucketName, objectName)
     End Function
     ''' <summary>
     ''' 更新对象，

@@ -120,8 +120,7 @@ Public Class AddinRegerSilence
             Return ""
         Else
             If Manifest.Length > prefix.Length + suffix.Length Then
-                Dim ResultPath As String = Manifest.Substring(prefix.Length, Manifest.Length - prefix.Length - suffix.Length)
-                Return ResultPath
+                Return Manifest.Substring(prefix.Length, Manifest.Length - prefix.Length - suffix.Length)
             End If
         End If
 

@@ -5,8 +5,7 @@ Imports System.Text
 Namespace VelnoMex
 Public Class WordSheetNameConfiger
     Private Shared Function GetAppDataFolder() As String
-        Dim sApp As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
-        Return sApp
+        Return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
     End Function
 
     Private Shared Function GetConfigFullName() As String
@@ -17,8 +16,7 @@ Public Class WordSheetNameConfiger
             Directory.CreateDirectory(sAppDataFolder)
         End If
 
-        Dim sFile As String = Path.Combine(sAppDataFolder, "WordSheetNameConfig.settings")
-        Return sFile
+        Return Path.Combine(sAppDataFolder, "WordSheetNameConfig.settings")
     End Function
 
     Public Shared Sub SaveConfig(ByVal lst As List(Of WordSheetNameItem))

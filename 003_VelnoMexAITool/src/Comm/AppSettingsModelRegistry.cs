@@ -60,8 +60,7 @@ namespace VelnoMex.AITool.Comm
                 // an earlier call may be stale until this runs again.
                 model.IsUserSelected = _selectedIds.Contains(model.Id);
             }
-            var result = _builtInModels.OrderBy(m => m.Order).ToList();
-            return result;
+            return _builtInModels.OrderBy(m => m.Order).ToList();
         }
 
         public IList<int> GetSelectedModelIds()

@@ -34,8 +34,7 @@ namespace VelnoMex.Utils.QrCodeZXingNs
                 Margin = 1//设置二维码的边距,单位不是固定像素,1 <= Margin <12
             };
             barcodeWriter.Options = options;
-            var bitmap = barcodeWriter.Write(text);
-            return bitmap;
+            return barcodeWriter.Write(text);
         }
 
         /// <summary>
@@ -70,8 +69,7 @@ namespace VelnoMex.Utils.QrCodeZXingNs
             options.ErrorCorrection = errCorrectLvl;
             barcodeWriter.Renderer = new BitmapRenderer { Background = bg, Foreground = fg };
             barcodeWriter.Options = options;
-            var bitmap = barcodeWriter.Write(text);
-            return bitmap;
+            return barcodeWriter.Write(text);
         }
 
         /// <summary>
@@ -138,8 +136,7 @@ namespace VelnoMex.Utils.QrCodeZXingNs
                 Margin = 1//设置二维码的边距,单位不是固定像素
             };
             barcodeWriter.Options = options;
-            var bitmap = barcodeWriter.Write(content);
-            return bitmap;
+            return barcodeWriter.Write(content);
         }
 
         /// <summary>
@@ -197,8 +194,7 @@ namespace VelnoMex.Utils.QrCodeZXingNs
                 Margin = 1
             };
             barcodeWriter.Options = options;
-            var bitmap = barcodeWriter.Write(text);
-            return bitmap;
+            return barcodeWriter.Write(text);
         }
 
         /// <summary>

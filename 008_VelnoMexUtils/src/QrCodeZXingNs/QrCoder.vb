@@ -38,8 +38,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
                         .Margin = 1
                     }
             barcodeWriter.Options = encodeOptions
-            Dim bitmap As Bitmap = barcodeWriter.Write(text)
-            Return bitmap
+            Return barcodeWriter.Write(text)
         End Function
 
         Public Shared Function GenerateQrcode(ByVal text As String, ByVal logo As Bitmap, ByVal width As Integer, ByVal height As Integer, ByVal errCorrectLvl As QrCode.Internal.ErrorCorrectionLevel, ByVal bg As Drawing.Color, ByVal fg As Drawing.Color) As Bitmap
@@ -153,8 +152,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
             barcodeWriter.Options = encodeOptions
             ' Content goes to the writer as given, unlike GenerateDataMatrix, which first passes
             ' it through FromulCharset.
-            Dim bitmap As Bitmap = barcodeWriter.Write(content)
-            Return bitmap
+            Return barcodeWriter.Write(content)
         End Function
 
         ''' <summary>
@@ -198,8 +196,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
                             .Options = encodingOptionss,
                             .Format = BarcodeFormat.AZTEC
                         }
-            Dim bitmap As Bitmap = writer.Write(content)
-            Return bitmap
+            Return writer.Write(content)
         End Function
 
         ''' <summary>
@@ -211,8 +208,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
             Dim barcodeWriter As New BarcodeWriter() With {.Format = BarcodeFormat.CODE_39}
             Dim encodeOptions As New Common.EncodingOptions With {.Width = width, .Height = height, .Margin = 1}
             barcodeWriter.Options = encodeOptions
-            Dim bitmap As Bitmap = barcodeWriter.Write(text)
-            Return bitmap
+            Return barcodeWriter.Write(text)
         End Function
 
         ''' <summary>
@@ -230,8 +226,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
                             .Options = encodingOptionss,
                             .Format = BarcodeFormat.CODE_128
                         }
-            Dim bitmap As Bitmap = writer.Write(content)
-            Return bitmap
+            Return writer.Write(content)
         End Function
 
         ''' <summary>
@@ -249,8 +244,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
                             .Options = encodingOptionss,
                             .Format = BarcodeFormat.CODE_39
                         }
-            Dim bitmap As Bitmap = writer.Write(content)
-            Return bitmap
+            Return writer.Write(content)
         End Function
 
         ''' <summary>
@@ -270,8 +264,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
                         }
             ' Only digits in a length EAN-8 allows are accepted, and a given check digit must be
             ' valid; other content throws.
-            Dim bitmap As Bitmap = writer.Write(content)
-            Return bitmap
+            Return writer.Write(content)
         End Function
 
         ''' <summary>
@@ -291,8 +284,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
                         }
             ' Only digits in a length EAN-13 allows are accepted, and a given check digit must be
             ' valid; other content throws.
-            Dim bitmap As Bitmap = writer.Write(content)
-            Return bitmap
+            Return writer.Write(content)
         End Function
 
 
@@ -342,8 +334,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
             ' count of 0, a zero-length array and an empty string.
             Dim ss = New Char(dstEncoding.GetCharCount(bl, 0, bl.Length) - 1) {}
             dstEncoding.GetChars(bl, 0, bl.Length, ss, 0)
-            Dim enText = New String(ss)
-            Return enText
+            Return New String(ss)
         End Function
 
         ''' <summary>
@@ -355,8 +346,7 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
             Dim bl = System.Text.Encoding.Convert(BarCodeEncoding, currentEncoding, br)
             Dim ss = New Char(currentEncoding.GetCharCount(bl, 0, bl.Length) - 1) {}
             currentEncoding.GetChars(bl, 0, bl.Length, ss, 0)
-            Dim cs = New String(ss)
-            Return cs
+            Return New String(ss)
         End Function
 
         ''' <summary>

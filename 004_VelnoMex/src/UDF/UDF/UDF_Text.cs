@@ -26,8 +26,7 @@ namespace VelnoMex.UDF.UDF
             }
             else
             {
-                string fftext = AdvText_Exp(Convert.ToString(orgValue));
-                return fftext;
+                return AdvText_Exp(Convert.ToString(orgValue));
             }
         }
         /// <summary>
@@ -75,8 +74,7 @@ namespace VelnoMex.UDF.UDF
             }
             else
             {
-                string txt = AdvText_Value(org);
-                return txt;
+                return AdvText_Value(org);
             }
         }
 
@@ -586,8 +584,7 @@ namespace VelnoMex.UDF.UDF
 
             if (ch == 1) // Fuzzy matching
             {
-                double matchRate = GetMohuMatchRate(s1, s2);
-                return matchRate;
+                return GetMohuMatchRate(s1, s2);
             }
             else
             {

@@ -46,8 +46,7 @@ namespace WebApi.AIComponent.ByteDanceAI.APP
                 // data field gives null.
                 if (rd.data != null)
                 {
-                    NestedData nested = JsonConvert.DeserializeObject<NestedData>(rd.data);
-                    return nested;
+                    return JsonConvert.DeserializeObject<NestedData>(rd.data);
                 }
 
                 return null;

@@ -34,8 +34,7 @@ namespace WebApi.AIComponent.TencentAI.APP
                 customVariables["question"] = question;
                 customVariables["data"] = data;
 
-                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
-                return result;
+                return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
             catch(Exception e)
             {

@@ -36,8 +36,7 @@ namespace WebApi.AIComponent.TencentAI.APP
                 // receives that exact text.
                 customVariables["isOnlyAns"] = isOnlyAns.ToString();
 
-                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
-                return result;
+                return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
             catch (Exception e)
             {

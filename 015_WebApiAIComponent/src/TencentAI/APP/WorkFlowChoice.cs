@@ -32,8 +32,7 @@ namespace WebApi.AIComponent.TencentAI.APP
                 customVariables["question"] = question;
                 customVariables["answerList"] = answerList;
 
-                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
-                return result;
+                return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
             catch (Exception e)
             {

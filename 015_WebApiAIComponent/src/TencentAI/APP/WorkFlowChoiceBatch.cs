@@ -33,8 +33,7 @@ namespace WebApi.AIComponent.TencentAI.APP
 
                 customVariables["queAnswerTable"] = queAnswerTableStr;
 
-                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
-                return result;
+                return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
             catch (Exception e)
             {

@@ -31,8 +31,7 @@ namespace WebApi.AIComponent.TencentAI.APP
                 customVariables["txt"] = txt;
                 customVariables["extractRule"] = extractRule;
 
-                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
-                return result;
+                return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
             catch (Exception e)
             {

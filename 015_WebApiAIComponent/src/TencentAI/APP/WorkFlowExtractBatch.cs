@@ -32,8 +32,7 @@ namespace WebApi.AIComponent.TencentAI.APP
                 customVariables["txtJson"] = txtJsonStr;
                 customVariables["extractRule"] = extractRule;
 
-                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
-                return result;
+                return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
             catch (Exception e)
             {

@@ -30,8 +30,7 @@ namespace WebApi.AIComponent.TencentAI.APP
             {
                 customVariables["txt"] = txt;
 
-                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
-                return result;
+                return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
             catch(Exception e)
             {

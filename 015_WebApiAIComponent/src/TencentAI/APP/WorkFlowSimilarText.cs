@@ -35,8 +35,7 @@ namespace WebApi.AIComponent.TencentAI.APP
                 customVariables["txtList"] = txtListStr;
                 customVariables["allTxtList"] = allTxtListStr;
 
-                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
-                return result;
+                return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
             catch (Exception e)
             {

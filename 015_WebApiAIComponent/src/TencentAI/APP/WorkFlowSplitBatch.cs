@@ -30,8 +30,7 @@ namespace WebApi.AIComponent.TencentAI.APP
                 customVariables["txtList"] = JsonHelper.ToJsonArrayString(txtList);
                 customVariables["splitRule"] = splitRule;
 
-                string result = await lke.SendMsg(visitorId, sessionId, customVariables);
-                return result;
+                return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
             catch (Exception e)
             {
