@@ -657,7 +657,7 @@ namespace VelnoMex.AITool.Part_AIText
                     // already wrote answers into mdr.
                     ApiResponse<AIAskBatchResponse> response = JsonConvert.DeserializeObject<ApiResponse<AIAskBatchResponse>>(rlt);
 
-                    if (response.StatusCode != 200)
+                    if (response.StatusCode != ApiCodes.Succeed)
                     {
                         _taskManager.AddError($"模型 {GetAIModelName(modelId)} 问答失败: {response.Message}");
                         return false;

@@ -107,7 +107,7 @@ namespace VelnoMex.AITool.Part_AIText
             var headers = new Dictionary<string, string> { { "UserCert", userCert } };
             string json = new HttpClientHelper(TimeSpan.FromSeconds(180)).PostAsync(V3Api.Url(path), body, headers).Result;
             var reply = JsonConvert.DeserializeObject<ApiResponse<T>>(json);
-            if (reply.StatusCode != 200) throw new InvalidOperationException(reply.Message);
+            if (reply.StatusCode != ApiCodes.Succeed) throw new InvalidOperationException(reply.Message);
             return reply.Data;
         }
 

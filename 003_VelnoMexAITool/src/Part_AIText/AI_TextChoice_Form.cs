@@ -761,7 +761,7 @@ namespace VelnoMex.AITool.Part_AIText
                     var aiRlt = Newtonsoft.Json.JsonConvert.DeserializeObject<ApiResponse<AIChoiceBatchResponse>>(resStr);
                     // A non-200 status on any part fails the whole model. Replies already written
                     // by earlier parts are then not added to the preview.
-                    if (aiRlt.StatusCode != 200)
+                    if (aiRlt.StatusCode != ApiCodes.Succeed)
                     {
                         _taskManager.AddError($"模型 {GetAIModelName(modelId)} 选择失败: {aiRlt.Message}");
                         return false;

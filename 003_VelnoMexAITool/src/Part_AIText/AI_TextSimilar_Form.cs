@@ -785,7 +785,7 @@ namespace VelnoMex.AITool.Part_AIText
                 var response = JsonConvert.DeserializeObject<ApiResponse<AISimilarTextResponse>>(strRlt);
 
                 // Any status other than 200 fails only this model. The remaining models still run.
-                if (response.StatusCode != 200)
+                if (response.StatusCode != ApiCodes.Succeed)
                 {
                     _taskManager.AddError($"模型 {GetAIModelName(modelId)} 相似文本查找失败: {response.Message}");
                     return false;

@@ -625,7 +625,7 @@ namespace VelnoMex.AITool.Part_AIText
 
                     // One failed batch fails the whole model. Batches already written into mdr are
                     // discarded, because a false result is never added to the preview manager.
-                    if (rlt.StatusCode != 200)
+                    if (rlt.StatusCode != ApiCodes.Succeed)
                     {
                         _taskManager.AddError($"模型 {GetAIModelName(modelId)} 拆分失败: {rlt.Message}");
                         return false; // 当前模型失败时返回 false

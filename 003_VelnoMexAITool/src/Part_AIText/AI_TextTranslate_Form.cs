@@ -620,7 +620,7 @@ namespace VelnoMex.AITool.Part_AIText
                     // One failing part fails the whole model. Parts already written into mdr are
                     // dropped, because the caller adds mdr to the preview only when this returns
                     // true.
-                    if (result.StatusCode != 200)
+                    if (result.StatusCode != WebApi.v3.Model.ApiCodes.Succeed)
                     {
                         _taskManager.AddError($"模型 {GetAIModelName(modelId)} 翻译失败: {result.Message}");
                         return false;

@@ -159,7 +159,7 @@ namespace VelnoMex.AITool.Part_Analysis
                 string json = await new HttpClientHelper(TimeSpan.FromSeconds(300)).PostAsync(V3Api.Url("/v3/AICommonAnalysis/AIQuery"), request,
                     new Dictionary<string, string> { { "UserCert", userCert } });
                 var reply = JsonConvert.DeserializeObject<ApiResponse<string>>(json);
-                tbResult.Text = reply.StatusCode == 200 ? reply.Data : "分析失败：" + reply.Message;
+                tbResult.Text = reply.StatusCode == ApiCodes.Succeed ? reply.Data : "分析失败：" + reply.Message;
             }
             catch (Exception ex)
             {

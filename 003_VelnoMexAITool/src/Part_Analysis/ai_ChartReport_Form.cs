@@ -419,7 +419,7 @@ namespace VelnoMex.AITool.Part_Analysis
                 string body = JsonConvert.SerializeObject(request);
                 string response = client.PostAsync(url, body, headers, default(CancellationToken)).Result;
                 ApiResponse<string> result = JsonConvert.DeserializeObject<ApiResponse<string>>(response);
-                if (result.StatusCode == 200)
+                if (result.StatusCode == ApiCodes.Succeed)
                 {
                     string title = "分析报告";
                     string filePath = GetReportFilePath(title);
@@ -607,7 +607,7 @@ namespace VelnoMex.AITool.Part_Analysis
                 string body = JsonConvert.SerializeObject(request);
                 string response = client.PostAsync(url, body, headers, default(CancellationToken)).Result;
                 ApiResponse<string> result = JsonConvert.DeserializeObject<ApiResponse<string>>(response);
-                if (result.StatusCode == 200)
+                if (result.StatusCode == ApiCodes.Succeed)
                 {
                     string title = "分析报告";
                     string filePath = GetReportFilePath(title);
