@@ -64,7 +64,7 @@ namespace VelnoMex.Utils
             FileStream fs = new FileStream(localFp, FileMode.Open, FileAccess.Read);
             // A file larger than int.MaxValue bytes cannot be loaded into this array. A single
             // Read call is assumed to fill the buffer.
-            byte[] fileBytes = new byte[((int)fs.Length - 1 + 1)];
+            byte[] fileBytes = new byte[(int)fs.Length];
             fs.Read(fileBytes, 0, fileBytes.Length);
             fs.Close();
 
@@ -117,7 +117,7 @@ namespace VelnoMex.Utils
             
             byte[] postHeaderBytes = Encoding.UTF8.GetBytes(sbHeader.ToString());
             FileStream fs = new FileStream(path, FileMode.Open, FileAccess.Read);
-            byte[] fileBytes = new byte[((int)fs.Length - 1 + 1)];
+            byte[] fileBytes = new byte[(int)fs.Length];
             fs.Read(fileBytes, 0, fileBytes.Length);
             fs.Close();
 
