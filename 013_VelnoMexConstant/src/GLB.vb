@@ -29,7 +29,7 @@ Public Module GLB
     Public onlyDataArea As Boolean = True
     Public Const UsedRange As String = "使用区域"
     ''' <summary>Extension of the old binary workbook, whose sheets hold 65536 rows and 256 columns.</summary>
-    Public Const XlsxExt As String = ".xls"
+    Public Const XlsExt As String = ".xls"
     ''' <summary>Joins a name and its counter, as in "Sheet1-2".</summary>
     Public Const SymBar As String = "-"
 
