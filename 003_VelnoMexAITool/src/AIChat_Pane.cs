@@ -282,7 +282,7 @@ namespace VelnoMex.AITool
 
             // A cancelled InputBox returns an empty string, so cancelled or blank input runs no
             // script.
-            if (!string.IsNullOrWhiteSpace(Convert.ToString(vbaCode)))
+            if (!string.IsNullOrWhiteSpace(vbaCode))
             {
                 try
                 {

@@ -330,7 +330,7 @@ namespace VelnoMex.AITool
         private void OnExecuteJSClicked()
         {
             string jsCode = Microsoft.VisualBasic.Interaction.InputBox("请输入要执行的JavaScript代码:", "执行JS代码", "console.log(document.body.innerHTML);");
-            if (!string.IsNullOrWhiteSpace(Convert.ToString(jsCode)))
+            if (!string.IsNullOrWhiteSpace(jsCode))
             {
                 try
                 {
@@ -455,7 +455,7 @@ namespace VelnoMex.AITool
             }
             catch (Exception ex)
             {
-                return Convert.ToString(txt);
+                return txt;
             }
         }
     }

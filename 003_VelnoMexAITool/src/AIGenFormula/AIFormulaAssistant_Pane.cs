@@ -431,7 +431,7 @@ namespace VelnoMex.AITool.AIGenFormula
             }
             catch (Exception ex)
             {
-                return Convert.ToString(txt);
+                return txt;
             }
         }
 
@@ -476,7 +476,7 @@ namespace VelnoMex.AITool.AIGenFormula
         {
             string script = Interaction.InputBox("请输入要执行的JavaScript代码:", "执行JS代码", "console.log(document.body.innerHTML);");
 
-            if (!string.IsNullOrWhiteSpace(Convert.ToString(script)))
+            if (!string.IsNullOrWhiteSpace(script))
             {
                 try
                 {
