@@ -2,7 +2,7 @@ Imports VelnoMex.Component
 Class HotKeyInput
     Property ActName As String = ""
     Property ActMethod As String = ""
-    Public YqMiuhfFbI As New Dictionary(Of String, String)
+    Public HotKeyTexts As New Dictionary(Of String, String)
 
     Private Sub form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Load errors are skipped, so one failing step does not stop the others or block the
@@ -46,7 +46,7 @@ Class HotKeyInput
             Dim keyText As String = VelnoMex.Component.KeyCombine.ToText(hotkeys(loop1).kc)
             Dim removeText As String = If(hotkeys(loop1).isRemoveAble, $"可移除", $"不可移除")
             ' Entries whose key combination gives empty text are not listed, so OK leaves them out
-            ' of YqMiuhfFbI.
+            ' of HotKeyTexts.
             If keyText <> "" Then
                 Dim item As New ListViewItem(New String() {hotkeys(loop1).name, keyText, removeText})
                 LvFun.Items.Add(item)
@@ -63,7 +63,7 @@ Class HotKeyInput
         On Error Resume Next
         ' Rebuilt on every OK click, so a click after a rejected duplicate reflects the current
         ' list.
-        Me.YqMiuhfFbI.Clear()
+        Me.HotKeyTexts.Clear()
 
         Dim loop1 As IEnumerator = LvFun.Items.GetEnumerator
         While loop1.MoveNext
@@ -72,12 +72,12 @@ Class HotKeyInput
             Dim value As String = lvItem.SubItems(1).Text
             ' With errors skipped, a second row with the same function name fails to add and the
             ' first one is kept.
-            Me.YqMiuhfFbI.Add(key, value)
+            Me.HotKeyTexts.Add(key, value)
         End While
 
         '快捷键查重
         Dim result As New Dictionary(Of String, String)
-        Dim keyEnum As Dictionary(Of String, String).Enumerator = Me.YqMiuhfFbI.GetEnumerator
+        Dim keyEnum As Dictionary(Of String, String).Enumerator = Me.HotKeyTexts.GetEnumerator
         Do While keyEnum.MoveNext
             Dim pair As KeyValuePair(Of String, String) = keyEnum.Current
             ' Keyed by shortcut text; the first repeat stops here without setting DialogResult, so

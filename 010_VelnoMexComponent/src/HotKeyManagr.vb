@@ -136,7 +136,7 @@ Public Class HotKeyManagr
         If hkm.ShowDialog() <> DialogResult.OK Then Return False
         ' Maps each hotkey name to its key text. A name that is missing from it is treated as
         ' deleted.
-        Dim rlt As Dictionary(Of String, String) = hkm.YqMiuhfFbI
+        Dim rlt As Dictionary(Of String, String) = hkm.HotKeyTexts
 
         ' 如果返回的是true，则遍历设置键值
 
