@@ -5,7 +5,7 @@ Imports System.Runtime.CompilerServices
 Imports System.Security.Cryptography
 Imports System.Text
 
-Namespace Global.El357ObwDkaJdmuRLe
+Namespace Global.VelnoMex.Component
 
 Friend Class EmbeddedAssemblyResolver
 
