@@ -1,7 +1,7 @@
 Imports VelnoMex.Component
 Imports System.Runtime.CompilerServices
 
-Namespace Global.XTHJ9ikYHYdh6NfL1G
+Namespace Global.VelnoMex.Component
 ''' <summary>
 ''' Every member has an empty body; NoInlining keeps each call from being inlined.
 ''' </summary>
