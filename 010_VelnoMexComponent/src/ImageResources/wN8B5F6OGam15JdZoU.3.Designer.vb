@@ -3,7 +3,7 @@ Option Explicit On
 
 
 Imports VelnoMex.Component
-Namespace Global.BDxx7Gc7joKnAoeWm9
+Namespace ImageResources
 Partial Friend Module wN8B5F6OGam15JdZoU
 
     '''<summary>

@@ -1,5 +1,5 @@
 Imports VelnoMex.Component
-Namespace Global.BDxx7Gc7joKnAoeWm9
+Namespace ImageResources
     
     Partial Friend Module wN8B5F6OGam15JdZoU
         

@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports VelnoMex.Component
-Namespace Global.BDxx7Gc7joKnAoeWm9
+Namespace ImageResources
 
     Friend Partial Module Resources
 

@@ -1,5 +1,5 @@
 ' The resource managers these two resource modules read through (their .resx is generated at build, blank placeholders).
-Namespace Global.BDxx7Gc7joKnAoeWm9
+Namespace ImageResources
 
     Partial Friend Module Resources
         Private resourceMan As Global.System.Resources.ResourceManager

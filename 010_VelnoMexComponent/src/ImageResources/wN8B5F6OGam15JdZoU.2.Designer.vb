@@ -1,5 +1,5 @@
 Imports VelnoMex.Component
-Namespace Global.BDxx7Gc7joKnAoeWm9
+Namespace ImageResources
 Partial Module wN8B5F6OGam15JdZoU
 
     Friend ReadOnly Property Icon6270() As System.Drawing.Bitmap

@@ -3,7 +3,7 @@ Option Explicit On
 Imports VelnoMex.Component
 Imports Mf3MtZm5eOsMLATkrJ.i6ANhArumRAtObpBwn
 
-Namespace Global.BDxx7Gc7joKnAoeWm9
+Namespace ImageResources
 Partial Module Resources
 
     Friend ReadOnly Property Image2360() As System.Drawing.Bitmap
