@@ -15,7 +15,7 @@ Namespace ImageResources
     Partial Friend Module wN8B5F6OGam15JdZoU
         Private resourceMan As Global.System.Resources.ResourceManager
 
-        Friend ReadOnly Property gHLogsRS7() As Global.System.Resources.ResourceManager
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager("BDxx7Gc7joKnAoeWm9.wN8B5F6OGam15JdZoU", GetType(wN8B5F6OGam15JdZoU).Assembly)
                 Return resourceMan
