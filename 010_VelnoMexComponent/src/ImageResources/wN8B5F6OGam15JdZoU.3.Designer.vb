@@ -11,7 +11,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property T6q8lJOP9H() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("T6q8lJOP9H", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("T6q8lJOP9H", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -21,7 +21,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property EXE8FGIrIf() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("EXE8FGIrIf", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("EXE8FGIrIf", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -31,7 +31,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property KWt8vP4qmf() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("KWt8vP4qmf", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("KWt8vP4qmf", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -41,7 +41,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property gJQ8r9rc2S() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("gJQ8r9rc2S", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("gJQ8r9rc2S", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -51,7 +51,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property qwZ8pebcDT() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("qwZ8pebcDT", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("qwZ8pebcDT", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -61,7 +61,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property VGF8q3dios() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("VGF8q3dios", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("VGF8q3dios", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -71,7 +71,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property YDS82VXBog() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("YDS82VXBog", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("YDS82VXBog", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -81,7 +81,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property PiR86eXjyt() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("PiR86eXjyt", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("PiR86eXjyt", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -91,7 +91,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property wnf8xgPZDe() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("wnf8xgPZDe", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("wnf8xgPZDe", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -101,7 +101,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property hnm8Z6ES4g() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("hnm8Z6ES4g", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("hnm8Z6ES4g", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -111,7 +111,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property cFtEw1VwJZ() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("cFtEw1VwJZ", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("cFtEw1VwJZ", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -121,7 +121,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property htEEgbYbH7() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("htEEgbYbH7", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("htEEgbYbH7", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -131,7 +131,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property jgMEDH73Td() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("jgMEDH73Td", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("jgMEDH73Td", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -141,7 +141,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property zKsE4W9DKd() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("zKsE4W9DKd", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("zKsE4W9DKd", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -151,7 +151,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property sMkE1a91ox() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("sMkE1a91ox", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("sMkE1a91ox", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -161,7 +161,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property PpgE8ojV51() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("PpgE8ojV51", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("PpgE8ojV51", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -171,7 +171,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property cfiEQHJr57() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("cfiEQHJr57", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("cfiEQHJr57", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -181,7 +181,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property yL4Eoisa9i() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("yL4Eoisa9i", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("yL4Eoisa9i", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -191,7 +191,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property yN0EIoNDs9() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("yN0EIoNDs9", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("yN0EIoNDs9", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -201,7 +201,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property xPPEM4LYEp() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("xPPEM4LYEp", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("xPPEM4LYEp", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -211,7 +211,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property vCaE5VsXDJ() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("vCaE5VsXDJ", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("vCaE5VsXDJ", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -221,7 +221,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property lMLEHOApaB() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("lMLEHOApaB", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("lMLEHOApaB", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -231,7 +231,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property R6vEtNdiD9() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("R6vEtNdiD9", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("R6vEtNdiD9", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -241,7 +241,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property Ml8EbriOPW() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("Ml8EbriOPW", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("Ml8EbriOPW", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -251,7 +251,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property SlqEaloPhe() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("SlqEaloPhe", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("SlqEaloPhe", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -261,7 +261,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property YALEkJRqkZ() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("YALEkJRqkZ", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("YALEkJRqkZ", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -271,7 +271,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property VOkEGgqHn4() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("VOkEGgqHn4", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("VOkEGgqHn4", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -281,7 +281,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property RSLEhJTG81() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("RSLEhJTG81", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("RSLEhJTG81", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -291,7 +291,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property jV3EiaL2oN() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("jV3EiaL2oN", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("jV3EiaL2oN", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -301,7 +301,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property M0uEP99ov8() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("M0uEP99ov8", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("M0uEP99ov8", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -311,7 +311,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property vdUEJGLsWR() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("vdUEJGLsWR", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("vdUEJGLsWR", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -321,7 +321,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property KgaElHREGg() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("KgaElHREGg", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("KgaElHREGg", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -331,7 +331,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property k7oEFb4YQ0() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("k7oEFb4YQ0", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("k7oEFb4YQ0", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -341,7 +341,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property fOgEvFk0f8() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("fOgEvFk0f8", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("fOgEvFk0f8", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -351,7 +351,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property PxSErEtnr1() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("PxSErEtnr1", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("PxSErEtnr1", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -361,7 +361,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property rpFEp3lhVo() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("rpFEp3lhVo", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("rpFEp3lhVo", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -371,7 +371,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property in2Equqf5Y() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("in2Equqf5Y", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("in2Equqf5Y", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -381,7 +381,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property jZYE2lIKCS() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("jZYE2lIKCS", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("jZYE2lIKCS", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -391,7 +391,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property z1vE6ZRxm4() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("z1vE6ZRxm4", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("z1vE6ZRxm4", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -401,7 +401,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property B4hExIDS8X() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("B4hExIDS8X", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("B4hExIDS8X", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -411,7 +411,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property e7OEZTwWRv() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("e7OEZTwWRv", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("e7OEZTwWRv", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -421,7 +421,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property W77QwrkQLF() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("W77QwrkQLF", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("W77QwrkQLF", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -431,7 +431,7 @@ Partial Friend Module wN8B5F6OGam15JdZoU
     '''</summary>
     Friend ReadOnly Property K9YQghHPxD() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject("K9YQghHPxD", XQgQUNdgtc)
+            Dim obj As Object = ResourceManager.GetObject("K9YQghHPxD", resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
