@@ -57,7 +57,7 @@ Public Class Part002Tests
         Dim ws = f.NewSheet(1, 2, "x")
         Excel.ApplicationClass.InputBoxHandler = Function(prompt As String, title As String, def As String) "10"
         Try
-            f.Run("XSABc4pE2nB4hewgxB.m_AuxAddMinusDivMulti", "AddValue")
+            f.Run("CellArithmetic.m_AuxAddMinusDivMulti", "AddValue")
         Finally
             Excel.ApplicationClass.InputBoxHandler = Nothing
         End Try

@@ -5,7 +5,7 @@ Imports VelnoMex.Constant
 Imports VelnoMex.Utils
 Imports Microsoft.Office.Interop
 
-Namespace XSABc4pE2nB4hewgxB
+Namespace CellArithmetic
 Module m_AuxAddMinusDivMulti
     ''' <summary>
     ''' Operation code 0 to 3 means add, subtract, multiply, divide. It also indexes the title and
