@@ -73,14 +73,14 @@ Public Class Part002Tests
         Dim second As Excel.Worksheet = wb.Worksheets.Add(After:=ws)
         second.Name = "Second"
         ws.Activate()
-        f.Run("si2RIMN008djwgsVIV2.NavPaneManager", "SetNavPaneVisible", True)
+        f.Run("NavigationPanes.NavPaneManager", "SetNavPaneVisible", True)
         Dim pane = f.AddIn.CustomTaskPanes.Cast(Of Object)().Last(Function(p) p.Control.GetType().Name = "navPane")
         Assert.True(CBool(pane.Visible))
         Dim tree = Ctl(Of TreeView)(pane.Control, "tvSheets")
         Dim node = tree.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = wb.Name).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Second")
         node.Tag.Activate()
         Assert.Equal("Second", CStr(f.App.ActiveSheet.Name))
-        f.Run("si2RIMN008djwgsVIV2.NavPaneManager", "SetNavPaneVisible", False)
+        f.Run("NavigationPanes.NavPaneManager", "SetNavPaneVisible", False)
         Assert.False(CBool(pane.Visible))
     End Sub
 

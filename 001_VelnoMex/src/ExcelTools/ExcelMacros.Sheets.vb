@@ -34,7 +34,7 @@ Namespace ExcelTools
         ''' <summary>Shows or hides the sheet navigation pane.</summary>
         Public Sub ShowSheetNavigator()
             On Error Resume Next
-            si2RIMN008djwgsVIV2.NavPaneManager.SetNavPaneVisible(Not si2RIMN008djwgsVIV2.NavPaneManager.IsNavPaneVisible())
+            NavigationPanes.NavPaneManager.SetNavPaneVisible(Not NavigationPanes.NavPaneManager.IsNavPaneVisible())
         End Sub
 
         ''' <summary>

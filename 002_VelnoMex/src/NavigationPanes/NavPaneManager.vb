@@ -4,7 +4,7 @@ Imports Microsoft.Office.Tools
 Imports VelnoMex
 Imports VelnoMex.Constant
 
-Namespace si2RIMN008djwgsVIV2
+Namespace NavigationPanes
     Partial Module NavPaneManager
         Private _singlePane As CustomTaskPane = Nothing
         Private _windowPanes As New Dictionary(Of Integer, CustomTaskPane)()

@@ -48,7 +48,7 @@ Namespace VelnoMex
 
         Protected Overrides Sub OnSizeChanged(e As EventArgs)
             MyBase.OnSizeChanged(e)
-            If _reportSize Then si2RIMN008djwgsVIV2.NavPaneManager.OnPaneSizeChanged(Me)
+            If _reportSize Then NavigationPanes.NavPaneManager.OnPaneSizeChanged(Me)
         End Sub
     End Class
 End Namespace

@@ -1,7 +1,7 @@
 Imports Microsoft.Office.Interop.Excel
 Imports VelnoMex.Constant
 
-Namespace si2RIMN008djwgsVIV2
+Namespace NavigationPanes
     Partial Module NavPaneManager
         Private _hooked As Microsoft.Office.Interop.Excel.Application = Nothing
 
