@@ -1,4 +1,4 @@
-Namespace dmpNJ7S32YEbc4X9cq
+Namespace FormTools
 Module API
     Public WaitForm As VelnoMex.Component.WaitForm
 
