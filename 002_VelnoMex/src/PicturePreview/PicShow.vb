@@ -1,7 +1,7 @@
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Tools.Excel
 
-Namespace gxMiESl1NpQNXv6fVcw
+Namespace PicturePreview
 Module PicShow
     Private PicShowForm As VelnoMex.PicShow_Form = Nothing
     Public PreviewVisible As Boolean = False
