@@ -4,7 +4,7 @@ Imports VelnoMex
 Imports VelnoMex.Constant
 Imports VelnoMex.Utils
 
-Namespace MbFQ27G0tX0tEoZBwi
+Namespace WordInput
 Module WordInputModule
     Public WordInputForm As WordInput_Form = Nothing
     Private m_bActive As Boolean = False
