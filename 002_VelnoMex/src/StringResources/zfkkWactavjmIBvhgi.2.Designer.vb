@@ -1,4 +1,4 @@
-Namespace h1VaL2BZOTWe2aagci
+Namespace StringResources
 
     Partial Friend Class zfkkWactavjmIBvhgi
 

@@ -1,4 +1,4 @@
-Namespace h1VaL2BZOTWe2aagci
+Namespace StringResources
 Partial Friend Class zfkkWactavjmIBvhgi
 
     Private Shared fTqUgjQolIA As Global.System.Globalization.CultureInfo
@@ -7,7 +7,8 @@ Partial Friend Class zfkkWactavjmIBvhgi
     ' The class's resource manager, read under both names.
     Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
         Get
-            If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager(GetType(zfkkWactavjmIBvhgi))
+            ' The table's resources are looked up under this manifest base name.
+            If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager("h1VaL2BZOTWe2aagci.zfkkWactavjmIBvhgi", GetType(zfkkWactavjmIBvhgi).Assembly)
             Return resourceMan
         End Get
     End Property

@@ -1,7 +1,7 @@
 Option Strict Off
 Imports System
 
-Namespace h1VaL2BZOTWe2aagci
+Namespace StringResources
 
     <System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "17.0.0.0")>  _

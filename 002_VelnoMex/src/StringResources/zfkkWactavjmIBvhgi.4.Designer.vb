@@ -1,4 +1,4 @@
-Namespace h1VaL2BZOTWe2aagci
+Namespace StringResources
 Partial Friend Class zfkkWactavjmIBvhgi
 
     Friend Shared ReadOnly Property wkfo67gP0dx() As String

@@ -1,6 +1,6 @@
 Imports System.Globalization
 
-Namespace h1VaL2BZOTWe2aagci
+Namespace StringResources
     Partial Friend Class zfkkWactavjmIBvhgi
 
         ''' <summary>
