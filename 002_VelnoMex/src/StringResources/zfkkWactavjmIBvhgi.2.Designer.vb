@@ -1,6 +1,6 @@
 Namespace StringResources
 
-    Partial Friend Class zfkkWactavjmIBvhgi
+    Partial Friend Class LocalizedStrings
 
         Friend Shared ReadOnly Property Text139562() As String
             Get

@@ -1,5 +1,5 @@
 Namespace StringResources
-Partial Friend Class zfkkWactavjmIBvhgi
+Partial Friend Class LocalizedStrings
 
     ''' <summary>
     ''' Every property here follows the same pattern. FNxH38eafDP turns the number into the resource

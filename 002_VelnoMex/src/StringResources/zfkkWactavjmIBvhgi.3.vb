@@ -1,7 +1,7 @@
 Imports System.Globalization
 
 Namespace StringResources
-    Partial Friend Class zfkkWactavjmIBvhgi
+    Partial Friend Class LocalizedStrings
 
         ''' <summary>
         ''' Nothing is cached. Each read does a fresh lookup with the value fTqUgjQolIA has at that

@@ -1,5 +1,5 @@
 Namespace StringResources
-Partial Friend Class zfkkWactavjmIBvhgi
+Partial Friend Class LocalizedStrings
 
     Friend Shared ReadOnly Property wkfo67gP0dx() As String
         Get

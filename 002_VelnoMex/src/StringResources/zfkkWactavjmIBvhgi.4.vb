@@ -1,5 +1,5 @@
 Namespace StringResources
-    Partial Friend Class zfkkWactavjmIBvhgi
+    Partial Friend Class LocalizedStrings
 
         ''' <summary>
         ''' Each property fetches its text on every read, and nothing is cached here. A change to

@@ -1,6 +1,6 @@
 Namespace StringResources
 
-    Partial Friend Class zfkkWactavjmIBvhgi
+    Partial Friend Class LocalizedStrings
 
         Friend Shared ReadOnly Property M6co8QuS1FZ() As String
             Get

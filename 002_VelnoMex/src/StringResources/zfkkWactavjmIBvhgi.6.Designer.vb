@@ -1,5 +1,5 @@
 Namespace StringResources
-    Partial Friend Class zfkkWactavjmIBvhgi
+    Partial Friend Class LocalizedStrings
 
         Friend Shared Function FormulaNotInGroup() As String
             Return hVDo0JJt1rp.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(153266), fTqUgjQolIA)

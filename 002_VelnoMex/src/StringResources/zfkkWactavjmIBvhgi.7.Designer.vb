@@ -1,5 +1,5 @@
 Namespace StringResources
-Partial Friend Class zfkkWactavjmIBvhgi
+Partial Friend Class LocalizedStrings
 
     Friend Shared ReadOnly Property hP2UaUv5FJt() As String
         Get

@@ -1,5 +1,5 @@
 Namespace StringResources
-Partial Friend Class zfkkWactavjmIBvhgi
+Partial Friend Class LocalizedStrings
 
     Private Shared fTqUgjQolIA As Global.System.Globalization.CultureInfo
     Private Shared resourceMan As Global.System.Resources.ResourceManager
@@ -8,7 +8,7 @@ Partial Friend Class zfkkWactavjmIBvhgi
     Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
         Get
             ' The table's resources are looked up under this manifest base name.
-            If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager("h1VaL2BZOTWe2aagci.zfkkWactavjmIBvhgi", GetType(zfkkWactavjmIBvhgi).Assembly)
+            If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager("h1VaL2BZOTWe2aagci.zfkkWactavjmIBvhgi", GetType(LocalizedStrings).Assembly)
             Return resourceMan
         End Get
     End Property

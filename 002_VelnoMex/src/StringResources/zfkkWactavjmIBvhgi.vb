@@ -1,5 +1,5 @@
 Namespace StringResources
-    Partial Friend Class zfkkWactavjmIBvhgi
+    Partial Friend Class LocalizedStrings
 
         '''<summary>
         '''   查找 System.String 类的本地化字符串。
