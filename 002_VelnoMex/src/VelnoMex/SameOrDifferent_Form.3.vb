@@ -9,14 +9,14 @@ Partial Public Class SameOrDifferent_Form
     Inherits Component.MyForm
 
     Partial Private Class t6MK1d4Ah76iYfnVLKy
-        Public UjDHHdurx8j As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public vmSHHZbk8Hr As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public s5WHHpXVGp6 As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public asWHHqx71Dc As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public uXoHHh2Klqu As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public WBYHHFgBf51 As List(Of o9HKvb4BlSWVMoX3cCj)
-        Private Py8HHbxkZvg As List(Of o9HKvb4BlSWVMoX3cCj)
-        Private eo7HHQdRLuw As List(Of o9HKvb4BlSWVMoX3cCj)
+        Public UjDHHdurx8j As List(Of ComparedRow)
+        Public vmSHHZbk8Hr As List(Of ComparedRow)
+        Public s5WHHpXVGp6 As List(Of ComparedRow)
+        Public asWHHqx71Dc As List(Of ComparedRow)
+        Public uXoHHh2Klqu As List(Of ComparedRow)
+        Public WBYHHFgBf51 As List(Of ComparedRow)
+        Private Py8HHbxkZvg As List(Of ComparedRow)
+        Private eo7HHQdRLuw As List(Of ComparedRow)
         Public Sub xTAHHT4SBXR(firstRange As Excel.Range, secondRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
             ' Any failing statement is skipped and the loop goes on, so a row can be stored with
             ' only some fields set.
@@ -38,11 +38,11 @@ Partial Public Class SameOrDifferent_Form
             Dim va As String
             Dim pq As String
             For i As Long = 1 To uu.rows Step 1
-                Dim rowItem As New o9HKvb4BlSWVMoX3cCj
+                Dim rowItem As New ComparedRow
                 ' A null key becomes "" so the string comparisons never see Nothing.
-                rowItem.nAhHH9Hrvri = uu.data(i, keyColumn)
-                If rowItem.nAhHH9Hrvri Is Nothing Then
-                    rowItem.nAhHH9Hrvri = ""
+                rowItem.Key = uu.data(i, keyColumn)
+                If rowItem.Key Is Nothing Then
+                    rowItem.Key = ""
                 End If
                 pq = ""
                 For Each rangeIndex In cpCols
@@ -59,10 +59,10 @@ Partial Public Class SameOrDifferent_Form
                     End If
                 Next
                 '不把合并单元格空值按默认测试值转换，否则将分辨不了真正的空值
-                rowItem.PQ5HHYwnqFD = pq
+                rowItem.Content = pq
                 ' Index i in the read data must line up with row i of sourceRange for this address
                 ' to point at the right row.
-                rowItem.TF7HHsVUUhF = sourceRange.Rows(i).Address
+                rowItem.Address = sourceRange.Rows(i).Address
                 Py8HHbxkZvg.Add(rowItem)
             Next
         End Sub
@@ -76,10 +76,10 @@ Partial Public Class SameOrDifferent_Form
             Dim va As String
             Dim pq As String
             For i As Long = 1 To uu.rows Step 1
-                Dim rowItem As New o9HKvb4BlSWVMoX3cCj
-                rowItem.nAhHH9Hrvri = uu.data(i, keyColumn)
-                If rowItem.nAhHH9Hrvri Is Nothing Then
-                    rowItem.nAhHH9Hrvri = ""
+                Dim rowItem As New ComparedRow
+                rowItem.Key = uu.data(i, keyColumn)
+                If rowItem.Key Is Nothing Then
+                    rowItem.Key = ""
                 End If
                 pq = ""
                 For Each rangeIndex In cpCols
@@ -94,8 +94,8 @@ Partial Public Class SameOrDifferent_Form
                     End If
                 Next
                 '不把合并单元格空值按默认测试值转换，否则将分辨不了真正的空值
-                rowItem.PQ5HHYwnqFD = pq
-                rowItem.TF7HHsVUUhF = sourceRange.Rows(i).Address
+                rowItem.Content = pq
+                rowItem.Address = sourceRange.Rows(i).Address
                 eo7HHQdRLuw.Add(rowItem)
             Next
         End Sub
@@ -111,9 +111,9 @@ Partial Public Class SameOrDifferent_Form
                 For Each item2 In eo7HHQdRLuw
                     ' Option Compare Text makes this key test case-insensitive. Empty key cells
                     ' were stored as "", so they match each other across the ranges.
-                    If item.nAhHH9Hrvri = item2.nAhHH9Hrvri Then
+                    If item.Key = item2.Key Then
                         HasTheSecKey = True
-                        If item.PQ5HHYwnqFD = item2.PQ5HHYwnqFD Then
+                        If item.Content = item2.Content Then
                             ' s5WHHpXVGp6 and asWHHqx71Dc grow together, so the same index in each
                             ' holds one matched pair. uXoHHh2Klqu and WBYHHFgBf51 pair the same
                             ' way.
@@ -134,7 +134,7 @@ Partial Public Class SameOrDifferent_Form
                 For Each item2 In Py8HHbxkZvg
                     ' Only whether the key exists matters here, so the search stops at the first
                     ' hit.
-                    If item.nAhHH9Hrvri = item2.nAhHH9Hrvri Then
+                    If item.Key = item2.Key Then
                         HasTheFirstKey = True
                         Exit For
                     End If

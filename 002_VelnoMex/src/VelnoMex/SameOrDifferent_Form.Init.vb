@@ -435,9 +435,9 @@ Partial Public Class SameOrDifferent_Form
         cp.xTAHHT4SBXR(rng, rng2, CInt(NB1.Value), cpCols)
         cp.e3rHHxTcDeH()
         compareResult = New FieldCompareResult
-        Dim fill = Sub(src As List(Of o9HKvb4BlSWVMoX3cCj), dst As List(Of FieldItem))
+        Dim fill = Sub(src As List(Of ComparedRow), dst As List(Of FieldItem))
                        For Each r In src
-                           dst.Add(New FieldItem With {.Address = r.TF7HHsVUUhF, .Position = r.nAhHH9Hrvri, .Content = r.PQ5HHYwnqFD})
+                           dst.Add(New FieldItem With {.Address = r.Address, .Position = r.Key, .Content = r.Content})
                        Next
                    End Sub
         fill(cp.UjDHHdurx8j, compareResult.OnlyLeft)
@@ -451,18 +451,18 @@ Partial Public Class SameOrDifferent_Form
     End Sub
 
     ''' <summary>One row of a compared range: key cell, joined compared cells, row address.</summary>
-    Private Class o9HKvb4BlSWVMoX3cCj
-        Public nAhHH9Hrvri As String
-        Public PQ5HHYwnqFD As String
-        Public TF7HHsVUUhF As String
+    Private Class ComparedRow
+        Public Key As String
+        Public Content As String
+        Public Address As String
     End Class
 
     Partial Private Class t6MK1d4Ah76iYfnVLKy
         Public Sub New()
-            UjDHHdurx8j = New List(Of o9HKvb4BlSWVMoX3cCj) : vmSHHZbk8Hr = New List(Of o9HKvb4BlSWVMoX3cCj)
-            s5WHHpXVGp6 = New List(Of o9HKvb4BlSWVMoX3cCj) : asWHHqx71Dc = New List(Of o9HKvb4BlSWVMoX3cCj)
-            uXoHHh2Klqu = New List(Of o9HKvb4BlSWVMoX3cCj) : WBYHHFgBf51 = New List(Of o9HKvb4BlSWVMoX3cCj)
-            Py8HHbxkZvg = New List(Of o9HKvb4BlSWVMoX3cCj) : eo7HHQdRLuw = New List(Of o9HKvb4BlSWVMoX3cCj)
+            UjDHHdurx8j = New List(Of ComparedRow) : vmSHHZbk8Hr = New List(Of ComparedRow)
+            s5WHHpXVGp6 = New List(Of ComparedRow) : asWHHqx71Dc = New List(Of ComparedRow)
+            uXoHHh2Klqu = New List(Of ComparedRow) : WBYHHFgBf51 = New List(Of ComparedRow)
+            Py8HHbxkZvg = New List(Of ComparedRow) : eo7HHQdRLuw = New List(Of ComparedRow)
         End Sub
     End Class
 
