@@ -8,30 +8,30 @@ Namespace VelnoMex
 Partial Public Class SameOrDifferent_Form
     Inherits Component.MyForm
 
-    Partial Private Class t6MK1d4Ah76iYfnVLKy
-        Public UjDHHdurx8j As List(Of ComparedRow)
-        Public vmSHHZbk8Hr As List(Of ComparedRow)
-        Public s5WHHpXVGp6 As List(Of ComparedRow)
-        Public asWHHqx71Dc As List(Of ComparedRow)
-        Public uXoHHh2Klqu As List(Of ComparedRow)
-        Public WBYHHFgBf51 As List(Of ComparedRow)
-        Private Py8HHbxkZvg As List(Of ComparedRow)
-        Private eo7HHQdRLuw As List(Of ComparedRow)
-        Public Sub xTAHHT4SBXR(firstRange As Excel.Range, secondRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
+    Partial Private Class RowComparer
+        Public OnlyLeft As List(Of ComparedRow)
+        Public OnlyRight As List(Of ComparedRow)
+        Public SameLeft As List(Of ComparedRow)
+        Public SameRight As List(Of ComparedRow)
+        Public DiffLeft As List(Of ComparedRow)
+        Public DiffRight As List(Of ComparedRow)
+        Private leftRows As List(Of ComparedRow)
+        Private rightRows As List(Of ComparedRow)
+        Public Sub ReadRanges(firstRange As Excel.Range, secondRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
             ' Any failing statement is skipped and the loop goes on, so a row can be stored with
             ' only some fields set.
             On Error Resume Next
             If firstRange Is Nothing Or secondRange Is Nothing Then
                 Exit Sub
             End If
-            Call O3SHHRUdT5G(firstRange, keyColumn, cpCols)
-            Call IfXHHiM3fWG(secondRange, keyColumn, cpCols)
+            Call ReadLeftRows(firstRange, keyColumn, cpCols)
+            Call ReadRightRows(secondRange, keyColumn, cpCols)
         End Sub
 
-        Private Sub O3SHHRUdT5G(sourceRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
+        Private Sub ReadLeftRows(sourceRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
             On Error Resume Next
             If sourceRange Is Nothing Then Exit Sub
-            Call Py8HHbxkZvg.Clear()
+            Call leftRows.Clear()
             Dim uu As New Component.UnUseExcelDatar
             Call uu.ReadRange(sourceRange)
             Dim defaultText As String = Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.Htx4OHNJda9()
@@ -63,13 +63,13 @@ Partial Public Class SameOrDifferent_Form
                 ' Index i in the read data must line up with row i of sourceRange for this address
                 ' to point at the right row.
                 rowItem.Address = sourceRange.Rows(i).Address
-                Py8HHbxkZvg.Add(rowItem)
+                leftRows.Add(rowItem)
             Next
         End Sub
-        Private Sub IfXHHiM3fWG(sourceRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
+        Private Sub ReadRightRows(sourceRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
             On Error Resume Next
             If sourceRange Is Nothing Then Exit Sub
-            Call eo7HHQdRLuw.Clear()
+            Call rightRows.Clear()
             Dim uu As New Component.UnUseExcelDatar
             Call uu.ReadRange(sourceRange)
             Dim defaultText As String = Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.Htx4OHNJda9()
@@ -96,42 +96,42 @@ Partial Public Class SameOrDifferent_Form
                 '不把合并单元格空值按默认测试值转换，否则将分辨不了真正的空值
                 rowItem.Content = pq
                 rowItem.Address = sourceRange.Rows(i).Address
-                eo7HHQdRLuw.Add(rowItem)
+                rightRows.Add(rowItem)
             Next
         End Sub
         ''' <summary>
-        ''' Call only after xTAHHT4SBXR has filled both row lists. Results are appended to the
+        ''' Call only after ReadRanges has filled both row lists. Results are appended to the
         ''' public lists, which are never cleared here, and every first-range row is compared with
         ''' every second-range row.
         ''' </summary>
-        Public Sub e3rHHxTcDeH()
+        Public Sub CompareRows()
             On Error Resume Next
-            For Each item In Py8HHbxkZvg
+            For Each item In leftRows
                 Dim HasTheSecKey As Boolean = False
-                For Each item2 In eo7HHQdRLuw
+                For Each item2 In rightRows
                     ' Option Compare Text makes this key test case-insensitive. Empty key cells
                     ' were stored as "", so they match each other across the ranges.
                     If item.Key = item2.Key Then
                         HasTheSecKey = True
                         If item.Content = item2.Content Then
-                            ' s5WHHpXVGp6 and asWHHqx71Dc grow together, so the same index in each
-                            ' holds one matched pair. uXoHHh2Klqu and WBYHHFgBf51 pair the same
+                            ' SameLeft and SameRight grow together, so the same index in each
+                            ' holds one matched pair. DiffLeft and DiffRight pair the same
                             ' way.
-                            Call s5WHHpXVGp6.Add(item)
-                            Call asWHHqx71Dc.Add(item2)
+                            Call SameLeft.Add(item)
+                            Call SameRight.Add(item2)
                         Else
-                            Call uXoHHh2Klqu.Add(item)
-                            Call WBYHHFgBf51.Add(item2)
+                            Call DiffLeft.Add(item)
+                            Call DiffRight.Add(item2)
                         End If
                     End If
                 Next
                 If HasTheSecKey = False Then
-                    Call UjDHHdurx8j.Add(item)
+                    Call OnlyLeft.Add(item)
                 End If
             Next
-            For Each item In eo7HHQdRLuw
+            For Each item In rightRows
                 Dim HasTheFirstKey As Boolean = False
-                For Each item2 In Py8HHbxkZvg
+                For Each item2 In leftRows
                     ' Only whether the key exists matters here, so the search stops at the first
                     ' hit.
                     If item.Key = item2.Key Then
@@ -140,7 +140,7 @@ Partial Public Class SameOrDifferent_Form
                     End If
                 Next
                 If HasTheFirstKey = False Then
-                    Call vmSHHZbk8Hr.Add(item)
+                    Call OnlyRight.Add(item)
                 End If
             Next
         End Sub

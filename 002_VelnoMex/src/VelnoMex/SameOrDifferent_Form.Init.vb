@@ -431,21 +431,21 @@ Partial Public Class SameOrDifferent_Form
         Else
             cpCols.Add(CInt(NB2.Value))
         End If
-        Dim cp As New t6MK1d4Ah76iYfnVLKy
-        cp.xTAHHT4SBXR(rng, rng2, CInt(NB1.Value), cpCols)
-        cp.e3rHHxTcDeH()
+        Dim cp As New RowComparer
+        cp.ReadRanges(rng, rng2, CInt(NB1.Value), cpCols)
+        cp.CompareRows()
         compareResult = New FieldCompareResult
         Dim fill = Sub(src As List(Of ComparedRow), dst As List(Of FieldItem))
                        For Each r In src
                            dst.Add(New FieldItem With {.Address = r.Address, .Position = r.Key, .Content = r.Content})
                        Next
                    End Sub
-        fill(cp.UjDHHdurx8j, compareResult.OnlyLeft)
-        fill(cp.vmSHHZbk8Hr, compareResult.OnlyRight)
-        fill(cp.s5WHHpXVGp6, compareResult.SameLeft)
-        fill(cp.asWHHqx71Dc, compareResult.SameRight)
-        fill(cp.uXoHHh2Klqu, compareResult.DiffLeft)
-        fill(cp.WBYHHFgBf51, compareResult.DiffRight)
+        fill(cp.OnlyLeft, compareResult.OnlyLeft)
+        fill(cp.OnlyRight, compareResult.OnlyRight)
+        fill(cp.SameLeft, compareResult.SameLeft)
+        fill(cp.SameRight, compareResult.SameRight)
+        fill(cp.DiffLeft, compareResult.DiffLeft)
+        fill(cp.DiffRight, compareResult.DiffRight)
         SetBtnTagText()
         LoadFieldInfo()
     End Sub
@@ -457,12 +457,12 @@ Partial Public Class SameOrDifferent_Form
         Public Address As String
     End Class
 
-    Partial Private Class t6MK1d4Ah76iYfnVLKy
+    Partial Private Class RowComparer
         Public Sub New()
-            UjDHHdurx8j = New List(Of ComparedRow) : vmSHHZbk8Hr = New List(Of ComparedRow)
-            s5WHHpXVGp6 = New List(Of ComparedRow) : asWHHqx71Dc = New List(Of ComparedRow)
-            uXoHHh2Klqu = New List(Of ComparedRow) : WBYHHFgBf51 = New List(Of ComparedRow)
-            Py8HHbxkZvg = New List(Of ComparedRow) : eo7HHQdRLuw = New List(Of ComparedRow)
+            OnlyLeft = New List(Of ComparedRow) : OnlyRight = New List(Of ComparedRow)
+            SameLeft = New List(Of ComparedRow) : SameRight = New List(Of ComparedRow)
+            DiffLeft = New List(Of ComparedRow) : DiffRight = New List(Of ComparedRow)
+            leftRows = New List(Of ComparedRow) : rightRows = New List(Of ComparedRow)
         End Sub
     End Class
 
