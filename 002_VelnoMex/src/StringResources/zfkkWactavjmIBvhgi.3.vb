@@ -4,7 +4,7 @@ Namespace StringResources
     Partial Friend Class LocalizedStrings
 
         ''' <summary>
-        ''' Nothing is cached. Each read does a fresh lookup with the value fTqUgjQolIA has at that
+        ''' Nothing is cached. Each read does a fresh lookup with the value resourceCulture has at that
         ''' moment. Text already placed on a menu or button keeps the old language after a culture
         ''' change until the property is read again.
         ''' </summary>
@@ -15,7 +15,7 @@ Namespace StringResources
                 ' nothing at run time, but editing its number points it at another entry. Every
                 ' property here passes its own number, rising down the file, and two properties
                 ' sharing one number would return the same text.
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155176), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155176), resourceCulture)
             End Get
         End Property
 
@@ -25,7 +25,7 @@ Namespace StringResources
                 ' back through the parent cultures to the neutral resources. If none of them has
                 ' it, the result is Nothing, so code that joins, measures or trims this text must
                 ' allow for that.
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155276), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155276), resourceCulture)
             End Get
         End Property
 
@@ -34,7 +34,7 @@ Namespace StringResources
                 ' If the entry found is not a string, GetString throws InvalidOperationException
                 ' instead of returning Nothing. Every entry read through these properties
                 ' therefore has to be stored as text.
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155294), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155294), resourceCulture)
             End Get
         End Property
 
@@ -44,25 +44,25 @@ Namespace StringResources
         ''' </summary>
         Friend Shared ReadOnly Property ppt1() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155314), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155314), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Preview() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155338), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155338), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property readonly1() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155366), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155366), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property process_page() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155406), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155406), resourceCulture)
             End Get
         End Property
 
@@ -72,7 +72,7 @@ Namespace StringResources
         ''' </summary>
         Friend Shared ReadOnly Property pencil() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155498), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155498), resourceCulture)
             End Get
         End Property
 
@@ -82,37 +82,37 @@ Namespace StringResources
         ''' </summary>
         Friend Shared ReadOnly Property People() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155548), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155548), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property photo() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155562), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155562), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property plusItem() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155584), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155584), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property point() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155608), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155608), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Pngtrans() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155624), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155624), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ppt() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155640), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155640), resourceCulture)
             End Get
         End Property
 
@@ -122,145 +122,145 @@ Namespace StringResources
         ''' </summary>
         Friend Shared ReadOnly Property baogao() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155656), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155656), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Button() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155672), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155672), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Group() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155688), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155688), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Microsoft_Word_Document() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155706), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155706), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property home_page() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155726), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155726), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property page_white() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155744), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155744), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property page_word() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155764), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155764), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property comment() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155798), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155798), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Route() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155816), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155816), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property map_magnify() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155832), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155832), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property map_pin() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155852), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155852), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property marker() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155870), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155870), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Flag_Green() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155886), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155886), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property index() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155912), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155912), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property factor() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155972), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155972), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property definefactor() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155998), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(155998), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property breakpoint() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156020), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156020), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ChartPrebbExcel() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156044), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156044), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property panel() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156062), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156062), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ToggleExcel() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156094), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156094), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property RemainCNY() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156118), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156118), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property chart_pie() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156142), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156142), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property TemplockOka() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156168), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156168), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property HSBZ() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156190), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156190), resourceCulture)
             End Get
         End Property
 
@@ -269,19 +269,19 @@ Namespace StringResources
         ''' </summary>
         Friend Shared ReadOnly Property Home() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156212), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156212), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Diaodong() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156234), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156234), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property MonthFin() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156256), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156256), resourceCulture)
             End Get
         End Property
 
@@ -291,25 +291,25 @@ Namespace StringResources
         ''' </summary>
         Friend Shared ReadOnly Property Page() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156278), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156278), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Version() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156300), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156300), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property MSExcel() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156322), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156322), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property chart_new() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156344), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156344), resourceCulture)
             End Get
         End Property
 
@@ -318,97 +318,97 @@ Namespace StringResources
         ''' </summary>
         Friend Shared ReadOnly Property Pencil2() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156366), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156366), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property RowAllDown() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156388), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156388), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property save() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156414), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156414), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property replace() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156432), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156432), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property nodeChildProj() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156450), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156450), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property nodeNormal() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156468), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156468), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Auto() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156484), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156484), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ChartExcel() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156500), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156500), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ChartIcon() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156518), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156518), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property volumeRecycling() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156556), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156556), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property recordfreeze() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156574), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156574), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property IFRS() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156594), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156594), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property Outlook() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156624), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156624), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property bilinkedProject() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156654), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156654), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property exceloffice() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156680), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156680), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property guanzi() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156700), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156700), resourceCulture)
             End Get
         End Property
 
@@ -418,43 +418,43 @@ Namespace StringResources
         ''' </summary>
         Friend Shared ReadOnly Property report1() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156720), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156720), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property report2() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156740), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156740), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ExportUseCase() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156770), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156770), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ExportSnapshort() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156800), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156800), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property DeleteConclusion() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156830), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156830), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ExportBlance() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156854), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156854), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ExportToWord() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156872), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156872), resourceCulture)
             End Get
         End Property
 
@@ -464,37 +464,37 @@ Namespace StringResources
         ''' </summary>
         Friend Shared ReadOnly Property ExportToExcel() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156894), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156894), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property ExportToPpt() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156916), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156916), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property FolderBlank() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156936), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156936), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property validationWhiteExcel() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156958), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156958), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property uploadExcel() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156988), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(156988), resourceCulture)
             End Get
         End Property
 
         Friend Shared ReadOnly Property downloadeExcel() As String
             Get
-                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(157018), fTqUgjQolIA)
+                Return ResourceManager.GetString(nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(157018), resourceCulture)
             End Get
         End Property
 
