@@ -33,11 +33,11 @@ Partial Public Class WorkHour_Form
     Private Const CHK_INPUT As String = "Chk input"
 
     ''' <summary>One result line of a clock-record pair: name, date, hours and place.</summary>
-    Private Class mY3xg949wDEyq77WqHl
-        Public MENHHzweIV0 As Object
-        Public ijnHgcTXtng As Object
-        Public up5Hg4iy0nB As Object
-        Public KMoHgoyl5TG As Object
+    Private Class ResultLine
+        Public Name As Object
+        Public WorkDate As Object
+        Public Hours As Object
+        Public Place As Object
     End Class
 
     Public Sub New()
@@ -111,7 +111,7 @@ Partial Public Class WorkHour_Form
             CommHelper.MSGTT(LM.Current.NeedSelectRange)
             Exit Sub
         End If
-        AC2LA6iVO6h = New Dictionary(Of String, List(Of mY3xg949wDEyq77WqHl)) : YZ9LAnpOpNs = New Dictionary(Of String, String)
+        AC2LA6iVO6h = New Dictionary(Of String, List(Of ResultLine)) : YZ9LAnpOpNs = New Dictionary(Of String, String)
         Calculate_Time(rng, GetGradeItems(ListView2))
     End Sub
 
@@ -169,14 +169,14 @@ Partial Public Class WorkHour_Form
     Private Sub Calulate_BeginEnd_T_Dif(periods As Dictionary(Of String, List(Of TimePeriod)))
         For Each key In periods.Keys
             For Each p In periods(key)
-                AC2LA6iVO6h(key).Add(New mY3xg949wDEyq77WqHl With {.MENHHzweIV0 = Split(key, XKGLAGwRmTJ)(0),
-                    .ijnHgcTXtng = p.PeriodStart.ToString("yyyy-MM-dd"), .up5Hg4iy0nB = Math.Round((p.PeriodEnd - p.PeriodStart).TotalHours, 2)})
+                AC2LA6iVO6h(key).Add(New ResultLine With {.Name = Split(key, XKGLAGwRmTJ)(0),
+                    .WorkDate = p.PeriodStart.ToString("yyyy-MM-dd"), .Hours = Math.Round((p.PeriodEnd - p.PeriodStart).TotalHours, 2)})
             Next
         Next
     End Sub
 
     ''' <summary>With no note to keep beside them, the copied records (the columns left of the results) are removed.</summary>
-    Private Sub DataClear(rng As Range, results As Dictionary(Of String, List(Of mY3xg949wDEyq77WqHl)), r_ind As Integer)
+    Private Sub DataClear(rng As Range, results As Dictionary(Of String, List(Of ResultLine)), r_ind As Integer)
         rng.Resize(rng.Rows.Count, r_ind).Delete(XlDeleteShiftDirection.xlShiftToLeft)
     End Sub
 

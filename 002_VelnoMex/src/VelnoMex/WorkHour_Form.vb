@@ -12,7 +12,7 @@ Partial Public Class WorkHour_Form
 
     Private ReadOnly OgRLAf6ifDq As Object
     Private XKGLAGwRmTJ As String
-    Private AC2LA6iVO6h As Dictionary(Of String, List(Of mY3xg949wDEyq77WqHl))
+    Private AC2LA6iVO6h As Dictionary(Of String, List(Of ResultLine))
     Private YZ9LAnpOpNs As Dictionary(Of String, String)
     Private ReadOnly s4oLACt9N0u As Object
     Private ReadOnly Tp4LAm1Mm3Z As Object
@@ -129,7 +129,7 @@ Partial Public Class WorkHour_Form
         a(0, 4) = XPara.FWNMag_Title
 
         For Each key As String In AC2LA6iVO6h.Keys
-            Dim lst As List(Of mY3xg949wDEyq77WqHl) = AC2LA6iVO6h(key)
+            Dim lst As List(Of ResultLine) = AC2LA6iVO6h(key)
 
             ' The row number is the second part of the key split on XKGLAGwRmTJ, so a name must
             ' not contain that separator.
@@ -139,10 +139,10 @@ Partial Public Class WorkHour_Form
             ' Every item is written to the same row, so only the last item's values remain.
             For i1 As Integer = 0 To lst.Count - 1
 
-                a(r_nd - 1, 0) = lst(i1).MENHHzweIV0
-                a(r_nd - 1, 1) = lst(i1).ijnHgcTXtng
-                a(r_nd - 1, 2) = lst(i1).up5Hg4iy0nB
-                a(r_nd - 1, 3) = lst(i1).KMoHgoyl5TG
+                a(r_nd - 1, 0) = lst(i1).Name
+                a(r_nd - 1, 1) = lst(i1).WorkDate
+                a(r_nd - 1, 2) = lst(i1).Hours
+                a(r_nd - 1, 3) = lst(i1).Place
             Next
         Next
 
@@ -287,7 +287,7 @@ Partial Public Class WorkHour_Form
                 End If
 
                 If Not AC2LA6iVO6h.ContainsKey(str_key) Then
-                    AC2LA6iVO6h.Add(str_key, New List(Of mY3xg949wDEyq77WqHl))
+                    AC2LA6iVO6h.Add(str_key, New List(Of ResultLine))
                 End If
 
             Next
@@ -296,11 +296,11 @@ Partial Public Class WorkHour_Form
     End Sub
 
 
-    Private Sub AddToDict(ByVal a As String, ByVal info As List(Of mY3xg949wDEyq77WqHl), ByRef b As Dictionary(Of String, List(Of mY3xg949wDEyq77WqHl)))
+    Private Sub AddToDict(ByVal a As String, ByVal info As List(Of ResultLine), ByRef b As Dictionary(Of String, List(Of ResultLine)))
 
         On Error Resume Next
         If b.ContainsKey(a) Then
-            Dim lst As List(Of mY3xg949wDEyq77WqHl) = b(a)
+            Dim lst As List(Of ResultLine) = b(a)
             lst.AddRange(info)
         Else
             b.Add(a, info)
