@@ -57,7 +57,7 @@ Public Class Part002Tests
         Dim ws = f.NewSheet(1, 2, "x")
         Excel.ApplicationClass.InputBoxHandler = Function(prompt As String, title As String, def As String) "10"
         Try
-            f.Run("XSABc4pE2nB4hewgxB.m_AuxAddMinusDivMulti", "AddValue")
+            f.Run("CellArithmetic.m_AuxAddMinusDivMulti", "AddValue")
         Finally
             Excel.ApplicationClass.InputBoxHandler = Nothing
         End Try
@@ -73,14 +73,14 @@ Public Class Part002Tests
         Dim second As Excel.Worksheet = wb.Worksheets.Add(After:=ws)
         second.Name = "Second"
         ws.Activate()
-        f.Run("si2RIMN008djwgsVIV2.NavPaneManager", "SetNavPaneVisible", True)
+        f.Run("NavigationPanes.NavPaneManager", "SetNavPaneVisible", True)
         Dim pane = f.AddIn.CustomTaskPanes.Cast(Of Object)().Last(Function(p) p.Control.GetType().Name = "navPane")
         Assert.True(CBool(pane.Visible))
         Dim tree = Ctl(Of TreeView)(pane.Control, "tvSheets")
         Dim node = tree.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = wb.Name).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Second")
         node.Tag.Activate()
         Assert.Equal("Second", CStr(f.App.ActiveSheet.Name))
-        f.Run("si2RIMN008djwgsVIV2.NavPaneManager", "SetNavPaneVisible", False)
+        f.Run("NavigationPanes.NavPaneManager", "SetNavPaneVisible", False)
         Assert.False(CBool(pane.Visible))
     End Sub
 

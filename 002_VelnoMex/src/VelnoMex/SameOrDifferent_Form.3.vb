@@ -8,41 +8,41 @@ Namespace VelnoMex
 Partial Public Class SameOrDifferent_Form
     Inherits Component.MyForm
 
-    Partial Private Class t6MK1d4Ah76iYfnVLKy
-        Public UjDHHdurx8j As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public vmSHHZbk8Hr As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public s5WHHpXVGp6 As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public asWHHqx71Dc As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public uXoHHh2Klqu As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public WBYHHFgBf51 As List(Of o9HKvb4BlSWVMoX3cCj)
-        Private Py8HHbxkZvg As List(Of o9HKvb4BlSWVMoX3cCj)
-        Private eo7HHQdRLuw As List(Of o9HKvb4BlSWVMoX3cCj)
-        Public Sub xTAHHT4SBXR(firstRange As Excel.Range, secondRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
+    Partial Private Class RowComparer
+        Public OnlyLeft As List(Of ComparedRow)
+        Public OnlyRight As List(Of ComparedRow)
+        Public SameLeft As List(Of ComparedRow)
+        Public SameRight As List(Of ComparedRow)
+        Public DiffLeft As List(Of ComparedRow)
+        Public DiffRight As List(Of ComparedRow)
+        Private leftRows As List(Of ComparedRow)
+        Private rightRows As List(Of ComparedRow)
+        Public Sub ReadRanges(firstRange As Excel.Range, secondRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
             ' Any failing statement is skipped and the loop goes on, so a row can be stored with
             ' only some fields set.
             On Error Resume Next
             If firstRange Is Nothing Or secondRange Is Nothing Then
                 Exit Sub
             End If
-            Call O3SHHRUdT5G(firstRange, keyColumn, cpCols)
-            Call IfXHHiM3fWG(secondRange, keyColumn, cpCols)
+            Call ReadLeftRows(firstRange, keyColumn, cpCols)
+            Call ReadRightRows(secondRange, keyColumn, cpCols)
         End Sub
 
-        Private Sub O3SHHRUdT5G(sourceRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
+        Private Sub ReadLeftRows(sourceRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
             On Error Resume Next
             If sourceRange Is Nothing Then Exit Sub
-            Call Py8HHbxkZvg.Clear()
+            Call leftRows.Clear()
             Dim uu As New Component.UnUseExcelDatar
             Call uu.ReadRange(sourceRange)
             Dim defaultText As String = Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.Htx4OHNJda9()
             Dim va As String
             Dim pq As String
             For i As Long = 1 To uu.rows Step 1
-                Dim rowItem As New o9HKvb4BlSWVMoX3cCj
+                Dim rowItem As New ComparedRow
                 ' A null key becomes "" so the string comparisons never see Nothing.
-                rowItem.nAhHH9Hrvri = uu.data(i, keyColumn)
-                If rowItem.nAhHH9Hrvri Is Nothing Then
-                    rowItem.nAhHH9Hrvri = ""
+                rowItem.Key = uu.data(i, keyColumn)
+                If rowItem.Key Is Nothing Then
+                    rowItem.Key = ""
                 End If
                 pq = ""
                 For Each rangeIndex In cpCols
@@ -59,27 +59,27 @@ Partial Public Class SameOrDifferent_Form
                     End If
                 Next
                 '不把合并单元格空值按默认测试值转换，否则将分辨不了真正的空值
-                rowItem.PQ5HHYwnqFD = pq
+                rowItem.Content = pq
                 ' Index i in the read data must line up with row i of sourceRange for this address
                 ' to point at the right row.
-                rowItem.TF7HHsVUUhF = sourceRange.Rows(i).Address
-                Py8HHbxkZvg.Add(rowItem)
+                rowItem.Address = sourceRange.Rows(i).Address
+                leftRows.Add(rowItem)
             Next
         End Sub
-        Private Sub IfXHHiM3fWG(sourceRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
+        Private Sub ReadRightRows(sourceRange As Excel.Range, keyColumn As Integer, cpCols As List(Of Integer))
             On Error Resume Next
             If sourceRange Is Nothing Then Exit Sub
-            Call eo7HHQdRLuw.Clear()
+            Call rightRows.Clear()
             Dim uu As New Component.UnUseExcelDatar
             Call uu.ReadRange(sourceRange)
             Dim defaultText As String = Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.Htx4OHNJda9()
             Dim va As String
             Dim pq As String
             For i As Long = 1 To uu.rows Step 1
-                Dim rowItem As New o9HKvb4BlSWVMoX3cCj
-                rowItem.nAhHH9Hrvri = uu.data(i, keyColumn)
-                If rowItem.nAhHH9Hrvri Is Nothing Then
-                    rowItem.nAhHH9Hrvri = ""
+                Dim rowItem As New ComparedRow
+                rowItem.Key = uu.data(i, keyColumn)
+                If rowItem.Key Is Nothing Then
+                    rowItem.Key = ""
                 End If
                 pq = ""
                 For Each rangeIndex In cpCols
@@ -94,53 +94,53 @@ Partial Public Class SameOrDifferent_Form
                     End If
                 Next
                 '不把合并单元格空值按默认测试值转换，否则将分辨不了真正的空值
-                rowItem.PQ5HHYwnqFD = pq
-                rowItem.TF7HHsVUUhF = sourceRange.Rows(i).Address
-                eo7HHQdRLuw.Add(rowItem)
+                rowItem.Content = pq
+                rowItem.Address = sourceRange.Rows(i).Address
+                rightRows.Add(rowItem)
             Next
         End Sub
         ''' <summary>
-        ''' Call only after xTAHHT4SBXR has filled both row lists. Results are appended to the
+        ''' Call only after ReadRanges has filled both row lists. Results are appended to the
         ''' public lists, which are never cleared here, and every first-range row is compared with
         ''' every second-range row.
         ''' </summary>
-        Public Sub e3rHHxTcDeH()
+        Public Sub CompareRows()
             On Error Resume Next
-            For Each item In Py8HHbxkZvg
+            For Each item In leftRows
                 Dim HasTheSecKey As Boolean = False
-                For Each item2 In eo7HHQdRLuw
+                For Each item2 In rightRows
                     ' Option Compare Text makes this key test case-insensitive. Empty key cells
                     ' were stored as "", so they match each other across the ranges.
-                    If item.nAhHH9Hrvri = item2.nAhHH9Hrvri Then
+                    If item.Key = item2.Key Then
                         HasTheSecKey = True
-                        If item.PQ5HHYwnqFD = item2.PQ5HHYwnqFD Then
-                            ' s5WHHpXVGp6 and asWHHqx71Dc grow together, so the same index in each
-                            ' holds one matched pair. uXoHHh2Klqu and WBYHHFgBf51 pair the same
+                        If item.Content = item2.Content Then
+                            ' SameLeft and SameRight grow together, so the same index in each
+                            ' holds one matched pair. DiffLeft and DiffRight pair the same
                             ' way.
-                            Call s5WHHpXVGp6.Add(item)
-                            Call asWHHqx71Dc.Add(item2)
+                            Call SameLeft.Add(item)
+                            Call SameRight.Add(item2)
                         Else
-                            Call uXoHHh2Klqu.Add(item)
-                            Call WBYHHFgBf51.Add(item2)
+                            Call DiffLeft.Add(item)
+                            Call DiffRight.Add(item2)
                         End If
                     End If
                 Next
                 If HasTheSecKey = False Then
-                    Call UjDHHdurx8j.Add(item)
+                    Call OnlyLeft.Add(item)
                 End If
             Next
-            For Each item In eo7HHQdRLuw
+            For Each item In rightRows
                 Dim HasTheFirstKey As Boolean = False
-                For Each item2 In Py8HHbxkZvg
+                For Each item2 In leftRows
                     ' Only whether the key exists matters here, so the search stops at the first
                     ' hit.
-                    If item.nAhHH9Hrvri = item2.nAhHH9Hrvri Then
+                    If item.Key = item2.Key Then
                         HasTheFirstKey = True
                         Exit For
                     End If
                 Next
                 If HasTheFirstKey = False Then
-                    Call vmSHHZbk8Hr.Add(item)
+                    Call OnlyRight.Add(item)
                 End If
             Next
         End Sub

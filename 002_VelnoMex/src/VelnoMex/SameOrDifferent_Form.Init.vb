@@ -431,38 +431,38 @@ Partial Public Class SameOrDifferent_Form
         Else
             cpCols.Add(CInt(NB2.Value))
         End If
-        Dim cp As New t6MK1d4Ah76iYfnVLKy
-        cp.xTAHHT4SBXR(rng, rng2, CInt(NB1.Value), cpCols)
-        cp.e3rHHxTcDeH()
+        Dim cp As New RowComparer
+        cp.ReadRanges(rng, rng2, CInt(NB1.Value), cpCols)
+        cp.CompareRows()
         compareResult = New FieldCompareResult
-        Dim fill = Sub(src As List(Of o9HKvb4BlSWVMoX3cCj), dst As List(Of FieldItem))
+        Dim fill = Sub(src As List(Of ComparedRow), dst As List(Of FieldItem))
                        For Each r In src
-                           dst.Add(New FieldItem With {.Address = r.TF7HHsVUUhF, .Position = r.nAhHH9Hrvri, .Content = r.PQ5HHYwnqFD})
+                           dst.Add(New FieldItem With {.Address = r.Address, .Position = r.Key, .Content = r.Content})
                        Next
                    End Sub
-        fill(cp.UjDHHdurx8j, compareResult.OnlyLeft)
-        fill(cp.vmSHHZbk8Hr, compareResult.OnlyRight)
-        fill(cp.s5WHHpXVGp6, compareResult.SameLeft)
-        fill(cp.asWHHqx71Dc, compareResult.SameRight)
-        fill(cp.uXoHHh2Klqu, compareResult.DiffLeft)
-        fill(cp.WBYHHFgBf51, compareResult.DiffRight)
+        fill(cp.OnlyLeft, compareResult.OnlyLeft)
+        fill(cp.OnlyRight, compareResult.OnlyRight)
+        fill(cp.SameLeft, compareResult.SameLeft)
+        fill(cp.SameRight, compareResult.SameRight)
+        fill(cp.DiffLeft, compareResult.DiffLeft)
+        fill(cp.DiffRight, compareResult.DiffRight)
         SetBtnTagText()
         LoadFieldInfo()
     End Sub
 
     ''' <summary>One row of a compared range: key cell, joined compared cells, row address.</summary>
-    Private Class o9HKvb4BlSWVMoX3cCj
-        Public nAhHH9Hrvri As String
-        Public PQ5HHYwnqFD As String
-        Public TF7HHsVUUhF As String
+    Private Class ComparedRow
+        Public Key As String
+        Public Content As String
+        Public Address As String
     End Class
 
-    Partial Private Class t6MK1d4Ah76iYfnVLKy
+    Partial Private Class RowComparer
         Public Sub New()
-            UjDHHdurx8j = New List(Of o9HKvb4BlSWVMoX3cCj) : vmSHHZbk8Hr = New List(Of o9HKvb4BlSWVMoX3cCj)
-            s5WHHpXVGp6 = New List(Of o9HKvb4BlSWVMoX3cCj) : asWHHqx71Dc = New List(Of o9HKvb4BlSWVMoX3cCj)
-            uXoHHh2Klqu = New List(Of o9HKvb4BlSWVMoX3cCj) : WBYHHFgBf51 = New List(Of o9HKvb4BlSWVMoX3cCj)
-            Py8HHbxkZvg = New List(Of o9HKvb4BlSWVMoX3cCj) : eo7HHQdRLuw = New List(Of o9HKvb4BlSWVMoX3cCj)
+            OnlyLeft = New List(Of ComparedRow) : OnlyRight = New List(Of ComparedRow)
+            SameLeft = New List(Of ComparedRow) : SameRight = New List(Of ComparedRow)
+            DiffLeft = New List(Of ComparedRow) : DiffRight = New List(Of ComparedRow)
+            leftRows = New List(Of ComparedRow) : rightRows = New List(Of ComparedRow)
         End Sub
     End Class
 
