@@ -30,9 +30,9 @@ Public Class KeyCombine
     Public Shared Function ToText(kc As KeyCombine) As String
 
         Dim txt As String = ""
-        If kc.isControl Then txt &= "Ctrl" & Constant.VBCons.cacAddSymbolKeep17
-        If kc.isShift Then txt &= "Shift" & Constant.VBCons.cacAddSymbolKeep17
-        If kc.isAlt Then txt &= "Alt" & Constant.VBCons.cacAddSymbolKeep17
+        If kc.isControl Then txt &= "Ctrl" & Constant.VBCons.HotKeySeparator
+        If kc.isShift Then txt &= "Shift" & Constant.VBCons.HotKeySeparator
+        If kc.isAlt Then txt &= "Alt" & Constant.VBCons.HotKeySeparator
         Dim skey = GetKeyStr(kc.nkey)
         txt &= skey
         Return txt
@@ -44,7 +44,7 @@ Public Class KeyCombine
     ''' </summary>
     Public Shared Function FromText(txt As String) As KeyCombine
         Dim kc As New KeyCombine
-        If txt.Contains(Constant.VBCons.cacAddSymbolKeep17) Then
+        If txt.Contains(Constant.VBCons.HotKeySeparator) Then
             Dim strArr = txt.Split("+")
             Dim str As String = strArr(strArr.Length - 1)
             kc.nkey = GetNKey(str)
