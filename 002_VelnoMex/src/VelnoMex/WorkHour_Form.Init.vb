@@ -42,7 +42,7 @@ Partial Public Class WorkHour_Form
 
     Public Sub New()
         InitializeComponent()
-        XKGLAGwRmTJ = vbTab
+        keySeparator = vbTab
         WTList = New List(Of GradeItem) : WDict = New Dictionary(Of String, StatisItem) : SIList = New List(Of TimeSection)
         sTimeList = New List(Of Date) : eTimeList = New List(Of Date)
     End Sub
@@ -111,7 +111,7 @@ Partial Public Class WorkHour_Form
             CommHelper.MSGTT(LM.Current.NeedSelectRange)
             Exit Sub
         End If
-        AC2LA6iVO6h = New Dictionary(Of String, List(Of ResultLine)) : YZ9LAnpOpNs = New Dictionary(Of String, String)
+        resultLines = New Dictionary(Of String, List(Of ResultLine)) : rowNotes = New Dictionary(Of String, String)
         Calculate_Time(rng, GetGradeItems(ListView2))
     End Sub
 
@@ -169,7 +169,7 @@ Partial Public Class WorkHour_Form
     Private Sub Calulate_BeginEnd_T_Dif(periods As Dictionary(Of String, List(Of TimePeriod)))
         For Each key In periods.Keys
             For Each p In periods(key)
-                AC2LA6iVO6h(key).Add(New ResultLine With {.Name = Split(key, XKGLAGwRmTJ)(0),
+                resultLines(key).Add(New ResultLine With {.Name = Split(key, keySeparator)(0),
                     .WorkDate = p.PeriodStart.ToString("yyyy-MM-dd"), .Hours = Math.Round((p.PeriodEnd - p.PeriodStart).TotalHours, 2)})
             Next
         Next

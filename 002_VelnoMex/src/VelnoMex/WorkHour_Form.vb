@@ -11,9 +11,9 @@ Partial Public Class WorkHour_Form
     Inherits Component.MyForm
 
     Private ReadOnly OgRLAf6ifDq As Object
-    Private XKGLAGwRmTJ As String
-    Private AC2LA6iVO6h As Dictionary(Of String, List(Of ResultLine))
-    Private YZ9LAnpOpNs As Dictionary(Of String, String)
+    Private keySeparator As String
+    Private resultLines As Dictionary(Of String, List(Of ResultLine))
+    Private rowNotes As Dictionary(Of String, String)
     Private ReadOnly s4oLACt9N0u As Object
     Private ReadOnly Tp4LAm1Mm3Z As Object
     Private ReadOnly Gl2LAeML9A2 As Object
@@ -83,8 +83,8 @@ Partial Public Class WorkHour_Form
 
 
         '乙方把计算结果放在左侧，甲方将结果放在右侧必须标记，以便提取
-        If YZ9LAnpOpNs.Count = 0 Then
-            DataClear(t_ws.UsedRange, AC2LA6iVO6h, r_ind)
+        If rowNotes.Count = 0 Then
+            DataClear(t_ws.UsedRange, resultLines, r_ind)
         End If
 
         xApp1.Quit()
@@ -128,12 +128,12 @@ Partial Public Class WorkHour_Form
         a(0, 3) = XPara.Text_DiDian '地点
         a(0, 4) = XPara.FWNMag_Title
 
-        For Each key As String In AC2LA6iVO6h.Keys
-            Dim lst As List(Of ResultLine) = AC2LA6iVO6h(key)
+        For Each key As String In resultLines.Keys
+            Dim lst As List(Of ResultLine) = resultLines(key)
 
-            ' The row number is the second part of the key split on XKGLAGwRmTJ, so a name must
+            ' The row number is the second part of the key split on keySeparator, so a name must
             ' not contain that separator.
-            Dim r_nd As Integer = CInt(Split(key, XKGLAGwRmTJ)(1))
+            Dim r_nd As Integer = CInt(Split(key, keySeparator)(1))
 
 
             ' Every item is written to the same row, so only the last item's values remain.
@@ -146,11 +146,11 @@ Partial Public Class WorkHour_Form
             Next
         Next
 
-        For Each item As String In YZ9LAnpOpNs.Keys
+        For Each item As String In rowNotes.Keys
 
-            Dim row_ind As Integer = CInt(Split(item, XKGLAGwRmTJ)(1))
+            Dim row_ind As Integer = CInt(Split(item, keySeparator)(1))
 
-            a(row_ind - 1, 4) = YZ9LAnpOpNs(item)
+            a(row_ind - 1, 4) = rowNotes(item)
 
         Next
 
@@ -204,7 +204,7 @@ Partial Public Class WorkHour_Form
             ' is Nothing, the key starts with the separator.
             If c1 Is Nothing Or row_str Is Nothing Then
                 '姓名或时间为空
-                YZ9LAnpOpNs.Add(c1 & XKGLAGwRmTJ & i, Gl2LAeML9A2)
+                rowNotes.Add(c1 & keySeparator & i, Gl2LAeML9A2)
                 Continue For
             End If
 
@@ -246,7 +246,7 @@ Partial Public Class WorkHour_Form
             ' With an odd count no pairs are built for this person, and a single note is put on
             ' their first kept row.
             If lst.Count Mod 2 <> 0 Then
-                YZ9LAnpOpNs.Add(key & XKGLAGwRmTJ & lst(0).Number, s4oLACt9N0u)
+                rowNotes.Add(key & keySeparator & lst(0).Number, s4oLACt9N0u)
                 '签到、签退数量不匹配用字典记录下这个元素的键值，错误代码
                 Continue For
             End If
@@ -259,11 +259,11 @@ Partial Public Class WorkHour_Form
             For j As Integer = 0 To cnt Step 2
                 Dim str_key As String = ""
 
-                str_key = key & XKGLAGwRmTJ & lst(j).Number
+                str_key = key & keySeparator & lst(j).Number
 
                 If lst(j).Kind = lst(j + 1).Kind Then
                     ' After a same-flag pair, the rest of this person's pairs are skipped.
-                    YZ9LAnpOpNs.Add(str_key, Tp4LAm1Mm3Z)
+                    rowNotes.Add(str_key, Tp4LAm1Mm3Z)
                     Exit For
                 End If
 
@@ -286,8 +286,8 @@ Partial Public Class WorkHour_Form
 
                 End If
 
-                If Not AC2LA6iVO6h.ContainsKey(str_key) Then
-                    AC2LA6iVO6h.Add(str_key, New List(Of ResultLine))
+                If Not resultLines.ContainsKey(str_key) Then
+                    resultLines.Add(str_key, New List(Of ResultLine))
                 End If
 
             Next
