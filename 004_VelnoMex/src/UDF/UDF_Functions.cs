@@ -225,6 +225,8 @@ namespace VelnoMex.UDF
             // Longer addresses are handled first; for example, A1 is listed after A10.
             rangeAddrList = rangeAddrList.OrderByDescending(s => s.Length).ToList();
             Dictionary<string, string> replacements = new Dictionary<string, string>();
+            // The cell holding this formula, whose sheet the addresses are read on.
+            ExcelReference caller = XlCall.Excel(XlCall.xlfCaller) as ExcelReference;
             foreach (var inputAddress in rangeAddrList)
             {
                 if (replacements.ContainsKey(inputAddress)) continue;
@@ -235,7 +237,7 @@ namespace VelnoMex.UDF
                     // xlfEvaluate resolves the address text against the active sheet, so the
                     // reference is moved onto the sheet holding the formula.
                     ExcelReference cellRef = (ExcelReference)XlCall.Excel(XlCall.xlfEvaluate, inputAddress);
-                    if (XlCall.Excel(XlCall.xlfCaller) is ExcelReference caller)
+                    if (caller != null)
                         cellRef = new ExcelReference(cellRef.RowFirst, cellRef.RowLast, cellRef.ColumnFirst, cellRef.ColumnLast, caller.SheetId);
                     result = cellRef.GetValue();
 
