@@ -298,7 +298,7 @@ Public Class Form_Perspective : Inherits Parameter_Extract_Form
 End Class
 Public Class Form_NumScope : Inherits Parameter_Extract_Form
     Public Sub New()
-        MyBase.New("数值分段", "=NumSection({数值},{分段1},{分段2})", P("数值", "", ""), V("分段1", """下限,上限,名称""", """0,60,不及格"""), V("分段2", "", """60,101,及格"""))
+        MyBase.New("数值分段", "=NumSection({数值},{分段1},{分段2})", P("数值", "", ""), V("分段1", """下限,上限,名称""", """0,59,不及格"""), V("分段2", "", """60,100,及格"""))
     End Sub
 End Class
 Public Class Form_SumNRow : Inherits Parameter_Extract_Form

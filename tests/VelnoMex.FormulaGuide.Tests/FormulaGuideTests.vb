@@ -62,6 +62,11 @@ Public Class FormulaGuideTests
         Guide("btnFind_act", "btnFind_MLookup", """a""", "A1:B3", "2", "-1")
         Assert.Equal("=MLookup(""a"",$A$1:$B$3,2,-1)", ws.Range("D1").Formula)
         Assert.Equal("1,3", CStr(ws.Range("D1").Value))
+        ' 数值分段 with the guide's own default sections: 60 is the pass mark.
+        ws.Range("K2").Value = 60
+        ws.Range("E1").Select()
+        Guide("btnMath_act", "btnMath_NumScope", "K2")
+        Assert.Equal("及格", CStr(ws.Range("E1").Value))
     End Sub
 
     <Fact>
