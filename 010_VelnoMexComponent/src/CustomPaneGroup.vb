@@ -188,6 +188,21 @@ Partial Public Class CustomPaneGroup
         Return pane
     End Function
 
+    ''' <summary>Runs the action now on a visible pane, on a hidden one the first time it is shown.</summary>
+    Protected Shared Sub WhenShown(pane As Microsoft.Office.Tools.CustomTaskPane, action As Action)
+        If pane.Visible Then
+            action()
+            Return
+        End If
+        Dim onShown As EventHandler = Nothing
+        onShown = Sub(s, e)
+                      If Not pane.Visible Then Return
+                      RemoveHandler pane.VisibleChanged, onShown
+                      action()
+                  End Sub
+        AddHandler pane.VisibleChanged, onShown
+    End Sub
+
 #Region "Excel事件"
     Protected Overridable Sub Xl_WindowActivate(Wb As Microsoft.Office.Interop.Excel.Workbook, wn As Microsoft.Office.Interop.Excel.Window)
         On Error Resume Next

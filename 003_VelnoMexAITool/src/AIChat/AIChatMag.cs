@@ -46,25 +46,9 @@ namespace VelnoMex.AITool.AIChat
         {
             CustomTaskPane ctp = base.CreatePane(wnd);
             // Init runs at creation when the base returns an already visible pane; a hidden
-            // new pane is initialised the first time it is shown.
-            if (ctp.Visible)
-            {
-                // The cast throws InvalidCastException if the hosted control is not an
-                // AIChat_Pane.
-                AIChat_Pane pane = (AIChat_Pane)(object)CustomPanesMag.GetUserControl(ctp);
-                pane.Init();
-            }
-            else
-            {
-                EventHandler onShown = null;
-                onShown = (s, e) =>
-                {
-                    if (!ctp.Visible) return;
-                    ctp.VisibleChanged -= onShown;
-                    ((AIChat_Pane)(object)CustomPanesMag.GetUserControl(ctp)).Init();
-                };
-                ctp.VisibleChanged += onShown;
-            }
+            // new pane is initialised the first time it is shown. The cast throws
+            // InvalidCastException if the hosted control is not an AIChat_Pane.
+            WhenShown(ctp, () => ((AIChat_Pane)(object)CustomPanesMag.GetUserControl(ctp)).Init());
             return ctp;
         }
 

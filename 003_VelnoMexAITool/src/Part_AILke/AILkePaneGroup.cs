@@ -135,21 +135,9 @@ namespace VelnoMex.AITool.Part_AILke
 
             // A visible pane is initialized here, a hidden one the first time it is shown. The cast
             // relies on the group being built with AILKE_Pane as its control type, as AILKEMag does.
-            if (ctp != null && ctp.Visible)
+            if (ctp != null)
             {
-                AILKE_Pane pane = (AILKE_Pane)CustomPanesMag.GetUserControl(ctp);
-                pane.Init();
-            }
-            else if (ctp != null)
-            {
-                EventHandler onShown = null;
-                onShown = (s, e) =>
-                {
-                    if (!ctp.Visible) return;
-                    ctp.VisibleChanged -= onShown;
-                    ((AILKE_Pane)CustomPanesMag.GetUserControl(ctp)).Init();
-                };
-                ctp.VisibleChanged += onShown;
+                WhenShown(ctp, () => ((AILKE_Pane)CustomPanesMag.GetUserControl(ctp)).Init());
             }
 
             return ctp;
