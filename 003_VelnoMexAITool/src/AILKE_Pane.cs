@@ -57,7 +57,7 @@ namespace VelnoMex.AITool
                 webView.CoreWebView2.ContextMenuRequested += webView_ContextMenuRequested;
                 webView.CoreWebView2.WebMessageReceived += Lke_WebMessageReceived;
                 // 获取HTML页面路径
-                string htmlPath = Path.Combine(GLB.AppPath, "Part_AILke\\Pages\\lke.html");
+                string htmlPath = PagePath;
 
                 webView.CoreWebView2.Navigate("file:///" + htmlPath);
             }
@@ -107,7 +107,7 @@ namespace VelnoMex.AITool
                         }
                         break;
                     case "executeVba":
-                        if (!IsLocalPageSource(e.Source))
+                        if (!HtmlViewHelper.IsPage(e.Source, PagePath))
                         {
                             break;
                         }
@@ -152,16 +152,7 @@ namespace VelnoMex.AITool
                 PostToWeb(Guid.NewGuid().ToString(), "error", "出错了：" + ex.ToString(), false);
             }
         }
-        private bool IsLocalPageSource(string source)
-        {
-            Uri uri;
-            if (!Uri.TryCreate(source, UriKind.Absolute, out uri) || !uri.IsFile)
-            {
-                return false;
-            }
-            string htmlPath = Path.Combine(GLB.AppPath, "Part_AILke\\Pages\\lke.html");
-            return string.Equals(Path.GetFullPath(uri.LocalPath), Path.GetFullPath(htmlPath), StringComparison.OrdinalIgnoreCase);
-        }
+        private static string PagePath => Path.Combine(GLB.AppPath, "Part_AILke\\Pages\\lke.html");
         private string HtmlEncode(string text)
         {
             return text.Replace("&", "&amp;")

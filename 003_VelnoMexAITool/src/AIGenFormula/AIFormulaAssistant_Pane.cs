@@ -68,7 +68,7 @@ namespace VelnoMex.AITool.AIGenFormula
                 webView.CoreWebView2.WebMessageReceived += Assistant_WebMessageReceived;
 
 
-                var htmlPath = Path.Combine(GLB.AppPath, "Part_AIGenFormula", "AIFormulaAssistant", "Pages", "Assistant.html");
+                var htmlPath = PagePath;
                 webView.CoreWebView2.Navigate("file:///" + htmlPath);
             }
             catch (Exception ex)
@@ -131,7 +131,7 @@ namespace VelnoMex.AITool.AIGenFormula
                         {
                             try
                             {
-                                if (!IsAssistantPage(e.Source))
+                                if (!HtmlViewHelper.IsPage(e.Source, PagePath))
                                 {
                                     AutoCloseToolTip.ShowError("AIAssistant", "不允许来自此页面的执行请求", 3000);
                                     return;
@@ -211,19 +211,7 @@ namespace VelnoMex.AITool.AIGenFormula
             }
         }
 
-        private bool IsAssistantPage(string source)
-        {
-            try
-            {
-                var htmlPath = Path.Combine(GLB.AppPath, "Part_AIGenFormula", "AIFormulaAssistant", "Pages", "Assistant.html");
-                var uri = new Uri(source);
-                return uri.IsFile && string.Equals(Path.GetFullPath(uri.LocalPath), Path.GetFullPath(htmlPath), StringComparison.OrdinalIgnoreCase);
-            }
-            catch
-            {
-                return false;
-            }
-        }
+        private static string PagePath => Path.Combine(GLB.AppPath, "Part_AIGenFormula", "AIFormulaAssistant", "Pages", "Assistant.html");
 
         private void PostToWeb(string msgId, string type, string txt, bool detectFunName = false)
         {
