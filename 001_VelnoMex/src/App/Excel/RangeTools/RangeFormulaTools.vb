@@ -43,17 +43,17 @@ Module RangeFormulaTools
             '选择区域为一列
             If oSelectRng.Rows.Count > 1 Then
                 oJustLength = oSelectRng.Cells(oSelectRng.Rows.Count, 1)
-                ' The sum covers every selected cell except the last, and the result lands one
-                ' cell past the selection. For example, A1:A5 gives =SUM(A1:A4) in A6.
+                ' The sum covers every selected cell except the last, and the result lands in the
+                ' last selected cell. For example, A1:A5 gives =SUM(A1:A4) in A5.
                 oSrcRng = oSelectRng.Worksheet.Range(oSelectRng.Cells(1, 1), oSelectRng.Cells(oSelectRng.Rows.Count - 1, 1))
-                rsltRng = oJustLength.Offset(1, 0)
+                rsltRng = oJustLength
             End If
         Else
             '选择区域为一行
             If oSelectRng.Columns.Count > 1 Then
                 oJustLength = oSelectRng.Cells(1, oSelectRng.Columns.Count)
                 oSrcRng = oSelectRng.Worksheet.Range(oSelectRng.Cells(1, 1), oSelectRng.Cells(1, oSelectRng.Columns.Count - 1))
-                rsltRng = oJustLength.Offset(0, 1)
+                rsltRng = oJustLength
             End If
         End If
 
