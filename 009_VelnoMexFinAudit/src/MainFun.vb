@@ -135,12 +135,12 @@ Module MainFun
                         If f.Length >= 2 Then
                             If f.Substring(1, 1) = "-" Then
                                 If f.Length >= 3 Then
-                                    If f.Substring(2, 1) = "(" Then
+                                    If f.Substring(2, 1) = "(" AndAlso ParenClosesAtEnd(f) Then
                                         '是-(，去掉-
                                         f = "=" & f.Substring(3, (f.Length - 3 - 1))
                                     Else
-                                        '是 -xxx
-                                        f = "=" & f.Substring(2)
+                                        ' "=-A1+B1" or "=-(A1)+B1" is wrapped whole, as below.
+                                        f = "=-(" & f.Substring(1) & ")"
 
                                     End If
 
@@ -148,8 +148,8 @@ Module MainFun
 
                             Else
                                 ' Any other formula is wrapped in a negation. Example: "=A1+B1"
-                                ' becomes "=-(A1+B1)", and "=-A1" goes back to "=A1" on the branch
-                                ' above.
+                                ' becomes "=-(A1+B1)", and "=-(A1+B1)" goes back to "=A1+B1" on
+                                ' the branch above.
                                 f = "=-(" & f.Substring(1) & ")"
                             End If
                         End If
@@ -173,6 +173,17 @@ Module MainFun
         Backup.Backup_DoOK("相反数")
 
     End Sub
+
+    ' True when the "(" at index 2 closes at the formula's last character.
+    Private Function ParenClosesAtEnd(ByVal f As String) As Boolean
+        Dim depth As Integer = 0
+        For k As Integer = 2 To f.Length - 1
+            If f.Substring(k, 1) = "(" Then depth += 1
+            If f.Substring(k, 1) = ")" Then depth -= 1
+            If depth = 0 Then Return k = f.Length - 1
+        Next
+        Return False
+    End Function
 
     ' 3. 关联复制
     Public Sub btn_association()

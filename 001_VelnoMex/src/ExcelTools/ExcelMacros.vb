@@ -165,7 +165,7 @@ Namespace ExcelTools
             ExcelCalcSuspender.Suspend()
             ' Suspend and Resume are paired. The early exits above happen before Suspend, so they
             ' need no Resume.
-            If BackupManager.Enabled Then BackupManager.BackupRangeValue(copyRng)
+            If BackupManager.Enabled Then BackupManager.BackupRangeValue(inputRng.Resize(rowCount, colCount))
             For i = 1 To rowCount
                 For j = 1 To colCount
                     thisRng = copyRng.Cells(i, j)
@@ -238,13 +238,13 @@ Namespace ExcelTools
                             If tmpFormula.Length < 2 Then GoTo setfml
                             If tmpFormula.Substring(1, 1) = cq视1_减号 Then
                                 If tmpFormula.Length < 3 Then GoTo setfml
-                                If tmpFormula.Substring(2, 1) = cq吏0_括号 Then
+                                If tmpFormula.Substring(2, 1) = cq吏0_括号 AndAlso ParenClosesAtEnd(tmpFormula, 2) Then
                                     ' This drops the first three characters and the final
                                     ' character, undoing an earlier negation instead of wrapping
                                     ' again.
                                     tmpFormula = cq快0_等于 + tmpFormula.Substring(3, tmpFormula.Length - 3 - 1)
                                 Else
-                                    tmpFormula = cq快0_等于 + tmpFormula.Substring(2)
+                                    tmpFormula = cq洁0_中括号0 + tmpFormula.Substring(1) + cq洁1_中括号1
                                 End If
                             Else
                                 ' Any other formula is wrapped whole between cq洁0_中括号0 and
@@ -269,6 +269,20 @@ NextCell:
             If BackupManager.Enabled Then BackupManager.RegisterUndo(cq相反数完成)
 
         End Sub
+
+        Private Function ParenClosesAtEnd(ByVal f As String, ByVal openPos As Integer) As Boolean
+            Dim depth As Integer = 0
+            For k As Integer = openPos To f.Length - 1
+                Dim c As String = f.Substring(k, 1)
+                If c = cq吏0_括号 Then
+                    depth += 1
+                ElseIf c = cq洁1_中括号1 Then
+                    depth -= 1
+                    If depth = 0 Then Return k = f.Length - 1
+                End If
+            Next
+            Return False
+        End Function
 
 #End Region
 
@@ -1660,7 +1674,7 @@ objerror:
                 If eq.Value <> "" Then
                     ' Files that no longer exist are skipped and are not counted in bs.
                     If System.IO.File.Exists(eq.Key) = True Then
-                        If eq.Key <> eq.Value Then
+                        If System.IO.Path.GetFileName(eq.Key) <> eq.Value Then
                             ' RenameFile takes a bare file name as its second argument, so the
                             ' file stays in its folder. A path there, or a name already in use,
                             ' raises an error and jumps to objerror.
