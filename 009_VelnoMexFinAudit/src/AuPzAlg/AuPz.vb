@@ -371,9 +371,9 @@ Public Class AuPzExact
         If dirDefault = "" Then dirDefault = dir
         Dim isSameDir As Boolean = dir = dirDefault
         Dim tmpMoney As Double = 0
-        ' Non-numeric money becomes 0. Such a line never gets a pairing, so GenRlt sets isCorrect
-        ' False.
+        ' Non-numeric money becomes 0, and a line of 0 is skipped, as in AuPzTwoColExact.
         If IsNumeric(money) Then tmpMoney = CDbl(money)
+        If tmpMoney = 0 Then Return
         If tmpMoney < 0 Then isSameDir = Not isSameDir
 
         Dim newItem As New PzItem

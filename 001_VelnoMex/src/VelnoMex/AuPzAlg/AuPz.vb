@@ -363,6 +363,7 @@ Public Class AuPzExact
         Dim tmp As Boolean = dir = firstDir
         Dim tmpMoney As Double = 0
         If IsNumeric(money) Then tmpMoney = CDbl(money)
+        If tmpMoney = 0 Then Return
         If (tmpMoney < 0) Then tmp = Not tmp
 
         Dim item As New PzItem
