@@ -97,7 +97,7 @@ Public Class CellMap_Form
             oRng.Offset(I, 0).Value = enWs.Name
             oRng.Offset(I, 1).Value = engRng.Text
             If engRng.HasFormula Then
-                oRng.Offset(I, 2).Value = "=" & engRng.Formula
+                oRng.Offset(I, 2).Value = "'" & engRng.Formula
             End If
 
             I += 1
