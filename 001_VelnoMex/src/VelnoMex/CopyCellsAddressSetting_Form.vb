@@ -222,10 +222,11 @@ Public Class CopyCellsAddressSetting_Form
         End If
 
         Dim totalTxt As String = ""
-        For R = 1 To currentRange.Rows.Count
+        For Each area As Range In currentRange.Areas
+        For R = 1 To area.Rows.Count
             Dim rowText As String = ""
-            For col = 1 To currentRange.Columns.Count
-                Dim currCell As Range = currentRange.Cells(R, col)
+            For col = 1 To area.Columns.Count
+                Dim currCell As Range = area.Cells(R, col)
                 Dim currCellTxt As String = "外接第一个:R" & IIf(sheetName = "", "", sheetName) & "#" & currCell.Address(False, False, XlReferenceStyle.xlA1) & "R"
 
                 If rowText = "" Then
@@ -241,6 +242,7 @@ Public Class CopyCellsAddressSetting_Form
                 ' A2:B3 gives two lines of two codes each.
                 totalTxt = totalTxt & vbCr & rowText
             End If
+        Next
         Next
 
         ' The clipboard is overwritten on every selection change and option toggle, not only when
