@@ -14,6 +14,8 @@ Public Class CtlNum
         e.Graphics.DrawImage(My.Resources.ShapeNum, 1, 1, 19, 19)
         Dim f As New Font("Arial", 11, FontStyle.Bold)
         e.Graphics.DrawString(Me.Text, f, Brushes.White, 4, 2)
+        f.Dispose()
+        brShadow.Dispose()
     End Sub
 
 End Class
