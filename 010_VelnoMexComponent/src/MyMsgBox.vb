@@ -1,9 +1,10 @@
 Public Class MyMsgBox
 
     ''' <summary>
-    ''' Stays 0 if no button is pressed, and is never reset between calls.
+    ''' Stays 0 if no button is pressed; each ShowDlg resets it.
     ''' </summary>
     Public SelectResult As Integer = 0
+    Private Button2Shifted As Boolean = False
 
     Private Sub MyMsgBox_Load(sender As Object, e As EventArgs) Handles Me.Load
 
@@ -11,6 +12,7 @@ Public Class MyMsgBox
 
     Public Function ShowDlg(title As String, prompt As String, btn1 As String, btn2 As String, Optional btn3 As String = "") As Object
 
+        SelectResult = 0
         ResetControls(title, prompt, btn1, btn2, btn3)
 
         ' Every button returns OK and closing the window returns Cancel; SelectResult tells which
@@ -27,9 +29,17 @@ Public Class MyMsgBox
         Button3.Text = btn3
         If btn3 = "" Then
             Button3.Visible = False
-            ' The offset is from the current position, so each call with an empty btn3 moves
-            ' Button2 another 70 pixels.
-            Button2.Location = New Point(Button2.Location.X + 70, Button2.Location.Y)
+            ' Button2 moves right 70 pixels once, and back when a later call shows Button3.
+            If Not Button2Shifted Then
+                Button2.Location = New Point(Button2.Location.X + 70, Button2.Location.Y)
+                Button2Shifted = True
+            End If
+        Else
+            Button3.Visible = True
+            If Button2Shifted Then
+                Button2.Location = New Point(Button2.Location.X - 70, Button2.Location.Y)
+                Button2Shifted = False
+            End If
         End If
     End Sub
 

@@ -5,6 +5,7 @@ Public Class CustomMessageBox
     ''' Holds 1, 2 or 3 for the clicked button and stays 0 until one is clicked.
     ''' </summary>
     Public m_Select As Integer = 0
+    Private m_Button2Shifted As Boolean = False
     Private Sub CustomMessageBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
@@ -12,6 +13,7 @@ Public Class CustomMessageBox
     ''' Every button returns OK, so read m_Select to learn which was pressed.
     ''' </summary>
     Public Function ShowDlg(ByVal title As String, ByVal prompt As String, ByVal btn1 As String, ByVal btn2 As String, Optional ByVal btn3 As String = "") As Object
+        Me.m_Select = 0
         ResetControls(title, prompt, btn1, btn2, btn3)
         Return Me.ShowDialog()
     End Function
@@ -25,7 +27,16 @@ Public Class CustomMessageBox
         ' becomes 190.
         If btn3 = "" Then
             Me.Button3.Visible = False
-            Me.Button2.Location = New Point(Me.Button2.Location.X + 70, Me.Button2.Location.Y)
+            If Not m_Button2Shifted Then
+                Me.Button2.Location = New Point(Me.Button2.Location.X + 70, Me.Button2.Location.Y)
+                m_Button2Shifted = True
+            End If
+        Else
+            Me.Button3.Visible = True
+            If m_Button2Shifted Then
+                Me.Button2.Location = New Point(Me.Button2.Location.X - 70, Me.Button2.Location.Y)
+                m_Button2Shifted = False
+            End If
         End If
     End Sub
 
