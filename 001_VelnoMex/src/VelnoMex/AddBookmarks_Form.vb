@@ -79,6 +79,10 @@ Public Class AddBookmarks_Form
     ''' <param name="progressV">进度条进度</param>
     ''' <remarks></remarks>
     Private Sub ShowProgress(ByVal isCloseForm As Boolean, ByVal msg As String, ByVal progressV As Integer)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New ShowProgressDel(AddressOf ShowProgress), isCloseForm, msg, progressV)
+            Exit Sub
+        End If
         On Error Resume Next
         Label1.Text = msg
         ' The bar keeps its default 0 to 100 range; an out-of-range value raises an error that On

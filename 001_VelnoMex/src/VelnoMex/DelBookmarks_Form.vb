@@ -60,6 +60,11 @@ Public Class DelBookmarks_Form
 
     Private Sub ShowProgressEx(ByVal isCloseForm As Boolean, ByVal msg As String, ByVal progressV As Integer)
 
+        If (Me.InvokeRequired) Then
+            Me.BeginInvoke(New ShowProgressDel(AddressOf ShowProgressEx), isCloseForm, msg, progressV)
+            Exit Sub
+        End If
+
         On Error Resume Next
 
         Label1.Text = msg
@@ -95,8 +100,10 @@ Public Class DelBookmarks_Form
         Dim myDel As Integer = 0
         Dim count As Integer = doc.Bookmarks.Count
         Dim book1 As Microsoft.Office.Interop.Word.Bookmark
+        Dim i As Integer
 
-        For Each book1 In doc.Bookmarks
+        For i = count To 1 Step -1
+            book1 = doc.Bookmarks.Item(i)
 
             ' IndexOf = 0 keeps only names that start with g_pre_compare_tag; names containing it
             ' elsewhere stay.

@@ -563,7 +563,8 @@ Public Class GenWord_Form
     Private Function deleteAllBookmark(ByVal doc As Word.Document) As Integer
         On Error Resume Next
         Dim c As Integer = 0
-        For Each bm As Word.Bookmark In doc.Bookmarks
+        For i As Integer = doc.Bookmarks.Count To 1 Step -1
+            Dim bm As Word.Bookmark = doc.Bookmarks.Item(i)
             If bm.Name.IndexOf("BM4T") = 0 Then
                 c += 1
                 bm.Delete()
@@ -781,7 +782,12 @@ Public Class GenWord_Form
         ' The config is stored only after the name check, so a rejected save leaves the file
         ' untouched.
         ls.Add(config)
+        Err.Clear()
         WordSheetNameConfiger.SaveConfig(ls)
+        If Err.Number <> 0 Then
+            MsgBox("保存配置失败:" & Err.Description)
+            Exit Sub
+        End If
         MsgBox("保存配置成功!")
     End Sub
     ''' <summary>
