@@ -49,7 +49,7 @@ Public Class Disparity_Form
 
             wb = .Parent
 
-            Dim wsname As String = wb.FullName & "，Sheet:" & .Name & "!"
+            Dim wsname As String = "[" & wb.FullName & "]'" & .Name.Replace("'", "''") & "'!"
 
             Dim flag As Boolean = CheckBox1.Checked
             Dim val As Integer = TextBox_Num1.GetNum
@@ -102,7 +102,7 @@ Public Class Disparity_Form
                 n2 = Convert.ToDouble(_tmp)
                 ' A cell is listed when rounding to val decimals changes it; with val = 2, 3.14159
                 ' becomes 3.14 and is listed, while 3.1 is not.
-                If n2 <> Math.Round(n2, val) Then
+                If n2 <> Math.Round(n2, Math.Min(val, 15)) Then
                     ' Removing "$" gives a plain address such as B3 for both the link and its
                     ' caption.
                     Dim sAddress As String = _cell0.Address.ToString.Replace("$", "")
