@@ -31,7 +31,10 @@ Public Class FastINI
     Public Shared Function SetINI(ByVal iniFilePath As String, ByVal Section As String, ByVal AppName As String, ByVal lpString As String) As Boolean
         Dim b As Boolean
         Try
-            WritePrivateProfileString(Section, AppName, lpString, iniFilePath)
+            If WritePrivateProfileString(Section, AppName, lpString, iniFilePath) = 0 Then
+                b = False
+                Return b
+            End If
         Catch ex As Exception
             b = False
             Return b
