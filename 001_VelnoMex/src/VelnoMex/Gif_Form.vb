@@ -59,6 +59,14 @@ Partial Public Class Gif_Form
     End Sub
 #End Region
 
+#Region "窗体关闭"
+    Private Sub 窗体关闭(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        Dim img As Image = Me.PictureBox1.Image
+        Me.PictureBox1.Image = Nothing
+        If img IsNot Nothing Then img.Dispose()
+    End Sub
+#End Region
+
 #End Region
 
 End Class
