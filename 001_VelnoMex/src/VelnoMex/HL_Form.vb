@@ -74,9 +74,8 @@ Public Class HL_Form
 
 
 
+            Dialogs.MessageDialogs.ShowMessage("设置成功！", MsgBoxStyle.OkOnly, Resources.StringTable.GetString(186))
         End If
-
-        Dialogs.MessageDialogs.ShowMessage("设置成功！", MsgBoxStyle.OkOnly, Resources.StringTable.GetString(186))
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As System.EventArgs) Handles Button3.Click
