@@ -23,10 +23,11 @@ Public Class RegistryHelper
 
         Try
             Dim sKey As RegistryKey = Registry.CurrentUser
-            Dim sKey2 As RegistryKey = sKey.OpenSubKey("Software\" & appName)
-            If sKey2 IsNot Nothing Then
-                v1 = sKey2.GetValue(key, defaultValue)
-            End If
+            Using sKey2 As RegistryKey = sKey.OpenSubKey("Software\" & appName)
+                If sKey2 IsNot Nothing Then
+                    v1 = sKey2.GetValue(key, defaultValue)
+                End If
+            End Using
         Catch ex As Exception
         End Try
 
@@ -40,11 +41,12 @@ Public Class RegistryHelper
         b = False
         Try
             Dim sKey As RegistryKey = Registry.CurrentUser
-            Dim sKey2 As RegistryKey = sKey.CreateSubKey("Software\" & appName)
-            If sKey2 IsNot Nothing Then
-                sKey2.SetValue(key, v)
-                b = True
-            End If
+            Using sKey2 As RegistryKey = sKey.CreateSubKey("Software\" & appName)
+                If sKey2 IsNot Nothing Then
+                    sKey2.SetValue(key, v)
+                    b = True
+                End If
+            End Using
         Catch ex As Exception
         End Try
         Return b
@@ -57,11 +59,12 @@ Public Class RegistryHelper
         b = False
         Try
             Dim sKey As RegistryKey = Registry.CurrentUser
-            Dim sKey2 As RegistryKey = sKey.CreateSubKey("Software\" & appName)
-            If sKey2 IsNot Nothing Then
-                sKey2.DeleteSubKey(key)
-                b = True
-            End If
+            Using sKey2 As RegistryKey = sKey.OpenSubKey("Software\" & appName, True)
+                If sKey2 IsNot Nothing Then
+                    sKey2.DeleteSubKey(key)
+                    b = True
+                End If
+            End Using
         Catch ex As Exception
         End Try
         Return b
@@ -73,10 +76,11 @@ Public Class RegistryHelper
 
         Try
             Dim sKey As RegistryKey = Registry.CurrentUser
-            Dim sKey2 As RegistryKey = sKey.OpenSubKey("Software\" & seg0 & "\" & seg1)
-            If sKey2 IsNot Nothing Then
-                v1 = sKey2.GetValue(key, defaultValue)
-            End If
+            Using sKey2 As RegistryKey = sKey.OpenSubKey("Software\" & seg0 & "\" & seg1)
+                If sKey2 IsNot Nothing Then
+                    v1 = sKey2.GetValue(key, defaultValue)
+                End If
+            End Using
         Catch ex As Exception
         End Try
 
@@ -90,11 +94,12 @@ Public Class RegistryHelper
         b = False
         Try
             Dim sKey As RegistryKey = Registry.CurrentUser
-            Dim sKey2 As RegistryKey = sKey.CreateSubKey("Software\" & seg0 & "\" & seg1)
-            If sKey2 IsNot Nothing Then
-                sKey2.SetValue(key, v)
-                b = True
-            End If
+            Using sKey2 As RegistryKey = sKey.CreateSubKey("Software\" & seg0 & "\" & seg1)
+                If sKey2 IsNot Nothing Then
+                    sKey2.SetValue(key, v)
+                    b = True
+                End If
+            End Using
         Catch ex As Exception
         End Try
         Return b
