@@ -55,7 +55,7 @@ Namespace VelnoMex
             End If
 
             Dim firstCell As Object = TargetSheet.Range(address).Cells(1, 1)
-            Dim f As Object = firstCell.GetText(rowOffset, colOffset)
+            Dim f As Object = firstCell.Offset(rowOffset, colOffset)
             o = f.Text
             Return o
         End Function
@@ -64,7 +64,11 @@ Namespace VelnoMex
             On Error Resume Next
             Dim d As Excel.Range
             d = TargetSheet.UsedRange
+            Err.Clear()
             ReadRangeToArray(d, areaData)
+            If Err.Number <> 0 Then
+                fastMode = False
+            End If
             ' The used range's origin and size are kept so GetCellValue can map sheet coordinates
             ' to array indexes.
             startRow = d.Row
@@ -99,9 +103,9 @@ Namespace VelnoMex
                 Dim o As System.Windows.Forms.IDataObject = System.Windows.Forms.Clipboard.GetDataObject()
                 If o.GetDataPresent(System.Windows.Forms.DataFormats.UnicodeText) Then
                     Dim ResultValue As String = o.GetData(System.Windows.Forms.DataFormats.UnicodeText)
-                    ' Lines are split on LF, and the CR is trimmed from each. Lines and fields
-                    ' past the range size are ignored, such as a trailing empty line.
-                    Dim arr1() As String = ResultValue.Split(ControlChars.Lf)
+                    ' Lines are split on CR LF, so a line break inside a cell stays in its row. Lines
+                    ' and fields past the range size are ignored, such as a trailing empty line.
+                    Dim arr1() As String = ResultValue.Split(New String() {ControlChars.CrLf}, StringSplitOptions.None)
                     For i As Integer = 0 To arr1.Count - 1
                         If i + 1 > rowTotal Then
                             Exit For
