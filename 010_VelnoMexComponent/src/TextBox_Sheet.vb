@@ -56,7 +56,7 @@ Public Class TextBox_Sheet
         chooseSheet()
     End Sub
     Sub chooseSheet()
-        Dim f As New SheetSelectForm
+        Using f As New SheetSelectForm
         f.fp = fp
         f.fn = fn
         f.wsName = wsName
@@ -68,6 +68,7 @@ Public Class TextBox_Sheet
             ' Raised only when the picker returns OK; sender is Nothing.
             RaiseEvent SheetChanged(Nothing, New EventArgs)
         End If
+        End Using
     End Sub
     Private Sub ShowText()
         TextBox1.Text = "[" + fn + "]" + wsName

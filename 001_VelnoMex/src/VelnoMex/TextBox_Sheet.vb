@@ -41,7 +41,7 @@ Public Class TextBox_Sheet
         chooseSheet()
     End Sub
     Public Sub chooseSheet()
-        Dim SheetForm As New SheetSelectForm
+        Using SheetForm As New SheetSelectForm
         If SheetForm.ShowDialog = Windows.Forms.DialogResult.OK Then
             FilePath = SheetForm.FilePath
             FileName = SheetForm.FileName
@@ -50,6 +50,7 @@ Public Class TextBox_Sheet
             ' Raised only after OK; init sets the same fields without raising it.
             RaiseEvent SheetChanged(Nothing, New EventArgs)
         End If
+        End Using
     End Sub
     Public Sub init(ByVal fp1 As String, ByVal fn1 As String, ByVal wsName1 As String)
         FilePath = fp1
