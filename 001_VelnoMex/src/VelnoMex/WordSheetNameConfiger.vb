@@ -20,7 +20,7 @@ Public Class WordSheetNameConfiger
     End Function
 
     Public Shared Sub SaveConfig(ByVal lst As List(Of WordSheetNameItem))
-        On Error Resume Next
+        On Error GoTo 0
         Dim sFileName As String = GetConfigFullName()
         ' Overwrites the whole file, one item per line, in UTF-8 to match ReadConfig.
         Using s As New StreamWriter(sFileName, False, Encoding.UTF8)
