@@ -66,15 +66,32 @@ Public Class WordSheetNameMag_Form
 
         For Each item In Me.WordSheetNameList
             If item.name = Me.CurrentRunsheetName Then
+                Dim keys As New List(Of String)
+                For i As Integer = 0 To Me.DataGridView1.Rows.Count - 1
+                    If Not Me.DataGridView1.Rows(i).IsNewRow Then
+                        If Me.DataGridView1.Rows(i).Cells(0).Value Is Nothing OrElse Me.DataGridView1.Rows(i).Cells(1).Value Is Nothing OrElse keys.Contains(Me.DataGridView1.Rows(i).Cells(0).Value.ToString) Then
+                            Dialogs.MessageDialogs.ShowMsg("错误，存在空白或重复的简称，无法保存", Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "")
+                            Exit Sub
+                        End If
+                        keys.Add(Me.DataGridView1.Rows(i).Cells(0).Value.ToString)
+                    End If
+                Next
                 ' The map is rebuilt entirely from the grid rows, in grid order.
                 item.SheetNameMap.Clear()
                 For i As Integer = 0 To Me.DataGridView1.Rows.Count - 1
+                    If Me.DataGridView1.Rows(i).IsNewRow Then Continue For
                     Dim a As String = Me.DataGridView1.Rows(i).Cells(0).Value.ToString
                     Dim b As String = Me.DataGridView1.Rows(i).Cells(1).Value.ToString
                     item.SheetNameMap.Add(a, b)
                 Next
-                ' The whole list is written back, not just this section.
+                ' The whole list is written back, not just this section. A failed write is
+                ' reported instead of the success message.
+                Err.Clear()
                 WordSheetNameConfiger.SaveConfig(Me.WordSheetNameList)
+                If Err.Number <> 0 Then
+                    Dialogs.MessageDialogs.ShowMsg("保存失败：" & Err.Description, Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "")
+                    Exit Sub
+                End If
                 Dialogs.MessageDialogs.ShowMsg("保存成功！", Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "")
                 Exit For
             End If
@@ -87,14 +104,19 @@ Public Class WordSheetNameMag_Form
         If Me.ListView1.SelectedItems.Count > 0 Then
             For Each item As ListViewItem In Me.ListView1.SelectedItems
                 Dim key As String = item.Text
-                For Each x In Me.WordSheetNameList
-                    If x.name = key Then
-                        WordSheetNameList.Remove(x)
+                For j As Integer = Me.WordSheetNameList.Count - 1 To 0 Step -1
+                    If Me.WordSheetNameList(j).name = key Then
+                        WordSheetNameList.RemoveAt(j)
                     End If
                 Next
             Next
+            Err.Clear()
             WordSheetNameConfiger.SaveConfig(Me.WordSheetNameList)
-            Dialogs.MessageDialogs.ShowMsg("删除成功！", Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "")
+            If Err.Number <> 0 Then
+                Dialogs.MessageDialogs.ShowMsg("删除失败：" & Err.Description, Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "")
+            Else
+                Dialogs.MessageDialogs.ShowMsg("删除成功！", Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "")
+            End If
             Me.ListView1.Items.Clear()
             For Each x In Me.WordSheetNameList
                 Me.ListView1.Items.Add(x.name)
