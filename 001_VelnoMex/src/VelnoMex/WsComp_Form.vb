@@ -134,8 +134,8 @@ Public Class WsComp_Form
         '-------------
         '定位待填充内容，将更改行数
         Dim idx_row As Int64 = 0
-        ' idx_row counts the rows written so far and is the row offset from A3.
-        Dim rng2 As Range = dst.Range("a3")
+        ' idx_row counts the rows written so far and is the row offset from A6.
+        Dim rng2 As Range = dst.Range("a6")
         For Each kvp In rgs1.m_dic
             Dim skey As String = kvp.Key '当前单元格坐标
             Dim rinfo1 As _RangeInfo = kvp.Value
@@ -157,8 +157,8 @@ Public Class WsComp_Form
                     rng2.Offset(idx_row, 2).Value = "'" & rinfo1.formula
                     rng2.Offset(idx_row, 3).Value = rinfo2.value
                     rng2.Offset(idx_row, 4).Value = "'" & rinfo2.formula
-                    rng2.Offset(idx_row, 5).Formula = "=hyperlink(" + src1LnkString + ", """ + skey + """)"
-                    rng2.Offset(idx_row, 6).Formula = "=hyperlink(" + src2LnkString + ", """ + skey + """)"
+                    rng2.Offset(idx_row, 5).Formula = "=hyperlink(""" + src1LnkString + skey + """, """ + skey + """)"
+                    rng2.Offset(idx_row, 6).Formula = "=hyperlink(""" + src2LnkString + skey + """, """ + skey + """)"
 
                     idx_row += 1
 
@@ -192,8 +192,8 @@ Public Class WsComp_Form
                 rng2.Offset(idx_row, 0).Value = skey
                 rng2.Offset(idx_row, 1).Value = rinfo1.value
                 rng2.Offset(idx_row, 2).Value = "'" & rinfo1.formula
-                rng2.Offset(idx_row, 5).Formula = "=hyperlink(" + src1LnkString + ", """ + skey + """)"
-                rng2.Offset(idx_row, 6).Formula = "=hyperlink(" + src2LnkString + ", """ + skey + """)"
+                rng2.Offset(idx_row, 5).Formula = "=hyperlink(""" + src1LnkString + skey + """, """ + skey + """)"
+                rng2.Offset(idx_row, 6).Formula = "=hyperlink(""" + src2LnkString + skey + """, """ + skey + """)"
                 idx_row += 1
 
                 If isFrmtRange = True Then
@@ -231,8 +231,8 @@ Public Class WsComp_Form
                 rng2.Offset(idx_row, 0).Value = skey
                 rng2.Offset(idx_row, 3).Value = rinfo2.value
                 rng2.Offset(idx_row, 4).Value = "'" & rinfo2.formula
-                rng2.Offset(idx_row, 5).Formula = "=hyperlink(" + src1LnkString + ", """ + skey + """)"
-                rng2.Offset(idx_row, 6).Formula = "=hyperlink(" + src2LnkString + ", """ + skey + """)"
+                rng2.Offset(idx_row, 5).Formula = "=hyperlink(""" + src1LnkString + skey + """, """ + skey + """)"
+                rng2.Offset(idx_row, 6).Formula = "=hyperlink(""" + src2LnkString + skey + """, """ + skey + """)"
                 idx_row += 1
 
                 If isFrmtRange = True Then
@@ -257,8 +257,8 @@ Public Class WsComp_Form
         lbl_stat.Text = "完善表格..."
         prcBar.Value = 90
         ' The border covers columns A to E from A1 down to the last written row, e.g. 5 rows
-        ' written from A3 gives A1:E7; with no rows it gives A1:E2.
-        Dim rng_den As Range = dst.Range(dst.Range("a1"), dst.Range("a3").Offset(idx_row - 1, 4))
+        ' written from A6 gives A1:E10; with no rows it gives A1:E5.
+        Dim rng_den As Range = dst.Range(dst.Range("a1"), dst.Range("a6").Offset(idx_row - 1, 4))
 
         With rng_den.Borders
             .LineStyle = XlLineStyle.xlContinuous
