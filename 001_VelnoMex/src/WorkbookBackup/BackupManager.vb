@@ -86,7 +86,7 @@ Module BackupManager
         ' An empty Path means the workbook was never saved. SaveCopyAs and a later file restore
         ' both need a file on disk.
         If b.Path = "" Then '未保存过的xlsx文件
-            If _askForUnsavedWorkbook = False Then GoTo out1
+            If _askForUnsavedWorkbook = False Then Return False
             Dim mm As New VelnoMex.CustomMessageBox
             If mm.ShowDlg("提示", "当前工作簿尚未保存为文件，请选择后续操作：", "保存为文件并继续", "取消", "不再弹出对话框此选项自动选择本选项----在完成对话框中修改") = System.Windows.Forms.DialogResult.OK Then
                 ' 1 saves and goes on, 2 cancels, and 3 stops asking for the rest of the session.
@@ -102,16 +102,16 @@ Module BackupManager
                         If sfile <> "" Then
                             b.SaveAs(sfile)
                         Else '取消
-                            GoTo out1
+                            Return False
                         End If
                     Case 2
-                        GoTo out1
+                        Return False
                     Case 3 '不再弹出对话框此选项自动选择本选项
                         _askForUnsavedWorkbook = False
-                        GoTo out1
+                        Return False
                 End Select
             Else
-                GoTo out1
+                Return False
             End If
         End If
         ' The backup goes into the settings folder as "VBA_" plus the file name, so
@@ -154,7 +154,7 @@ out1:
         If _backupCellCount > 1 Then
             _backupFormulas = b.Formula
         Else
-            _backupSingleValue = b.Cells(1, 1).Value
+            _backupSingleValue = b.Cells(1, 1).Formula
         End If
 
         _backupWorkbookName = wb.Name
@@ -248,7 +248,7 @@ out1:
         If _backupCellCount > 1 Then
             _backupFormulas = b.Formula
         Else
-            _backupSingleValue = b.Cells(1, 1).Value
+            _backupSingleValue = b.Cells(1, 1).Formula
         End If
 
         _backupWorkbookName = wb.Name
@@ -369,8 +369,9 @@ out1:
         End If
 out0:
         On Error Resume Next
+        AddInState._excelApp.Workbooks.Open(sfile1)
         Call Process.Start("Explorer", AddInState.SettingValueOne)
-        MessageDialogs.ShowMessage("没有找到撤销文件：" & _backupFilePath, MsgBoxStyle.OkOnly, "")
+        MessageDialogs.ShowMessage("恢复撤销文件时出错：" & _backupFilePath, MsgBoxStyle.OkOnly, "")
 out1:
         On Error Resume Next
         AddInState._excelApp.ScreenUpdating = True
