@@ -185,7 +185,9 @@ Module AutoFilterCommands
 
         ' Visible cells are taken before ShowAllData, so values in rows hidden by the current
         ' filter are not used as criteria.
-        rng = rng.SpecialCells(Excel.XlCellType.xlCellTypeVisible)
+        If rng.Cells.Count > 1 Then
+            rng = rng.SpecialCells(Excel.XlCellType.xlCellTypeVisible)
+        End If
 
         ' Existing criteria are cleared so that each column is filtered only by the new selection.
         If st.FilterMode Then st.ShowAllData()
