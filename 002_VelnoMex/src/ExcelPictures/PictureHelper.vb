@@ -71,6 +71,7 @@ Friend Class PictureHelper
             End If
         End With
 
+        If bmp IsNot Nothing Then bmp.Dispose()
         If shp IsNot Nothing Then
             ' The shape takes the file name without folder, e.g. "dir\photo.png" becomes
             ' "photo.png".
@@ -158,6 +159,7 @@ Friend Class PictureHelper
             End If
         End With
 
+        If bmp IsNot Nothing Then bmp.Dispose()
         If shp IsNot Nothing Then
             shp.Name = Path.GetFileName(sPictureFile)
         End If
@@ -225,6 +227,7 @@ Friend Class PictureHelper
             End With
         End With
 
+        If bmp IsNot Nothing Then bmp.Dispose()
         ' True only means the file opened as a bitmap; errors in the comment steps are skipped.
         Return True
     End Function
