@@ -95,7 +95,7 @@ Module WordInputModule
             WindowFormHide()
             Exit Sub
         End If
-        Dim wb As Excel.Workbook = bind.ActiveWorkbook
+        Dim wb As Excel.Workbook = bind.Parent
         Dim ws As Excel.Worksheet = wb.Worksheets(InputListSheetName)
         If ws Is Nothing Then
             WindowFormHide()
