@@ -142,7 +142,7 @@ Module FileMag
 
     Private Function isExcel2013More()
         Dim excelV As Double
-        excelV = Convert.ToDouble(GLB.xlApp.Version)
+        excelV = Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture)
         isExcel2013More = False
         ' Versions 12 to 14 inclusive use one shared pane; any other, e.g. "15.0" giving 15, uses
         ' one pane per window.

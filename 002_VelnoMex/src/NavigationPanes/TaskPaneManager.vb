@@ -131,7 +131,7 @@ Partial Module TaskPaneManager
         Return pane
     End Function
     Private Function UsesPerWindowPanes()
-        Dim version As Double = Convert.ToDouble(CType(ExcelHost.ExcelApp, Application).Version)
+        Dim version As Double = Convert.ToDouble(CType(ExcelHost.ExcelApp, Application).Version, System.Globalization.CultureInfo.InvariantCulture)
         ' Excel versions 12 through 14 share one pane. Any other version, including those below
         ' 12, gets one pane per window. For example, "15.0" parses to 15 and gets per-window
         ' panes.
