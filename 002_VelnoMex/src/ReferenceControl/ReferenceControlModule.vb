@@ -134,12 +134,12 @@ Module ReferenceControlModule
     Private Sub WorkbookDeactivateHandler(ByVal Wb As Excel.Workbook)
     End Sub
     Private Sub WorkbookBeforeCloseHandler(ByVal Wb As Excel.Workbook, ByVal SaveChanges As Boolean, ByRef Cancel As Boolean)
-        ' Traces are removed from the active workbook before closing and saving, so they are not
-        ' stored in the file.
-        RePaintExcel()
+        ' Traces are removed from the closing or saved workbook before closing and saving, so they
+        ' are not stored in the file.
+        Call AlltraceRemove(Wb)
     End Sub
     Private Sub WorkbookBeforeSaveHandler(ByVal Wb As Excel.Workbook, ByRef Cancel As Boolean)
-        RePaintExcel()
+        Call AlltraceRemove(Wb)
     End Sub
 
     Private Sub DrawFrom2To(ByVal Sh As Excel.Worksheet, ByVal Target As Excel.Range)
