@@ -148,7 +148,7 @@ Namespace ShortcutRegister
             LoadConfig()
 
             ' The current selection is copied at once, before any selection change arrives.
-            currentRange = GLB.xlApp.Selection
+            currentRange = TryCast(GLB.xlApp.Selection, Excel.Range)
 
             CopyRangeAddresses()
 
