@@ -123,7 +123,7 @@ Module ScriptHelpers
     Public Function ParseBooleanFlag(ByVal varValue As String) As Decimal
         Dim result As Decimal
 
-        If varValue = "true" OrElse varValue.ToLower() = "false" OrElse (varValue.ToLower() = "-1") Then
+        If varValue.ToLower() = "true" OrElse (varValue.ToLower() = "-1") Then
             ' -1 is the numeric value Visual Basic gives to True.
             result = -1
         Else
@@ -176,7 +176,7 @@ Module ScriptHelpers
 
                 ' Table row i is taken as range row i + 1. The span runs from the range's first
                 ' column to its last column on that row.
-                Dim tmpRange As Excel.Range = r.Worksheet.Cells(r(rowIndex + 1, 1), r(rowIndex + 1, r.Columns.Count))
+                Dim tmpRange As Excel.Range = r.Worksheet.Range(r(rowIndex + 1, 1), r(rowIndex + 1, r.Columns.Count))
 
                 ' RowAbsolute with a relative column gives addresses such as "A$3:D$3". ColIndex
                 ' stores the worksheet row number, not the position within the range.
