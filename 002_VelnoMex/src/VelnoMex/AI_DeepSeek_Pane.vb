@@ -45,6 +45,9 @@ Public Class AI_DeepSeek_Pane
                 Return
             End If
             Dim cmd As String = e.TryGetWebMessageAsString()
+            If MessageBox.Show("是否执行以下AI生成的VBA代码？" & vbCrLf & vbCrLf & cmd, "确认执行", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then
+                Return
+            End If
             Dim err As String = ""
             Dim success As Boolean = VBAExcuter.ExecVBA(cmd, err)
             If success = False Then
