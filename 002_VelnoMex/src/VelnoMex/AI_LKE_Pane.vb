@@ -19,6 +19,8 @@ Public Class AI_LKE_Pane
 
     Private m_macro_scan_seq As String = ""
 
+    Private m_home_path As String = ""
+
     Private dic_macro_detail As New Dictionary(Of String, Component.FunItem)
 
     Private _markdown As Markdig.MarkdownPipeline = Nothing
@@ -57,6 +59,8 @@ Public Class AI_LKE_Pane
     Private Async Sub webView_WebMessageReceived(sender As Object, e As Microsoft.Web.WebView2.Core.CoreWebView2WebMessageReceivedEventArgs)
 
         Try
+
+            If Not is_home_source(e.Source) Then Exit Sub
 
             Dim json_txt As String = e.WebMessageAsJson
             Dim jo As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(json_txt)
@@ -117,6 +121,12 @@ Public Class AI_LKE_Pane
     End Sub
 
 #End Region
+
+    Private Function is_home_source(ByVal source As String) As Boolean
+        Dim u As Uri = Nothing
+        If String.IsNullOrEmpty(m_home_path) OrElse Not Uri.TryCreate(source, UriKind.Absolute, u) OrElse Not u.IsFile Then Return False
+        Return String.Equals(System.IO.Path.GetFullPath(u.LocalPath), System.IO.Path.GetFullPath(m_home_path), StringComparison.OrdinalIgnoreCase)
+    End Function
 
     Private Function get_full_macro_context(ByVal a As String) As String
 
@@ -361,18 +371,19 @@ Public Class AI_LKE_Pane
 
         Try
 
-            If match.Groups(1).Success OrElse match.Groups(2).Success Then
+            If Not match.Groups(1).Success Then
                 Return match.Value
             End If
 
-            Dim fi As Component.FunItem = Me.dic_macro_detail(src)
+            Dim key As String = match.Groups(1).Value
+            Dim fi As Component.FunItem = Me.dic_macro_detail(key)
             Dim r As String = fi.buttonID & "" & fi.action
 
 
             Dim pfx As String = "<attach type=""link"" title=""宏命令·" & r & "·"">"
             Dim sfx As String = "</attach>"
 
-            Return pfx & src & sfx
+            Return src.Substring(0, match.Groups(1).Index - match.Index) & pfx & key & sfx
 
         Catch ex As Exception
         End Try
@@ -412,6 +423,7 @@ Public Class AI_LKE_Pane
             AddHandler webView.CoreWebView2.WebMessageReceived, AddressOf webView_WebMessageReceived
 
             Dim html_path As String = System.IO.Path.Combine(Constant.GLB.AppPath, "")
+            m_home_path = html_path
             webView.CoreWebView2.Navigate("" & html_path)
 
         Catch ex As Exception
