@@ -27,12 +27,14 @@ Public Class AI_Pane
         ElseIf t = 0 Then
             _type = 0
             Dim pane As New AI_LKE_Pane() With {.Dock = DockStyle.Fill}
+            DisposePanelControls()
             Me.PanelMain.Controls.Clear()
             Me.PanelMain.Controls.Add(pane)
             pane.Init()
         ElseIf t = 1 Then
             _type = 1
             Dim pane As New AI_DeepSeek_Pane() With {.Dock = DockStyle.Fill}
+            DisposePanelControls()
             Me.PanelMain.Controls.Clear()
             Me.PanelMain.Controls.Add(pane)
             pane.Init()
@@ -43,6 +45,12 @@ Public Class AI_Pane
 
         End If
 
+    End Sub
+
+    Private Sub DisposePanelControls()
+        For i As Integer = Me.PanelMain.Controls.Count - 1 To 0 Step -1
+            Me.PanelMain.Controls(i).Dispose()
+        Next
     End Sub
 
     Private Sub lkLke_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lkLke.LinkClicked
