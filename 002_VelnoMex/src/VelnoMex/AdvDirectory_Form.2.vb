@@ -86,7 +86,7 @@ Partial Public Class AdvDirectory_Form
                         '清除新行格式条件格式
                         ws.Range(CurCellText, Missing.Value).EntireRow.Clear()
                         '还原单元格
-                        CurCellText = "A1"
+                        CurCellText = Me.TextBox2.Text.Trim()
                     End If
                     
                     AddHyperLinks(ws, ShtHomePage, CurCellBackInfo, tmpCell)
@@ -165,7 +165,7 @@ Partial Public Class AdvDirectory_Form
             )
             
             ' The button stays on screen but is left out of printouts.
-            shp.ControlFormat.PrintObject = False
+            shp.DrawingObject.PrintObject = False
             
         Else
             Dim TextRng As Excel.Range = ShtDirectory.Range(Me.TextBox2.Text, Missing.Value)
@@ -217,9 +217,8 @@ Partial Public Class AdvDirectory_Form
             For i = 1 To curSelectRange.Rows.Count
                 For j = 1 To curSelectRange.Columns.Count
                     Dim tmpCell As Excel.Range = curSelectRange.Item(i, j)
-                    Dim ShtName As String = tmpCell.Hyperlinks(1).ScreenTip
-                    ws = wb.Worksheets(ShtName)
-                    If ShtNames.Contains(CStr(tmpCell.Value)) = False Then
+                    Dim ShtName As String = If(tmpCell.Hyperlinks.Count = 0, "", tmpCell.Hyperlinks(1).ScreenTip)
+                    If ShtNames.Contains(ShtName) = False Then
                         CommHelper.MSGTT(ResText.FormatArray(ResText.AdvDirectory_Form.SotreExistsError,
                                                "$ShtName",
                                                New Object() {ResText.SymbolColon, tmpCell.Value}
@@ -229,6 +228,7 @@ Partial Public Class AdvDirectory_Form
                                       )
                         Return
                     End If
+                    ws = wb.Worksheets(ShtName)
                     sheets.Add(ws)
                 Next
             Next
@@ -236,7 +236,9 @@ Partial Public Class AdvDirectory_Form
 
             If Me.cbInputText.Checked Then
                 For Each sht In sheets
-                    For Each iHyper In sht.Hyperlinks
+                    For h = sht.Hyperlinks.Count To 1 Step -1
+                        If h > sht.Hyperlinks.Count Then Continue For
+                        Dim iHyper = sht.Hyperlinks(h)
                         ' Type 0 is a link anchored on a cell range. Clear removes the value, the
                         ' format and the link together.
                         If iHyper.Type = 0 AndAlso iHyper.TextToDisplay = inputText Then
@@ -458,6 +460,7 @@ Partial Public Class AdvDirectory_Form
         
         Catch ex As Exception
             Log.Err(ex.Message & ResText.SymbolColon & ex.StackTrace)
+            Throw
         End Try
         
     End Sub

@@ -136,6 +136,12 @@ Namespace Microsoft.Office.Interop.Excel
             _ws = ws
             _link = link
         End Sub
+        ''' <summary>0 for a link anchored on a cell range, 1 for one on a shape.</summary>
+        Public ReadOnly Property Type As Integer
+            Get
+                Return If(_cell Is Nothing, 1, 0)
+            End Get
+        End Property
         Private ReadOnly Property H As IHyperlink
             Get
                 Return If(_cell Is Nothing, _link, _cell.Hyperlink)
@@ -482,6 +488,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property TextFrame2 As New TextFrame2
         Public ReadOnly Property TextFrame As TextFrame
         Public ReadOnly Property ControlFormat As New ControlFormat
+        ''' <summary>The shape's sheet object; the stand-in keeps only its PrintObject flag.</summary>
+        Public ReadOnly Property DrawingObject As Object = New ControlFormat
         Public ReadOnly Property Adjustments As New Dictionary(Of Integer, Single)
         Public ReadOnly Property GroupItems As New GroupShapes
         Public Property Chart As Chart
