@@ -66,7 +66,7 @@ Public Class DeepSeekR1
         ' earlier turns plus this question once.
         messages.AddRange(HisMsgs)
         messages.Add(msg)
-        HisMsgs.Add(msg)
+        AddHistroyUserText(content)
 
         CommHelper.PR("请求内容：" & content)
 
@@ -92,7 +92,7 @@ Public Class DeepSeekR1
 
             Using httpClient As New HttpClient
 
-                ' If no response arrives within 90 seconds, PostAsync throws. The catch below
+                ' If no response headers arrive within 90 seconds, SendAsync throws. The catch below
                 ' reports this through the event and returns False.
                 httpClient.Timeout = TimeSpan.FromSeconds(90)
 
@@ -115,7 +115,9 @@ Public Class DeepSeekR1
 
                 Dim context As New StringContent(postConent, System.Text.Encoding.UTF8, "application/json")
 
-                Dim resp = Await httpClient.PostAsync("https://api.siliconflow.cn/v1/chat/completions", context)
+                Dim req As New HttpRequestMessage(HttpMethod.Post, "https://api.siliconflow.cn/v1/chat/completions")
+                req.Content = context
+                Dim resp = Await httpClient.SendAsync(req, HttpCompletionOption.ResponseHeadersRead)
 
                 ' On a non-success status the raw error body is raised as "output_text" and no
                 ' reply lines follow.
@@ -153,7 +155,7 @@ Public Class DeepSeekR1
                                 RaiseEvent RecvReplyMsg("data", rd.Remove(0, "data: ".Length))
 
                             Else
-                                RaiseEvent RecvReplyMsg("output_text", txt)
+                                RaiseEvent RecvReplyMsg("output_text", rd)
 
                             End If
 

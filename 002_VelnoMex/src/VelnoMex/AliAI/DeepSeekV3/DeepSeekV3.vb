@@ -61,8 +61,11 @@ Namespace VelnoMex.AliAI.DeepSeekV3
                 ' the earlier turns.
                 reqMsgList.AddRange(CurHistroyChainMsgLst)
                 reqMsgList.Add(reqMsg)
-                ' Unlike RecordReportText and AddHistroyAIText, this add does no trimming.
+                ' Like RecordReportText and AddHistroyAIText, this add trims the oldest entry.
                 CurHistroyChainMsgLst.Add(reqMsg)
+                If CurHistroyChainMsgLst.Count >= 5 Then
+                    CurHistroyChainMsgLst.RemoveAt(0)
+                End If
 
                 CommHelper.PR("DeepSeek ->然后请求好了:" & content)
 
@@ -103,7 +106,9 @@ Namespace VelnoMex.AliAI.DeepSeekV3
 
                     Dim jsonStr = JsonConvert.SerializeObject(req)
                     Dim content = New StringContent(jsonStr, Encoding.UTF8, "application/json")
-                    Dim resp = Await client.PostAsync("https://api.deepseek.com/chat/completions", content)
+                    Dim httpReq As New HttpRequestMessage(HttpMethod.Post, "https://api.deepseek.com/chat/completions")
+                    httpReq.Content = content
+                    Dim resp = Await client.SendAsync(httpReq, HttpCompletionOption.ResponseHeadersRead)
                     If Not resp.IsSuccessStatusCode Then
                         Dim statusCode As Integer = resp.StatusCode
                         Dim reason = resp.ReasonPhrase
@@ -127,7 +132,7 @@ Namespace VelnoMex.AliAI.DeepSeekV3
                                         If line.StartsWith("data: ") Then
                                             RaiseEvent RecvReplyMsg("answer", line.Remove(0, "data: ".Length))
                                         Else
-                                            RaiseEvent RecvReplyMsg("notice", aiReplyData)
+                                            RaiseEvent RecvReplyMsg("notice", line)
                                         End If
                                     End If
                                 End While
