@@ -1,3 +1,5 @@
+Imports Newtonsoft.Json
+
 Namespace VelnoMex.AliAI.DeepSeekR1
 Public Class Reply
     Public Property choices As List(Of Choice)
@@ -34,6 +36,7 @@ End Class
 Public Class Message
     Public Property content As String
 
+    <JsonProperty("reasoning_content")>
     Public Property reasoningContent As String
 
     Public Property role As String
