@@ -120,6 +120,7 @@ Partial Public Class AreaTS_Form
         sprData.Read(rngRead, False)
         For row = 1 To sprData.rows
             For col = 1 To sprData.cols
+                Task.AddDealCount(1)
                 If Task.IsCancel Then
                     Return Nothing
                 End If
