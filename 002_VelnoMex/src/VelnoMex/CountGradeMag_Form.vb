@@ -98,14 +98,17 @@ Public Class CountGradeMag_Form
             For Each item As ListViewItem In ListView1.SelectedItems
 
                 Dim name As String = item.Text
-                For Each cgi As CountGradeItem In counts
-                    If cgi.name = name Then
-                        counts.Remove(cgi)
-                    End If
+                For i As Integer = counts.Count - 1 To 0 Step -1
+                    If counts(i).name = name Then counts.RemoveAt(i)
                 Next
 
             Next
+            Err.Clear()
             CountGradeConfiger.SaveConfig(counts)
+            If Err.Number <> 0 Then
+                CommHelper.MSGTT(Err.Description, MsgBoxStyle.OkOnly, "提示")
+                Exit Sub
+            End If
 
             CommHelper.MSGTT(CHARSET宋体.已删除, MsgBoxStyle.OkOnly, "提示")
 
