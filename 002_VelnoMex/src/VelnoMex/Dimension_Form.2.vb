@@ -95,12 +95,14 @@ Partial Public Class Dimension_Form
             CommHelper.MSGTT(RM.GetString("dimens_prompt_emrowsandcols"), MsgBoxStyle.OkOnly, "")
             Return
         End If
-        ' On failure the error is only logged and dgCols keeps showing its previous table.
+        ' On failure the error is logged and shown, and dgCols is cleared.
         Try
             CreateResult2(rngSource, rList, cList, dList, dValueList)
             dgCols.DataSource = dtView
         Catch ex As Exception
             Log.Err(ex.ToString)
+            dgCols.DataSource = Nothing
+            CommHelper.MSGTT(ex.Message, MsgBoxStyle.Exclamation, "")
         End Try
     End Sub
 
