@@ -376,6 +376,11 @@ Partial Public Class Dimension_Form
                     End If
 
                 Next J
+                If p_bIsOmit And (p_numColumn <> p_numProp + p_numSumTp Or p_numFlagColumn > 1) Then
+                    If chkR2C.Checked Then p_numIRow = p_numIRow - p_numFlagColumn + 1 + p_numData Else p_numIRow += 1
+                    p_numColumn = p_numProp + p_numSumTp
+                    p_numFlagColumn = 1
+                End If
             Next
 
             '如果实际行数与赋值的行数不相等,那么要重置数组
