@@ -39,6 +39,7 @@ Public Class ExcelDatar
                 .Value = Me.data
             End With
         End If
+        If Err.Number <> 0 Then Exit Function
         WriteRange = True
     End Function
     Public Function ReadRangeFormula(ByVal all As Excel.Range) As Boolean
@@ -68,6 +69,7 @@ Public Class ExcelDatar
                 .Formula = data
             End With
         End If
+        If Err.Number <> 0 Then Exit Function
         WriteRangeFormula = True
     End Function
 End Class
