@@ -82,7 +82,7 @@ Public Class FTCSortSerialConfiger
     End Function
 
     Public Shared Sub SaveConfig(lst As List(Of FTCSortSerialItem))
-        On Error Resume Next
+        On Error GoTo 0
 
 
         Dim cnf As String = GetConFileFullName()
