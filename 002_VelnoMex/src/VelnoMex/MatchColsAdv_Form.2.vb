@@ -224,6 +224,7 @@ Partial Public Class MatchColsAdv_Form
                 If Task.IsCancel Then Return
                 Dim tcn = mAlgMatch.WriteColName.Item(r)
                 ' Column titles go in the row just above the first data row.
+                If rstRow < 2 Then Exit For
                 Dim nxcn = rltws.Range(String.Concat(endcolname, rstRow - 1)).Offset(0, r)
                 nxcn.Value = tcn
                 nxcn.Interior.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.LightSkyBlue)
@@ -248,6 +249,7 @@ Partial Public Class MatchColsAdv_Form
             For r = 0 To mAlgMatch.WriteColName.Count - 1
                 If Task.IsCancel Then Return
                 Dim tcn = mAlgMatch.WriteColName.Item(r)
+                If rstRow < 2 Then Exit For
                 Dim nxcn = rltws.Range(String.Concat(endcolname, rstRow - 1)).Offset(0, r)
                 nxcn.Value = tcn
                 nxcn.Interior.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.LightSkyBlue)
@@ -274,6 +276,7 @@ Partial Public Class MatchColsAdv_Form
                 End If
             Next
         End If
+        Backup_DoOK(BackupCaption)
 
     End Sub
 End Class
