@@ -47,7 +47,7 @@ Partial Public Class MatchColsAdv_Form
             End If
             listReadRng.Add(rng)
             TotalRowCount += rng.Rows.Count
-            needbackup = needbackup AndAlso ws.Parent.Name = curwb.FullName
+            needbackup = needbackup AndAlso ws.Parent.FullName = curwb.FullName
         Next
 
         If listReadRng.Count <= 0 Then
