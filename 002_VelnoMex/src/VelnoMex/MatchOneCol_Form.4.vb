@@ -27,7 +27,6 @@ Partial Public Class MatchOneCol_Form
             End If
             TR = GetExcellRange(tarCond, tarWrite)
             If TR IsNot Nothing Then
-                tarWrite.Cells(1, 1).Value = ""
                 TR = TR.Application.Intersect(TR.Worksheet.UsedRange, TR)
             End If
             If TR Is Nothing Then
@@ -91,7 +90,7 @@ Partial Public Class MatchOneCol_Form
                 Dim wb As String = tarWrite.Worksheet.Parent.Name
                 For Each sheet In Sheets
                     Dim _writeRange = sheet.Range(atarWrite_addr)
-                    If _writeRange Is Nothing AndAlso atarWrites.Contains(_writeRange) Then Continue For  '过滤重复目标区域。
+                    If _writeRange Is Nothing OrElse atarWrites.Exists(Function(r) r.Address(, , Excel.XlReferenceStyle.xlA1, True) = _writeRange.Address(, , Excel.XlReferenceStyle.xlA1, True)) Then Continue For  '过滤重复目标区域。
                     atarWrites.Add(_writeRange)
                     ' A single selected sheet from another workbook turns off backup for every
                     ' target, including the first one.
@@ -139,6 +138,7 @@ Partial Public Class MatchOneCol_Form
                 ' The backup is taken before any cell is overwritten and committed only after this
                 ' target is fully written.
                 If isBackup Then Backup.Backup_Rng(tarWrite)
+                tarWrite.Cells(1, 1).Value = ""
                 '写回结果
                 Dim ws As Excel.Worksheet = matchI.TarWrt.Worksheet
                 Dim startRow As Integer = matchI.TarWrt.Row
