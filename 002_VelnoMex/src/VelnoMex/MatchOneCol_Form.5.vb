@@ -37,7 +37,7 @@ Partial Public Class MatchOneCol_Form
                 Dim TarWB_BakTitleName As String = OneSrcRngInfo_Result.Worksheet.Parent.Name
                 For Each Sht As Worksheet In ShtList
                     Dim newRng As Range = Sht.Range(FormulaAddress)
-                    If newRng Is Nothing AndAlso RngListFormula.Contains(newRng) Then
+                    If newRng Is Nothing OrElse RngListFormula.Exists(Function(r) r.Address(, , XlReferenceStyle.xlA1, True) = newRng.Address(, , XlReferenceStyle.xlA1, True)) Then
                         Continue For
                     End If
                     RngListFormula.Add(newRng)
