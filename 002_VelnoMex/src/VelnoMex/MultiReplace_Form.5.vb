@@ -81,7 +81,7 @@ Partial Public Class MultiReplace_Form
                 ws = Me.FindWs(tbWbWsName.Text)
                 If Not ws Is Nothing Then
                     If GLB.xlApp.ActiveWorkbook.Name <> ws.Parent.Name Then
-                        ws.Parent.Close()
+                        ws.Parent.Activate()
                     End If
                     ws.Activate()
                     ws.Cells(2, 1).Select()
