@@ -727,7 +727,7 @@ Partial Public Class Multisort_Form
                                     If Not b Then
                                         item.CellNum = Integer.MinValue
                                     End If
-                                    If item.CellNum Mod 2 = 0 Then item.CellNum = 2
+                                    If item.CellNum <> Integer.MinValue AndAlso item.CellNum <> Integer.MaxValue AndAlso item.CellNum Mod 2 = 0 Then item.CellNum = 2
                                     If item.CellNum <> Integer.MinValue AndAlso item.CellNum <> Integer.MaxValue AndAlso item.CellNum Mod 2 = 1 Then item.CellNum = 1
                                 Next
                                 '获取相同值---全局排序
