@@ -141,6 +141,7 @@ Partial Public Class Multisort_Form
 
     Private Sub cond_up_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cond_up.Click
         '上移
+        If Me.DGV1.CurrentCell Is Nothing Then Exit Sub
         Dim i As Integer = Me.DGV1.CurrentCell.RowIndex
         If i > 0 Then
             Dim x As Integer
@@ -161,6 +162,7 @@ Partial Public Class Multisort_Form
 
     Private Sub cond_down_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         '下移
+        If Me.DGV1.CurrentCell Is Nothing Then Exit Sub
         Dim i As Integer = Me.DGV1.CurrentCell.RowIndex
         ' The last row cannot move down.
         If i < DGV1.Rows.Count - 1 Then
