@@ -120,7 +120,12 @@ Partial Public Class SameDel_Form
         '【区域】
         Backup.Backup_Rng(rng1)
         '【复制操作】
+        Err.Clear()
         Call SameDel_Action(rng1, tb, lstSepor, lnksep)
+        If Err.Number <> 0 Then
+            CommHelper.MSGTT(Err.Description, vbOKOnly, "提示")
+            Return
+        End If
         ' Backup_Rng has to run before SameDel_Action writes the cells, so this undo entry records
         ' the original values.
         Backup.Backup_DoOK(Lang.SameDelCur)
@@ -157,6 +162,7 @@ Partial Public Class SameDel_Form
 
         Catch ex As Exception
             Log.Err(ex.ToString & Lang.Separator & ex.StackTrace)
+            Throw
         End Try
     End Sub
 
