@@ -43,7 +43,7 @@ Partial Public Class SameOrDifferent_Form
         Lv3.Items.Clear()
         Lv3.Columns.Clear()
         Lv3.BeginUpdate()
-        Dim ot = Chr(20012)
+        Dim ot = ChrW(20012)
         If rdSame.Checked Then 'rdSame
             With Lv3
                 .Columns.Add(Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.GRyZ1Iw4qx(), 55)
@@ -274,7 +274,7 @@ Partial Public Class SameOrDifferent_Form
         dtx.SetValue(1, 8, Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.GRyZ1Iw4qx())
         dtx.SetValue(1, 9, Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.Ci05kaSPf2())
 
-        Dim ot = Chr(20012)
+        Dim ot = ChrW(20012)
         Dim rg As Microsoft.Office.Interop.Excel.Range
         ' Sections have different lengths, so cells below a shorter section stay empty.
         For x = 0 To compareResult.SameLeft.Count - 1
