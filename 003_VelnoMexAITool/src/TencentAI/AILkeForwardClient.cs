@@ -116,12 +116,14 @@ namespace TencentAI
                                 data = line.Remove(0, "data:".Length);
                                 RecvReplyMsg?.Invoke(evt, data);
                             }
+                            else if (line.StartsWith(":") || line.StartsWith("id:") || line.StartsWith("retry:"))
+                            {
+                                // Comment, id and retry lines carry no reply and are skipped.
+                            }
                             else
                             {
-                                // Any other non-blank line, such as an "id:" or ":" comment line,
-                                // raises "error" with the previous data value, or "" if none has
-                                // arrived yet.
-                                RecvReplyMsg?.Invoke("error", data);
+                                // Any other non-blank line raises "error" carrying the line itself.
+                                RecvReplyMsg?.Invoke("error", line);
                             }
                         }
                     }

@@ -91,10 +91,11 @@ Namespace VelnoMex.TencentAI.Lke
                                         ' Uses the most recent event name, which is "" if no event
                                         ' line has arrived yet.
                                         RaiseEvent RecvReplyMsg(echo, reply)
+                                    ElseIf line.StartsWith(":") OrElse line.StartsWith("id:") OrElse line.StartsWith("retry:") Then
+                                        ' Comment, id and retry lines carry no reply and are skipped.
                                     Else
-                                        ' Any other line is raised as "ERR" carrying the last data
-                                        ' value, not the line itself.
-                                        RaiseEvent RecvReplyMsg("ERR", reply)
+                                        ' Any other line is raised as "ERR" carrying the line itself.
+                                        RaiseEvent RecvReplyMsg("ERR", line)
                                     End If
                                 End If
                             End While
