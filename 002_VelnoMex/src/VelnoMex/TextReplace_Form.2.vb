@@ -59,7 +59,7 @@ Partial Public Class TextReplace_Form
                 If String.IsNullOrEmpty(row.Cells(0).Value?.ToString()) Then Continue For
                 Dim item As New ReplaceRule With {
                     .OriginalTexy = row.Cells(0).Value,
-                    .NewText = row.Cells(1).Value
+                    .NewText = row.Cells(1).Value?.ToString()
                 }
                 If row.Cells(1).Tag IsNot Nothing Then
                     Try
