@@ -19,7 +19,8 @@ Partial Public Class TextReplace_Form
         If Not IsNumeric(usInput) Then Exit Sub
         ' Chr accepts only -32768 to 65535; an out-of-range code raises an error that On Error
         ' Resume Next swallows, so nothing is appended.
-        Dim Asc As Integer = Convert.ToInt32(usInput.Trim())
+        Dim Asc As Integer
+        If Not Integer.TryParse(usInput.Trim(), Asc) Then Exit Sub
         ' 追加编码字符
         Me.rtbReplaceText.AppendText(Chr(Asc))
     End Sub
@@ -44,7 +45,7 @@ Partial Public Class TextReplace_Form
 
 
             Dim SourceRTrim2 As String = SourceStr.TrimEnd()
-            If SourceRTrim2.Length <> SourceStr.Length Then TailStr = SourceStr.Substring(SourceRTrim2.Length)
+            If SourceRTrim2.Length <> SourceStr.Length AndAlso SourceRTrim.Length > 0 Then TailStr = SourceStr.Substring(SourceRTrim2.Length)
 
 
             If HeadStr <> "" Or TailStr <> "" Then
@@ -240,7 +241,7 @@ Partial Public Class TextReplace_Form
                 ' same row of rngReplace.
                 Dim reRow = nFirst.Row - rng.Row + 1
                 If reg = 1 Then
-                    rplStr = rngReplace(reRow, 1).Value.ToString()
+                    rplStr = Convert.ToString(rngReplace(reRow, 1).Value)
                 End If
                 If Not ExcelErrorHelper.IsError(nFirst.Value) Then
                     nFirst.Value = ReplaceText(targetStr, findStr, rplStr, kPos, kType, count, kAll)
@@ -259,7 +260,7 @@ Partial Public Class TextReplace_Form
     End Sub
 
     ''' <summary>
-    ''' The first listed symbol whose IndexOf is not positive becomes a separator put in place of
+    ''' The first listed symbol that does not occur in the target becomes a separator put in place of
     ''' every findStr, so the split gives the text between matches: two matches give three parts.
     ''' String.Replace is ordinal and ignores Option Compare Text, while Find matched without case.
     ''' </summary>
@@ -267,7 +268,7 @@ Partial Public Class TextReplace_Form
         Dim rst As String = "", rpl As String = "▉▦▓▥▒▤░▣▧▨▩▚▟℡↯№├┤╰╮╯┻┳┣◥⊿△ⅠⅡⅢ①②③♂♀", rpls() As String = Nothing, sp As String = ""
         For Each c In rpl
             sp = c
-            If Not (target.IndexOf(sp) > 0) Then Exit For
+            If target.IndexOf(sp) < 0 Then Exit For
         Next
 
         rpls = target.Replace(findStr, sp).Split(sp.ToCharArray())
@@ -353,7 +354,7 @@ Partial Public Class TextReplace_Form
             rst = rst & If(i > 0, matchString(i - 1).Value, "") & target.Substring(0, target.IndexOf(mark))
             target = target.Substring(target.IndexOf(mark) + mark.Length)
         Next
-        rst = rst & per & If(target = "", "", target.Substring(target.IndexOf(mark) + mark.Length))
+        rst = rst & per & target
         Return rst
 
     End Function
@@ -393,7 +394,7 @@ Partial Public Class TextReplace_Form
                         mar.RemoveSelectionFlag(r, c)
                         Continue For
                     End If
-                    If reg = 1 Then rplStr = rngReplace(r, 1).Value.ToString()
+                    If reg = 1 Then rplStr = Convert.ToString(rngReplace(r, 1).Value)
                     ' Regex.Replace reads $ groups in rplStr, so "$1" inserts the first captured
                     ' group.
                     mar.rectData(r, c) = rule.Replace(cellStr, rplStr)
