@@ -139,6 +139,7 @@ Partial Public Class TextReplace_Form
                 ' Alerts are turned off while the scratch cell is written, copied and cleared, and
                 ' turned back on below.
                 GLB.xlApp.DisplayAlerts = False
+                Try
                 If txt.Trim.Length > 0 Then
 
                     Dim isContainFont As Boolean = Me.ckReplaceFont.Checked
@@ -186,7 +187,9 @@ Partial Public Class TextReplace_Form
                     ' cell's content does not stay on it.
                     Clipboard.Clear()
                 End If
-                GLB.xlApp.DisplayAlerts = True
+                Finally
+                    GLB.xlApp.DisplayAlerts = True
+                End Try
                 ' Leaving here keeps the RTF preview, because the assignment at the end of this
                 ' method would otherwise overwrite it with an empty string.
                 Exit Sub
@@ -253,7 +256,7 @@ Partial Public Class TextReplace_Form
                         Dim rngReplace As Range = Me.txtRngReplace.GetRange
 
                         If rngReplace Is Nothing = False AndAlso rngReplace.Cells(1, 1) Is Nothing = False Then
-                            strRep = rngReplace.Cells(1, 1).Value.ToString
+                            strRep = Convert.ToString(rngReplace.Cells(1, 1).Value)
                         Else
                             ' With no replacement range, the preview is cleared instead of showing
                             ' stale text.
@@ -289,7 +292,7 @@ Partial Public Class TextReplace_Form
                     Else
                         Dim rngReplace As Range = Me.tbRngReplaceRE.GetRange
                         If rngReplace Is Nothing = False AndAlso rngReplace.Cells(1, 1) Is Nothing = False Then
-                            strRep = rngReplace.Cells(1, 1).Value.ToString
+                            strRep = Convert.ToString(rngReplace.Cells(1, 1).Value)
                         Else
                             Me.RtBox2.Text = ""
                             Exit Sub
