@@ -231,7 +231,7 @@ Public Class ViewToolGroup
     Public Shared Sub SelectSameText()
         On Error Resume Next
         Dim CurSel As Excel.Range
-        CurSel = GLB.xlApp.ActiveSheet.Selection
+        CurSel = GLB.xlApp.Selection
         If CurSel Is Nothing Then
             Utils.CommHelper.MSGTT(GuideRes.strCkSameTextMsg, MsgBoxStyle.Information)
         Else
