@@ -373,14 +373,14 @@ Partial Public Class WorkHour_Form
                 '少一天 只有第一天和第二天
                 wroPar += 2
 
-                hrs = GetOneDayTimeSpan(stime, etime) + kt1Day
+                hrs = GetOneDayTimeSpan(stime, etime)
 
             Else
                 '少多天
                 tmpWo = HolidayHelper.GetWorkDayNum(StartDate.AddDays(1), EndDate.AddDays(-1), True)
                 ' Days in between that are not workdays. With sumDays 5 and tmpWo 2, HoDay is 1.
                 HoDay = sumDays - tmpWo - 2
-                hrs = GetOneDayTimeSpan(stime, etime) + kt1Day * wroPar
+                hrs = GetOneDayTimeSpan(stime, etime) + kt1Day * tmpWo
                 ' The first and last day always count as workdays.
                 wroPar = tmpWo + 2
             End If
@@ -400,14 +400,14 @@ Partial Public Class WorkHour_Form
     ''' <param name="EDate"></param>
     ''' <returns></returns>
     Private Function GetOneDayTimeSpan(ByVal SDate As TimeSpan, ByVal EDate As TimeSpan) As Double
-        ' Starts from a full regular day. The first loop takes off what lies before the start
+        ' Starts from a full day, overtime sections included. The first loop takes off what lies before the start
         ' time, the second adds what lies before the end time. With 08–12 and 13–17, kt1Day 8,
         ' start 10:00 and end 15:00: 8 - 2 + 4 + 2 = 12.
-        Dim tmpHrs As Double = kt1Day
+        Dim tmpHrs As Double = kt1Day + WorkHourInADay
 
         For Each A As TimeSection In SIList
             '遍历每个时间段
-            If SDate.CompareTo(A.et) > 0 Then
+            If SDate.CompareTo(A.et) >= 0 Then
                 '开始时间大于结束时间取余
 
 
@@ -430,7 +430,7 @@ Partial Public Class WorkHour_Form
         Next
 
         For Each A As TimeSection In SIList
-            If EDate.CompareTo(A.et) > 0 Then
+            If EDate.CompareTo(A.et) >= 0 Then
                 '开始时间大于结束时间取余
                 tmpHrs += A.TRange.TotalHours
             Else
@@ -471,7 +471,7 @@ Partial Public Class WorkHour_Form
                 WDict(tmpName).hours += WTDD(n).hours
                 WDict(tmpName).holidays += WTDD(n).holidays
                 WDict(tmpName).workdays += WTDD(n).workdays
-                WDict(tmpName).isNaN = WTDD(n).isNaN
+                WDict(tmpName).isNaN = WDict(tmpName).isNaN OrElse WTDD(n).isNaN
             Else
                 Dim tmpSI As New StatisItem
 
