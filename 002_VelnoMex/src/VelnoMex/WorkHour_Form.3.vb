@@ -78,7 +78,12 @@ Partial Public Class WorkHour_Form
         a_item.lst.AddRange(GetGradeItems(ListView3))
         Dim a_info As New List(Of WorkTimeItem)
 
+        Err.Clear()
         WorkTimeConfiger.ReadConfig(a_info)
+        If Err.Number <> 0 Then
+            MSGTT(Err.Description, MsgBoxStyle.OkOnly, TT_TITLE)
+            Return
+        End If
         For Each item In a_info
             ' Option Compare Text makes this name match case-insensitive, so a name that differs
             ' only by case counts as a duplicate.
@@ -200,7 +205,12 @@ Partial Public Class WorkHour_Form
         a_item.lst.AddRange(GetGradeItems(ListView4))
         Dim a_info As New List(Of WorkTimeItem)
 
+        Err.Clear()
         WorkTimeConfiger.ReadConfig(a_info)
+        If Err.Number <> 0 Then
+            MSGTT(Err.Description, MsgBoxStyle.OkOnly, TT_TITLE)
+            Return
+        End If
         For Each item In a_info
             If item.name = a_config_name Then
                 MSGTT(ResText.FormatArray(TIP_TEXT, 6161, {item.name}), MsgBoxStyle.OkOnly, TT_TITLE)

@@ -459,7 +459,12 @@ Partial Public Class WorkHour_Form
 
         Dim t As New List(Of WorkTimeNS.WorkTimeItem)
 
+        Err.Clear()
         WorkTimeNS.WorkTimeConfiger.ReadConfig(t)
+        If Err.Number <> 0 Then
+            MSGTT(Err.Description)
+            Exit Sub
+        End If
 
         ' Option Compare Text makes this name match ignore case, so a plan whose name differs from
         ' a saved one only in case is refused.
