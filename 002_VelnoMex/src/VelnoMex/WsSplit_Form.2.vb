@@ -15,9 +15,9 @@ Partial Public Class WsSplit_Form
 
     '执行按钮
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ' Runtime errors here do not stop the handler; execution resumes at the next statement, so
-        ' later steps still run after a failure.
-        On Error Resume Next
+        ' Runtime errors here jump to the handler at the end, which reports the error and restores
+        ' the buttons without recording the operation.
+        On Error GoTo ErrHandler
 
         sheet = GLB.xlApp.ActiveSheet
         If sheet Is Nothing Then
@@ -61,12 +61,19 @@ Partial Public Class WsSplit_Form
 
         Me.Button3.Text = Res.Get("Text_OK")
 
-        ' Because of the error mode above, this line is reached even if Run_Func fails.
+        ' Reached only when no error reaches the handler below; SplitByRowCount skips its own
+        ' failing statements and reports a failed save itself.
         Me.Button3.Enabled = True
         Me.Button5.Enabled = True
 
         '备份
         Backup.Backup_DoOK(Res.Get("Text_WsSplit"))
+        Exit Sub
+ErrHandler:
+        Me.Button3.Text = Res.Get("Text_OK")
+        Me.Button3.Enabled = True
+        Me.Button5.Enabled = True
+        CommHelper.MSGTT(Err.Description, vbOKOnly, Res.Get("Text_Info"))
     End Sub
 
     '取消按钮
