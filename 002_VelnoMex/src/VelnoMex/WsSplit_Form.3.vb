@@ -235,7 +235,7 @@ Partial Public Class WsSplit_Form
                     Dim curRng As Excel.Range = ws.Range(ws.Rows(idxR2 - rCntInsert + 1), ws.Rows(idxR2))
                     curRng.Copy()
                     tgtRng.PasteSpecial(Excel.XlPasteType.xlPasteAll, Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    theWs.Range(theWs.Rows(rng2.Row), theWs.Rows(tgtRng.Row - 1)).Delete(Excel.XlDeleteShiftDirection.xlShiftUp)
+                    If rng2.Row < tgtRng.Row Then theWs.Range(theWs.Rows(rng2.Row), theWs.Rows(tgtRng.Row - 1)).Delete(Excel.XlDeleteShiftDirection.xlShiftUp)
                 End If
             End If
             '合计
@@ -299,6 +299,7 @@ Partial Public Class WsSplit_Form
                 Dim fullPath As String = Path.Combine(excludeFol, VelnoMex.Utils.FileHelper.GetLegalFileName(newWorksheetName & fileFmt, ""))
                 ' Removes any existing file so SaveAs does not stop on an overwrite; File.Delete
                 ' does not throw when the file is absent.
+                Err.Clear()
                 File.Delete(fullPath)
                 GLB.xlApp.DisplayAlerts = False
                 PortionWB.CheckCompatibility = False
@@ -306,6 +307,13 @@ Partial Public Class WsSplit_Form
                 ' back to manual for the next key.
                 GLB.xlApp.Calculation = Excel.XlCalculation.xlCalculationAutomatic
                 PortionWB.SaveAs(fullPath, xlFileFmt)
+                If Err.Number <> 0 Then
+                    GLB.xlApp.DisplayAlerts = True
+                    GLB.xlApp.ScreenUpdating = True
+                    Me.TopMost = False
+                    CommHelper.MSGTT(Err.Description, vbInformation, CONSTANTS.Splt2)
+                    Exit Sub
+                End If
                 PortionWB.Close(False)
                 GLB.xlApp.DisplayAlerts = True
                 GLB.xlApp.Calculation = Excel.XlCalculation.xlCalculationManual

@@ -15,7 +15,8 @@ Partial Public Class WsSplit_Form
     Dim xlWs As Worksheet
 
     Private Sub SplitByRowCount()
-' A failing statement is skipped, so the settings restored after the loop are still reached.
+' A failing statement is skipped, so the settings restored after the loop are still reached;
+' only a failed save stops the run, restoring them and reporting it.
 On Error Resume Next
 If xlWs Is Nothing Then
     CommHelper.MSGTT(ResText.CH("请先选中数据所在的工作表", "Please Select A WorkSheet"), MsgBoxStyle.Information, ResText.CH("产品提示", "Product Notice"))
@@ -222,6 +223,7 @@ For rStart = r0 + HdCnt To rEnd - TailCnt Step LineCntEachFile
         Dim fp As String
         fp = IO.Path.Combine(SaveFolder, FileHelper.GetLegalFileName(xlWsNew.Name & ext, ""))
         ' Removes any existing file so SaveAs writes a fresh one.
+        Err.Clear()
         IO.File.Delete(fp)
 
 
@@ -229,6 +231,14 @@ For rStart = r0 + HdCnt To rEnd - TailCnt Step LineCntEachFile
         xlWbNew.CheckCompatibility = False
 
         xlWbNew.SaveAs((fp), xlfmt, AccessMode:=XlSaveAsAccessMode.xlNoChange)
+        If Err.Number <> 0 Then
+            GLB.xlApp.DisplayAlerts = True
+            GLB.xlApp.ScreenUpdating = True
+            GLB.xlApp.Calculation = XlCalculation.xlCalculationAutomatic
+            TopMost = False
+            CommHelper.MSGTT(Err.Description, MsgBoxStyle.Information, ResText.CH("产品提示", "Product Notice"))
+            Exit Sub
+        End If
         xlWbNew.Close(False)
 
         TopMost = True

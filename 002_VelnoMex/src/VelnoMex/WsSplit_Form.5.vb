@@ -14,7 +14,7 @@ Partial Public Class WsSplit_Form
 
     Private Sub Split1_()
         ' Errors do not stop the run, so later groups are still made and the Excel settings are
-        ' still restored at the end.
+        ' still restored at the end; only a failed save stops it, restoring them and reporting it.
         On Error Resume Next
 
         Dim xlWs As Worksheet = mSrcWs
@@ -183,10 +183,19 @@ Partial Public Class WsSplit_Form
                 fn = System.IO.Path.Combine(sFolder3, FileHelper.GetLegalFileName(xlWs2.Name & sExt3, ""))
                 ' Any older file of the same name is removed before SaveAs, so no overwrite prompt
                 ' appears.
+                Err.Clear()
                 File.Delete(fn)
                 GLB.xlApp.DisplayAlerts = False
                 xlWb2.CheckCompatibility = False
                 xlWb2.SaveAs(fn, xlSaveFormat)
+                If Err.Number <> 0 Then
+                    GLB.xlApp.DisplayAlerts = True
+                    GLB.xlApp.ScreenUpdating = True
+                    GLB.xlApp.Calculation = XlCalculation.xlCalculationAutomatic
+                    TopMost = False
+                    CommHelper.MSGTT(Err.Description, vbInformation)
+                    Return
+                End If
                 xlWb2.Close(False)
                 TopMost = True
             End If
