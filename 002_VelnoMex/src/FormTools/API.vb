@@ -29,9 +29,17 @@ Module API
                 ' and updating the message.
                 Dim waitThread As New System.Threading.Thread(AddressOf ShowWaitDialog)
                 waitThread.Start(WaitForm)
+                Do Until WaitForm.IsHandleCreated OrElse Not waitThread.IsAlive
+                    System.Threading.Thread.Sleep(10)
+                Loop
             End If
         End If
-        WaitForm.Msg = message
+        If WaitForm.InvokeRequired Then
+            Dim target As VelnoMex.Component.WaitForm = WaitForm
+            target.Invoke(New Action(Sub() target.Msg = message))
+        Else
+            WaitForm.Msg = message
+        End If
         ' Callers poll this stop flag on each update to learn whether the user asked to stop.
         Return WaitForm.isStop
     End Function
@@ -42,7 +50,11 @@ Module API
 
     Public Sub CloseWaitForm()
         If WaitForm IsNot Nothing Then
-            WaitForm.Close()
+            If WaitForm.InvokeRequired Then
+                WaitForm.Invoke(New Action(AddressOf WaitForm.Close))
+            Else
+                WaitForm.Close()
+            End If
         End If
         ' Cleared even when already Nothing, so the next message creates or finds a new wait form.
         WaitForm = Nothing
