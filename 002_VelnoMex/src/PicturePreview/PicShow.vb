@@ -123,8 +123,8 @@ p.X & LocalizedText.StringTable.GetString(76712) & p.Y _
             ' position.
             otp.Left = pnl.PointsToScreenPixelsX(s.Left)
             otp.Right = pnl.PointsToScreenPixelsX(s.Left + s.Width)
-            otp.Top = pnl.PointsToScreenPixelsX(s.Top)
-            otp.Bottom = pnl.PointsToScreenPixelsX(s.Top + s.Height)
+            otp.Top = pnl.PointsToScreenPixelsY(s.Top)
+            otp.Bottom = pnl.PointsToScreenPixelsY(s.Top + s.Height)
 
             ShapeBoundsWriter.Apply(k, otp)
             PicShapes.Add(otp)
