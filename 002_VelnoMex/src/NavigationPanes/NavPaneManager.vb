@@ -226,20 +226,26 @@ Namespace NavigationPanes
             If _savedWidth = _currentWidth Then
                 Return False
             End If
-            ' The copy runs on a separate thread after a short wait. For example, if the user
+            ' The copy runs on the UI thread after a short wait. For example, if the user
             ' drags one pane from 180 to 250, the other panes are then set to 250 and "250" is
             ' stored.
-            _syncThread = New Threading.Thread(AddressOf SyncPaneWidths)
-            _syncThread.Start()
+            _syncThread = New Threading.Thread(AddressOf DelayedSyncPaneWidths)
+            _syncThread.IsBackground = True
+            _syncThread.Start(a)
             DebugLog.DebugLog.Log("其他任务窗格 启动线程")
 
             Return result
         End Function
 
+        Private Sub DelayedSyncPaneWidths(a As Object)
+            On Error Resume Next
+            System.Threading.Thread.Sleep(100)
+            DirectCast(a, navPane).BeginInvoke(New Action(AddressOf SyncPaneWidths))
+        End Sub
+
         Private Sub SyncPaneWidths()
             On Error Resume Next
             ' After the wait, a sync that already saved this width makes this one a no-op.
-            System.Threading.Thread.Sleep(100)
             If _savedWidth = _currentWidth Then
                 Return
             End If
