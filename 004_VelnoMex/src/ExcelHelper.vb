@@ -16,9 +16,9 @@ Public Class ExcelHelper
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function ReadRange(xlApp As Excel.Application, rng As Excel.Range, ByRef data As Object(,)) As Boolean
-        ' data always gets 1-based indexes. Hidden rows or columns come back as Nothing inside a
-        ' bounding-box array instead of being dropped. False is returned only when xlApp or rng is
-        ' Nothing.
+        ' data always gets 1-based indexes. Hidden rows or columns come back as Nothing inside an
+        ' array of the whole block instead of being dropped, as WriteRange expects. False is
+        ' returned only when xlApp or rng is Nothing.
         If xlApp Is Nothing Then Return False
         If rng Is Nothing Then Return False
         If rng.Cells.Count = 1 Then
@@ -30,7 +30,16 @@ Public Class ExcelHelper
             '判断是隐藏单元格的
             If RangeHelper.HasHiddenCells(xlApp, rng) Then
                 Dim x As Excel.Range = rng.SpecialCells(Excel.XlCellType.xlCellTypeVisible)
-                ReadRange_Multi(xlApp, x, data)
+                Dim v As Object(,) = Nothing
+                Dim box As Excel.Range = ReadRange_Multi(xlApp, x, v)
+                ' The visible cells' box starts at the first visible cell, so it is placed at its
+                ' offset inside the block.
+                ReDim data(rng.Rows.Count, rng.Columns.Count)
+                For i As Integer = 1 To UBound(v, 1)
+                    For j As Integer = 1 To UBound(v, 2)
+                        data(i + box.Row - rng.Row, j + box.Column - rng.Column) = v(i, j)
+                    Next
+                Next
             Else
                 data = rng.Value
             End If
@@ -80,7 +89,7 @@ Public Class ExcelHelper
             Next
 
             'rng 起始位置是不是缩回来了
-            tRange = xlApp.Range(xlApp.Cells(minRow, minCol), xlApp.Cells(maxRow, maxCol))
+            tRange = rng.Worksheet.Range(rng.Worksheet.Cells(minRow, minCol), rng.Worksheet.Cells(maxRow, maxCol))
 
             ' The whole box is read in one call, because Value of a multi-area range covers only
             ' its first area.
@@ -155,7 +164,9 @@ Public Class ExcelHelper
                 ' content. data must still be laid out as the full block, including the positions
                 ' of hidden cells.
                 Dim x As Excel.Range = tar.SpecialCells(Excel.XlCellType.xlCellTypeVisible)
-                WriteRange_Multi(xlApp, x, data)
+                For Each c As Excel.Range In x.Cells
+                    c.Value = data(c.Row - tar.Row + 1, c.Column - tar.Column + 1)
+                Next
             Else
                 tar.Value = data
             End If
@@ -206,7 +217,7 @@ Public Class ExcelHelper
             Next
 
             'rng 起始位置是不是缩回来了
-            tRange = xlApp.Range(xlApp.Cells(minRow, minCol), xlApp.Cells(maxRow, maxCol))
+            tRange = rng.Worksheet.Range(rng.Worksheet.Cells(minRow, minCol), rng.Worksheet.Cells(maxRow, maxCol))
 
             '创建一个boolean数组 分析有效的单元格位置   
             Dim boolArr(0, 0) As Boolean
@@ -699,7 +710,7 @@ err:
         Dim exception As Double = 0
         Try
             ' Returns 0 when Version does not convert to a number.
-            exception = Convert.ToDouble(xlApp.Version)
+            exception = Convert.ToDouble(xlApp.Version, System.Globalization.CultureInfo.InvariantCulture)
         Catch ex As Exception
             exception = 0
         End Try
@@ -1191,6 +1202,7 @@ err:
         ' ToValidLengthSheetName can truncate afterwards.
         Return wsName.Replace(":", rep) _
             .Replace("/", rep) _
+            .Replace("\", rep) _
             .Replace("?", rep) _
             .Replace("*", rep) _
             .Replace("[", rep) _
@@ -1228,10 +1240,10 @@ err:
             Next
             Dim idx As Integer = 1
             Dim nm As String = org
-            ' Contains is case-sensitive, unlike IsExistWsName. Suffixes count up from the
+            ' The test ignores case, like IsExistWsName. Suffixes count up from the
             ' truncated base: Data, then Data-1, then Data-2. On any error the sheet's current
             ' name is returned.
-            While allList.Contains(org)
+            While allList.Exists(Function(s) String.Equals(s, org, StringComparison.OrdinalIgnoreCase))
                 org = Strings.Left(nm, 31 - Len("-" & idx)) & "-" & idx
                 idx = idx + 1
             End While
