@@ -93,12 +93,12 @@ Partial Public Class UDF
             ' Input is non-negative here, because CheckValue rejects a leading "-". Floor
             ' therefore gives the integer part.
             Dim integerNum As Long = Math.Floor(Convert.ToDouble(data))
-            Dim decimalNum As Double = 0
+            Dim decimalNum As Decimal = 0
             Dim isExistDecimal As Boolean = False
 
             If data.Contains(".") Then
-                Dim dataAsDouble As Double = Convert.ToDouble(data)
-                decimalNum = dataAsDouble - integerNum
+                Dim dataAsDecimal As Decimal = Convert.ToDecimal(data)
+                decimalNum = dataAsDecimal - integerNum
                 If decimalNum <> 0 Then
                     isExistDecimal = True
                 End If
@@ -188,8 +188,12 @@ Partial Public Class UDF
                 ' The fraction is rounded to 8 places before it is joined to the integer text.
                 rltDecimalNum = Math.Round(rltDecimalNum, 8)     '控制小数精度
 
-                Dim arrDecimalNum As String() = rltDecimalNum.ToString.Split(".")
-                rlt &= "." & arrDecimalNum(1)   '拼接上小数部分
+                If rltDecimalNum >= 1 Then
+                    rlt = (rltIntNum + 1).ToString
+                ElseIf rltDecimalNum > 0 Then
+                    Dim arrDecimalNum As String() = rltDecimalNum.ToString("0.########").Split(".")
+                    rlt &= "." & arrDecimalNum(1)   '拼接上小数部分
+                End If
             End If
 
             Return rlt
