@@ -33,7 +33,7 @@ Partial Public Class UDF
         End If
 
         Dim isNewVersion As Boolean = True
-        If Convert.ToDouble(GLB.xlApp.Version) < 14 Then
+        If Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture) < 14 Then
             isNewVersion = False
         End If
 
@@ -63,7 +63,7 @@ Partial Public Class UDF
         End If
 
         Dim isNewVersion As Boolean = True
-        If Convert.ToDouble(GLB.xlApp.Version) < 14 Then
+        If Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture) < 14 Then
             isNewVersion = False
         End If
 
@@ -93,7 +93,7 @@ Partial Public Class UDF
         End If
 
         Dim isNewVersion As Boolean = True
-        If Convert.ToDouble(GLB.xlApp.Version) < 14 Then
+        If Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture) < 14 Then
             isNewVersion = False
         End If
 
@@ -132,7 +132,7 @@ Partial Public Class UDF
         End If
 
         Dim isNewVersion As Boolean = True
-        If Convert.ToDouble(GLB.xlApp.Version) < 14 Then
+        If Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture) < 14 Then
             isNewVersion = False
         End If
 
@@ -169,7 +169,7 @@ Partial Public Class UDF
         End If
 
         Dim isNewVersion As Boolean = True
-        If Convert.ToDouble(GLB.xlApp.Version) < 14 Then
+        If Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture) < 14 Then
             isNewVersion = False
         End If
 
@@ -206,7 +206,7 @@ Partial Public Class UDF
         End If
 
         Dim isNewVersion As Boolean = True
-        If Convert.ToDouble(GLB.xlApp.Version) < 14 Then
+        If Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture) < 14 Then
             isNewVersion = False
         End If
 
@@ -358,6 +358,8 @@ Partial Public Class UDF
         If TypeName(startRowIndex).ToLower() = "range" Then
             If startRowIndex.row >= aRange.Row Then
                 startIndex = startRowIndex.row - aRange.Row + 1
+            Else
+                Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
             End If
         Else
             startIndex = Convert.ToInt32(startRowIndex)
@@ -388,9 +390,11 @@ Partial Public Class UDF
 
         Dim startIndex As Integer
         If TypeName(startColIndex).ToLower() = "range" Then
-            ' A start column left of area leaves startIndex at 0.
+            ' A start column left of area returns #N/A.
             If startColIndex.Column >= aRange.Column Then
                 startIndex = startColIndex.Column - aRange.Column + 1
+            Else
+                Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
             End If
         Else
             startIndex = Convert.ToInt32(startColIndex)
@@ -618,7 +622,7 @@ Partial Public Class UDF
             Return rltArr
         Catch ex As Exception
             Console.WriteLine(ex.StackTrace)
-            Return Nothing
+            Return New Object(,) {{ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)}}
         End Try
     End Function
 
