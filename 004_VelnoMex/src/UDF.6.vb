@@ -183,6 +183,7 @@ Partial Public Class UDF
                 End If
             Next
             ' 元 follows the last yuan digit. 整 is added only when there are no jiao or fen.
+            If Int(Number) = 0 Then j = j + 1
             yuanArr(j - 1) = "元"
             If jiaoFenArr(0) = "" Then yuanArr(j) = "整"
         End If
