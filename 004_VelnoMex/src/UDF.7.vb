@@ -373,7 +373,7 @@ Partial Public Class UDF
         If s1 Is Nothing Or s1.Length = 0 Then
             Return False
         End If
-        If s1.Length > s2.Length Then
+        If New HashSet(Of Char)(s1).Count > s2.Length Then
             Return False
         End If
 
@@ -571,6 +571,7 @@ Partial Public Class UDF
         If lst.Count <= 0 Then
             Return orgValue
         End If
+        lst.Sort(Function(a, b) b.Length.CompareTo(a.Length))
 
         For Each addr As String In lst
             Dim rng As Microsoft.Office.Interop.Excel.Range = GLB.xlApp.ActiveSheet.Range(addr)

@@ -657,9 +657,9 @@ namespace VelnoMex.UDF.UDF
             {
                 return false;
             }
-            // A longer s1 is rejected before any check. Because of this, "aab" is not considered
-            // inside "ab" even though every character appears there.
-            if (s1.Length > s2.Length)
+            // More distinct characters than s2 is long cannot all be in s2. Repeats are not
+            // counted, so "aab" is inside "ab".
+            if (new HashSet<char>(s1).Count > s2.Length)
             {
                 return false;
             }
