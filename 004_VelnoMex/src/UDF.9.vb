@@ -17,11 +17,12 @@ Partial Public Class UDF
     <ComRegisterFunction()>
     Public Shared Sub RegisterFunction(ByVal type As Type)
         Dim key As String = GetSubKeyName(type, "Programmable")
-        Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(key)
+        Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(key).Close()
         Dim RegKey As Microsoft.Win32.RegistryKey
         RegKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(GetSubKeyName(type, "InprocServer32"), True)
         ' InprocServer32 must name the full path of mscoree.dll so the CLR hosts the class.
         RegKey.SetValue("", System.Environment.SystemDirectory & "\mscoree.dll", Microsoft.Win32.RegistryValueKind.String)
+        RegKey.Close()
     End Sub
 
     <ComUnregisterFunction()>
