@@ -44,9 +44,10 @@ Public Class CallBack
 
     Public Shared Sub FormulaGuide_toggleBtn_act(control As Office.IRibbonControl, pressed As Boolean)
         On Error Resume Next
-        ' A click made while Ctrl is held is ignored. The editor is not toggled and the control is
-        ' not invalidated.
+        ' A click made while Ctrl is held is ignored. The editor is not toggled, and the control is
+        ' invalidated so it shows the state the editor manager reports.
         If VelnoMex.Utils.KeyBoardHelper.IsCtrlON Then
+            Constant.GLB.xlRibbonUI.InvalidateControl(control.Id)
             Return
         End If
 
