@@ -37,6 +37,7 @@ Module FastUDF
             ' templates.
             FastInputFormula_Init()
         End If
+        f.Dispose()
     End Sub
 
     Public Function GetFastInputContent() As String
@@ -63,7 +64,7 @@ Module FastUDF
         ' existName).
         For Each m As InputFormula In m_Formulalist
             i = i + 1
-            t_item &= "<button id=" & Chr(34) & "btn_UDFFastItem" & i & Chr(34) & " onAction=" & Chr(34) & "btn_UDFFastItemFormular_act" & Chr(34) & " label=" & Chr(34) & m.showName & Chr(34) & "  tag=" & Chr(34) & m.showName & Chr(34) & " imageMso=" & Chr(34) & "FunctionWizard" & Chr(34) & " />"
+            t_item &= "<button id=" & Chr(34) & "btn_UDFFastItem" & i & Chr(34) & " onAction=" & Chr(34) & "btn_UDFFastItemFormular_act" & Chr(34) & " label=" & Chr(34) & System.Security.SecurityElement.Escape(m.showName) & Chr(34) & "  tag=" & Chr(34) & System.Security.SecurityElement.Escape(m.showName) & Chr(34) & " imageMso=" & Chr(34) & "FunctionWizard" & Chr(34) & " />"
         Next
 
         t_item &= "<menuSeparator id=" & Chr(34) & "msep_FastInput0" & Chr(34) & " title=" & Chr(34) & "管理" & Chr(34) & " />"
@@ -113,6 +114,7 @@ Module FastUDF
         Dim paramForm As Parameter_Extract_Form = New Parameter_Extract_Form()
         paramForm.ShowParameter(firstCell, targetF)
         paramForm.ShowDialog()
+        paramForm.Dispose()
         Backup.Backup_DoOK("自定义公式")
     End Sub
 
