@@ -39,7 +39,7 @@ Public Class TextBox_Formula
         Else
             '是公式
             If GetExp = "" Then
-                GetExp = """"
+                GetExp = """"""
             End If
         End If
 

@@ -62,7 +62,7 @@ Public Class TextBox_Formula
 
             End If
         Else
-            If GetExp = "" Then GetExp = """"
+            If GetExp = "" Then GetExp = """"""
         End If
     End Function
 
