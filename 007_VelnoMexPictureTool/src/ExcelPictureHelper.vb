@@ -114,8 +114,8 @@ Class ExcelPictureHelper
         Try
             Dim oBmp As Bitmap = Nothing
             ' GDI+ cannot decode WebP, so these files go through the Imazen decoder. The
-            ' comparison is case-sensitive, so only a lowercase ".webp" extension takes this path.
-            If System.IO.Path.GetExtension(fp) = ".webp" Then
+            ' comparison ignores case, so any ".webp" extension takes this path.
+            If String.Equals(System.IO.Path.GetExtension(fp), ".webp", StringComparison.OrdinalIgnoreCase) Then
                 Dim webpBytes() As Byte = System.IO.File.ReadAllBytes(fp)
                 Dim decoder As New SimpleDecoder
                 oBmp = decoder.DecodeFromBytes(webpBytes, webpBytes.Length)
@@ -259,7 +259,7 @@ Class ExcelPictureHelper
             CommHelper.PR(fp & " == " & ex.Message)
             Dbg.AddMsg("导入图片出错：" & ex.Message & " 图片：" & fp)
         End Try
-        Return True
+        Return False
     End Function
 
     ''' <summary>
@@ -348,6 +348,7 @@ Class ExcelPictureHelper
         g.Save()
         g.Dispose()
         rectPath.Dispose()
+        mtr.Dispose()
         Return dix
     End Function
 
