@@ -25,6 +25,7 @@ Partial Public Class PicPasteToCell
 			' the key twice.
 			HotKeyManagr.RemoveHotKeyByName(FunName)
 			HotKeyManagr.AddHotKey(pasteKc, FunName, "", AddressOf HotKeyMsgHandler, False)
+			RemoveHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
 			AddHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
 		Else
 			HotKeyManagr.RemoveHotKeyByName(FunName)
@@ -220,7 +221,8 @@ Partial Public Class PicPasteToCell
 		Dim row As Excel.Range, col As Excel.Range
 		If CBool(first.MergeCells) Then
 			fmrng = first.MergeArea
-			' From here, sizing and the label use only the top-left cell of the merge area.
+			' From here, the label uses only the top-left cell of the merge area; sizing uses the
+			' whole area.
 			first = CType(first.MergeArea.Cells(1, 1), Excel.Range)
 		End If
 
@@ -229,14 +231,14 @@ Partial Public Class PicPasteToCell
 			shp.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoCTrue
 			shp.Height = CSng(UnitHelper.Px2Pound(shp.Height))
 		ElseIf sizeType = ExcelPictureSizeType.CellSize Then
-			shp.Width = CSng(first.Width - IIf(showBoarder, 1, 0))
-			shp.Height = CSng(first.Height - IIf(showBoarder, 1, 0))
+			shp.Width = CSng(fmrng.Width - IIf(showBoarder, 1, 0))
+			shp.Height = CSng(fmrng.Height - IIf(showBoarder, 1, 0))
 		ElseIf sizeType = ExcelPictureSizeType.CellHeight Then
 			shp.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoCTrue
-			shp.Height = CSng(first.Height - IIf(showBoarder, 1, 0))
+			shp.Height = CSng(fmrng.Height - IIf(showBoarder, 1, 0))
 		ElseIf sizeType = ExcelPictureSizeType.CellWidth Then
 			shp.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoCTrue
-			shp.Width = CSng(first.Width - IIf(showBoarder, 1, 0))
+			shp.Width = CSng(fmrng.Width - IIf(showBoarder, 1, 0))
 		ElseIf sizeType = ExcelPictureSizeType.FixedSize Then
 			If lockScale Then
 				shp.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoCTrue
@@ -284,9 +286,9 @@ Partial Public Class PicPasteToCell
 			If fnDir = 0 Then
 				first.Offset(1, 0).Value = fn
 			ElseIf fnDir = 1 Then
-				first.Offset(-1, 0).Value = fn
+				If first.Row > 1 Then first.Offset(-1, 0).Value = fn
 			ElseIf fnDir = 2 Then
-				first.Offset(0, -1).Value = fn
+				If first.Column > 1 Then first.Offset(0, -1).Value = fn
 			ElseIf fnDir = 3 Then
 				first.Offset(0, 1).Value = fn
 			ElseIf fnDir = 4 Then
@@ -330,9 +332,9 @@ Partial Public Class PicPasteToCell
 				If fnDir = 0 Then
 					first.Offset(1, 0).Value = picn
 				ElseIf fnDir = 1 Then
-					first.Offset(-1, 0).Value = picn
+					If first.Row > 1 Then first.Offset(-1, 0).Value = picn
 				ElseIf fnDir = 2 Then
-					first.Offset(0, -1).Value = picn
+					If first.Column > 1 Then first.Offset(0, -1).Value = picn
 				ElseIf fnDir = 3 Then
 					first.Offset(0, 1).Value = picn
 				ElseIf fnDir = 4 Then

@@ -53,6 +53,7 @@ Public Class PicPasteToCell
             ' after a setting change.
             HotKeyManagr.RemoveHotKeyByName(FunName)
             HotKeyManagr.AddHotKey(pasteKc, FunName, "", AddressOf HotKeyMsgHandler, False)
+            RemoveHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
             AddHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
         Else
             HotKeyManagr.RemoveHotKeyByName(FunName)
@@ -259,14 +260,14 @@ Public Class PicPasteToCell
             ' follows through the locked ratio.
             shape.Height = UnitHelper.Px2Pound(shape.Height)
         ElseIf sizeType = ExcelPictureSizeType.CellSize Then
-            shape.Width = first.Width - IIf(showBoarder, 1, 0)
-            shape.Height = first.Height - IIf(showBoarder, 1, 0)
+            shape.Width = ptRng.Width - IIf(showBoarder, 1, 0)
+            shape.Height = ptRng.Height - IIf(showBoarder, 1, 0)
         ElseIf sizeType = ExcelPictureSizeType.CellHeight Then
             shape.LockAspectRatio = MsoTriState.msoCTrue
-            shape.Height = first.Height - IIf(showBoarder, 1, 0)
+            shape.Height = ptRng.Height - IIf(showBoarder, 1, 0)
         ElseIf sizeType = ExcelPictureSizeType.CellWidth Then
             shape.LockAspectRatio = MsoTriState.msoCTrue
-            shape.Width = first.Width - IIf(showBoarder, 1, 0)
+            shape.Width = ptRng.Width - IIf(showBoarder, 1, 0)
         ElseIf sizeType = ExcelPictureSizeType.FixedSize Then
             If lockScale Then
                 shape.LockAspectRatio = MsoTriState.msoCTrue
@@ -308,15 +309,14 @@ Public Class PicPasteToCell
                 fileName = shape.Name
             End If
 
-            ' fnDir: 0 below, 1 above, 2 left, 3 right, 4 the picture's own cell. Above or
-            ' left of the first row or column fails and is skipped by the caller's error
-            ' handling.
+            ' fnDir: 0 below, 1 above, 2 left, 3 right, 4 the picture's own cell. There is no
+            ' cell above the first row or left of the first column, so no label is written there.
             If fnDir = 0 Then
                 first.Offset(1, 0).Value = fileName
             ElseIf fnDir = 1 Then
-                first.Offset(-1, 0).Value = fileName
+                If first.Row > 1 Then first.Offset(-1, 0).Value = fileName
             ElseIf fnDir = 2 Then
-                first.Offset(0, -1).Value = fileName
+                If first.Column > 1 Then first.Offset(0, -1).Value = fileName
             ElseIf fnDir = 3 Then
                 first.Offset(0, 1).Value = fileName
             ElseIf fnDir = 4 Then
@@ -363,9 +363,9 @@ Public Class PicPasteToCell
                 If fnDir = 0 Then
                     first.Offset(1, 0).Value = fileName
                 ElseIf fnDir = 1 Then
-                    first.Offset(-1, 0).Value = fileName
+                    If first.Row > 1 Then first.Offset(-1, 0).Value = fileName
                 ElseIf fnDir = 2 Then
-                    first.Offset(0, -1).Value = fileName
+                    If first.Column > 1 Then first.Offset(0, -1).Value = fileName
                 ElseIf fnDir = 3 Then
                     first.Offset(0, 1).Value = fileName
                 ElseIf fnDir = 4 Then
