@@ -123,16 +123,21 @@ Public Class QRCodeApiClientvb
     Public Shared Function GetResponseString(ByVal url As String) As String
         Try
             Dim request As HttpWebRequest = WebRequest.Create(url)
-            Dim response As HttpWebResponse
-            response = request.GetResponse()
-            Dim resStream As Stream = response.GetResponseStream()
-            Dim reader As StreamReader = New StreamReader(resStream)
-            Dim str As String = reader.ReadToEnd
-            reader.Close()
-            resStream.Close()
-            response.Close()
-            Return str
+            Using response As HttpWebResponse = request.GetResponse()
+                Dim resStream As Stream = response.GetResponseStream()
+                Using reader As StreamReader = New StreamReader(resStream)
+                    Dim str As String = reader.ReadToEnd
+                    reader.Close()
+                    resStream.Close()
+                    response.Close()
+                    Return str
+                End Using
+            End Using
         Catch ex As Exception
+            Dim webEx As WebException = TryCast(ex, WebException)
+            If webEx IsNot Nothing AndAlso webEx.Response IsNot Nothing Then
+                webEx.Response.Close()
+            End If
             Return "获取失败"
         End Try
     End Function
