@@ -24,6 +24,7 @@ Public Class QRCodeHelper
         While bigImage.Width + border * 2 > size AndAlso qr.QRCodeScale > 1
             qr.QRCodeScale -= 1
             Dim bt As Image = qr.Encode(txt)
+            bigImage.Dispose()
             bigImage = New Bitmap(bt)
             bt.Dispose()
             bt = Nothing
@@ -34,6 +35,7 @@ Public Class QRCodeHelper
         While bigImage.Width + border * 2 < size
             qr.QRCodeScale += 1
             Dim bt As Image = qr.Encode(txt)
+            bigImage.Dispose()
             bigImage = New Bitmap(bt)
             bt.Dispose()
             bt = Nothing
@@ -42,6 +44,7 @@ Public Class QRCodeHelper
                 Exit While
             End If
         End While
+        bigImage.Dispose()
         Return qr.QRCodeScale
     End Function
 
@@ -65,7 +68,9 @@ Public Class QRCodeHelper
         Dim canvas As Bitmap = New Bitmap(size, size)
         Dim g As Graphics = Graphics.FromImage(canvas)
         'Fill background with the background color
-        g.FillRectangle(New SolidBrush(backColor), 0, 0, size, size)
+        Using brush As New SolidBrush(backColor)
+            g.FillRectangle(brush, 0, 0, size, size)
+        End Using
         Dim imageX = 0
         Dim imageY = 0
         If bigImage.Width <= size Then
@@ -75,9 +80,12 @@ Public Class QRCodeHelper
             imageY = (size - border * 2 - bigImage.Height) \ 2 + border
         End If
         If logo IsNot Nothing Then
+            Dim encoded As Image = bigImage
             bigImage = QRCodeImageHelper.MergeQrImg(bigImage, logo)
+            If bigImage IsNot encoded Then encoded.Dispose()
         End If
         g.DrawImage(bigImage, imageX, imageY, bigImage.Width, bigImage.Height)
+        bigImage.Dispose()
         bigImage = New Bitmap(canvas)
         canvas.Dispose()
         canvas = Nothing
@@ -116,6 +124,7 @@ Public Class QRCodeHelper
                 qr.QRCodeScale += 1
                 Dim bt As Image = qr.Encode(txt)
                 If bt.Width < size Then
+                    bigImage.Dispose()
                     bigImage = New Bitmap(bt)
                     bt.Dispose()
                     bt = Nothing
@@ -129,6 +138,7 @@ Public Class QRCodeHelper
             While bigImage.Width > size AndAlso qr.QRCodeScale > 1
                 qr.QRCodeScale -= 1
                 Dim bt As Image = qr.Encode(txt)
+                bigImage.Dispose()
                 bigImage = New Bitmap(bt)
                 bt.Dispose()
                 bt = Nothing
@@ -141,6 +151,7 @@ Public Class QRCodeHelper
                     While bigImage.Width <= size AndAlso size - bigImage.Width < border * 2 AndAlso qr.QRCodeScale > 1
                         qr.QRCodeScale -= 1
                         Dim bt As Image = qr.Encode(txt)
+                        bigImage.Dispose()
                         bigImage = New Bitmap(bt)
                         bt.Dispose()
                         bt = Nothing
@@ -158,6 +169,7 @@ Public Class QRCodeHelper
                         imageY = (size - bigImage.Height) \ 2
                     End If
                     g.DrawImage(bigImage, imageX, imageY, bigImage.Width, bigImage.Height)
+                    bigImage.Dispose()
                     bigImage = New Bitmap(canvas)
                     canvas.Dispose()
                     canvas = Nothing
