@@ -14,10 +14,10 @@ Public Class QRCodeImageHelper
         Dim maxEdge As Single = (10 * qrImg.Width - 46 * blank) * 1.0F / 46
 
         '将所有生成logo的图片缩放到指定的宽高
-        Dim ssImg As Bitmap = ZoomPic(headerImg, maxEdge / headerImg.Width)
+        Dim ssImg As Bitmap = ZoomPic(headerImg, maxEdge / Math.Max(headerImg.Width, headerImg.Height))
 
         '生成center图
-        Dim centerImgEdge As Integer = ssImg.Width + blank
+        Dim centerImgEdge As Integer = Math.Max(ssImg.Width, ssImg.Height) + blank
         Dim centerImg = New Bitmap(centerImgEdge, centerImgEdge)
 
         centerImg.MakeTransparent()
@@ -26,30 +26,35 @@ Public Class QRCodeImageHelper
         centerImgG.InterpolationMode = InterpolationMode.HighQualityBicubic '设置高质量插值法
         centerImgG.SmoothingMode = SmoothingMode.HighQuality  '设置高质量,低速度呈现平滑程度
         centerImgG.Clear(Color.Transparent) '清空画布并以透明背景色填充
-        Dim centerImgPen As System.Drawing.Pen = New System.Drawing.Pen(New SolidBrush(Color.White))
-        Using rectPath = CreateRoundedRectanglePath(New Rectangle(0, 0, centerImgEdge - 1, centerImgEdge - 1), 7)
+        Dim centerImgPen As System.Drawing.Pen = New System.Drawing.Pen(Color.White)
+        Using rectPath = CreateRoundedRectanglePath(New Rectangle(0, 0, centerImgEdge - 1, centerImgEdge - 1), 7), centerImgBrush As New SolidBrush(Color.White)
             centerImgG.DrawPath(centerImgPen, rectPath)
-            centerImgG.FillPath(New SolidBrush(Color.White), rectPath)
+            centerImgG.FillPath(centerImgBrush, rectPath)
         End Using
+        centerImgPen.Dispose()
 
-        Dim maxEdgeBorderBmp As Bitmap = New Bitmap(ssImg.Width, ssImg.Width)
+        Dim maxEdgeBorderBmp As Bitmap = New Bitmap(ssImg.Width, ssImg.Height)
         Dim maxEdgeBorderBmpG = Graphics.FromImage(maxEdgeBorderBmp)
         maxEdgeBorderBmpG.InterpolationMode = InterpolationMode.HighQualityBicubic '设置高质量插值法
         maxEdgeBorderBmpG.SmoothingMode = SmoothingMode.HighQuality  '设置高质量,低速度呈现平滑程度
         maxEdgeBorderBmpG.Clear(Color.Transparent) '清空画布并以透明背景色填充
-        Dim maxEdgeBorderBmpPen As System.Drawing.Pen = New System.Drawing.Pen(New SolidBrush(Color.Gray))
-        Using tmpRectPath = CreateRoundedRectanglePath(New Rectangle(0, 0, ssImg.Width - 1, ssImg.Width - 1), 7)
+        Dim maxEdgeBorderBmpPen As System.Drawing.Pen = New System.Drawing.Pen(Color.Gray)
+        Using tmpRectPath = CreateRoundedRectanglePath(New Rectangle(0, 0, ssImg.Width - 1, ssImg.Height - 1), 7)
             maxEdgeBorderBmpG.DrawPath(maxEdgeBorderBmpPen, tmpRectPath)
             Dim maxEdgeBorderBmpBmpBrush = New TextureBrush(ssImg)
             maxEdgeBorderBmpG.FillPath(maxEdgeBorderBmpBmpBrush, tmpRectPath)
+            maxEdgeBorderBmpBmpBrush.Dispose()
         End Using
         maxEdgeBorderBmpG.Dispose()
+        maxEdgeBorderBmpPen.Dispose()
 
         Dim centerImgDef = New PointF(
        (centerImgEdge - ssImg.Width) / 2,
        (centerImgEdge - ssImg.Height) / 2)
 
         centerImgG.DrawImage(maxEdgeBorderBmp, centerImgDef.X, centerImgDef.Y, ssImg.Width, ssImg.Height)
+        maxEdgeBorderBmp.Dispose()
+        ssImg.Dispose()
 
 
         centerImgG.Dispose()
@@ -71,6 +76,7 @@ Public Class QRCodeImageHelper
         bottomLeftG.DrawImage(centerImg, bmpDef)
 
         bottomLeftG.Dispose()
+        centerImg.Dispose()
         Return bottomLeftImg
     End Function
 
