@@ -142,9 +142,8 @@ Public Class QrCoder
                 .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
                 ' 消除锯齿  
                 .CompositingQuality = Drawing2D.CompositingQuality.HighQuality
-                ' mapImage is drawn stretched to width x height, while newBmp keeps mapImage's own
-                ' size.
-                .DrawImage(mapImage, 0, 0, width, height)
+                ' mapImage is drawn at its own size, the same size as newBmp.
+                .DrawImage(mapImage, 0, 0, mapImage.Width, mapImage.Height)
 
                 '在(x,y)处画一个白色矩形，宽w,高h
                 .FillRectangle(Brushes.White, x, y, w, h)
@@ -152,6 +151,7 @@ Public Class QrCoder
                 .DrawImage(logo, x, y, w, h)
             End With
         End Using
+        mapImage.Dispose()
 
         ' The caller owns the returned bitmap.
         Return newBmp
@@ -197,9 +197,15 @@ Public Class QrCoder
         Dim writer As BarcodeWriter = New BarcodeWriter()
         writer.Format = BarcodeFormat.DATA_MATRIX
         writer.Options = Options
-        ' Data Matrix gets Latin-1 text, so characters outside ISO-8859-1 become '?' through the
-        ' default replacement fallback, e.g. "中" comes out as "?".
-        Return writer.Write(ConvertToISO88591Encoding(content))
+        ' Data Matrix gets Latin-1 text; text with characters outside ISO-8859-1, e.g. "中", would
+        ' lose them to '?', so such text is written as it is, in UTF-8 under an ECI.
+        Dim enText = ConvertToISO88591Encoding(content)
+        If enText <> content Then
+            Options.CompactEncoding = True
+            Options.CharacterSet = "UTF-8"
+            enText = content
+        End If
+        Return writer.Write(enText)
     End Function
 
     ''' <summary>

@@ -107,13 +107,14 @@ namespace VelnoMex.Utils.QrCodeZXingNs
                 g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic;
                 g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality;
                 g.CompositingQuality = System.Drawing.Drawing2D.CompositingQuality.HighQuality;
-                // The rendered map is drawn scaled to the requested width and height, while the
-                // logo position uses the map's own size.
-                g.DrawImage(map, 0, 0, width, height);
+                // The rendered map is drawn at its own size, the size of newMap and of the logo
+                // position.
+                g.DrawImage(map, 0, 0, map.Width, map.Height);
                 //清空logo所占二维码上的位置
                 g.FillRectangle(Brushes.White, carryLogoStartX, carryLogoStartY, carryLogoWidth, carryLogoHeight);
                 g.DrawImage(logo, carryLogoStartX, carryLogoStartY, carryLogoWidth, carryLogoHeight);
             }
+            map.Dispose();
             return newMap;
         }
 
@@ -156,8 +157,15 @@ namespace VelnoMex.Utils.QrCodeZXingNs
             barcodeWriter.Format = ZXing.BarcodeFormat.DATA_MATRIX;
             barcodeWriter.Options = optons;
             // Content is converted to ISO-8859-1 first. Characters outside that set cannot be
-            // represented in it and come out altered.
-            return barcodeWriter.Write(ConvertToISO88591Encoding(content));
+            // represented in it, so such content is written as it is, in UTF-8 under an ECI.
+            string enText = ConvertToISO88591Encoding(content);
+            if (enText != content)
+            {
+                optons.CompactEncoding = true;
+                optons.CharacterSet = "UTF-8";
+                enText = content;
+            }
+            return barcodeWriter.Write(enText);
         }
 
         /// <summary>
