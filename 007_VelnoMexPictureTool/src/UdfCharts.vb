@@ -89,13 +89,13 @@ Module UdfCharts
 
 
         '极坐标的话只能用第一列当数据标记，其他传System.reflection.Missing.Value
-        chartGender.FullSeriesCollection(1).XValues = wbkName + "!" + arrName(1)
+        chartGender.FullSeriesCollection(1).XValues = "'" + wbkName + "'!" + arrName(1)
 
         For i = 2 To myY
             With series.Item(i - 1)
-                .Values = wbkName + "!" + arrName(i)
+                .Values = "'" + wbkName + "'!" + arrName(i)
                 ' Each series takes its name from the first-column cell of its row.
-                .Name = "=" + wsh.Name + "!" & rngArr.Columns(1).cells(i).address
+                .Name = "='" + wsh.Name + "'!" & rngArr.Columns(1).cells(i).address
             End With
         Next
 
@@ -115,7 +115,7 @@ Module UdfCharts
             ' Only this series becomes a pie, so its category labels form a ring around the radar
             ' in place of the removed axis labels.
             .ChartType = XlChartType.xlPie
-            .Values = wbkName + "!" + arrName(0)
+            .Values = "'" + wbkName + "'!" + arrName(0)
             .XValues = xVal
             .Format.Fill.ForeColor.RGB = RGB(255, 255, 255)
             .Format.Line.Visible = Office.MsoTriState.msoCTrue
@@ -230,23 +230,25 @@ Module UdfCharts
 
         Dim myDels As Series
         ' All default series are removed so the chart holds only the rows added below.
-        For Each myDels In series
+        Dim k As Integer
+        For k = series.Count To 1 Step -1
+            myDels = series.Item(k)
             myDels.Delete()
         Next
-
-        '极坐标的话只能用第一列当数据标记，其他传System.reflection.Missing.Value
-        chartGender.FullSeriesCollection(1).XValues = wbkName + "!" + arrName(1)
 
         Dim i As Integer
         ' Rows are added last to first, so the bottom row becomes the first series.
         For i = myY To 2 Step -1
             With series.NewSeries()
-                .Values = wbkName + "!" + arrName(i)
+                .Values = "'" + wbkName + "'!" + arrName(i)
                 ' Each series takes its name from the first cell of its row.
-                .Name = "=" + wsh.Name + "!" & rngArr.Rows(i).cells(1).address
+                .Name = "='" + wsh.Name + "'!" & rngArr.Rows(i).cells(1).address
                 .Format.Line.Visible = Office.MsoTriState.msoFalse
             End With
         Next
+
+        '极坐标的话只能用第一列当数据标记，其他传System.reflection.Missing.Value
+        chartGender.FullSeriesCollection(1).XValues = "'" + wbkName + "'!" + arrName(1)
 
 
         chartGender.Axes(XlAxisType.xlValue, XlAxisGroup.xlPrimary).Delete()
@@ -262,7 +264,7 @@ Module UdfCharts
 
         With srFirst
             .ChartType = XlChartType.xlPie
-            .Values = wbkName + "!" + arrName(0)
+            .Values = "'" + wbkName + "'!" + arrName(0)
             .XValues = xVal
             .Format.Fill.ForeColor.RGB = RGB(255, 255, 255)
             .Format.Line.Visible = Office.MsoTriState.msoCTrue
