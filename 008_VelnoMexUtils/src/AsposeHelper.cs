@@ -150,10 +150,9 @@ namespace VelnoMex.Utils
             CellArea area = new CellArea();
             area.StartRow = range.FirstRow;
             area.StartColumn = range.FirstColumn;
-            // End indices are first plus count, so the search area reaches one row and one column
-            // past the used range.
-            area.EndRow = range.FirstRow + range.RowCount;
-            area.EndColumn = range.FirstColumn + range.ColumnCount;
+            // End indices are inclusive: first plus count, less one.
+            area.EndRow = range.FirstRow + range.RowCount - 1;
+            area.EndColumn = range.FirstColumn + range.ColumnCount - 1;
             FindOptions findOptions = new FindOptions();
             findOptions.LookAtType = LookAtType.Contains;
             findOptions.LookInType = LookInType.Values;

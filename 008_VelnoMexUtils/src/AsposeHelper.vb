@@ -80,7 +80,11 @@ Public Class AsposeHelper
                 Dim loadOp As New TxtLoadOptions With {.IsMultiEncoded = True}
                 wb = New Workbook(wbFp, loadOp)
             Else
-                wb = New Workbook(wbFp)
+                Try
+                    wb = New Workbook(wbFp)
+                Catch openEx As Exception
+                    If pwd = "" Then Throw
+                End Try
             End If
             If wb Is Nothing And pwd <> "" Then
                 Dim loadOp As New LoadOptions With {.Password = pwd}
@@ -102,8 +106,8 @@ Public Class AsposeHelper
         Dim area As New CellArea
         area.StartRow = rngMax.FirstRow
         area.StartColumn = rngMax.FirstColumn
-        area.EndRow = rngMax.FirstRow + rngMax.RowCount
-        area.EndColumn = rngMax.FirstColumn + rngMax.ColumnCount
+        area.EndRow = rngMax.FirstRow + rngMax.RowCount - 1
+        area.EndColumn = rngMax.FirstColumn + rngMax.ColumnCount - 1
         Dim fOpt As New FindOptions With {.LookAtType = LookAtType.Contains, .LookInType = LookInType.Values, .SearchBackward = False}
         fOpt.SetRange(area)
         ' Searching for "" matches cells across the used range. The whitespace test keeps only the
@@ -121,7 +125,7 @@ Public Class AsposeHelper
         Do While Not fc Is Nothing
             If String.IsNullOrWhiteSpace(fc.StringValue) Then
                 Dim addr As String = ws.Name & "-" & fc.Name
-                blankLst.Add(addr)
+                If Not blankLst.Contains(addr) Then blankLst.Add(addr)
             End If
             fc = ws.Cells.Find("", fc, fOpt)
         Loop
