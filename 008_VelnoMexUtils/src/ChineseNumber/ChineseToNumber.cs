@@ -53,8 +53,8 @@ namespace VelnoMex.Utils.ChineseNumber
 
             decimal decimalResult = 0;
             string ret = "";
-            // Split happens before the separators are stripped, so tmpStrs still holds commas and
-            // spaces that the digit loops will treat as non-numeric.
+            // Split again once the separators are stripped below, so the digit loops see no commas
+            // or spaces.
             string[] tmpStrs = str.Split('点');
             int multipl = 1;
             int numb = 0;
@@ -66,6 +66,7 @@ namespace VelnoMex.Utils.ChineseNumber
                 str = str.Replace(",", "");  //替换千位分隔符 
                 str = str.Replace(" ", "");
             }
+            tmpStrs = str.Split('点');
             // A leading 负 is parsed recursively on the rest and prefixed with "-", e.g. 负三 gives
             // "-3".
             if (str.StartsWith("负"))
@@ -203,9 +204,9 @@ namespace VelnoMex.Utils.ChineseNumber
 
             }
 
-            // A zero result returns ret, which is the input text after a parse failure and an
-            // empty string otherwise, never "0".
-            ret = decimalResult == 0 ? ret : decimalResult.ToString();
+            // A zero result returns ret when it holds the input text after a parse failure, and
+            // "0" otherwise.
+            ret = decimalResult == 0 && ret != "" ? ret : decimalResult.ToString();
             return ret;
         }
     }

@@ -10,11 +10,11 @@ Public Class NumberToChinese
         Dim sStr() As String
 
         For i As Integer = Len(num) - 1 To 0 Step -1
-            num = CStr(num).Replace(",", "")
-            num = CStr(num).Replace("，", "")
+            num = Decimal.Parse(num.ToString(System.Globalization.CultureInfo.InvariantCulture).Replace(",", ""), System.Globalization.CultureInfo.InvariantCulture)
+            num = Decimal.Parse(num.ToString(System.Globalization.CultureInfo.InvariantCulture).Replace("，", ""), System.Globalization.CultureInfo.InvariantCulture)
         Next
         '以小数点将数据分为整数，小数两部分，分别用sStr(0),sStr(1)表示
-        sStr = CStr(num).Split("."c)
+        sStr = num.ToString(System.Globalization.CultureInfo.InvariantCulture).Split("."c)
 
         Dim iNum As String = ""
         ' The sign becomes 负 and the rest recurses on the absolute value, so the code below only
@@ -128,11 +128,12 @@ Public Class NumberToChinese
             iNum = iNum.Replace("零零", "零")
             iNum = iNum.Replace("零亿", "亿")
         Loop
+        iNum = iNum.Replace("亿万", "亿")
         If iNum.Length > 1 And iNum.EndsWith("零") Then
             iNum = Left(iNum, iNum.Length - 1)
         End If
-        ' Only one leading 零 is removed. For an input of 0, this leaves the integer part empty.
-        If iNum.StartsWith("零") Then
+        ' Only one leading 零 is removed. For an input of 0, the single 零 is kept.
+        If iNum.Length > 1 AndAlso iNum.StartsWith("零") Then
             iNum = Right(iNum, iNum.Length - 1)
         End If
 
@@ -211,7 +212,7 @@ Public Class ChineseToNumber
 
         Dim sum As Decimal = 0   '结果
         Dim tmp As String = ""    '结果字符串
-        ' The split happens before commas are removed and before the sign check. The negative path
+        ' The split happens here and again once commas are removed, before the sign check. The negative path
         ' recurses, so it splits again.
         Dim s() As String = str.Split("点"c)
         Dim bigUnit As Integer = 1   '其实只是万或者亿
@@ -222,6 +223,7 @@ Public Class ChineseToNumber
             str = str.Replace(",", "")
             str = str.Replace("，", "")
         Next
+        s = str.Split("点"c)
 
         '对于有负数的情况
         If str.StartsWith("负") Then
@@ -319,9 +321,9 @@ Public Class ChineseToNumber
                 Next
             End If
         End If
-        ' A zero sum returns tmp, which holds the input after an unknown character and is
-        ' otherwise empty.
-        tmp = If(sum = 0, tmp, sum.ToString())
+        ' A zero sum returns tmp when it holds the input after an unknown character, and 0
+        ' otherwise.
+        tmp = If(sum = 0 AndAlso tmp <> "", tmp, sum.ToString())
         Return tmp
     End Function
 
