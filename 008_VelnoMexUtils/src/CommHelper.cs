@@ -96,8 +96,10 @@ namespace VelnoMex.Utils
         public static string GetEnumDescription(Enum e)
         {
             // Looks up the enum's field by name; a value with no named member, such as a combined
-            // flag value, gives a null field here.
+            // flag value, gives a null field here, and its plain text is returned.
             System.Reflection.FieldInfo fi = e.GetType().GetField(e.ToString());
+            if (fi == null)
+                return e.ToString();
             DescriptionAttribute[] attributes
                 = (DescriptionAttribute[])
                 fi.GetCustomAttributes(typeof(DescriptionAttribute), false);

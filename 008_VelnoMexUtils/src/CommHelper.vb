@@ -123,8 +123,11 @@ Public Module CommHelper
 
     Public Function GetEnumDescription(ByVal e As [Enum]) As String
         ' A combined-flags or undefined value has no field of that name. fi is then Nothing and
-        ' the next line raises.
+        ' the plain text of the value is returned.
         Dim fi As FieldInfo = e.GetType().GetField(e.ToString())
+        If fi Is Nothing Then
+            Return e.ToString()
+        End If
         Dim [objs] As Object() = fi.GetCustomAttributes(GetType(System.ComponentModel.DescriptionAttribute), False)
 
         If [objs].Length > 0 Then
