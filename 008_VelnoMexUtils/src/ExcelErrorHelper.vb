@@ -46,17 +46,17 @@ Public Class ExcelErrorHelper
             Case -2146826246
                 Return "#N/A"
             Case -2146826259
-                Return "#NAME？"
+                Return "#NAME?"
             Case -2146826288
-                Return "#NULL！"
+                Return "#NULL!"
             Case -2146826252
-                Return "#NUM！"
+                Return "#NUM!"
             Case -2146826265
-                Return "#REF！"
+                Return "#REF!"
             Case -2146826273
-                Return "#VALUE！"
+                Return "#VALUE!"
             Case -2146826243
-                Return "#SPILL！"
+                Return "#SPILL!"
             Case Else
                 Return v.ToString
 
