@@ -5,7 +5,7 @@ Namespace VelnoMex.Utils
     Public Class ExcelHelper
         Rem 判断Excel版本是否不在2007至2010之间
         Public Shared Function IsExcel2013More() As Boolean
-            Dim exVersion As Double = Convert.ToDouble(GLB.xlApp.Version)
+            Dim exVersion As Double = Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture)
             If exVersion < 12 Or exVersion > 14 Then
                 Return True
             Else
@@ -46,8 +46,9 @@ Namespace VelnoMex.Utils
                     ' Path is joined directly to the file name, so it must already end with a
                     ' separator.
                     If System.IO.File.Exists(excepath & "excel.exe") Then
-                        version = CDbl(versions(i))
+                        version = Convert.ToDouble(versions(i), System.Globalization.CultureInfo.InvariantCulture)
                     End If
+                    skey.Close()
                 End If
             Next
 
@@ -58,7 +59,7 @@ Namespace VelnoMex.Utils
         Public Shared Function GetExcelVersion_ByApp() As Double
             Dim version As Double = 0
             Try
-                version = Convert.ToDouble(GLB.xlApp.Version)
+                version = Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture)
                 Log.Info("xlApp.Version:" & version.ToString)
             Catch ex As Exception
                 ' Any failure reading or converting the version yields 0.
