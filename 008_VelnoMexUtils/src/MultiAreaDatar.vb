@@ -104,8 +104,8 @@ Public Class MultiAreaDatar
                 relativeLocation.bottom = relativeLocation.top + _selectionArea.Rows.Count - 1
                 For j = relativeLocation.top To relativeLocation.bottom
                     For i = relativeLocation.left To relativeLocation.right
+                        If selectRangeFlag(j, i) = 0 Then _selectionCellsCount += 1
                         selectRangeFlag(j, i) = 1
-                        _selectionCellsCount += 1
                     Next
                 Next
             Next
@@ -173,7 +173,7 @@ Public Class MultiAreaDatar
         If selectRangeFlag Is Nothing Then Return
 
         ' The merge list is built once, from the selection at that time, and reused by later
-        ' calls.
+        ' calls until the next read.
         If mergeCellList Is Nothing Then
             mergeCellList = RangeSplitHelper.ExtractMergeCells(selectionRange)
         End If
@@ -413,6 +413,10 @@ Public Class MultiAreaDatar
     Private Function CoreRead(userSelectRng As Range, isFormula As Boolean) As Boolean
         If userSelectRng Is Nothing Then Return False
         Me.selectionRange = userSelectRng
+        Me.mergeCellList = Nothing
+        wsName = ""
+        wbName = ""
+        fileName = ""
 
         '取地址
         Me.selectedAreaCount = Me.selectionRange.Areas.Count
@@ -523,7 +527,7 @@ Public Class MultiAreaDatar
     Public Overrides Function GetReportWsCellAddress(rowIndex As Integer, colIndex As Integer) As String
         If Me.rectRange Is Nothing Then Return ""
         ' The rectangle's relative A1 address and the sheet name are cached on the first call and
-        ' reused afterwards.
+        ' reused until the next read.
         If wsName = "" Then wsName = Me.rectRange.Address(False, False, XlReferenceStyle.xlA1)
         If wbName = "" Then wbName = Me.rectRange.Worksheet.Name
         '设置地址的时候，包含了合并信息

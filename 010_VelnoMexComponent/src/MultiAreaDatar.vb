@@ -119,8 +119,8 @@ Public Class MultiAreaDatar
                 rect.bottom = rect.top + rng.Rows.Count - 1
                 For i As Integer = rect.top To rect.bottom
                     For j As Integer = rect.left To rect.right
+                        If Me.rectRangeFlag(i, j) = 0 Then Me.selectCellsCount += 1
                         Me.rectRangeFlag(i, j) = 1
-                        Me.selectCellsCount += 1
                     Next
                 Next
             Next
@@ -181,7 +181,7 @@ Public Class MultiAreaDatar
             Return
         End If
         ' The merged-cell list is built once from the selection current at the first call and
-        ' reused afterwards, even if Read later replaces the selection.
+        ' reused until Read replaces the selection.
         If Me.mergeRngLst Is Nothing Then
             Me.mergeRngLst = RangeSplitHelper.ExtractMergeCells(Me.selectionRange)
         End If
@@ -466,6 +466,10 @@ Public Class MultiAreaDatar
         ' Reading replaces the selection and rebuilds the bounding rectangle and flags, so earlier
         ' SetFlag changes are lost.
         Me.selectionRange = userSelectRng
+        Me.mergeRngLst = Nothing
+        Me.rectRangeAddr = ""
+        Me.wsName = ""
+        Me.fileFullPath = ""
         Me.areaCount = Me.selectionRange.Areas.Count
         Call InitRectRange()
         Call InitRectRangeFlag()
@@ -572,7 +576,7 @@ Public Class MultiAreaDatar
         End If
         If Me.rectRangeAddr = "" Then
             ' Address(0, 0, 1) gives a relative A1-style address. It and the sheet name are cached
-            ' on first use and not refreshed when Read changes rectRange.
+            ' on first use until Read changes rectRange.
             Me.rectRangeAddr = Me.rectRange.Address(0, 0, 1)
         End If
         If Me.wsName = "" Then
