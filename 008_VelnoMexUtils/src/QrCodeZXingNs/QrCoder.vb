@@ -122,16 +122,16 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
                 g.SmoothingMode = SmoothingMode.HighQuality
                 g.CompositingQuality = CompositingQuality.HighQuality
 
-                ' The code is drawn scaled into width × height on a canvas of the bitmap's size;
-                ' the two match only when the matrix kept the requested size. The patch under the
+                ' The code is drawn at the bitmap's own size, filling the canvas. The patch under the
                 ' logo is always white, whatever bg is, so a transparent logo shows white instead
                 ' of modules.
-                g.DrawImage(bitmap, 0, 0, width, height)
+                g.DrawImage(bitmap, 0, 0, bitmap.Width, bitmap.Height)
                 ' draw White Rectangle
                 g.FillRectangle(System.Drawing.Brushes.White, startLogoX, startLogoY, logoWidth, logoHeight)
                 ' draw Image
                 g.DrawImage(logo, startLogoX, startLogoY, logoWidth, logoHeight)
             End Using
+            bitmap.Dispose()
             Return resultImage
         End Function
 
@@ -173,9 +173,14 @@ Namespace VelnoMex.Utils.QrCodeZXingNs
                             .Options = encodingOptionss
                         }
 
-            ' Characters that the FileEncode.ISO_8859_1 encoding cannot represent are replaced by
-            ' its fallback. Such text does not read back unchanged.
+            ' Characters that the FileEncode.ISO_8859_1 encoding cannot represent would be replaced
+            ' by its fallback, so such text is written as it is, in UTF-8 under an ECI.
             Dim enText = FromulCharset(content)
+            If enText <> content Then
+                encodingOptionss.CompactEncoding = True
+                encodingOptionss.CharacterSet = Constant.FileEncode.UTF8
+                enText = content
+            End If
             Return writer.Write(enText)
         End Function
 
