@@ -645,7 +645,7 @@ Public Class RangeHelper
     Shared Sub SetCellFontColor(curCell As Range, start As Integer, length As Integer, fg As System.Drawing.Color)
         On Error Resume Next
         With curCell.Characters(start, length)
-            .Font.Color = fg
+            .Font.Color = System.Drawing.ColorTranslator.ToOle(fg)
         End With
     End Sub
 
@@ -1394,7 +1394,7 @@ Public Class RangeHelper
             If isString = True Then
                 hdType = GetType(String)
             Else
-                hdType = ColDataType(values, c)
+                hdType = ColDataType(values, c, If(isHaveTitle = True, 2, 1))
             End If
             dc = New System.Data.DataColumn(hdStr, hdType)
             dt.Columns.Add(dc)
@@ -1418,7 +1418,7 @@ Public Class RangeHelper
             End If
             For c = 1 To cCount
                 Try
-                    dr(dc1 + c - 1) = If(Not values(r, c) Is Nothing, If(isString, values(r, c).ToString, values(r, c)), "")
+                    dr(dc1 + c - 1) = If(Not values(r, c) Is Nothing, If(isString, values(r, c).ToString, values(r, c)), If(dt.Columns(dc1 + c - 1).DataType Is GetType(String), CObj(""), DBNull.Value))
                 Catch ex As Exception
                     ' A value that cannot be stored asks the user. No rethrows and stops the
                     ' conversion; Yes leaves that field unset.
@@ -1637,6 +1637,7 @@ Public Class RangeHelper
 
         If curForm Is Nothing = False Then
             If KeepMinimizeForm = False Then
+                curForm.Visible = True
                 curForm.WindowState = FormWindowState.Normal
             End If
         End If
@@ -1676,7 +1677,7 @@ Public Class RangeHelper
         Dim app As Excel.Application = tar.Application
         ' From here on tar holds only the formula cells, so constants and blanks are not
         ' rewritten.
-        tar = tar.SpecialCells(XlCellType.xlCellTypeFormulas)
+        tar = RangeHelper.SpecialCells(tar, XlCellType.xlCellTypeFormulas)
         If tar Is Nothing Then Exit Sub
 
         Dim pivots As New Dictionary(Of String, String)
@@ -1689,9 +1690,10 @@ Public Class RangeHelper
                 pivotws = wb.Worksheets.Add(, wb.Worksheets(wb.Worksheets.Count))
             End If
             Dim pt_r As Range = pivotws.Range("A1")
-            For Each key As String In pivots.Keys
+            For Each key As String In New List(Of String)(pivots.Keys)
                 Dim pp As PivotTable = tar.Worksheet.PivotTables(key)
                 Dim cols As Integer = pp.TableRange2.Columns.Count
+                pivots(key) = pp.TableRange2.Cells(1, 1).Address
                 pp.Location = pivotws.Name + "!" + pt_r.Address()
                 ' Pivots sit side by side on pivotws with one blank column between them. A
                 ' 4-column pivot at A1 puts the next one at F1.
@@ -1736,8 +1738,8 @@ Public Class RangeHelper
         If foundPivot = True Then
             For Each key As String In pivots.Keys
                 Dim pp As PivotTable = pivotws.PivotTables(key)
-                ' Each pivot goes back to the address HasPivot recorded, which is the first cell
-                ' of its overlap with the formula cells.
+                ' Each pivot goes back to the address recorded before the move, which is the
+                ' top-left cell of its original location.
                 pp.Location = tar.Worksheet.Name + "!" + pivots(key)
             Next
         End If

@@ -824,7 +824,7 @@ Public Class RangeHelper
         On Error Resume Next
         ' start is a 1-based character position.
         Dim ch As Excel.Characters = curCell.Characters(start, length)
-        ch.Font.Color = fg
+        ch.Font.Color = System.Drawing.ColorTranslator.ToOle(fg)
     End Sub
 
     ''' <summary>
@@ -1689,8 +1689,8 @@ Public Class RangeHelper
 				colTitle = IntToLetter(j + tar.Column - 1)
 			End If
 
-			' GetColType starts from row 1, so it may also look at the title row.
-			Dim ty As Type = If(isString, GetType(System.String), GetColType(data, j))
+			' GetColType starts below the title row, when there is one.
+			Dim ty As Type = If(isString, GetType(System.String), GetColType(data, j, If(isHaveTitle, 2, 1)))
 			column = New DataColumn(colTitle, ty)
 			dt.Columns.Add(column)
 		Next
@@ -1709,9 +1709,9 @@ Public Class RangeHelper
 			For j As Integer = 1 To c
 				'将值加入datatable的row中,format类型,不同类型使用不同的format
 				Try
-					' An empty cell is written as "". In a typed column (isString False) that
-					' write can fail; the user is then asked whether to continue, and No rethrows.
-					row(cols + j - 1) = If(data(i, j) IsNot Nothing, If(isString, data(i, j).ToString(), data(i, j)), "")
+					' An empty cell is written as "" in a text column and as DBNull in a typed one. A
+					' write that fails asks the user whether to continue, and No rethrows.
+					row(cols + j - 1) = If(data(i, j) IsNot Nothing, If(isString, data(i, j).ToString(), data(i, j)), If(dt.Columns(cols + j - 1).DataType Is GetType(String), CObj(""), DBNull.Value))
 				Catch ex As Exception
 					If CommHelper.MSGTT("读取数据出错，错误：" & ex.ToString & vbCrLf & "是否继续？", MsgBoxStyle.YesNo, "方方格子") = MsgBoxResult.No Then
 						Throw ex
@@ -1988,10 +1988,11 @@ Public Class RangeHelper
         Dim re As Excel.Range = GLB.xlApp.InputBox(Prompt, Title, DefaultTxt,
                                     ,,
                                     , , 8)
-        ' The form is left hidden here. Only its window state is restored, and only when
-        ' KeepMinimizeForm is False.
+        ' The form is shown again and its window state restored only when KeepMinimizeForm is
+        ' False.
         If curForm IsNot Nothing Then
             If Not KeepMinimizeForm Then
+                curForm.Visible = True
                 curForm.WindowState = System.Windows.Forms.FormWindowState.Normal
             End If
         End If
@@ -2036,17 +2037,17 @@ Public Class RangeHelper
     ''' <param name="pivotws"></param>
     Public Shared Sub ToValue(tar As Excel.Range, ByRef newws As Excel.Worksheet, ByRef pivotws As Excel.Worksheet)
         ' Only formula cells are turned into values. SpecialCells on a single cell searches the
-        ' whole sheet, so a one-cell tar widens here to every formula cell on that sheet.
+        ' whole sheet, so the result is kept inside tar.
         Dim app As Excel.Application = tar.Application
         '只处理公式单元格
-        tar = tar.SpecialCells(XlCellType.xlCellTypeFormulas)
+        tar = RangeHelper.SpecialCells(tar, XlCellType.xlCellTypeFormulas)
 
         If tar Is Nothing Then Exit Sub
         Dim rltmpPivot As New Dictionary(Of String, String)
         Dim hasPiv As Boolean = HasPivot(tar, rltmpPivot)
         ' Pivot tables that overlap tar are moved to pivotws first, because Excel does not allow
         ' pasting over part of a pivot table. At the end they are moved back to the addresses
-        ' HasPivot recorded.
+        ' recorded before the move.
         If hasPiv Then
             ' pivotws is ByRef. A sheet created here goes back to the caller and can be reused on
             ' later calls; this method never deletes it.
@@ -2055,9 +2056,10 @@ Public Class RangeHelper
                 pivotws = CType(wb.Worksheets.Add(After:=wb.Worksheets(wb.Worksheets.Count)), Excel.Worksheet)
             End If
             Dim tmprng As Excel.Range = pivotws.Range("A1")
-            For Each sn As String In rltmpPivot.Keys
+            For Each sn As String In New List(Of String)(rltmpPivot.Keys)
                 Dim pt As Excel.PivotTable = CType(tar.Worksheet.PivotTables(sn), Excel.PivotTable)
                 Dim cot As Integer = pt.TableRange2.Columns.Count
+                rltmpPivot(sn) = pt.TableRange2.Cells(1, 1).Address
                 pt.Location = pivotws.Name & "!" & tmprng.Address()
                 ' Pivots are laid side by side with one empty column between them, so a 4-column
                 ' pivot at A1 puts the next one at F1.
@@ -2107,8 +2109,8 @@ Public Class RangeHelper
         If hasPiv Then
             For Each sn As String In rltmpPivot.Keys
                 Dim pt As Excel.PivotTable = CType(pivotws.PivotTables(sn), Excel.PivotTable)
-                ' The pivot returns to the first overlapping cell stored by HasPivot, which is an
-                ' absolute address on tar's sheet.
+                ' The pivot returns to the top-left cell of its original location, an absolute
+                ' address on tar's sheet.
                 pt.Location = tar.Worksheet.Name & "!" & rltmpPivot(sn)
             Next
         End If
