@@ -56,6 +56,9 @@ Imports Aspose
                     ' even one range. Intersect returns Nothing when the ranges given to it share
                     ' no cells.
                     intersectRangeRet = xlApp.Intersect(intersectRangeRet, lstRange(i * 29 + 1), lstRange(i * 29 + 2), lstRange(i * 29 + 3), lstRange(i * 29 + 4), lstRange(i * 29 + 5), lstRange(i * 29 + 6), lstRange(i * 29 + 7), lstRange(i * 29 + 8), lstRange(i * 29 + 9), lstRange(i * 29 + 10), lstRange(i * 29 + 11), lstRange(i * 29 + 12), lstRange(i * 29 + 13), lstRange(i * 29 + 14), lstRange(i * 29 + 15), lstRange(i * 29 + 16), lstRange(i * 29 + 17), lstRange(i * 29 + 18), lstRange(i * 29 + 19), lstRange(i * 29 + 20), lstRange(i * 29 + 21), lstRange(i * 29 + 22), lstRange(i * 29 + 23), lstRange(i * 29 + 24), lstRange(i * 29 + 25), lstRange(i * 29 + 26), lstRange(i * 29 + 27), lstRange(i * 29 + 28), lstRange(i * 29 + 29))
+                    If intersectRangeRet Is Nothing Then
+                        Return Nothing
+                    End If
                 Next
             End If
 
