@@ -189,6 +189,7 @@ Partial Public Class RangeMergeHelper
         Next
 
         Dim r As RECT
+        Dim k As Integer = 0
 
         For Each rng In lst
             For Each ra As Range In rng.Areas
@@ -204,16 +205,17 @@ Partial Public Class RangeMergeHelper
                             If mergeStyle = MergeRangeStyle.Union Then
                                 flag(i, j) = 1
                             ElseIf mergeStyle = MergeRangeStyle.Intersect Then
-                                ' Intersect counts hits per cell instead of setting 1, so the pass
-                                ' after this loop can compare the total against the number of
-                                ' ranges.
-                                flag(i, j) += 1
+                                ' Intersect counts the ranges that hit each cell instead of setting
+                                ' 1, once per range, so the pass after this loop can compare the
+                                ' total against the number of ranges.
+                                If flag(i, j) = k Then flag(i, j) += 1
                             End If
                         End If
                     Next
                 Next
 
             Next
+            k += 1
         Next
 
         ' In Intersect mode a cell keeps 1 only when its count equals lst.Count, and every other

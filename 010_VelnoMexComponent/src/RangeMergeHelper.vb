@@ -185,6 +185,7 @@ Partial Public Class RangeMergeHelper
             Next
         Next
         Dim rect As New RECT
+        Dim k As Integer = 0
         For Each rng In lst
             For Each rng1 As Excel.Range In rng.Areas
                 rect.left = rng1.Column - colStart + 1
@@ -200,12 +201,14 @@ Partial Public Class RangeMergeHelper
                             If (mergeStyle = MergeRangeStyle.Union) Then
                                 mat_rangeFlag(i1, j1) = 1
                             ElseIf mergeStyle = MergeRangeStyle.Intersect Then
-                                mat_rangeFlag(i1, j1) += 1
+                                ' Counted once per range, only where every earlier range hit.
+                                If mat_rangeFlag(i1, j1) = k Then mat_rangeFlag(i1, j1) += 1
                             End If
                         End If
                     Next
                 Next
             Next
+            k += 1
         Next
         ''Set the required value in the intersection state
         If (mergeStyle = MergeRangeStyle.Intersect) Then
@@ -214,8 +217,8 @@ Partial Public Class RangeMergeHelper
             For i1 As Integer = 1 To maxRowNum
                 For j1 As Integer = 1 To maxColumnNum
                     ' A cell is kept only when its count equals the number of ranges in lst; the
-                    ' count rises once per covering area, so overlapping areas inside one range
-                    ' also add to it.
+                    ' count rises once per covering range, so overlapping areas inside one range
+                    ' add to it only once.
                     If mat_rangeFlag(i1, j1) = num Then
                         mat_rangeFlag(i1, j1) = 1
                     Else
