@@ -81,7 +81,7 @@ Public Class RangeSplit
                 Dim BlkCnt As Integer = Math.Floor(colCount / colSpPer)
                 If colCount Mod colSpPer <> 0 Then BlkCnt = BlkCnt + 1
                 If Me.LimitBlockCount > 0 Then
-                    If BlkCnt > Me.LimitBlockCount Then
+                    If RangeList.Count + BlkCnt > Me.LimitBlockCount Then
                         _isMoreThanLimitBlock = True
                         ' The flag is set and no block of this area is added; blocks from earlier
                         ' areas stay in the list.
@@ -109,7 +109,7 @@ Public Class RangeSplit
                     rowKuai = rowKuai + 1
                 End If
                 If Me.LimitBlockCount > 0 Then
-                    If colCount * rowKuai > Me.LimitBlockCount Then
+                    If RangeList.Count + colCount * rowKuai > Me.LimitBlockCount Then
                         _isMoreThanLimitBlock = True
                         Return False
                     End If
@@ -175,6 +175,7 @@ Public Class RangeSplit
             _rangeList = tmpLst
         Catch ex As Exception
             Log.Err(ex.Message & " trace : " & ex.StackTrace)
+            Return False
         End Try
         Return True
     End Function
@@ -241,6 +242,7 @@ Public Class RangeSplit
                             condRange = c.Application.Union(condRange, sRange)
                         End If
                     End If
+                    If condType = CondType.AndCond AndAlso condRange Is Nothing Then Exit For
                 Next
                 If condRange IsNot Nothing Then
                     ' A matched range can have many areas and each area becomes its own block, so
@@ -260,6 +262,7 @@ Public Class RangeSplit
             _rangeList = newRangeLst
         Catch ex As Exception
             Log.Err(ex.Message & " trace : " & ex.StackTrace)
+            Return False
         End Try
         Return True
     End Function
@@ -321,6 +324,7 @@ Public Class RangeSplit
                             condRange = c.Application.Union(condRange, sRange)
                         End If
                     End If
+                    If condType = CondType.AndCond AndAlso condRange Is Nothing Then Exit For
                 Next
                 Dim reSet As List(Of Range)
                 If condRange IsNot Nothing Then
@@ -345,6 +349,7 @@ Public Class RangeSplit
             _rangeList = newRangeLst
         Catch ex As Exception
             Log.Err(ex.Message & " trace : " & ex.StackTrace)
+            Return False
         End Try
         Return True
     End Function

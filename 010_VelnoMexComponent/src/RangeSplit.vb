@@ -129,7 +129,7 @@ Public Class RangeSplit
                 End If
 
                 If Me.limitBlockMaxNum > 0 Then
-                    If blockCount > Me.limitBlockMaxNum Then
+                    If Me.rngLst.Count + blockCount > Me.limitBlockMaxNum Then
                         Me._isMoreThanLimitBlock = True
                         ' Returning here adds none of this area's blocks. SplitToRangeList
                         ' still goes on with the next area.
@@ -172,7 +172,8 @@ Public Class RangeSplit
                 If Me.limitBlockMaxNum > 0 Then
                     ' Each column is cut separately, so the total is columns times chunks: 3
                     ' columns of 1,048,576 rows give 33 blocks, which passes a limit of 20.
-                    If (cloCnt * onwBlockRowCount) > Me.limitBlockMaxNum Then
+                    ' Blocks of earlier areas count too.
+                    If Me.rngLst.Count + (cloCnt * onwBlockRowCount) > Me.limitBlockMaxNum Then
                         Me._isMoreThanLimitBlock = True
                         Return False
                     End If
@@ -259,8 +260,9 @@ Public Class RangeSplit
             Me.rngLst = resultLst
 
         Catch ex As System.Exception
-            ' After a logged exception rngLst keeps its previous blocks.
+            ' After a logged exception rngLst keeps its previous blocks, and False is returned.
             Log.Err(ex.ToString())
+            Return False
         End Try
         Return True
     End Function
@@ -337,6 +339,7 @@ Public Class RangeSplit
                         End If
 
                     End If
+                    If condType = CondType.AndCond AndAlso tempRng Is Nothing Then Exit For
                 Next
                 ' A block with no matching cells adds nothing, so Extract can leave the list
                 ' empty.
@@ -362,8 +365,9 @@ Public Class RangeSplit
             Me.rngLst = resultLst
 
         Catch ex As System.Exception
-            ' After a logged exception rngLst keeps its previous blocks.
+            ' After a logged exception rngLst keeps its previous blocks, and False is returned.
             Log.Err(ex.ToString())
+            Return False
         End Try
         Return True
     End Function
@@ -431,6 +435,7 @@ Public Class RangeSplit
                             End If
                         End If
                     End If
+                    If condType = CondType.AndCond AndAlso tempRng Is Nothing Then Exit For
                 Next
                 If Not tempRng Is Nothing Then
                     ' A block with matching cells is replaced by the pieces InverseRange gives
@@ -458,6 +463,7 @@ Public Class RangeSplit
             Me.rngLst = resultLst
         Catch ex As System.Exception
             Log.Err(ex.ToString())
+            Return False
         End Try
         Return True
     End Function
