@@ -91,6 +91,7 @@ Public Class SQLDBHelper
         Dim myConnection As New SqlConnection(strConnectionString)
         '定义SQLCOMMAND对象
         Dim myCommand As New SqlCommand(strSql, myConnection)
+        Try
         '打开数据库
         myConnection.Open()
 
@@ -110,9 +111,11 @@ Public Class SQLDBHelper
             ' after nstart is kept.
             myAdapter.Fill(myDataSet, nstart, pagesize, strFormName)
         End If
-        '关闭数据连接
-        myConnection.Close()
         Return myDataSet
+        Finally
+            '关闭数据连接
+            myConnection.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -257,6 +260,7 @@ Public Class SQLDBHelper
             ' instead of returning 0.
             nreID = Convert.ToInt32(comm.ExecuteScalar())
         Catch ex As SqlException
+            Dispose()
             Throw ex
         End Try
 
