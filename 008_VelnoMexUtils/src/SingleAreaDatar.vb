@@ -33,6 +33,9 @@ Public Class SingleAreaDatar
         ' relative to that block.
         If area.Areas.Count > 1 Then area = area.Areas(1)
         Me.sourceArea = area
+        areaAddress = ""
+        wsName = ""
+        fileFullName = ""
 
         ' A single cell's Value is a scalar, not an array, so it is wrapped at (1,1). Index 0
         ' stays empty, which keeps UBound equal to the row and column count.
@@ -209,7 +212,7 @@ Public Class SingleAreaDatar
         If areaAddress = "" Then areaAddress = sourceArea.Address(False, False, Excel.XlReferenceStyle.xlA1)
         If wsName = "" Then wsName = sourceArea.Worksheet.Name
         Dim cellAddress As String = RangeHelper.GenerateCellAddress(areaAddress, rowIndex, colIndex, False)
-        Return wsName & "" & cellAddress
+        Return wsName & "!" & cellAddress
     End Function
 
     Public Overrides Function GetReportFilePath() As String

@@ -17,7 +17,7 @@ Public Class SingleAreaDatar
     Public data(,) As Object = Nothing
 
     ''' <summary>
-    ''' These three are filled on first lookup and then reused; Read does not clear them.
+    ''' These three are filled on first lookup and then reused until Read clears them.
     ''' </summary>
     Private rectRangeAddr As String = ""
     Private wsName As String = ""
@@ -45,6 +45,9 @@ Public Class SingleAreaDatar
         ' Only the first area of a multi-area selection is kept; the other areas are ignored.
         If area.Areas.Count > 1 Then area = area.Areas(1)
         selectionRange = area
+        rectRangeAddr = ""
+        wsName = ""
+        fileFullPath = ""
         If area.Cells.Count = 1 Then
             ' Bounds run from 0 to 1 and only (1, 1) is used. A single cell thus takes the same
             ' 1-based shape Excel returns for larger ranges, and UBound gives 1 row and 1 column.
@@ -78,6 +81,9 @@ Public Class SingleAreaDatar
         If area Is Nothing Then Return False
         If area.Areas.Count > 1 Then area = area.Areas(1)
         selectionRange = area
+        rectRangeAddr = ""
+        wsName = ""
+        fileFullPath = ""
         If area.Cells.Count = 1 Then
             ReDim data(1, 1)
             If isFormula Then
