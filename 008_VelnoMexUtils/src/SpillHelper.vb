@@ -433,8 +433,8 @@ Public Class SpillHelper
                     Dim vRes As Excel.Range = SplitNoSpillRange(tar)
                     Dim vInverse As List(Of Excel.Range) =
                         RangeMergeHelper.InverseRange(tar, vRes)
+                    vRes = Nothing
                     If vInverse.Count > 0 Then
-                        vRes = Nothing
                         For Each t As Excel.Range In vInverse
                             vRes = If(vRes Is Nothing, t, GLB.xlApp.Union(vRes, t))
                         Next

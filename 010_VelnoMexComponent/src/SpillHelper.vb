@@ -360,8 +360,8 @@ Public Class SpillHelper
                 ' The spill part is the target minus its non-spill part.
                 Dim tst = SplitNoSpillRange(tar)
                 Dim inv = RangeMergeHelper.InverseRange(tar, tst)
+                tst = Nothing
                 If inv.Count > 0 Then
-                    tst = Nothing
                     For Each a In inv
                         If tst Is Nothing Then
                             tst = a
