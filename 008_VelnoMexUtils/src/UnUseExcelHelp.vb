@@ -114,7 +114,8 @@ Public Class UnUseExcelHelper
             ' The block always starts at tar's top-left cell and has exactly rows x cols cells,
             ' whatever size tar had.
             tar = tar.Cells(1, 1).Resize(rows, cols)
-            ' Visible cells take the value from data at their own position in the block.
+            ' Visible cells take the value from data at their position from the corner of the
+            ' visible cells, the layout ReadRange gives such a block.
             If RangeHelper.HasHiddenCells(tar) Then
                 Dim rngVisible As Range
                 rngVisible = tar.SpecialCells(XlCellType.xlCellTypeVisible)
@@ -151,7 +152,8 @@ Public Class UnUseExcelHelper
                 If xrng.Row + xrng.Rows.Count - 1 > xrow2 Then xrow2 = xrng.Row + xrng.Rows.Count - 1
                 If xrng.Column + xrng.Columns.Count - 1 > xcol2 Then xcol2 = xrng.Column + xrng.Columns.Count - 1
             Next
-            ret = xlApp.Range(xlApp.Cells(xrow1, xcol1), xlApp.Cells(xrow2, xcol2))
+            Dim ws As Worksheet = rng.Worksheet
+            ret = ws.Range(ws.Cells(xrow1, xcol1), ws.Cells(xrow2, xcol2))
             Dim chk(,) As Boolean
             ' chk is sized from data, so data must cover the whole bounding box of rng's areas,
             ' with rows and columns counted from its top-left corner.
@@ -317,7 +319,7 @@ Public Class UnUseExcelDatar
             End If
             ' Only the first dimension grows, so copying the old storage flat back to its start
             ' keeps every earlier row in place.
-            ReDim data(i * rows + rows, cols)
+            data = DirectCast(Array.CreateInstance(GetType(Object), New Integer() {CInt(i * rows + rows), CInt(cols)}, New Integer() {1, 1}), Object(,))
             If ddata IsNot Nothing Then
                 Array.Copy(ddata, data, ddata.Length)
             End If
@@ -325,11 +327,11 @@ Public Class UnUseExcelDatar
             ' cols+1 for the array built by ReDim above.
             Dim seg As Integer = If(tdata.Length = rows * cols, cols, cols + 1)
             For r As Long = 1 To rows
-                ' Source and target are read as flat row-major storage. data is 0-based, so one
-                ' stored row holds cols+1 items. For example, rows=2, cols=3, i=1, r=1 gives start
-                ' (1*2+1)*4+1 = 13, which is row 3, column 1. Each sheet's block sits under the
+                ' Source and target are read as flat row-major storage. data is 1-based, so one
+                ' stored row holds cols items. For example, rows=2, cols=3, i=1, r=1 gives start
+                ' (1*2+1-1)*3+1 = 7, which is row 3, column 1. Each sheet's block sits under the
                 ' previous one.
-                Array.Copy(tdata, (r - 1) * seg + 1, data, (i * rows + r) * (cols + 1) + 1, cols)
+                Array.Copy(tdata, If(seg = cols, (r - 1) * seg + 1, r * seg + 1), data, (i * rows + r - 1) * cols + 1, cols)
             Next
         Next
         ' rows becomes the stacked total, so WriteRange writes all sheets' blocks one below

@@ -138,7 +138,8 @@ Public Class UnUseExcelHelper
                 If mrng.Column + mrng.Columns.Count - 1 > c2 Then c2 = (mrng.Column + mrng.Columns.Count)
             Next
             '-------------------------------------------------------
-            rngAll = wgt.Range(wgt.Cells(r1, c1), wgt.Cells(r2, c2))
+            Dim mws As Excel.Worksheet = rng.Worksheet
+            rngAll = mws.Range(mws.Cells(r1, c1), mws.Cells(r2, c2))
             Dim hiddenCells(,) As Boolean
             ' hiddenCells follows data's bounds. data must therefore reach every area position in
             ' the bounding box, or the marking loop goes out of range.
