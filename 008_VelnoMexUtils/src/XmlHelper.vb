@@ -47,7 +47,7 @@ Namespace VelnoMex.Utils
                     getDocElement = True
                     ' With no targeXml, the first list item itself becomes the target. That
                     ' document is modified in place and skipped in the loop below.
-                    nodeDoc = xmlFiles.FirstOrDefault
+                    nodeDoc = If(xmlFiles.FirstOrDefault, nodeDoc)
                 Else
                     nodeDoc.LoadXml(targeXml)
                 End If
@@ -85,6 +85,7 @@ Merged:
             ' stay. An exception inside a recursive call does not stop the caller's loop.
             Try
                 For Each node As XmlNode In nodeList
+                    If node.NodeType = XmlNodeType.XmlDeclaration Then Continue For
                     Dim xpath As String = String.Format(WordXml.Nodes.XpathByNodeName, node.Name)
 
                     Dim attrs As XmlAttributeCollection = node.Attributes
