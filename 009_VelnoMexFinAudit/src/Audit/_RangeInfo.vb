@@ -24,7 +24,7 @@ Public Class RangeInfos
         m_dic.Clear()
         Dim rngInfo As _RangeInfo
         Dim arrValue(,) As Object = Nothing
-        Dim arrFormula(,) As String = Nothing
+        Dim arrFormula(,) As Object = Nothing
 
         ' Value and Formula of a single cell are scalars, not arrays, so the one cell is put into
         ' a 1-based array and the loop below handles both cases alike.
@@ -188,10 +188,10 @@ Public Class StringComparer_Smart
                 yFullNum = GetFullNumNext(y, i)
                 '用数字大小相互比较
                 If IsNumeric(xFullNum) And IsNumeric(yFullNum) Then
-                    If Convert.ToInt32(xFullNum) > Convert.ToInt32(yFullNum) Then
+                    If CDbl(xFullNum) > CDbl(yFullNum) Then
                         res = 1
                         Exit For
-                    ElseIf Convert.ToInt32(xFullNum) < Convert.ToInt32(yFullNum) Then
+                    ElseIf CDbl(xFullNum) < CDbl(yFullNum) Then
                         res = -1
                         Exit For
                     Else
@@ -338,10 +338,10 @@ Public Class StringComparer_Num
                 yFullNum = GetFullNum(y, i)
                 '用数字大小相互比较
 
-                If Convert.ToInt32(xFullNum) > Convert.ToInt32(yFullNum) Then
+                If Convert.ToDecimal(xFullNum) > Convert.ToDecimal(yFullNum) Then
                     res = 1
                     Exit For
-                ElseIf Convert.ToInt32(xFullNum) < Convert.ToInt32(yFullNum) Then
+                ElseIf Convert.ToDecimal(xFullNum) < Convert.ToDecimal(yFullNum) Then
                     res = -1
                     Exit For
                 Else
