@@ -43,7 +43,12 @@ Public Class AuditReport
         Backup.Backup_RngValue(x_RngResult)
         ' For A1:A4 this writes =Sum(A1:A3)-A4 into A5; zero means the last cell equals the sum of
         ' the others.
+        Err.Clear()
         x_RngResult.Formula = "=Sum(" & x_RngChild.Address(False, False) & ")-" & x_RngParent.Address(False, False)
+        If Err.Number <> 0 Then
+            CommHelper.MSGTT("无法写入检查公式：" & Err.Description, MsgBoxStyle.Exclamation, "表格助手")
+            Exit Sub
+        End If
         Backup.Backup_DoOK("求和检查")
 
         '选中区域
