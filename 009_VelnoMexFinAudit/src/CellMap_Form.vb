@@ -65,6 +65,7 @@ Public Class CellMap_Form
             Exit Sub
         Else
             ' Only the top-left cell of the pick is used.
+            On Error GoTo WriteError
             SRange = SRange.Cells(1, 1)
             Dim c As Excel.Range
 
@@ -101,6 +102,9 @@ Public Class CellMap_Form
                 sCount += 1
             Next
         End If
+        Exit Sub
 
+WriteError:
+        MsgBox("写入单元格失败:" & Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 End Class
