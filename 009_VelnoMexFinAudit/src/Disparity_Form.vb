@@ -81,7 +81,7 @@ Public Class Disparity_Form
 
                     ' A cell is reported only when rounding to num places changes it, e.g. with
                     ' num = 2, 1.234 is listed and 1.23 is not.
-                    If Not num_d = Math.Round(num_d, num) Then
+                    If num <= 15 AndAlso Not num_d = Math.Round(num_d, num) Then
                         Dim addrs As String = cll.Address.ToString.Replace("$", "")
                         lg_rng.Offset(p, 0).Formula = "=HYPERLINK(""" & sstr & "!" & addrs & """,""" & addrs & """)"
                         lg_rng.Offset(p, 1).Value = sss
