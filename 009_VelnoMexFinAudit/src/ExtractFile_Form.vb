@@ -90,7 +90,9 @@ Public Class ExtractFile_Form
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         On Error Resume Next
-        For Each item In ListBox1.SelectedItems
+        Dim selectedItems(ListBox1.SelectedItems.Count - 1) As Object
+        ListBox1.SelectedItems.CopyTo(selectedItems, 0)
+        For Each item In selectedItems
             ListBox1.Items.Remove(item.ToString)
         Next
         RefreshPage1()
@@ -628,7 +630,8 @@ Public Class ExtractFile_Form
     End Sub
 
     ''' <summary>
-    ''' Dropped paths are added without a duplicate or type check. GetFileList filters them later.
+    ''' Dropped paths already in the list are skipped; others are added without a type check.
+    ''' GetFileList filters them later.
     ''' </summary>
     Private Sub ListBox_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs)
         On Error Resume Next
@@ -637,6 +640,7 @@ Public Class ExtractFile_Form
         If e.Data.GetDataPresent(DataFormats.FileDrop, False) Then
             fpList = CType(e.Data.GetData(DataFormats.FileDrop), String())
             For Each fp In fpList
+                If lb.Items.Contains(fp) Then Continue For
                 lb.Items.Add(fp)
             Next
             RefreshPage1()
