@@ -84,7 +84,7 @@ Public Class ExtractSheet_Form
     End Sub
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         On Error Resume Next
-        Dim sItem As System.Collections.IEnumerator = Me.ListBox1.SelectedItems.GetEnumerator
+        Dim sItem As System.Collections.IEnumerator = New System.Collections.ArrayList(Me.ListBox1.SelectedItems).GetEnumerator
         Dim itmobj As Object
         While sItem.MoveNext()
             itmobj = sItem.Current()
@@ -663,9 +663,9 @@ Public Class ExtractSheet_Form
         If e.Data.GetDataPresent(DataFormats.FileDrop, False) Then
             Dim fileNames() As String = e.Data.GetData(DataFormats.FileDrop)
             For Each fileName As String In fileNames
-                ' Dropped paths are added as they are, with no duplicate or type check.
-                ' GetFileList later drops non-Excel and missing paths. A duplicate path is not
-                ' dropped, so that file is extracted twice.
+                ' Dropped paths already in the list are skipped; others are added with no type check.
+                ' GetFileList later drops non-Excel and missing paths.
+                If obj.Items.Contains(fileName) Then Continue For
                 obj.Items.Add(fileName)
             Next
             RefreshPage1()

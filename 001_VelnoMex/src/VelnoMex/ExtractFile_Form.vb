@@ -30,8 +30,8 @@ Public Class ExtractFile_Form
         '初始化选择范围控件
         Textbox_rng1.Init(AddInState._excelApp.ActiveCell)
 
-        ' Dropped paths are added as they are, with no duplicate or extension check;
-        ' getSelectFileList filters them later.
+        ' Dropped paths already in the list are skipped; others are added with no extension
+        ' check, and getSelectFileList filters them later.
         EnableDragFile(Me.ListBox1)
         Me.ListBox2.ContextMenuStrip = Me.ContextMenuStrip1
 
@@ -122,7 +122,7 @@ Public Class ExtractFile_Form
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         On Error Resume Next '如果出现错误，代码不会中断，而是转到下一行运行。继续执行以下对象
         Dim obj As Object
-        For Each obj In Me.ListBox1.SelectedItems
+        For Each obj In New System.Collections.ArrayList(Me.ListBox1.SelectedItems)
             Me.ListBox1.Items.Remove(obj.ToString)
         Next
         EnableNext()
@@ -694,6 +694,7 @@ Public Class ExtractFile_Form
             Dim meo() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
             Dim ss As String
             For Each ss In meo
+                If lbox.Items.Contains(ss) Then Continue For
                 lbox.Items.Add(ss)
             Next
             EnableNext()

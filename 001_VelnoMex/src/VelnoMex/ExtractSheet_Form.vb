@@ -64,8 +64,8 @@ Public Class ExtractSheet_Form
         For Each s As String In pStr
             idx += 1
 
-            ' Duplicates are skipped here. Dropped files are added without this check or an
-            ' extension check; GetFileList filters the list later.
+            ' Duplicates are skipped here and for dropped files. Neither checks the extension;
+            ' GetFileList filters the list later.
             If ListBox1.Items.Contains(s) Then
             Else
                 Me.ListBox1.Items.Add(s)
@@ -88,7 +88,7 @@ Public Class ExtractSheet_Form
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
         On Error Resume Next
         Dim bStr As Object
-        For Each bStr In Me.ListBox1.SelectedItems
+        For Each bStr In New System.Collections.ArrayList(Me.ListBox1.SelectedItems)
             Me.ListBox1.Items.Remove(bStr.ToString)
         Next
         UpdatePage1Next()
@@ -109,8 +109,7 @@ Public Class ExtractSheet_Form
     End Function
 
     ''' <summary>
-    ''' Keeps list order and drops entries that aren't Excel files or no longer exist. A path
-    ''' dropped twice stays in twice.
+    ''' Keeps list order and drops entries that aren't Excel files or no longer exist.
     ''' </summary>
     Private Function GetFileList() As List(Of String)
         On Error Resume Next
@@ -764,6 +763,7 @@ Public Class ExtractSheet_Form
             pStrs = e.Data.GetData(DataFormats.FileDrop)
             Dim pstr As String
             For Each pstr In pStrs
+                If lbx.Items.Contains(pstr) Then Continue For
                 lbx.Items.Add(pstr)
             Next
             Call UpdatePage1Next()
