@@ -40,10 +40,14 @@ Public Class Fin_ClrZero_Form
             End If
         End If
 
-        ' Back up the range before writing so the undo entry registered on the next line can
+        ' Back up the range before writing so the undo entry registered below can
         ' restore every cell Get_Rlt overwrites.
         Backup.Backup_Rng(rng)
+        Err.Clear()
         Get_Rlt(rng, isBefore, isAfter, isClrCount)
+        If Err.Number <> 0 Then
+            CommHelper.MSGTT("处理失败：" & Err.Description, MsgBoxStyle.Exclamation, "表格工具") : Exit Sub
+        End If
         Backup.Backup_DoOK("撤销前、后导0")
     End Sub
     Private Sub Get_Rlt(ByVal inRange As Excel.Range, ByVal isBefore As Boolean, ByVal isAfter As Boolean, ByVal isClrCount As Boolean)
