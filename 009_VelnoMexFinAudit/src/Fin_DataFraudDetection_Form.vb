@@ -56,9 +56,9 @@ Public Class Fin_DataFraudDetection_Form
                         ' Zero has no leading digit, so it is left out of the total.
                         If d = 0 Then Continue For
                         ' Taking the absolute value drops the sign, and the first non-zero
-                        ' character of the G17 text is the leading digit even for fractions or
+                        ' character of the round-trip text is the leading digit even for fractions or
                         ' exponent form, e.g. 0.0042 gives 4 and 1.5E-07 gives 1.
-                        s = Math.Abs(d).ToString("G17")
+                        s = Math.Abs(d).ToString("R")
                         For Each ch As Char In s
                             If Char.IsDigit(ch) AndAlso ch <> "0"c Then
                                 Dim digit As Integer = Integer.Parse(ch.ToString())
@@ -90,17 +90,20 @@ Public Class Fin_DataFraudDetection_Form
             Dim dataTargetRng As Excel.Range = outRng.Offset(1, 0)
             ' 输出每个首位数字的情况：
             If useFormula Then
-                ' The external address keeps the formula valid when the result sits on another
-                ' sheet.
-                Dim mdrAddr As String = TgtRng.Address(True, True, Excel.XlReferenceStyle.xlA1, True, Type.Missing)
+                ' Each area's external address keeps the formula valid when the result sits on
+                ' another sheet.
                 For fmt_i = 1 To 9
                     Dim fmt_r = fmt_i - 1
                     dataTargetRng.Offset(fmt_r, 0).Value(Type.Missing) = fmt_i
                     ' The leading digit is INT(ABS(x)/10^INT(LOG10(ABS(x)))), e.g. 4321 gives
-                    ' 4321/1000 = 4.321, so 4; IFERROR turns text and blanks into 0 instead of an
-                    ' error for the whole sum.
-                    Dim countFormula As String = String.Format("=SUMPRODUCT(IFERROR((ISNUMBER({0}))*({1}<>0)*(INT(ABS({2})/10^INT(LOG10(ABS({3}))))={4}),0))", mdrAddr, mdrAddr, mdrAddr, mdrAddr, fmt_i)
-                    dataTargetRng.Offset(fmt_r, 1).FormulaArray = countFormula
+                    ' 4321/1000 = 4.321, so 4; cells whose test ends in an error, such as text and
+                    ' blanks, count as 0 instead of an error for the whole sum.
+                    Dim countFormula As String = "="
+                    For Each area As Excel.Range In TgtRng.Areas
+                        Dim areaAddr As String = area.Address(True, True, Excel.XlReferenceStyle.xlA1, True, Type.Missing)
+                        countFormula &= String.Format("+SUMPRODUCT(--ISNUMBER(1/(ISNUMBER({0})*(INT(ABS({0})/10^INT(LOG10(ABS({0}))))={1}))))", areaAddr, fmt_i)
+                    Next
+                    dataTargetRng.Offset(fmt_r, 1).Formula = countFormula
                     Dim countCellAddr As String = dataTargetRng.Offset(fmt_r, 1).Address(True, True, Excel.XlReferenceStyle.xlA1)
                     ' Shares divide by the sum of the nine counts, so a range with no numbers
                     ' gives #DIV/0! here, while the value branch writes 0.
