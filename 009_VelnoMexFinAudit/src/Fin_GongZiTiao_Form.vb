@@ -73,7 +73,10 @@ Public Class Fin_GongZiTiao_Form
             ws2 = WorkSheetHelper.GetCopyLastSheet(ws)
             ws2.Cells.Clear()
         End If
+        Err.Clear()
         ws2.Name = ws.Name & "工资条"
+        Dim NameFailed As Boolean = (Err.Number <> 0)
+        Err.Clear()
 
         Dim rowCnt As Integer = 1 '新写入表的行数
         Dim SrowCnt As Integer = 0
@@ -199,7 +202,7 @@ Public Class Fin_GongZiTiao_Form
         Call Waiter.CloseForm()
         Call Me.Focus()
         Dim sec1 As Double = Math.Round((DateTime.Now - timeBegin).TotalSeconds, 2)
-        Call CommHelper.MSGTT("完成！共耗时" & sec1 & "秒", vbOKOnly, "办公助手")
+        Call CommHelper.MSGTT("完成！共耗时" & sec1 & "秒" & If(NameFailed, vbCrLf & "无法将新工作表命名为" & ws.Name & "工资条，结果位于工作表：" & ws2.Name, ""), vbOKOnly, "办公助手")
 
         Return
     End Sub
