@@ -45,11 +45,17 @@ Public Class Fin_PersonYearTax_Form
         ' E.g. 60000/12=5000 gives 10% and 210, so 60000×10%−210=5790. Both result arrays must
         ' match the bounds in length and order.
         Dim db_str As String = "=H20*LOOKUP(H20/12,{0,3000.01,12000.01,25000.01,35000.01,55000.01,80000.01},{0.03,0.1,0.2,0.25,0.3,0.35,0.45})-LOOKUP(H20/12,{0,3000.01,12000.01,25000.01,35000.01,55000.01,80000.01},{0,210,1410,2660,4410,7160,15160})"
-        ' Relative address, so filling down moves the bonus cell with each row.
-        db_str = db_str.Replace("H20", tar1.Address(False, False, Excel.XlReferenceStyle.xlA1))
+        ' Relative address, so filling down moves the bonus cell with each row. A bonus cell on
+        ' another sheet keeps its book and sheet name, so the formula does not read the result sheet.
+        db_str = db_str.Replace("H20", tar1.Address(False, False, Excel.XlReferenceStyle.xlA1, Not (tar1.Worksheet.Name = tarRlt.Worksheet.Name AndAlso tar1.Worksheet.Parent.Name = tarRlt.Worksheet.Parent.Name)))
         ' Saves the old value before the formula overwrites it.
         Backup.Backup_RngValue(tarRlt)
-        tarRlt.Formula = db_str
+        Try
+            tarRlt.Formula = db_str
+        Catch ex As Exception
+            MSGTT(ex.Message, MsgBoxStyle.Information, "表格工具箱")
+            Exit Sub
+        End Try
         Backup.Backup_DoOK("年终奖个人所得税")
         MSGTT("已录入公式，请下拉应用到其他单元格。", MsgBoxStyle.OkOnly, "表格工具箱")
     End Sub

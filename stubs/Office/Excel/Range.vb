@@ -116,6 +116,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Sub
 
         Private Sub SetFormula(ce As ICell, f As String)
+            ' A reference naming this workbook ([Book1]Sheet1!A1, as Address(External:=True) gives) is one to its own sheet, as in Excel.
+            f = f.Replace("[" & Book.Name & "]", "")
             Book.LinkFiles(f)
             Try
                 ce.SetCellFormula(f)
@@ -495,7 +497,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Property
         Public ReadOnly Property HasFormula As Object Implements XL.Range.HasFormula
             Get
-                Dim n = CellRC().Count(Function(p) Ws.GetCell(p(0), p(1))?.CellType = CellType.Formula)
+                Dim n = CellRC().Count(Function(p) If(Ws.GetCell(p(0), p(1))?.CellType = CellType.Formula, False))
                 If n = 0 Then Return False
                 If n = Count Then Return True
                 Return DBNull.Value
