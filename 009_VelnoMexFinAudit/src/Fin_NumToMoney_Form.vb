@@ -30,7 +30,7 @@ Public Class Fin_NumToMoney_Form
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim rng1 = Me.Textbox_rng1.GetRange()
-        rng1 = xlApp.Intersect(rng1.Worksheet.UsedRange, rng1)
+        If rng1 IsNot Nothing Then rng1 = xlApp.Intersect(rng1.Worksheet.UsedRange, rng1)
         If rng1 Is Nothing Then
             Call CommHelper.MSGTT("请选择有效区域", MsgBoxStyle.Information, "数据助手")
         ElseIf Finance.Fin_NumToRMB(rng1) Then

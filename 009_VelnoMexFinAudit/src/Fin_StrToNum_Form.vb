@@ -22,7 +22,7 @@ Public Class Fin_StrToNum_Form
         Dim rng1 = Me.Textbox_rng1.GetRange()
         ' Clipping to UsedRange keeps whole-column picks from scanning empty cells; Intersect
         ' returns Nothing when the pick lies outside the used area.
-        rng1 = xlApp.Intersect(rng1.Worksheet.UsedRange, rng1)
+        If rng1 IsNot Nothing Then rng1 = xlApp.Intersect(rng1.Worksheet.UsedRange, rng1)
         If rng1 Is Nothing Then
             Call CommHelper.MSGTT("请选择有效区域", MsgBoxStyle.Information, "数据助手")
         Else
