@@ -223,7 +223,7 @@ ErrHandler:
             If strKynext = strKy And t_r <= maxR Then
             Else
                 ' Once set, Ttype stays 2 for every later subtotal in this run.
-                If t_r >= maxR Then Ttype = 2
+                If t_r > maxR Then Ttype = 2
                 'add total row
                 strKynext = strKy
                 AddTotalRow(ws, t_r, s_r, fld, 1, Ttype)
