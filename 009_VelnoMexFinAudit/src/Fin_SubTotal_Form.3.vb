@@ -25,9 +25,9 @@ Partial Public Class Fin_SubTotal_Form
             Dim rch = TryCast(vitem.Cells(4), DataGridViewComboBoxCell)
             ' Codes: 7 carries the value over and appends the label, 1 only carries the value
             ' over, 0 only writes the label. A column holds one code, so if it is also ticked for
-            ' an aggregate, Add throws on the repeated key.
+            ' an aggregate, the aggregate is not added.
             If rch2.Value = True And rch3.Value = True Then : dicsum.Add(colidx, 7) : ElseIf rch2.Value = True Then : dicsum.Add(colidx, 1) : ElseIf rch3.Value = True Then : dicsum.Add(colidx, 0) : End If
-            If rch1.Value = True Then
+            If rch1.Value = True AndAlso Not dicsum.ContainsKey(colidx) Then
                 Select Case rch.Value
                     Case "求和"
                         dicsum.Add(colidx, 2)
@@ -69,10 +69,12 @@ Partial Public Class Fin_SubTotal_Form
         ' The grand total covers minR to i-1, including the page subtotal rows. SUBTOTAL skips
         ' other SUBTOTAL results, so nothing is counted twice.
         If ckTotal.Checked Then : AddTotalRow(ws, i, minR, dicsum, 2, 2) : End If
-        rg = ws.Range(ws.PageSetup.PrintArea)
-        Dim c As Excel.Range = ws.Range(ws.Cells(minR, rg.Column), ws.Cells(i, rg.Column + rg.Columns.Count - 1))
-        Dim colu As Excel.Range = GLB.xlApp.Union(rg, c)
-        If colu.Address <> rg.Address Then : ws.PageSetup.PrintArea = colu.Address : End If
+        If ws.PageSetup.PrintArea <> "" Then
+            rg = ws.Range(ws.PageSetup.PrintArea)
+            Dim c As Excel.Range = ws.Range(ws.Cells(minR, rg.Column), ws.Cells(i, rg.Column + rg.Columns.Count - 1))
+            Dim colu As Excel.Range = GLB.xlApp.Union(rg, c)
+            If colu.Address <> rg.Address Then : ws.PageSetup.PrintArea = colu.Address : End If
+        End If
 
         Backup.Backup_DoOK("分页小计")
         GLB.xlApp.ActiveWindow.View = v
@@ -116,7 +118,7 @@ Partial Public Class Fin_SubTotal_Form
                 Case 6
                     ws.Cells(i, u).Formula = "=SUBTOTAL(1," & adr & ")"
                 Case 7
-                    If dType = 1 Then : ws.Cells(i, u).value = ws.Cells(i - 1, u).value + txtSub : Else : ws.Cells(i, u).value = txtSub : End If
+                    If dType = 1 Then : ws.Cells(i, u).value = ws.Cells(i - 1, u).value & txtSub : Else : ws.Cells(i, u).value = txtSub : End If
                 Case Else
             End Select
         Next
