@@ -52,6 +52,8 @@ Partial Public Class Fin_SubTotal_Form
             End If
         Next
 
+        On Error GoTo ErrHandler
+
         ' The backup is taken before the workbook is changed; all edits below go to a copy, so the
         ' source sheet keeps its rows.
         Backup.Backup_File(ws.Parent)
@@ -179,6 +181,12 @@ Partial Public Class Fin_SubTotal_Form
         Me.Focus()
         Backup.Backup_DoOK("分类小计")
         CommHelper.MSGTT("操作完成", MsgBoxStyle.OkOnly, "表格助手")
+        Exit Sub
+ErrHandler:
+        GLB.xlApp.ScreenUpdating = True
+        Waiter.CloseForm()
+        Me.Focus()
+        CommHelper.MSGTT(Err.Description, MsgBoxStyle.OkOnly, "表格助手")
     End Sub
 
     Private Sub insertTotal(newws As Worksheet, ByRef i As Integer, ByRef maxR As Integer, pageR As Integer, ByRef addrGroup As String, dicsum As Dictionary(Of Integer, Integer),
