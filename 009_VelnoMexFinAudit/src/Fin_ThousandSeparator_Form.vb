@@ -134,6 +134,7 @@ Public Class Fin_ThousandSeparator_Form
                     Dim sDecimal As String = sNum.Substring(iDecimalIndex)
                     If inDecimal Then
                         If num = 0 Then
+                            If Math.Round(Convert.ToDouble("0" & sDecimal), MidpointRounding.AwayFromZero) >= 1 Then sInteger = (Convert.ToInt64(sInteger) + 1).ToString()
                             sDecimal = String.Empty
                         ElseIf sDecimal.Length >= 0 Then
                             If sDecimal.Length = 0 Then
@@ -157,16 +158,18 @@ Public Class Fin_ThousandSeparator_Form
                         End If
                     End If
                     '整数部分，从右往左添加“，”
-                    For iBegin = 1 To sInteger.Length - 1
+                    Dim iBegin As Integer = 1
+                    Do While iBegin <= sInteger.Length - 1
                         ' A comma goes where the digits to its right number a multiple of
                         ' three, and iBegin then steps past the new comma. "1234567" becomes
                         ' "1,234,567".
-                        If sInteger.Substring(iBegin).Length < 3 Then Exit For
+                        If sInteger.Substring(iBegin).Length < 3 Then Exit Do
                         If sInteger.Substring(iBegin).Length Mod 3 = 0 Then
                             sInteger = sInteger.Insert(iBegin, ",")
                             iBegin += 1
                         End If
-                    Next
+                        iBegin += 1
+                    Loop
                     retStr &= sInteger & sDecimal
                 Else
                     ' Commas were already stripped above, so this mode keeps the decimals
