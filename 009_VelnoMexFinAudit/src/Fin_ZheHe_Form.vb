@@ -17,9 +17,9 @@ Public Class Fin_ZheHe_Form
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Errors are ignored statement by statement, so a failed cell write does not stop the
-        ' loop, and Backup_DoOK still runs.
-        On Error Resume Next
+        ' Any error stops the run and is reported to the user; cells already changed can still be
+        ' undone.
+        On Error GoTo ErrHandler
         Dim isEdit As Boolean = Me.ckValue.Checked
         Dim unit As String = ""
         If Me.CheckBoxUnit.Checked Then
@@ -81,6 +81,10 @@ Public Class Fin_ZheHe_Form
 
 
         End If
+        Exit Sub
+ErrHandler:
+        Utils.CommHelper.MSGTT(Err.Description, MsgBoxStyle.Critical, "数据助手")
+        Component.Backup.Backup_DoOK("金额折合")
     End Sub
 
 
