@@ -45,7 +45,12 @@ Public Class FinanceRound_Form
                 If IsNumeric(c) Then
                     ' Decimal rounding defaults to half-to-even and avoids binary midpoint error,
                     ' so 2.345 becomes 2.34.
-                    D = Math.Round(Convert.ToDecimal(c), digCount)
+                    If digCount >= 0 Then
+                        D = Math.Round(Convert.ToDecimal(c), digCount)
+                    Else
+                        Dim scale As Decimal = Convert.ToDecimal(10 ^ (-digCount))
+                        D = Math.Round(Convert.ToDecimal(c) / scale) * scale
+                    End If
                     vArr(i, j) = D
                 End If
 NextCell:
