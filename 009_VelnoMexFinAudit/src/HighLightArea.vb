@@ -33,6 +33,7 @@ Public Class HighLightArea
         If idEnableKc Then
             HotKeyManagr.RemoveHotKeyByName(FunName)
             HotKeyManagr.AddHotKey(hlKc, FunName, "", AddressOf HotKeyMsgHandler, False)
+            RemoveHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
             AddHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
         Else
             HotKeyManagr.RemoveHotKeyByName(FunName)
