@@ -36,6 +36,9 @@ Public Class AuditSetting_Form
 
 
     End Sub
+    Private Sub Setting_Form_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        RemoveHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
+    End Sub
 
     Private Sub HotKeyEdited(name As String, tag As String, kc As KeyCombine)
         If name <> PasteNumFmt.FunName Then Return

@@ -14,6 +14,9 @@ Public Class HighLightArea_Form
         Me.Text1.BackColor = CommHelper.Long2Color(HighLightArea.hlColor)
         AddHandler Component.HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
     End Sub
+    Private Sub HL_Form_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        RemoveHandler Component.HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
+    End Sub
     Private Sub HotKeyEdited(name As String, tag As String, kc As Component.KeyCombine)
         If name <> HighLightArea.FunName Then Exit Sub
         If kc Is Nothing Then Exit Sub
