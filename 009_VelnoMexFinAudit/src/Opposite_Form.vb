@@ -64,12 +64,16 @@ Public Class Opposite_Form
                 Exit Sub
             End If
 
+            On Error GoTo ProcErr
             If ckExactSameCol.Checked = False Then
                 RegularMode(bnRng, yiNameRng, dirRng, moneyRng, OppRng, beginRow, rows)
             Else
                 ExactMode(bnRng, yiNameRng, dirRng, moneyRng, OppRng, beginRow, rows)
             End If
         End If
+        Exit Sub
+ProcErr:
+        CommHelper.MSGTT("处理出错：" & Err.Description, MsgBoxStyle.OkOnly, "审计助手")
     End Sub
 
     ''' <summary>
@@ -92,6 +96,7 @@ Public Class Opposite_Form
 
         Dim app As New AppFast(False)
         app.Enter()
+        Try
         Dim tpz As New AuPz
         tpz.pz = ""
         Dim recCol As Integer = oppRng.Column
@@ -170,7 +175,9 @@ Public Class Opposite_Form
             tpz.Clear()
         End If
 
-        app.Quit()
+        Finally
+            app.Quit()
+        End Try
         procbar.Value = 100
         lbl_stat.Text = "完成"
     End Sub
@@ -206,6 +213,7 @@ Public Class Opposite_Form
 
         Dim app As New AppFast(False)
         app.Enter()
+        Try
 
         Dim recCol As Integer = oppRng.Column
         Dim mCol As Integer = moneyRng.Column
@@ -293,7 +301,9 @@ Public Class Opposite_Form
         End If
         newWs.Activate()
 
-        app.Quit()
+        Finally
+            app.Quit()
+        End Try
         procbar.Value = 100
         lbl_stat.Text = "完成"
     End Sub
@@ -387,12 +397,16 @@ Public Class Opposite_Form
 
             ' Unlike the same-column mode, rows are kept even when the debit or credit cell is
             ' empty. Only the voucher number and account name are required.
+            On Error GoTo ProcErr
             If ckExactTwoCol.Checked = False Then
                 RegularMode_TwoCol(bnRng, yiNameRng, jieRng, daiRng, OppRng, beginRow, rows)
             Else
                 ExactMode_TwoCol(bnRng, yiNameRng, jieRng, daiRng, OppRng, beginRow, rows)
             End If
         End If
+        Exit Sub
+ProcErr:
+        CommHelper.MSGTT("处理出错：" & Err.Description, MsgBoxStyle.OkOnly, "审计助手")
     End Sub
 
     ''' <summary>
@@ -415,6 +429,7 @@ Public Class Opposite_Form
 
         Dim app As New AppFast(False)
         app.Enter()
+        Try
 
         Dim tpz As New AuPzTwoCol
         tpz.pz = ""
@@ -476,7 +491,9 @@ Public Class Opposite_Form
             tpz.Clear()
         End If
 
-        app.Quit()
+        Finally
+            app.Quit()
+        End Try
         procbar.Value = 100
         lbl_stat.Text = "完成"
     End Sub
@@ -509,6 +526,7 @@ Public Class Opposite_Form
 
         Dim app As New AppFast(False)
         app.Enter()
+        Try
 
         Dim recCol As Integer = oppRng.Column
         Dim jieCol As Integer = jieRng.Column
@@ -581,7 +599,9 @@ Public Class Opposite_Form
         End If
         newWs.Activate()
 
-        app.Quit()
+        Finally
+            app.Quit()
+        End Try
         procbar.Value = 100
         lbl_stat.Text = "完成"
     End Sub
