@@ -31,6 +31,7 @@ Public Class PasteNumFmt
             ' again after pasteKc changes.
             HotKeyManagr.RemoveHotKeyByName(FunName)
             HotKeyManagr.AddHotKey(pasteKc, FunName, "", AddressOf HotKeyMsgHandler, False)
+            RemoveHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
             AddHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
         Else
             HotKeyManagr.RemoveHotKeyByName(FunName)
