@@ -88,6 +88,10 @@ Public Class WsComp_Form
                 Audit_ws.Name = "比较结果报告"
             End With
         End If
+        If Audit_ws Is Nothing Then
+            CommHelper.MSGTT("无法创建报告表:比较结果报告", MsgBoxStyle.OkOnly, "Contoso")
+            Exit Sub
+        End If
         Audit_ws.Activate()
         ' A blank sheet's UsedRange is A1, so a single cell counts as empty. Anything larger is
         ' cleared only after the user agrees.
