@@ -72,7 +72,7 @@ Public Class AutoCloseMessageBox
         contentTable.Controls.Add(iconBox, 0, 0)
         contentTable.Controls.Add(messageLabel, 1, 0)
         ' 设置按钮面板
-        buttonPanel.FlowDirection = FlowDirection.BottomUp
+        buttonPanel.FlowDirection = FlowDirection.LeftToRight
         buttonPanel.Dock = DockStyle.Bottom
         buttonPanel.Height = 40
         buttonPanel.WrapContents = False
@@ -92,6 +92,12 @@ Public Class AutoCloseMessageBox
         ' 设置自动关闭定时器
         closeTimer.Interval = autoCloseDelay
         closeTimer.Enabled = True
+        AddHandler Me.Disposed, Sub(s, ev) closeTimer.Dispose()
+    End Sub
+
+    Protected Overrides Sub OnFormClosed(e As FormClosedEventArgs)
+        closeTimer.Stop()
+        MyBase.OnFormClosed(e)
     End Sub
 
     Private Sub InitializeIcon()
@@ -124,7 +130,7 @@ Public Class AutoCloseMessageBox
 
     Private Sub AdjustFormSize()
         ' 计算消息标签所需的最小宽度和高度
-        Dim size As Size = TextRenderer.MeasureText(messageLabel.Text, messageLabel.Font, messageLabel.MaximumSize)
+        Dim size As Size = TextRenderer.MeasureText(messageLabel.Text, messageLabel.Font, New Size(messageLabel.MaximumSize.Width, Integer.MaxValue), TextFormatFlags.WordBreak)
 
         ' 计算窗体的大小
         Dim formWidth As Integer = If(iconBox.Visible, 350, 300)
