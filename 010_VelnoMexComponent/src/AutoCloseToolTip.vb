@@ -25,6 +25,7 @@ Public Class AutoCloseToolTip
     ''' button label starts from this value.
     ''' </summary>
     Private countdownValue As Integer
+    Private isClosing As Boolean
 
     ''' <summary>
     ''' autoCloseDelay is in milliseconds and becomes a timer interval, so it must be at least 1.
@@ -126,7 +127,7 @@ Public Class AutoCloseToolTip
     ''' </summary>
     Private Sub AdjustFormSize(hasIcon As Boolean)
         ' 计算消息标签所需的最小宽度和高度
-        Dim size As Size = TextRenderer.MeasureText(messageLabel.Text, messageLabel.Font, messageLabel.MaximumSize)
+        Dim size As Size = TextRenderer.MeasureText(messageLabel.Text, messageLabel.Font, messageLabel.MaximumSize, TextFormatFlags.WordBreak)
         size.Width = VelnoMex.Native.DPI.DPIHelper.ScaleX * size.Width
 
         ' 计算窗体的大小
@@ -171,6 +172,8 @@ Public Class AutoCloseToolTip
 
     Private Sub CloseButton_Click(sender As Object, e As EventArgs)
         ' 关闭窗体
+        closeTimer.Stop()
+        countdownTimer.Stop()
         CloseWithFade()
     End Sub
 
@@ -210,8 +213,8 @@ Public Class AutoCloseToolTip
         Dim fadeInTimer As New Timer()
         fadeInTimer.Interval = 15
         AddHandler fadeInTimer.Tick, Sub()
-                                         Me.Opacity += 0.05
-                                         If Me.Opacity >= 1 Then
+                                         If Not isClosing Then Me.Opacity += 0.05
+                                         If isClosing OrElse Me.Opacity >= 1 Then
                                              fadeInTimer.Stop()
                                              fadeInTimer.Dispose()
                                          End If
@@ -221,6 +224,7 @@ Public Class AutoCloseToolTip
 
     Private Sub CloseWithFade()
         ' 平滑关闭淡出动画
+        isClosing = True
         Dim fadeOutTimer As New Timer()
         fadeOutTimer.Interval = 15
         AddHandler fadeOutTimer.Tick, Sub()
