@@ -466,6 +466,7 @@ L1:
                 ' Closing without saving drops the current changes before the backup file
                 ' overwrites the workbook on disk.
                 targetWb.Close(False)
+                targetWb = Nothing
                 IO.File.Copy(_BakBakFilePathName, pathFileName, True)
                 targetWb = GLB.xlApp.Workbooks.Open(pathFileName, False)
                 If wb0 IsNot Nothing Then
@@ -473,6 +474,7 @@ L1:
                 End If
             Else
                 targetWb.Close(False)
+                targetWb = Nothing
                 IO.File.Copy(_BakBakFilePathName, pathFileName, True)
                 targetWb = GLB.xlApp.Workbooks.Open(pathFileName, False)
             End If
@@ -718,6 +720,8 @@ L1:
         Exit Sub
 L0:
         On Error Resume Next
+        bkwbs.Close(False)
+        bf.Quit()
         CommHelper.PR("还原备份时发生异常:" & Err.Description)
         Exit Sub
 L1:
