@@ -99,8 +99,9 @@ Public Class CheckComboBox
         If e.Index = Me.SelectedIndex Then
             e.DrawBackground()
         Else
-            Dim myBrush As Drawing.SolidBrush = New Drawing.SolidBrush(GridColor)
-            e.Graphics.FillRectangle(myBrush, e.Bounds)
+            Using myBrush As Drawing.SolidBrush = New Drawing.SolidBrush(GridColor)
+                e.Graphics.FillRectangle(myBrush, e.Bounds)
+            End Using
         End If
 
         If bCheckBoxes Then
@@ -121,12 +122,15 @@ Public Class CheckComboBox
             numberSpace = Me.FontHeight
             p = New System.Drawing.Pen(Color.Black, 1)
             p.DashStyle = Drawing2D.DashStyle.Dot
+            p.Dispose()
             CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.Bounds.X, e.Bounds.Y + 1), e.Bounds, "", Me.Font, False, shade)
         End If
 
         ' The 16 pixel offset leaves room for the check box and is applied even when CheckBoxes is
         ' False.
-        e.Graphics.DrawString(Me.Items(e.Index).ToString(), Me.Font, New System.Drawing.SolidBrush(e.ForeColor), e.Bounds.Left + 16, e.Bounds.Top + 1)
+        Using textBrush As New System.Drawing.SolidBrush(e.ForeColor)
+            e.Graphics.DrawString(Me.Items(e.Index).ToString(), Me.Font, textBrush, e.Bounds.Left + 16, e.Bounds.Top + 1)
+        End Using
 
         ' ms stuff
         MyBase.OnDrawItem(e)
