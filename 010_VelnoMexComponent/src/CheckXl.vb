@@ -136,7 +136,7 @@ Public Class CheckXl
             ret = True
         End Try
 
-        Return False
+        Return ret
     End Function
 
 End Class
