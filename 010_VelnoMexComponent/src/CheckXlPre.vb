@@ -31,6 +31,7 @@ Public Class CheckXlPre
         Catch ex As Exception
             Log.Err("Check pre op err:" & ex.ToString)
             CommHelper.MSGTT("Check pre op err:" & ex.ToString, MsgBoxStyle.OkOnly, "Tips")
+            Return False
         End Try
 
         Return True
