@@ -15,15 +15,16 @@ Module CmdExec
             ' Returns an empty string when the process fails to start or any error occurs, since
             ' the catch is empty.
             If oProcess.Start Then
+                Dim readTask As Threading.Tasks.Task(Of String) = oProcess.StandardOutput.ReadToEndAsync()
                 If seconds = 0 Then
                     oProcess.WaitForExit()
                 Else
-                    ' Zero waits without limit; otherwise the value goes to WaitForExit, which
-                    ' counts milliseconds.
-                    oProcess.WaitForExit(seconds)
+                    ' Zero waits without limit; otherwise the seconds are turned into the
+                    ' milliseconds that WaitForExit counts.
+                    oProcess.WaitForExit(seconds * 1000)
                 End If
                 ' Only standard output is captured; error output is not redirected.
-                output = oProcess.StandardOutput.ReadToEnd
+                output = readTask.Result
             End If
         Catch ex As Exception
         Finally
