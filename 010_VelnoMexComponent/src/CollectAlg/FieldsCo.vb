@@ -222,7 +222,7 @@ Public Class FieldsCo
 
                     ' Key values are joined with "$*$". For example, "A" and "B" give "A$*$B",
                     ' which GetFinalKeyData splits back into columns.
-                    s = IIf(s = "", "", s + "$*$") & v
+                    s = IIf(i = 0, "", s + "$*$") & v
                 Next
                 ' Rows with equal joined keys get the same row, and each value is combined into
                 ' it.
