@@ -73,7 +73,7 @@ Public Class FieldsDyCo
                     If kv Is Nothing Then kv = ""
                     ' Key values are joined with "$$", so "A" and "B" give "A$$B". GetFinalKeyData
                     ' splits on the same separator.
-                    kstr = IIf(kstr = "", "", kstr & "$$") & kv
+                    kstr = IIf(i = 0, "", kstr & "$$") & kv
                 Next
 
                 Dim ir As Integer = dt.GetRowIndexByKey(kstr)
