@@ -79,13 +79,14 @@ Public Class ColorPicker
 
     Private Sub tsmFromScreen_Click(sender As Object, e As EventArgs) Handles tsmFromScreen.Click
         Try
-            Dim frm As New ScreenColor_Form
-            If frm.ShowDialog() <> DialogResult.OK Then
-                Return
-            End If
-            ' A Nothing result falls back to the default Color.
-            Dim scColor As Drawing.Color = If(frm.Color, Nothing)
-            Me.Color = scColor
+            Using frm As New ScreenColor_Form
+                If frm.ShowDialog() <> DialogResult.OK Then
+                    Return
+                End If
+                ' A Nothing result falls back to the default Color.
+                Dim scColor As Drawing.Color = If(frm.Color, Nothing)
+                Me.Color = scColor
+            End Using
         Catch ex As Exception
 
         End Try
@@ -108,28 +109,32 @@ Public Class ColorPicker
 
     Private Sub ImageButton1_Paint(sender As Object, e As PaintEventArgs) Handles ImageButton1.Paint
         Dim imgbtn = TryCast(sender, ImageButton)
-        Dim p As Pen = New Pen(_BorderColor, 1)
+        Using p As Pen = New Pen(_BorderColor, 1)
 
-        ' The -1 keeps the right and bottom edges of a 1-pixel pen inside the control.
-        e.Graphics.DrawRectangle(p, 0, 0, imgbtn.Width - 1, imgbtn.Height - 1)
+            ' The -1 keeps the right and bottom edges of a 1-pixel pen inside the control.
+            e.Graphics.DrawRectangle(p, 0, 0, imgbtn.Width - 1, imgbtn.Height - 1)
+        End Using
 
     End Sub
     Private Sub lblColor_Paint(sender As Object, e As PaintEventArgs) Handles lblColor.Paint
         Dim lbl = TryCast(sender, Label)
-        Dim frmPen As Pen = New Pen(_BorderColor, 1)
+        Using frmPen As Pen = New Pen(_BorderColor, 1)
 
-        e.Graphics.DrawRectangle(frmPen, 0, 0, lbl.Width - 1, lbl.Height - 1)
+            e.Graphics.DrawRectangle(frmPen, 0, 0, lbl.Width - 1, lbl.Height - 1)
 
 
-        ' Inset the swatch inside the border; for the 65x29 label this gives (3, 2, 58, 24).
-        Dim rt As Rectangle = lbl.ClientRectangle
-        rt.X = rt.X + 3
-        rt.Y = rt.Y + 2
-        rt.Width = rt.Width - 7
-        rt.Height = rt.Height - 5
-        frmPen.DashStyle = Drawing2D.DashStyle.Dash
-        e.Graphics.FillRectangle(New SolidBrush(_Color), rt)
-        e.Graphics.DrawRectangle(frmPen, rt)
+            ' Inset the swatch inside the border; for the 65x29 label this gives (3, 2, 58, 24).
+            Dim rt As Rectangle = lbl.ClientRectangle
+            rt.X = rt.X + 3
+            rt.Y = rt.Y + 2
+            rt.Width = rt.Width - 7
+            rt.Height = rt.Height - 5
+            frmPen.DashStyle = Drawing2D.DashStyle.Dash
+            Using br As New SolidBrush(_Color)
+                e.Graphics.FillRectangle(br, rt)
+            End Using
+            e.Graphics.DrawRectangle(frmPen, rt)
+        End Using
 
     End Sub
 
