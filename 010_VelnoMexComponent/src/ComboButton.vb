@@ -147,7 +147,7 @@ Public Class HelpSpan
                 m_HasDropDown = True
                 AddHandler value.Popup, AddressOf ContextMenuOpen
             Else
-                m_HasDropDown = False
+                m_HasDropDown = m_ShowSplit OrElse m_ContextMenuStrip IsNot Nothing
             End If
             m_ContextMenu = value
         End Set
@@ -167,7 +167,7 @@ Public Class HelpSpan
                 AddHandler value.Closing, AddressOf ContextMenuStripClosing
                 AddHandler value.Opening, AddressOf ContextMenuStripOpening
             Else
-                m_HasDropDown = False
+                m_HasDropDown = m_ShowSplit OrElse m_ContextMenu IsNot Nothing
             End If
             m_ContextMenuStrip = value
         End Set
