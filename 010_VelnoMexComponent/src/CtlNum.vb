@@ -82,6 +82,8 @@ Public Class CtlNum
         Else
             g.FillEllipse(fillBrush, 0, 0, shortSide - 1, shortSide - 1)
         End If
+        fillBrush.Dispose()
+        fillBrush2.Dispose()
         '绘制文字，居中
         ' 字体
         Dim font As Font = New Font("微软雅黑", 11, FontStyle.Bold)
@@ -90,6 +92,7 @@ Public Class CtlNum
         Dim x As Single = (shortSide - textSize.Width) / 2
         Dim y As Single = (shortSide - textSize.Height) / 2
         g.DrawString(Text, font, Brushes.White, x, y)
+        font.Dispose()
         g.EndContainer(originalGraphicsContainer)
     End Sub
     ''' <summary>
