@@ -62,7 +62,9 @@ Public Class Ctl_SoftItem
     Private Sub Ctl_SoftItem_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         ' Drawing at Height - 1 keeps the separator inside the client area; a 40-pixel control
         ' draws it at y = 39.
-        e.Graphics.DrawLine(New Pen(Color.FromArgb(210, 210, 210), 1), 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+        Using p As New Pen(Color.FromArgb(210, 210, 210), 1)
+            e.Graphics.DrawLine(p, 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+        End Using
     End Sub
 
     Private Sub Ctl_SoftItem_Load(sender As Object, e As EventArgs) Handles MyBase.Load
