@@ -28,6 +28,7 @@ Public Class DocHelper
                 If ob IsNot Nothing Then
                     Dim frm As Form = CType(ob, Form)
                     buf.Add(t.Name & Chr(124) & frm.Text)
+                    frm.Dispose()
                 End If
             End If
         Next
