@@ -4,6 +4,7 @@ Imports System.Reflection
 Imports System.Runtime.CompilerServices
 Imports System.Security.Cryptography
 Imports System.Text
+Imports System.Linq
 
 Namespace Global.VelnoMex.Component
 
@@ -85,12 +86,12 @@ Private Shared Function OnAssemblyResolve(ByVal sender As Object, ByVal args As 
 							Dim tempDirectory = Path.Combine(Path.GetTempPath(), resPath)
 							Dim tempFilePath = Path.Combine(tempDirectory, shortName & Mf3MtZm5eOsMLATkrJ.i6ANhArumRAtObpBwn.fFuPdULTPO(37468))
 
-							' An existing temp file is reused and not rewritten.
-							If Not File.Exists(tempFilePath) Then
+							' An existing temp file is reused only when its content matches the embedded bytes.
+							If Not File.Exists(tempFilePath) OrElse Not File.ReadAllBytes(tempFilePath).SequenceEqual(buffer) Then
 								Directory.CreateDirectory(Path.GetDirectoryName(tempFilePath))
-								Dim writeFile As FileStream = New FileStream(tempFilePath, FileMode.Create, FileAccess.Write)
-								writeFile.Write(buffer, 0, buffer.Length)
-								writeFile.Close()
+								Using writeFile As FileStream = New FileStream(tempFilePath, FileMode.Create, FileAccess.Write)
+									writeFile.Write(buffer, 0, buffer.Length)
+								End Using
 							End If
 
 							loadedAssembly = System.Reflection.Assembly.LoadFile(tempFilePath)
