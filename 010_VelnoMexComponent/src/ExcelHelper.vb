@@ -72,11 +72,11 @@ Public Class UnUseExcelDatar
             End If
 
 
-            ' ReDim without Preserve clears data, so the earlier sheets are first cloned into
+            ' Recreating data clears it, so the earlier sheets are first cloned into
             ' tmpdata. Copying them back flat keeps their positions because the column count never
             ' changes.
-            ReDim data((i + 1) * rows, cols)
-            If tmpdata IsNot Nothing Then System.Array.Copy(tmpdata, 0, data, 0, tmpdata.Length)
+            data = CType(System.Array.CreateInstance(GetType(Object), New Integer() {CInt((i + 1) * rows), CInt(cols)}, New Integer() {1, 1}), Object(,))
+            If tmpdata IsNot Nothing Then System.Array.Copy(tmpdata, 1, data, 1, tmpdata.Length)
 
             ' The stride is cols for a real Range.Value array; any other length is taken as the
             ' 0-based ReDim(1,1) layout, which has one extra column.
@@ -84,10 +84,10 @@ Public Class UnUseExcelDatar
             '这个地方下标需要+1 因为true_data.length = rows*cols + 1, 是 ((row - 1) * cols)至(row * cols + 1)的区间
             For row = 1 To rows
                 ' Range.Value gives a 1-based array whose Length is rows*cols, so a source row
-                ' starts at (row - 1) * cols + 1. In the destination, sheet i, row r goes to
-                ' data(i*rows + r, 1..cols); row 0 and column 0 stay empty. For example, with
-                ' rows=2, cols=3, i=1, r=1 the flat index is (2+1)*4+1 = 13, which is data(3,1).
-                System.Array.Copy(true_data, (row - 1) * clst + 1, data, (i * rows + row) * (cols + 1) + 1, cols) '复制数组
+                ' starts at (row - 1) * cols + 1. In the destination, which is 1-based like
+                ' Range.Value, sheet i, row r goes to data(i*rows + r, 1..cols). For example, with
+                ' rows=2, cols=3, i=1, r=1 the flat index is (2+1-1)*3+1 = 7, which is data(3,1).
+                System.Array.Copy(true_data, If(clst = cols, (row - 1) * clst + 1, row * clst + 1), data, (i * rows + row - 1) * cols + 1, cols) '复制数组
             Next
 
 
@@ -106,10 +106,10 @@ Public Class UnUseExcelDatar
         If (rows * cols) = 1 Then
             ' The bounds check keeps an undersized data array from being read.
             If UBound(data, 1) >= 1 And UBound(data, 2) >= 1 Then tar.Cells(1, 1).value = data(1, 1)
-            Return True
+            Return Err.Number = 0
         ElseIf (rows * cols) > 1 Then '非空单元格
             tar.Cells(1, 1).Resize(rows, cols).value = data
-            Return True
+            Return Err.Number = 0
         End If
 
         Return True
@@ -141,10 +141,10 @@ Public Class UnUseExcelDatar
 
         If (rows * cols) = 1 Then
             If UBound(data, 1) >= 1 And UBound(data, 2) >= 1 Then tar.Cells(1, 1).Formula = data(1, 1)
-            Return True
+            Return Err.Number = 0
         ElseIf (rows * cols) > 1 Then '非空单元格
             tar.Cells(1, 1).Resize(rows, cols).Formula = data
-            Return True
+            Return Err.Number = 0
         End If
 
         Return True
@@ -231,7 +231,7 @@ End Class
 Public Class ExcelHelper
 
     Public Shared Function IsExcel2013More() As Boolean
-        Dim exc_version As Double = Convert.ToDouble(GLB.xlApp.Version)
+        Dim exc_version As Double = Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture)
         ' Versions below 12 also return True; only 12 through 14 give False.
         If exc_version < 12 Or exc_version > 14 Then
             Return True
@@ -266,7 +266,7 @@ Public Class ExcelHelper
     ''' <remarks></remarks>
     Public Shared Function GetExcelVersion_ByRegister2() As Double
         On Error Resume Next
-        Dim AppVersions() As String = New String() {"11.0", "12.0", "14.0", "15.0"}
+        Dim AppVersions() As String = New String() {"11.0", "12.0", "14.0", "15.0", "16.0"}
 
         '从多个版本中择优获取最新的版本1
 
@@ -282,9 +282,10 @@ Public Class ExcelHelper
                 ' The registry Path value is joined directly to the file name, so it must end with
                 ' a separator.
                 If System.IO.File.Exists(ExcelPath & "Excel.exe") Then
-                    Ver = CDbl(CDbl(AppVersions(i)))
+                    Ver = Convert.ToDouble(AppVersions(i), System.Globalization.CultureInfo.InvariantCulture)
 
                 End If
+                KeyRegistry.Close()
             End If
 
 
@@ -301,7 +302,7 @@ Public Class ExcelHelper
         Dim ver As Double = 0
         Try
             ' Any failure, including no running Excel, yields 0.
-            ver = Convert.ToDouble(GLB.xlApp.Version)
+            ver = Convert.ToDouble(GLB.xlApp.Version, System.Globalization.CultureInfo.InvariantCulture)
             Log.Info("Excel version is " & ver.ToString)
         Catch ex As Exception
             ver = 0
