@@ -120,10 +120,11 @@ Public Class ExcelPictureImporter
             If GLB.isWPS Then
                 shp.Left = first.Left + CInt(IIf(bShowCellBoarder, 1, 0))
                 shp.Top = first.Top + CInt(IIf(bShowCellBoarder, 1, 0))
-                ' These fixed offsets apply only to rotated photos in WPS.
+                ' A quarter turn pivots about the shape's centre, so rotated photos in WPS move by
+                ' half the size difference.
                 If bSwap Then
-                    shp.Left += 17
-                    shp.Top -= 18
+                    shp.Left += (shp.Height - shp.Width) / 2
+                    shp.Top += (shp.Width - shp.Height) / 2
                 End If
             End If
 
@@ -178,9 +179,9 @@ Public Class ExcelPictureImporter
         Try
             Dim bitmap1 As Bitmap = Nothing
             ' System.Drawing cannot decode WebP, so this decoder is used only to read the
-            ' dimensions. AddPicture still receives the file path. Only the exact lowercase
-            ' ".webp" extension takes this branch.
-            If System.IO.Path.GetExtension(fp) = ".webp" Then
+            ' dimensions. AddPicture still receives the file path. The ".webp" extension takes
+            ' this branch in any letter case.
+            If String.Equals(System.IO.Path.GetExtension(fp), ".webp", StringComparison.OrdinalIgnoreCase) Then
                 Dim imagebytes = System.IO.File.ReadAllBytes(fp)
                 Dim d = New Imazen.WebP.SimpleDecoder()
                 bitmap1 = d.DecodeFromBytes(imagebytes, imagebytes.Length)
@@ -441,7 +442,7 @@ Public Class ExcelPictureImporter
 
                 '根据参数指定的大小类型计算所需的宽高值
                 With .Comment.Shape
-                    ' CellWidth has no branch here, so the size from the file set above is kept.
+                    ' CellWidth fits the cell width and keeps the file's width-to-height ratio.
                     If sizeType = ExcelPictureSizeType.FileSize Then
                         .Height = UnitHelper.Px2Pound(cellh)   '设置为文件中图片的高度和宽度
                         .Width = UnitHelper.Px2Pound(cellw)
@@ -453,6 +454,9 @@ Public Class ExcelPictureImporter
                         ' The / operator divides as floating point, so the Integer pixel sizes are
                         ' not truncated in the ratio.
                         .Width = cellw / cellh * .Height
+                    ElseIf sizeType = ExcelPictureSizeType.CellWidth Then
+                        .Width = first.Width
+                        .Height = cellh / cellw * .Width
                     ElseIf sizeType = ExcelPictureSizeType.FixedSize Then
                         If bLockHW Then
                             '锁定宽高比，以高度为准，宽度自动计算
