@@ -372,7 +372,13 @@ Public Class ExcelShape
                             Dim compressed = CompressImageBySize(bmp, targetSizeKB, extension)
 
                             If compressed IsNot Nothing Then
-                                compressed.Save(filePath)
+                                If TypeOf compressed.Tag Is Integer Then
+                                    Using fs As New FileStream(filePath, FileMode.Create)
+                                        SaveAsJpeg(bmp, fs, CInt(compressed.Tag))
+                                    End Using
+                                Else
+                                    compressed.Save(filePath)
+                                End If
                                 compressed.Dispose()
                             Else
                                 ' 压缩失败，直接保存原始字节
@@ -453,7 +459,7 @@ Public Class ExcelShape
                 ' 尝试中间质量
                 Dim testQuality As Integer = ((minQuality + maxQuality) \ 2)
                 Dim testBitmap As System.Drawing.Bitmap = CompressAsJpeg(originalBitmap, testQuality)
-                Dim testSize As Long = GetBitmapSizeInBytes(testBitmap)
+                Dim testSize As Long = GetJpegSizeInBytes(originalBitmap, testQuality)
 
                 Log.Debug($"尝试 #{iterationCount}: 质量={testQuality}%, 大小={testSize \ 1024}KB")
 
@@ -481,11 +487,14 @@ Public Class ExcelShape
 
             ' 如果没有找到合适的质量，使用最低质量
             If bestResult Is Nothing Then
-                Log.Debug($"使用最低质量 {Math.Max(10, minQuality)}%")
-                bestResult = CompressAsJpeg(originalBitmap, Math.Max(10, minQuality))
+                bestQuality = Math.Max(10, minQuality)
+                Log.Debug($"使用最低质量 {bestQuality}%")
+                bestResult = CompressAsJpeg(originalBitmap, bestQuality)
             End If
 
-            Dim finalSize As Long = GetBitmapSizeInBytes(bestResult)
+            bestResult.Tag = bestQuality
+
+            Dim finalSize As Long = GetJpegSizeInBytes(originalBitmap, bestQuality)
             Log.Debug($"WPS压缩完成: {originalSize \ 1024}KB → {finalSize \ 1024}KB")
 
             Return bestResult
@@ -512,6 +521,31 @@ Public Class ExcelShape
     End Function
 
     ''' <summary>
+    ''' 按指定质量将图片以 JPEG 写入流
+    ''' </summary>
+    Private Shared Sub SaveAsJpeg(bmp As System.Drawing.Bitmap, stream As System.IO.Stream, quality As Integer)
+        Dim jpgEncoder As System.Drawing.Imaging.ImageCodecInfo = GetEncoder(System.Drawing.Imaging.ImageFormat.Jpeg)
+        If jpgEncoder Is Nothing Then
+            bmp.Save(stream, System.Drawing.Imaging.ImageFormat.Jpeg)
+            Return
+        End If
+        Using encoderParams As New System.Drawing.Imaging.EncoderParameters(1)
+            encoderParams.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, CLng(quality))
+            bmp.Save(stream, jpgEncoder, encoderParams)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 计算按指定质量编码为 JPEG 后的大小（字节）
+    ''' </summary>
+    Private Shared Function GetJpegSizeInBytes(bmp As System.Drawing.Bitmap, quality As Integer) As Long
+        Using ms As New System.IO.MemoryStream()
+            SaveAsJpeg(bmp, ms, quality)
+            Return ms.Length
+        End Using
+    End Function
+
+    ''' <summary>
     ''' 将图片按指定质量压缩为 JPEG
     ''' </summary>
     Private Shared Function CompressAsJpeg(bmp As System.Drawing.Bitmap, quality As Integer) As System.Drawing.Bitmap
@@ -532,7 +566,9 @@ Public Class ExcelShape
                 ms.Position = 0
 
                 ' 创建新的 Bitmap（从字节流加载）
-                Return New System.Drawing.Bitmap(ms)
+                Using loaded As New System.Drawing.Bitmap(ms)
+                    Return New System.Drawing.Bitmap(loaded)
+                End Using
             End Using
 
         Catch ex As Exception
@@ -597,7 +633,9 @@ Public Class ExcelShape
 
             ' 获取工作表的关系文件
             ' 通过 sheetrels 文件找到对应的 drawing 文件
-            Dim sheetRelsPath = Path.Combine(tempFolder, "xl", "worksheets", "_rels", $"sheet{sheetIndex}.xml.rels")
+            Dim sheetXmlPath = GetSheetXmlPathFromWorkbookXml(workbookXmlPath, wsName)
+            If String.IsNullOrEmpty(sheetXmlPath) Then sheetXmlPath = Path.Combine(tempFolder, "xl", "worksheets", $"sheet{sheetIndex}.xml")
+            Dim sheetRelsPath = Path.Combine(Path.GetDirectoryName(sheetXmlPath), "_rels", Path.GetFileName(sheetXmlPath) & ".rels")
             Log.Debug($"[ZIP-Shape] 查找关系文件: {sheetRelsPath}")
 
             If Not File.Exists(sheetRelsPath) Then
@@ -716,6 +754,33 @@ Public Class ExcelShape
         Catch ex As Exception
             Log.Debug($"[ZIP-Shape] 解析 workbook.xml 失败: {ex.Message}")
             Return -1
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 通过workbook.xml及其关系文件获取指定工作表xml的完整路径
+    ''' </summary>
+    Private Shared Function GetSheetXmlPathFromWorkbookXml(workbookXmlPath As String, sheetName As String) As String
+        Try
+            Dim mainNs As XNamespace = "http://schemas.openxmlformats.org/spreadsheetml/2006/main"
+            Dim relNs As XNamespace = "http://schemas.openxmlformats.org/officeDocument/2006/relationships"
+            Dim pkgNs As XNamespace = "http://schemas.openxmlformats.org/package/2006/relationships"
+            Dim sheet = XDocument.Load(workbookXmlPath).Descendants(mainNs + "sheet").FirstOrDefault(Function(s) String.Equals(s.Attribute("name")?.Value, sheetName, StringComparison.OrdinalIgnoreCase))
+            Dim relId = sheet?.Attribute(relNs + "id")?.Value
+            If String.IsNullOrEmpty(relId) Then Return ""
+            Dim relsPath = Path.Combine(Path.GetDirectoryName(workbookXmlPath), "_rels", "workbook.xml.rels")
+            If Not File.Exists(relsPath) Then Return ""
+            Dim rel = XDocument.Load(relsPath).Descendants(pkgNs + "Relationship").FirstOrDefault(Function(r) r.Attribute("Id")?.Value = relId)
+            Dim target = rel?.Attribute("Target")?.Value
+            If String.IsNullOrEmpty(target) Then Return ""
+            If target.StartsWith("/") Then
+                Dim rootDir = Path.GetDirectoryName(Path.GetDirectoryName(workbookXmlPath))
+                Return Path.GetFullPath(Path.Combine(rootDir, target.TrimStart("/"c).Replace("/"c, Path.DirectorySeparatorChar)))
+            End If
+            Return ResolveRelationshipTargetPath(workbookXmlPath, target)
+        Catch ex As Exception
+            Log.Debug($"[ZIP-Shape] 解析 workbook.xml.rels 失败: {ex.Message}")
+            Return ""
         End Try
     End Function
 
