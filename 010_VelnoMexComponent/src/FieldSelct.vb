@@ -366,7 +366,7 @@ Public Class FieldSelct
         Dim tArr As String() = t.Split(","c)
         For Each ti In tArr
             If ti.Trim() <> "" Then
-                lvAll.Items.Add(ti, 1)
+                lvAll.Items.Add(ti.Trim(), 1)
             End If
         Next
     End Sub
