@@ -349,10 +349,10 @@ Public Class FileSelect
                     Dim s2 = CalNum_Pos(y, i)
 
                     If IsNumeric(s1) And IsNumeric(s2) Then
-                        If Convert.ToInt32(s1) > Convert.ToInt32(s2) Then
+                        If CDbl(s1) > CDbl(s2) Then
                             flag = 1
                             Exit For
-                        ElseIf Convert.ToInt32(s1) < Convert.ToInt32(s2) Then
+                        ElseIf CDbl(s1) < CDbl(s2) Then
                             flag = -1
                             Exit For
                         Else
@@ -499,10 +499,10 @@ Public Class FileSelect
 
                     Dim s1 = DCalcNum(x, i)
                     Dim s2 = DCalcNum(y, i)
-                    If Convert.ToInt32(s1) > Convert.ToInt32(s2) Then
+                    If Convert.ToDecimal(s1) > Convert.ToDecimal(s2) Then
                         flag = 1
                         Exit For    '没有比较出来大小，就继续依次比较下面的字符，如果没有比较出大小，说明一致，则进行截断 s1.Length - 1
-                    ElseIf Convert.ToInt32(s1) < Convert.ToInt32(s2) Then
+                    ElseIf Convert.ToDecimal(s1) < Convert.ToDecimal(s2) Then
                         flag = -1
                         Exit For
                     Else
