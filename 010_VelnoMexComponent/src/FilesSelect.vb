@@ -64,9 +64,9 @@ Public Class FilesSelect
         Set(value As List(Of String))
             '初始化一部分控件
             If value IsNot Nothing Then
-                _lstFiles.Clear()
-                ckLBoxBook.Items.Clear()
-                AddLstFiles(value)
+                For i As Integer = 0 To ckLBoxBook.Items.Count - 1
+                    ckLBoxBook.SetItemChecked(i, value.Contains(_lstFiles(i)))
+                Next
             End If
             TslblCount.Text = ckLBoxBook.Items.Count.ToString & "个文件"
         End Set
@@ -211,8 +211,8 @@ Public Class FilesSelect
             Dim files = CType(e.Data.GetData(DataFormats.FileDrop), String())
             Dim lst As New List(Of String)
             For Each fileName As String In files
-                ' Extensions are matched case-sensitively, so ".XLSX" is not added.
-                Select Case IO.Path.GetExtension(fileName)
+                ' Extensions are matched without regard to case, so ".XLSX" is added too.
+                Select Case IO.Path.GetExtension(fileName).ToLowerInvariant()
                     Case ".xls", ".xlsx", ".xlsm", ".et", ".dbf", ".csl"
                         lst.Add(fileName)
                 End Select
@@ -240,6 +240,8 @@ Public Class FilesSelect
             ' the list box item first would move SelectedIndex.
             _lstFiles.RemoveAt(ckLBoxBook.SelectedIndex)
             ckLBoxBook.Items.RemoveAt(ckLBoxBook.SelectedIndex)
+            TslblCount.Text = ckLBoxBook.Items.Count.ToString & "个文件"
+            btnAdd.Visible = ckLBoxBook.Items.Count = 0
         End If
     End Sub
 
@@ -248,6 +250,8 @@ Public Class FilesSelect
             If CommHelper.MSGTT("是否确定要删除全部文件?", MsgBoxStyle.YesNo, "提示") = MsgBoxResult.Yes Then
                 _lstFiles.Clear()
                 ckLBoxBook.Items.Clear()
+                TslblCount.Text = ckLBoxBook.Items.Count.ToString & "个文件"
+                btnAdd.Visible = ckLBoxBook.Items.Count = 0
             End If
         End If
     End Sub

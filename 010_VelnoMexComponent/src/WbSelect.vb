@@ -60,9 +60,9 @@ Public Class WbSelect
 
         Set(value As List(Of String))
             If value IsNot Nothing Then
-                _listFile.Clear()
-                ckLBoxBook.Items.Clear()
-                AddDataToCkList(value)
+                For i = 0 To ckLBoxBook.Items.Count - 1
+                    ckLBoxBook.SetItemChecked(i, value.Contains(_listFile(i)))
+                Next
             End If
             TslblCount.Text = ckLBoxBook.Items.Count.ToString() + "项"
         End Set
