@@ -14,10 +14,11 @@ Public Class FolderSelect
         On Error Resume Next
         Dim dialog As FolderBrowserDialog = New FolderBrowserDialog
         dialog.Description = "请选择文件夹"
-        dialog.RootFolder = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        dialog.RootFolder = Environment.SpecialFolder.Desktop
         If dialog.ShowDialog() = DialogResult.OK Then
             SelectPath = dialog.SelectedPath
         End If
+        dialog.Dispose()
         ' Runs on cancel too, restoring the current path.
         tbContent.Text = SelectPath
         ToolTip1.SetToolTip(tbContent, SelectPath)
