@@ -60,7 +60,8 @@ Public Class FormulaArrayHelper
             Dim dict As New Dictionary(Of String, Excel.Range)
             For Each ao As Excel.Range In rng.Areas
                 If Not HasArray(ao) Then Continue For
-                For Each rng2 In RangeSplitHelper.SplitAndExtract(rng, False, CellType.Formula)
+                dict.Clear()
+                For Each rng2 In RangeSplitHelper.SplitAndExtract(ao, False, CellType.Formula)
                     If Not HasArray(rng2) Then Continue For
                     For Each cell As Excel.Range In rng2.Cells
                         If Not HasArray(cell) Then Continue For
