@@ -186,7 +186,7 @@ Public Class FunctionsMag
             ReadHotKeyConfig()
 
             '通过Fun Name取到Hot Key
-            For Each Fun As FunctionHotKey In HotkeyList
+            For Each Fun As FunctionHotKey In New List(Of FunctionHotKey)(HotkeyList)
                 If Fun.funName = funName Then
                     HotkeyList.Remove(Fun)
                 End If
