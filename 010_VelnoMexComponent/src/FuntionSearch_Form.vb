@@ -192,6 +192,7 @@ Public Class FuntionSearch_Form
                         System.Diagnostics.Process.Start(lk)
                     End If
                 Catch ex As Exception
+                    CommHelper.MSGTT("打开帮助文档失败：" & ex.Message, MsgBoxStyle.OkOnly)
 
                 End Try
             Else
