@@ -34,6 +34,7 @@ Public Class HelpButtonB
         Me.SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
         Me.SetStyle(ControlStyles.ResizeRedraw, True)
         Me.SetStyle(ControlStyles.UserPaint, True)
+        AddHandler helpSpan1.Click, AddressOf helpSpan1_Click
     End Sub
 
     ''' <summary>
@@ -87,7 +88,7 @@ Public Class HelpButtonB
         ' The save entry shows only when auto-save of form settings is on and
         ' ItemSaveUserInfoVisible is True.
         SaveSettingTsMenuItem.Visible = If(UserFormSettingMag.IsAutoSaveUserFormSetting, ItemSaveUserInfoVisible, False)
-        CloseAllFormTsMenuItem.Visible = False
+        CloseAllFormTsMenuItem.Visible = ItemCloseAllFormVisible
         ' The report state is read once here; after that, only the click handler below changes it.
         IsReportTsMenuItem.Checked = CBool(ReportManage.IsShowReport)
 
