@@ -64,7 +64,7 @@ Public Class HotKeyManager
     End Function
 
     Public Shared Function HasHotKey(name As String) As Boolean
-        If (GetHotKey(name) Is Nothing) Then
+        If (GetHotKey(name) IsNot Nothing) Then
             Return True
         End If
         Return False
@@ -156,14 +156,14 @@ Public Class HotKeyManager
         For Each id In toRmIds
             hotkeyDic.Remove(id)
         Next
-        Return False
+        Return toRmIds.Count > 0
     End Function
 
     Private Shared Function RemoveFunctionHotKeys() As Boolean
         Dim toRmIds = New List(Of Integer)
         For Each pair In hotkeyDic
             Dim hotkey = pair.Value
-            If (hotkey.isSystemHotKey) Then
+            If (Not hotkey.isSystemHotKey) Then
                 toRmIds.Add(hotkey.id)
             End If
         Next
