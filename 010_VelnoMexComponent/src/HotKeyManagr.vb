@@ -79,7 +79,7 @@ Public Class HotKeyManagr
         For Each k In matchKeys
             hotkeys.Remove(k)
         Next
-        Return False
+        Return matchKeys.Count > 0
     End Function
     Public Shared Function RemoveUDFHotKeys() As Boolean
         Dim matchKeys As List(Of Integer) = New List(Of Integer)
