@@ -33,7 +33,7 @@ Friend Class HotkeyEdit_Form
         If Not IsSystemHotKey Then IsEnable = True
         ckEnable.Checked = IsEnable
 
-        If HotKeyManager.HasHotKey(FunctionName) Then
+        If Not HotKeyManager.HasHotKey(FunctionName) Then
             ButtonAdd.Text = "添加"
             GroupEdit.Text = "添加快捷键"
         Else
