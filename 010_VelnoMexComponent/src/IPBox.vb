@@ -59,7 +59,15 @@ Public Class IPBox
             ' Writing sender.Text below raises TextChanged again. That second pass finds the value
             ' in range and stops. The calls on sender are late-bound, so they need Option Strict
             ' Off.
-            intValue = Convert.ToInt32(sender.Text.Trim)
+            Dim strText As String = sender.Text.Trim
+            If Not Integer.TryParse(strText, intValue) Then
+                If System.Text.RegularExpressions.Regex.IsMatch(strText, "^[0-9]+$") Then
+                    intValue = 256
+                Else
+                    sender.Text = ""
+                    Exit Sub
+                End If
+            End If
             If intValue < 0 Then
                 sender.Text = "0"
             ElseIf intValue > 255 Then
