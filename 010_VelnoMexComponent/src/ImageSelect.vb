@@ -16,9 +16,8 @@ Public Class ImageSelect
         On Error Resume Next
 
 
-        Dim fs = IO.File.Open(fp, IO.FileMode.Open, IO.FileAccess.Read)
+        Dim fs = New IO.MemoryStream(IO.File.ReadAllBytes(fp))
         Dim img = Image.FromStream(fs)
-        fs.Close()
 
 
         ' Under On Error Resume Next a failed open or decode leaves img as Nothing, so this check
@@ -69,7 +68,7 @@ Public Class ImageSelect
                     '' Initialize Resolution object with desired X and Y resolution. 300 used in example
                     Dim resolution As New Aspose.Pdf.Devices.Resolution(300)
                     '' Create PngDevice with desired height, width and resolution
-                    Dim pngDevice As New Aspose.Pdf.Devices.PngDevice()
+                    Dim pngDevice As New Aspose.Pdf.Devices.PngDevice(resolution)
                     '' Convert a particular page and save the image to stream
                     pngDevice.Process(page, imgStream)
                     '' Close stream
@@ -88,6 +87,8 @@ Public Class ImageSelect
         Catch ee As Exception
 
             Utils.CommHelper.PR(ee.ToString)
+        Finally
+            doc.Dispose()
         End Try
 
 
@@ -97,7 +98,7 @@ Public Class ImageSelect
     ''' </summary>
     ''' <param name="file"></param>
     Public Sub AddTif(file As String)
-        Dim pic As Image
+        Dim pic As Image = Nothing
         Dim frameDimension As System.Drawing.Imaging.FrameDimension
         Dim numberOfFrames As Integer
         Dim newBitmap As Bitmap
@@ -131,6 +132,8 @@ Public Class ImageSelect
             Next
         Catch ex As Exception
             Utils.CommHelper.PR(ex.ToString)
+        Finally
+            If pic IsNot Nothing Then pic.Dispose()
         End Try
     End Sub
 
@@ -138,6 +141,7 @@ Public Class ImageSelect
     Private Sub on_PictureBox_DoubleClick(sender As Object, e As EventArgs)
         Dim pb As PictureBox = DirectCast(sender, PictureBox)
         Dim img As String = pb.Tag
+        If Not IO.File.Exists(img) Then Exit Sub
         Process.Start(img)
 
     End Sub
@@ -189,6 +193,11 @@ Public Class ImageSelect
 
     Private Sub MenuItem2_Click(sender As Object, e As EventArgs) Handles 删除全部图片ToolStripMenuItem.Click
         On Error Resume Next
+        For i As Integer = Me.FlowLayoutPanel1.Controls.Count - 1 To 0 Step -1
+            Dim pb As PictureBox = CType(Me.FlowLayoutPanel1.Controls(i), PictureBox)
+            If pb.Image IsNot Nothing Then pb.Image.Dispose()
+            pb.Dispose()
+        Next
         Me.FlowLayoutPanel1.Controls.Clear()
 
     End Sub
@@ -269,6 +278,7 @@ Public Class ImageSelect
                             Case ".pdf"
                                 AddPdf(f)
                             Case ".jpeg"
+                                AddImage(f)
                             Case ".tif"
                                 AddTif(f)
                             Case Else
@@ -292,6 +302,7 @@ Public Class ImageSelect
                                     Case ".pdf"
                                         AddPdf(f2)
                                     Case ".jpeg"
+                                        AddImage(f2)
                                     Case ".tif"
                                         AddTif(f2)
                                     Case Else

@@ -5,6 +5,8 @@ Imports System.Text.RegularExpressions
 ' the file, and PngDevice writes each page as a blank white A4 page image.
 Namespace Aspose.Pdf
     Public Class Document
+        Implements IDisposable
+
         Public ReadOnly Property Pages As New List(Of Page)
 
         Public Sub New(file As String)
@@ -14,6 +16,10 @@ Namespace Aspose.Pdf
             For i As Integer = 1 To n
                 Pages.Add(New Page(i))
             Next
+        End Sub
+
+        ' The file is read whole in New, so there is nothing held to release.
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 
