@@ -349,11 +349,13 @@ Public Class MulSheet
         End If
     End Sub
     Private Sub ToolStripMenuItem4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem4.Click
+        If GLB.xlApp.ActiveSheet Is Nothing Then Exit Sub
         lboxWs.Items.Clear()
         lboxWs.Items.Add(GLB.xlApp.ActiveSheet.Name)
         RaiseEvent WsChanged(Nothing, New EventArgs)
     End Sub
     Private Sub 获取全部表名ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 获取全部表名ToolStripMenuItem.Click
+        If GLB.xlApp.ActiveWorkbook Is Nothing Then Exit Sub
         lboxWs.Items.Clear()
         For Each aws As Excel.Worksheet In GLB.xlApp.ActiveWorkbook.Worksheets
             lboxWs.Items.Add(aws.Name)
