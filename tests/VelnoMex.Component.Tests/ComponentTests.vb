@@ -89,6 +89,8 @@ Public Class ComponentTests
         Assert.True(HotKeyManager.IsHotKeyEnable("查找"))
         Assert.False(HotKeyManager.IsSystemHotKey("查找"))
         Assert.Equal("Ctrl+Q", KeyCombine.ToText(hk.kc))
+        Assert.True(HotKeyManager.HasHotKey("查找"))
+        Assert.False(HotKeyManager.HasHotKey("没有这个功能"))
     End Sub
 
     <Fact>
@@ -131,6 +133,20 @@ Public Class ComponentTests
 
         Assert.Equal("AB", RangeHelper.IntToLetter(28))
         Assert.Equal("C5", RangeHelper.GenerateCellAddress(3, 5))
+        ' The same block read from two sheets is written back one sheet below the other.
+        Dim ws2 As Excel.Worksheet = ws.Parent.Worksheets.Add()
+        ws2.Range("A1:C2").Value = New Object(,) {{7, 8, 9}, {10, 11, 12}}
+        Dim stacked As New UnUseExcelDatar()
+        Assert.True(stacked.ReadRange(ws.Range("A1:B2"), New List(Of Excel.Worksheet) From {ws, ws2}))
+        Assert.True(stacked.WriteRange(ws.Range("H1")))
+        Assert.Equal(1.0, CDbl(ws.Range("H1").Value))
+        Assert.Equal(5.0, CDbl(ws.Range("I2").Value))
+        Assert.Equal(11.0, CDbl(ws.Range("I4").Value))
+        Dim oneCell As New UnUseExcelDatar()
+        Assert.True(oneCell.ReadRange(ws.Range("C1"), New List(Of Excel.Worksheet) From {ws, ws2}))
+        Assert.True(oneCell.WriteRange(ws.Range("K1")))
+        Assert.Equal(3.0, CDbl(ws.Range("K1").Value))
+        Assert.Equal(9.0, CDbl(ws.Range("K2").Value))
     End Sub
     <Fact>
     Public Sub SheetBoxPicksASheetOfAnOpenWorkbook()
@@ -172,5 +188,86 @@ Public Class ComponentTests
         Assert.DoesNotContain("image=""FileNew""", edited)
         Assert.NotNull(WpsHelper.getMsoImage(New RibbonButton("btnNew")))
         Assert.Null(WpsHelper.getMsoImage(New RibbonButton("btnOther")))
+    End Sub
+
+    <Fact>
+    Public Sub FileListSortsNumberedNamesByTheirNumbers()
+        ' Smart sort: a number followed by the extension's dot.
+        Dim smart As New FileSelect.StringComparer_Smart
+        Assert.True(smart.Compare("第9.xlsx", "第12.xlsx") < 0)
+        Assert.True(smart.Compare("第12.xlsx", "第9.xlsx") > 0)
+        ' Number sort: date-time stamps longer than an Integer.
+        Dim num As New FileSelect.StringComparer_Num
+        Dim names As New List(Of String) From {"log20240105093000.txt", "log20240105120000.txt"}
+        names.Sort(num)
+        Assert.Equal({"log20240105093000.txt", "log20240105120000.txt"}, names.ToArray())
+        Assert.True(num.Compare("log20240105093000.txt", "log20240105120000.txt") < 0)
+    End Sub
+
+    <Fact>
+    Public Sub IPBoxKeepsEachPartWithinAByte()
+        Using box As New IPBox()
+            Dim part1 = DirectCast(box.Controls.Find("textBox1", True)(0), TextBox)
+            part1.Text = "12345678901"
+            Assert.Equal("255", part1.Text)
+            part1.Text = "abc"
+            Assert.Equal("", part1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CollectKeepsEachKeyInItsColumnWhenTheFirstIsBlank()
+        Dim ws = NewSheet()
+        ws.Range("A1:C3").Value = New Object(,) {{"部门", "组", "金额"}, {"A", "x", 1}, {Nothing, "x", 2}}
+        Dim keys As New List(Of String) From {"部门", "组"}
+        Dim fields As New List(Of CollectAlg.FieldObj) From {New CollectAlg.FieldObj With {.name = "金额", .ftype = CollectAlg.FieldType.CalSum}}
+        For Each co In {New CollectAlg.FieldsCoMain(keys, fields), New CollectAlg.FieldsCoMain(keys, Nothing)}
+            Dim err As String = ""
+            Assert.True(co.DealOneWs(ws.Range("A1:C3"), 1, True, 1, 0, err))
+            Dim k = co.GetFinalKeyData(err)
+            Assert.Equal("", k(2, 0))
+            Assert.Equal("x", k(2, 1))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MultiAreaDatarReadAgainReportsTheNewRange_OverlapCountedOnce()
+        Dim ws = NewSheet()
+        Dim other As Excel.Worksheet = ws.Parent.Worksheets.Add()
+        Dim multi As New MultiAreaDatar()
+        Assert.True(multi.Read(ws.Range("A2:A4")))
+        Assert.Equal(ws.Name & "!A2", multi.GetReportWsCellAddress(1, 1))
+        Assert.True(multi.Read(other.Range("C5:D6")))
+        Assert.Equal(other.Name & "!C5", multi.GetReportWsCellAddress(1, 1))
+        Assert.True(multi.Read(ws.Range("A1:B2,B2:C3")))
+        Assert.Equal(7L, multi.SelectionCellsCount)
+    End Sub
+
+    <Fact>
+    Public Sub OneFormulaCellToValueLeavesTheOtherFormulas()
+        Dim ws = NewSheet()
+        ws.Range("A1").Formula = "=1+1"
+        ws.Range("B1").Formula = "=2+2"
+        RangeHelper.ToValue(ws.Range("A1"), Nothing, Nothing)
+        Assert.Equal(2.0, CDbl(ws.Range("A1").Value))
+        Assert.False(CBool(ws.Range("A1").HasFormula))
+        Assert.Equal("=2+2", ws.Range("B1").Formula)
+    End Sub
+
+    <Fact>
+    Public Sub BlockWithAHiddenRowIsWrittenOnItsOwnSheet()
+        Dim ws = NewSheet()
+        Dim other As Excel.Worksheet = ws.Parent.Worksheets.Add()
+        other.Activate()
+        ws.Range("A2:A4").Value = New Object(,) {{"a"}, {"b"}, {"c"}}
+        ws.Rows(3).Hidden = True
+        Dim data(,) As Object = Nothing
+        UnUseExcelHelper.ReadRange(ws.Range("A2:A4"), data)
+        data(1, 1) = "x" : data(3, 1) = "z"
+        Assert.True(UnUseExcelHelper.WriteRange(ws.Range("A2:A4"), data, 3, 1))
+        Assert.Equal("x", ws.Range("A2").Value)
+        Assert.Equal("b", ws.Range("A3").Value)
+        Assert.Equal("z", ws.Range("A4").Value)
+        Assert.Null(other.Range("A2").Value)
     End Sub
 End Class

@@ -83,6 +83,12 @@ Public Class FinanceTests
         Assert.Equal(1080.0, CDbl(ws.Range("B1").Value), 6)
         ' 60000/12 = 5000 is in the 10% band: 6000 - 210.
         Assert.Equal(5790.0, CDbl(ws.Range("B2").Value), 6)
+        ' The result on another sheet: the formula reads the bonus on its own sheet, not A2 there.
+        Dim ws2 As Excel.Worksheet = DirectCast(ws.Parent, Excel.Workbook).Worksheets.Add()
+        Using f As New Fin_PersonYearTax_Form
+            Dismissing(Sub() f.DoByFormula2011(ws.Range("A2"), ws2.Range("B2")))
+        End Using
+        Assert.Equal(5790.0, CDbl(ws2.Range("B2").Value), 6)
     End Sub
 
     <Fact>

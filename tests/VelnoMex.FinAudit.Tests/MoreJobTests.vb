@@ -20,6 +20,16 @@ Public Class MoreJobTests
         End Using
         Assert.Equal("合计1,234,567.50元", CStr(ws.Range("A1").Value))
         Assert.Equal("12,345.00", CStr(ws.Range("A2").Value))
+        ' Thirteen integer digits get all four commas.
+        ws.Range("A3").Value = "'1234567890123"
+        Using f As New Fin_ThousandSeparator_Form
+            f.Show()
+            Ctl(Of VelnoMex.Component.Textbox_rng)(f, "txtRng").SetRange(ws.Range("A3"))
+            Ctl(Of RadioButton)(f, "rbtnAdd").Checked = True
+            Ctl(Of CheckBox)(f, "cbxDecimal").Checked = False
+            Dismissing(Sub() Click(f, "btnOK"))
+        End Using
+        Assert.Equal("1,234,567,890,123", CStr(ws.Range("A3").Value))
     End Sub
 
     <Fact>
@@ -76,6 +86,20 @@ Public Class MoreJobTests
         Assert.Equal(30.0, CDbl(ws.Range("B4").Value))
         Assert.Equal("=SUBTOTAL(9,B5:B6)", CStr(ws.Range("B7").Formula))
         Assert.Equal(35.0, CDbl(ws.Range("B7").Value))
+        ' A sheet with page breaks but no print area: the same subtotals, and the view is put back.
+        ws = NewSheet()
+        ws.Range("A1:B5").Value = New Object(,) {{"类别", "金额"}, {"A", 10}, {"A", 20}, {"A", 30}, {"B", 5}}
+        ws.HPageBreaks.Add(ws.Range("A4"))
+        Sel(ws.Range("A1"))
+        Dim view = VelnoMex.Constant.GLB.xlApp.ActiveWindow.View
+        Using f As New Fin_SubTotal_Form
+            f.Show()
+            Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 2
+            Ctl(Of CheckBox)(f, "ckTotal").Checked = False
+            Dismissing(Sub() Click(f, "Button1"))
+        End Using
+        Assert.Equal("=SUBTOTAL(9,B5:B6)", CStr(ws.Range("B7").Formula))
+        Assert.Equal(view, VelnoMex.Constant.GLB.xlApp.ActiveWindow.View)
     End Sub
     <Fact>
     Public Sub HighlightAreaSettingsAreSavedAndReadBack()

@@ -61,6 +61,10 @@ Public Class PictureToolTests
         ' Anchored E5:F6 and E9:F10.
         Assert.Equal("hello 007", ws.Range("G6").Value)
         Assert.Equal("ABC-123", ws.Range("G10").Value)
+        ' A Data Matrix of Chinese text reads back whole.
+        Using dm = QrCodeZXingNs.QrCoder.GenerateDataMatrix("中文 café", 200, 200, ZXing.Datamatrix.Encoder.SymbolShapeHint.FORCE_NONE)
+            Assert.Equal("中文 café", QrCodeZXingNs.QrCoder.Decode(dm))
+        End Using
     End Sub
 
     <Fact>
@@ -199,6 +203,14 @@ Public Class PictureToolTests
         Assert.Equal(2, ws.Shapes.Count)
         Assert.Equal("one", CStr(ws.Range("C2").Value))
         Assert.Equal("two", CStr(ws.Range("C3").Value))
+        ' Names above, pasted from A1 with a row between: the first has no cell above it, the second still comes.
+        ws = NewSheet()
+        PicPasteToCell.WriteSettings(ExcelPictureSizeType.CellSize, 200, 200, False, False, False, True, 2, 1, 1, 1, 0)
+        Clipboard.SetFileDropList(New Specialized.StringCollection From {a, b})
+        ws.Range("A1").Select()
+        PluginInvoker.HotKey_Action(GetType(Main).Assembly.Location, "VelnoMex.PictureTool.Main", PicPasteToCell.FunName, "")
+        Assert.Equal(2, ws.Shapes.Count)
+        Assert.Equal("two", CStr(ws.Range("A2").Value))
     End Sub
 
     <Fact>

@@ -231,4 +231,37 @@ Public Class AddInTests
         f.Host.Click("btn_toggle_FillColor", True)
         Assert.Equal(CDbl(ColorTranslator.ToOle(Color.Yellow)), CDbl(ws.Range("A1").Interior.Color))
     End Sub
+
+    <Fact>
+    Public Sub SumOfTheFirstItemsLandsInTheLastSelectedCell()
+        Dim ws = f.NewSheet(1, 2, 3, 4)
+        ws.Range("A6").Value = "keep"
+        ws.Range("A1:A5").Select()
+        f.Run("App.Excel.RangeTools.RangeFormulaTools", "SetAdjacentRangeFormula")
+        Assert.Equal("=SUM(A1:A4)", ws.Range("A5").Formula)
+        Assert.Equal("keep", CStr(ws.Range("A6").Value))
+    End Sub
+
+    <Fact>
+    Public Sub NegationNegatesAFormulaThatStartsWithAMinus()
+        Dim ws = f.NewSheet(1, 5)
+        ws.Range("A3").Formula = "=-A1+A2"
+        ws.Range("A4").Formula = "=-(A1)+A2"
+        ws.Range("A3:A4").Select()
+        f.Run("ExcelTools.ExcelMacros", "NegateSelectedValues")
+        Assert.Equal(-4.0, CDbl(ws.Range("A3").Value))
+        Assert.Equal(-4.0, CDbl(ws.Range("A4").Value))
+    End Sub
+
+    <Fact>
+    Public Sub UndoRestoresTheFormulaOfASingleCell()
+        Dim ws = f.NewSheet(2)
+        ws.Range("A2").Formula = "=A1*3"
+        ws.Range("A2").Select()
+        GetType(Global.VelnoMex.ThisAddIn).Assembly.GetType("WorkbookBackup.BackupManager").GetField("Enabled").SetValue(Nothing, True)
+        f.Run("ExcelTools.ExcelMacros", "NegateSelectedValues")
+        Assert.Equal(-6.0, CDbl(ws.Range("A2").Value))
+        CallByName(f.App.COMAddIns.Item("VelnoMex").Object, "VelnoMex_UndoCall", CallType.Method)
+        Assert.Equal("=A1*3", ws.Range("A2").Formula)
+    End Sub
 End Class

@@ -61,4 +61,24 @@ Public Class AreaDimTests
         End Using
         Assert.Equal({"Region", "Jan", "Feb", "East", "1", "2", "West", "3", "4"}, Texts(ws, "E1", "F1", "G1", "E2", "F2", "G2", "E3", "F3", "G3"))
     End Sub
+
+    <Fact>
+    Public Sub DimensionOmittingBlanksKeepsEachSourceRowInItsOwnRow()
+        Dim ws = f.NewSheet("Name", "A", "B")
+        ws.Range("B1").Value = "Q1" : ws.Range("C1").Value = "Q2"
+        ws.Range("B2").Value = 1 : ws.Range("B3").Value = 3 : ws.Range("C3").Value = 4
+        ws.Range("A1:C3").Select()
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "AreaDim_DimensionOmit.xlsx"))
+        Using frm As New Global.VelnoMex.Dimension_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+            ' Two values a row; A's last value is blank and omitted.
+            Ctl(Of Object)(frm, "tnumData").Value = 2
+            Ctl(Of Object)(frm, "tnumDJ").Value = 2
+            Ctl(Of CheckBox)(frm, "CheckBox2").Checked = True
+            Ctl(Of Button)(frm, "btnView").PerformClick()
+            ClickInto(Ctl(Of Button)(frm, "btnExport"), "E1")
+        End Using
+        Assert.Equal({"A", "1", "", "B", "3", "4"}, Texts(ws, "E2", "F2", "G2", "E3", "F3", "G3"))
+    End Sub
 End Class

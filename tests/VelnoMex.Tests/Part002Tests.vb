@@ -154,5 +154,23 @@ Public Class Part002Tests
         Assert.Equal("Sales", CStr(dirWs.Range("A1").Value))
         Assert.Equal("Costs", CStr(dirWs.Range("A2").Value))
         Assert.Equal(1, CInt(dirWs.Range("A2").Hyperlinks.Count))
+        ' Return links in a new row at the chosen cell, on every linked sheet (Costs is the second).
+        For Each sh In {ws, other}
+            sh.Range("A1").Value = sh.Name & "1" : sh.Range("A2").Value = sh.Name & "2"
+        Next
+        dirWs.Activate()
+        Using frm As New Global.VelnoMex.AdvDirectory_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 5
+            Ctl(Of RadioButton)(frm, "rbNewrow").Checked = True
+            Ctl(Of TextBox)(frm, "TextBox2").Text = "A2"
+            Ctl(Of TextBox)(frm, "TbShowString").Text = "Back"
+            Ctl(Of ComboBox)(frm, "cbBtnStyle").SelectedIndex = 6
+            SetRange(frm, "Textbox_rng4", dirWs.Range("A1:A2"))
+            ClosingReports(Sub() Ctl(Of Button)(frm, "Button5").PerformClick())
+        End Using
+        For Each sh In {ws, other}
+            Assert.Equal({sh.Name & "1", "Back", sh.Name & "2"}, {"A1", "A2", "A3"}.Select(Function(a) CStr(sh.Range(a).Value)).ToArray())
+        Next
     End Sub
 End Class

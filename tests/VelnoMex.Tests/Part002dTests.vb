@@ -176,6 +176,11 @@ Public Class Part002dTests
         ws.Range("A2:B2").Select()
         f.Run("ExcelAutoFilterTools.AutoFilterCommands", "FilterEachColumnBySelection")
         Assert.Equal({False, True, True}, {2, 3, 4}.Select(Function(r) CBool(ws.Rows(r).Hidden)).ToArray())
+        ' A single selected cell filters its column by its own value.
+        f.Run("ExcelAutoFilterTools.AutoFilterCommands", "ClearActiveFilter")
+        ws.Range("A3").Select()
+        f.Run("ExcelAutoFilterTools.AutoFilterCommands", "FilterEachColumnBySelection")
+        Assert.Equal({True, False, True}, {2, 3, 4}.Select(Function(r) CBool(ws.Rows(r).Hidden)).ToArray())
     End Sub
 
     <Fact>
@@ -218,7 +223,19 @@ Public Class Part002dTests
             Dim ds = Ctl(Of Panel)(pane.Control, "PanelMain").Controls(0)
             Dim wv As Object = Ctl(Of Object)(ds, "webView")
             WaitFor(Function() wv.CoreWebView2 IsNot Nothing AndAlso CStr(wv.CoreWebView2.Source).StartsWith("https://chat.deepseek.com"))
-            ClosingReports(Sub() wv.CoreWebView2.PostFromPage("Sub T()" & vbLf & "End Sub"))
+            ' The posted code runs only once the user confirms it; declined, it does not run.
+            For Each answer In {DialogResult.Yes, DialogResult.No}
+                Dim answerer As New Timer With {.Interval = 200}
+                AddHandler answerer.Tick, Sub()
+                                              For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Text = "确认执行").ToList() : box.DialogResult = answer : Next
+                                          End Sub
+                answerer.Start()
+                Try
+                    ClosingReports(Sub() wv.CoreWebView2.PostFromPage("Sub T()" & vbLf & "End Sub"))
+                Finally
+                    answerer.Stop()
+                End Try
+            Next
             Assert.Equal(1, ran.Count)
             Assert.EndsWith(".T", ran(0))
             f.Run("VelnoMex.AIMag", "Click", False)

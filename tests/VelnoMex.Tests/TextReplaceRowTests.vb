@@ -29,4 +29,22 @@ Public Class TextReplaceRowTests
         Assert.Equal("aX", CStr(ws.Range("A1").Value))
         Assert.Equal("bY", CStr(ws.Range("A2").Value))
     End Sub
+
+    ''' <summary>The keyword tab with a replacement range: a blank replacement cell replaces its row's keyword by nothing, and the other rows still take theirs.</summary>
+    <Fact>
+    Public Sub KeywordTabReplacesByABlankRowAndGoesOn()
+        Dim ws = f.NewSheet("a1", "b1", "c1")
+        ws.Range("B1").Value = "X" : ws.Range("B3").Value = "Z"
+        Using frm As New Global.VelnoMex.TextReplace_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 4
+            Ctl(Of ComboBox)(frm, "cmbKeyWord").Text = "1"
+            Ctl(Of RadioButton)(frm, "rbAll").Checked = True
+            Ctl(Of ComboBox)(frm, "cmbArea").SelectedIndex = 1
+            SetRange(frm, "tbRngFindType", ws.Range("A1:A3"))
+            SetRange(frm, "txtRngReplace", ws.Range("B1:B3"))
+            ClosingReports(Sub() Ctl(Of Button)(frm, "btnOkType").PerformClick())
+        End Using
+        Assert.Equal({"aX", "b", "cZ"}, {CStr(ws.Range("A1").Value), CStr(ws.Range("A2").Value), CStr(ws.Range("A3").Value)})
+    End Sub
 End Class

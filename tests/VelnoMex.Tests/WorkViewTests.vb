@@ -56,6 +56,18 @@ Public Class WorkViewTests
     End Sub
 
     <Fact>
+    Public Sub SelectSameTextSelectsTheCellsHoldingTheText()
+        Dim ws = f.NewSheet("a", "b", "a")
+        Excel.ApplicationClass.InputBoxHandler = Function(p As String, t As String, d As String) "a"
+        Try
+            ClosingReports(Sub() Global.VelnoMex.ViewToolGroup.SelectSameText())
+        Finally
+            Excel.ApplicationClass.InputBoxHandler = Nothing
+        End Try
+        Assert.Equal("$A$1,$A$3", CType(f.App.Selection, Excel.Range).Address)
+    End Sub
+
+    <Fact>
     Public Sub ViewToolsHideAroundAndLockTheSelection()
         Dim ws = f.NewSheet("a", "b", "c", "d")
         ' A saved book: the tools back the book up first, and ask where to save an unsaved one.
@@ -70,5 +82,30 @@ Public Class WorkViewTests
         Assert.True(ws.ProtectContents)
         Assert.Equal({True, False}, {CBool(ws.Range("B2").Locked), CBool(ws.Range("A1").Locked)})
         ws.Unprotect()
+    End Sub
+
+    ''' <summary>A record over days counts its first day from the start, its last day up to the end and the whole plan of each workday between.</summary>
+    <Fact>
+    Public Sub WorkHourCountsRecordsThatRunOverDays()
+        Dim ws = f.NewSheet("姓名", "a", "a")
+        ws.Range("B1:C1").Value = New Object(,) {{"开始", "结束"}}
+        ' 2026-01-05 is a Monday: the first record ends the next day, the second two days later.
+        ws.Range("B2:C3").Value = New Object(,) {{"2026-01-05 10:00", "2026-01-06 11:00"}, {"2026-01-05 10:00", "2026-01-07 11:00"}}
+        Dim wb As Excel.Workbook = ws.Parent
+        Using frm As New Global.VelnoMex.WorkHour_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+            Ctl(Of TextBox)(frm, "TextBox9").Text = "上午"
+            Ctl(Of TextBox)(frm, "TextBox7").Text = "08:00"
+            Ctl(Of TextBox)(frm, "TextBox8").Text = "12:00"
+            Ctl(Of Button)(frm, "Button6").PerformClick()
+            SetRange(frm, "Textbox_rng2", ws.Range("A1"))
+            SetRange(frm, "Textbox_rng3", ws.Range("B1"))
+            SetRange(frm, "Textbox_rng4", ws.Range("C1"))
+            Ctl(Of Button)(frm, "Button5").PerformClick()
+        End Using
+        Dim detail As Excel.Worksheet = wb.Worksheets(3)
+        ' 10:00-12:00 on the first day, 08:00-11:00 on the last, and 4 hours for the Tuesday between.
+        Assert.Equal({5.0, 9.0}, {CDbl(detail.Range("D2").Value), CDbl(detail.Range("D3").Value)})
     End Sub
 End Class

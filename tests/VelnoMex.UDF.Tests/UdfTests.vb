@@ -20,6 +20,8 @@ Public Class UdfTests
     <Fact>
     Public Sub Math_BaseAndBankersRounding()
         Assert.Equal("11111111", udf.BaseConvert("FF", 16, 2))
+        Assert.Equal("2.3", udf.BaseConvert("2.6", 10, 5))
+        Assert.Equal("2", udf.BaseConvert("10.0", 2, 16))
         Assert.Equal(2D, CDec(udf.RoundEx(2.5, 0)))
     End Sub
 
@@ -56,6 +58,7 @@ Public Class UdfTests
     <Fact>
     Public Sub Chinese_MoneyBothWaysLunarDateAndPinyin()
         Assert.Equal("壹拾贰元伍角整", udf.ZhMoney(12.5))
+        Assert.Equal("零元伍角整", udf.ZhMoney(0.5))
         Assert.Equal(12.5, CDbl(udf.ZhMoneyToNum("壹拾贰元伍角")))
         Assert.Equal("甲辰年正月初一", udf.ZhLunarDate("2024-02-10"))
         Assert.Equal("zg", udf.PinYin("中国", True))
@@ -79,6 +82,11 @@ Public Class UdfTests
     Public Sub Evaluate_Expression()
         NewSheet()
         Assert.Equal(7.0, CDbl(udf.EvaluateExp("1+2*3")))
+        Dim ws = NewSheet()
+        ws.Range("A1").Value = 1
+        ws.Range("A12").Value = 5
+        ws.Activate()
+        Assert.Equal("1+5", udf.EvaluateRange("A1+A12"))
     End Sub
 
     <Fact>
@@ -109,5 +117,22 @@ Public Class UdfTests
         ws.Range("F1").Value = "a"
         ws.Range("D1").Formula = "=MLookup(F1,A1:B4,2,2)"
         Assert.Equal(3.0, CDbl(ws.Range("D1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub ReadWrite_HiddenFirstRowOnAnInactiveSheetStaysInPlace()
+        Dim ws = NewSheet()
+        ws.Range("A1:B3").Value = New Object(,) {{"h1", "h2"}, {"a", 1}, {"b", 2}}
+        ws.Range("A1").EntireRow.Hidden = True
+        CType(CType(ws.Parent, Workbook).Worksheets.Add(), Worksheet).Activate()
+        Dim data As Object(,) = Nothing
+        VelnoMex.ExcelHelper.ReadRange(app, ws.Range("A1:B3"), data)
+        Assert.Equal("a", data(2, 1))
+        Assert.Equal("b", data(3, 1))
+        data(2, 1) = "x"
+        VelnoMex.ExcelHelper.WriteRange(app, ws.Range("A1:B3"), data, 3, 2)
+        Assert.Equal("h1", ws.Range("A1").Value)
+        Assert.Equal("x", ws.Range("A2").Value)
+        Assert.Equal("b", ws.Range("A3").Value)
     End Sub
 End Class

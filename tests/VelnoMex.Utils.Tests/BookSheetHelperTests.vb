@@ -32,4 +32,12 @@ Public Class BookSheetHelperTests
         Assert.Same(wb, WorkBookHelper.GetTargetWbFullName(path))
         Assert.Null(WorkBookHelper.GetTargetWbFullName(path & ".other"))
     End Sub
+
+    <Fact>
+    Public Sub DataMatrixOfChineseAndLatinTextReadsBack()
+        For Each t In {"中文测试", "café"}
+            Dim bmp = QrCodeZXingNs.QrCoder.GenerateDataMatrix(t, 200, 200, ZXing.Datamatrix.Encoder.SymbolShapeHint.FORCE_NONE)
+            Assert.Equal(t, QrCodeZXingNs.QrCoder.Decode(bmp))
+        Next
+    End Sub
 End Class
