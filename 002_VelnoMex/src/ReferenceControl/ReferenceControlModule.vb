@@ -83,10 +83,6 @@ Module ReferenceControlModule
         RemoveExcelEvents()
     End Sub
 
-    Private Sub RePaintExcel()
-        Call AlltraceRemove(xlApp.ActiveWorkbook)
-    End Sub
-
     ''' <summary>
     ''' 仅处理当前工作表所有形状
     ''' </summary>
