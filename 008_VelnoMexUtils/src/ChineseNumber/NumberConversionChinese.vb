@@ -6,13 +6,8 @@ Public Class NumberToChinese
 
     Public Function NumToChn(ByVal num As Decimal) As String
 
-        '删除输入数据中的逗号"," 
         Dim sStr() As String
 
-        For i As Integer = Len(num) - 1 To 0 Step -1
-            num = Decimal.Parse(num.ToString(System.Globalization.CultureInfo.InvariantCulture).Replace(",", ""), System.Globalization.CultureInfo.InvariantCulture)
-            num = Decimal.Parse(num.ToString(System.Globalization.CultureInfo.InvariantCulture).Replace("，", ""), System.Globalization.CultureInfo.InvariantCulture)
-        Next
         '以小数点将数据分为整数，小数两部分，分别用sStr(0),sStr(1)表示
         sStr = num.ToString(System.Globalization.CultureInfo.InvariantCulture).Split("."c)
 
