@@ -46,5 +46,19 @@ Public Module TextAdv
         Next
         Return result
     End Function
+
+    ''' <summary>
+    ''' True when the "(" at openPos of a formula closes at its last character: "=-(A1+B1)" with
+    ''' openPos 2 gives True, "=-(A1)+B1" gives False.
+    ''' </summary>
+    Public Function ParenClosesAtEnd(ByVal f As String, ByVal openPos As Integer) As Boolean
+        Dim depth As Integer = 0
+        For k As Integer = openPos To f.Length - 1
+            If f.Chars(k) = "("c Then depth += 1
+            If f.Chars(k) = ")"c Then depth -= 1
+            If depth = 0 Then Return k = f.Length - 1
+        Next
+        Return False
+    End Function
 End Module
 End Namespace

@@ -135,7 +135,7 @@ Module MainFun
                         If f.Length >= 2 Then
                             If f.Substring(1, 1) = "-" Then
                                 If f.Length >= 3 Then
-                                    If f.Substring(2, 1) = "(" AndAlso ParenClosesAtEnd(f) Then
+                                    If f.Substring(2, 1) = "(" AndAlso TextAdv.ParenClosesAtEnd(f, 2) Then
                                         '是-(，去掉-
                                         f = "=" & f.Substring(3, (f.Length - 3 - 1))
                                     Else
@@ -173,17 +173,6 @@ Module MainFun
         Backup.Backup_DoOK("相反数")
 
     End Sub
-
-    ' True when the "(" at index 2 closes at the formula's last character.
-    Private Function ParenClosesAtEnd(ByVal f As String) As Boolean
-        Dim depth As Integer = 0
-        For k As Integer = 2 To f.Length - 1
-            If f.Substring(k, 1) = "(" Then depth += 1
-            If f.Substring(k, 1) = ")" Then depth -= 1
-            If depth = 0 Then Return k = f.Length - 1
-        Next
-        Return False
-    End Function
 
     ' 3. 关联复制
     Public Sub btn_association()

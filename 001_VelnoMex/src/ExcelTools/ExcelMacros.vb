@@ -238,7 +238,7 @@ Namespace ExcelTools
                             If tmpFormula.Length < 2 Then GoTo setfml
                             If tmpFormula.Substring(1, 1) = cq视1_减号 Then
                                 If tmpFormula.Length < 3 Then GoTo setfml
-                                If tmpFormula.Substring(2, 1) = cq吏0_括号 AndAlso ParenClosesAtEnd(tmpFormula, 2) Then
+                                If tmpFormula.Substring(2, 1) = cq吏0_括号 AndAlso TextAdv.ParenClosesAtEnd(tmpFormula, 2) Then
                                     ' This drops the first three characters and the final
                                     ' character, undoing an earlier negation instead of wrapping
                                     ' again.
@@ -269,20 +269,6 @@ NextCell:
             If BackupManager.Enabled Then BackupManager.RegisterUndo(cq相反数完成)
 
         End Sub
-
-        Private Function ParenClosesAtEnd(ByVal f As String, ByVal openPos As Integer) As Boolean
-            Dim depth As Integer = 0
-            For k As Integer = openPos To f.Length - 1
-                Dim c As String = f.Substring(k, 1)
-                If c = cq吏0_括号 Then
-                    depth += 1
-                ElseIf c = cq洁1_中括号1 Then
-                    depth -= 1
-                    If depth = 0 Then Return k = f.Length - 1
-                End If
-            Next
-            Return False
-        End Function
 
 #End Region
 
