@@ -107,7 +107,7 @@ namespace VelnoMex.AITool
                         }
                         break;
                     case "executeVba":
-                        if (!HtmlViewHelper.IsPage(e.Source, PagePath))
+                        if (!CommHelper.IsLocalPage(e.Source, PagePath))
                         {
                             break;
                         }

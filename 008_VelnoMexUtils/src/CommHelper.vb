@@ -199,5 +199,23 @@ Public Module CommHelper
 
 
 #End Region
+
+#Region "判断消息来源页面"
+
+    ''' <summary>
+    ''' True when a web message's source is the local page at htmlPath; a source that is no file, or
+    ''' a path that cannot be read, is not.
+    ''' </summary>
+    Public Function IsLocalPage(ByVal source As String, ByVal htmlPath As String) As Boolean
+        Try
+            Dim u As Uri = Nothing
+            Return Uri.TryCreate(source, UriKind.Absolute, u) AndAlso u.IsFile AndAlso
+                String.Equals(System.IO.Path.GetFullPath(u.LocalPath), System.IO.Path.GetFullPath(htmlPath), StringComparison.OrdinalIgnoreCase)
+        Catch
+            Return False
+        End Try
+    End Function
+
+#End Region
 End Module
 End Namespace

@@ -60,7 +60,7 @@ Public Class AI_LKE_Pane
 
         Try
 
-            If Not is_home_source(e.Source) Then Exit Sub
+            If Not Utils.CommHelper.IsLocalPage(e.Source, m_home_path) Then Exit Sub
 
             Dim json_txt As String = e.WebMessageAsJson
             Dim jo As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(json_txt)
@@ -121,12 +121,6 @@ Public Class AI_LKE_Pane
     End Sub
 
 #End Region
-
-    Private Function is_home_source(ByVal source As String) As Boolean
-        Dim u As Uri = Nothing
-        If String.IsNullOrEmpty(m_home_path) OrElse Not Uri.TryCreate(source, UriKind.Absolute, u) OrElse Not u.IsFile Then Return False
-        Return String.Equals(System.IO.Path.GetFullPath(u.LocalPath), System.IO.Path.GetFullPath(m_home_path), StringComparison.OrdinalIgnoreCase)
-    End Function
 
     Private Function get_full_macro_context(ByVal a As String) As String
 

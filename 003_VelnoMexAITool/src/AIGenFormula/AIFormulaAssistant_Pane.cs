@@ -131,7 +131,7 @@ namespace VelnoMex.AITool.AIGenFormula
                         {
                             try
                             {
-                                if (!HtmlViewHelper.IsPage(e.Source, PagePath))
+                                if (!CommHelper.IsLocalPage(e.Source, PagePath))
                                 {
                                     AutoCloseToolTip.ShowError("AIAssistant", "不允许来自此页面的执行请求", 3000);
                                     return;

@@ -1,4 +1,3 @@
-using System;
 using System.IO;
 using Microsoft.Office.Interop.Excel;
 
@@ -18,24 +17,6 @@ namespace VelnoMex.AI.Toolkit
             box.Name = title;
             box.TextFrame2.TextRange.Text = title;
             sheet.Hyperlinks.Add(targetRange.Cells[1, 1], htmlPath, TextToDisplay: title);
-        }
-
-        /// <summary>
-        /// True when a web message's source is the local page at htmlPath; a source that is no file or
-        /// cannot be read as a path is not.
-        /// </summary>
-        public static bool IsPage(string source, string htmlPath)
-        {
-            try
-            {
-                Uri uri;
-                return Uri.TryCreate(source, UriKind.Absolute, out uri) && uri.IsFile
-                    && string.Equals(Path.GetFullPath(uri.LocalPath), Path.GetFullPath(htmlPath), StringComparison.OrdinalIgnoreCase);
-            }
-            catch
-            {
-                return false;
-            }
         }
     }
 }
