@@ -369,20 +369,15 @@ Public Class ExcelShape
                     Using ms As New System.IO.MemoryStream(imgInfo.ImageData)
                         Using bmp As New Bitmap(ms)
                             ' 按文件大小压缩，动态调整质量
-                            Dim compressed = CompressImageBySize(bmp, targetSizeKB, extension)
+                            Dim quality As Integer = CompressImageBySize(bmp, targetSizeKB, extension)
 
-                            If compressed IsNot Nothing Then
-                                If TypeOf compressed.Tag Is Integer Then
-                                    Using fs As New FileStream(filePath, FileMode.Create)
-                                        SaveAsJpeg(bmp, fs, CInt(compressed.Tag))
-                                    End Using
-                                Else
-                                    compressed.Save(filePath)
-                                End If
-                                compressed.Dispose()
+                            If quality > 0 Then
+                                Using fs As New FileStream(filePath, FileMode.Create)
+                                    SaveAsJpeg(bmp, fs, quality)
+                                End Using
                             Else
-                                ' 压缩失败，直接保存原始字节
-                                File.WriteAllBytes(filePath, imgInfo.ImageData)
+                                ' 不需要或无法压缩，按原图保存
+                                bmp.Save(filePath)
                             End If
                         End Using
                     End Using
@@ -418,17 +413,16 @@ Public Class ExcelShape
     End Function
 
     ''' <summary>
-    ''' 按照目标文件大小压缩（动态调整质量直到达到目标大小）
+    ''' 按照目标文件大小选出 JPEG 质量（动态调整质量直到达到目标大小）；0 表示按原图保存
     ''' </summary>
-    Private Shared Function CompressImageBySize(originalBitmap As System.Drawing.Bitmap, targetSizeKB As Integer, format As String) As System.Drawing.Bitmap
+    Private Shared Function CompressImageBySize(originalBitmap As System.Drawing.Bitmap, targetSizeKB As Integer, format As String) As Integer
         Try
-            If originalBitmap Is Nothing Then Return Nothing
-            If targetSizeKB <= 0 Then Return originalBitmap
+            If targetSizeKB <= 0 Then Return 0
 
             ' 只对 JPG/JPEG 使用质量压缩，PNG/BMP 转为 JPG
             Dim ext = format.ToLower()
             If ext <> ".jpg" AndAlso ext <> ".jpeg" AndAlso ext <> ".bmp" AndAlso ext <> ".png" Then
-                Return originalBitmap
+                Return 0
             End If
 
             ' 将目标大小转换为bytes
@@ -440,7 +434,7 @@ Public Class ExcelShape
             ' 如果原始大小已经小于目标大小，不压缩
             If originalSize <= targetSizeBytes Then
                 Log.Debug($"WPS图片: 原图 {CInt(originalSize \ 1024)}KB ≤ 目标 {targetSizeKB}KB，跳过压缩")
-                Return originalBitmap
+                Return 0
             End If
 
             Log.Debug($"WPS图片压缩: {originalSize \ 1024}KB → 目标 {targetSizeKB}KB")
@@ -448,8 +442,7 @@ Public Class ExcelShape
             ' 二分查找法动态调整质量，直到达到目标大小
             Dim minQuality As Integer = 10
             Dim maxQuality As Integer = 100
-            Dim bestQuality As Integer = 85
-            Dim bestResult As System.Drawing.Bitmap = Nothing
+            Dim bestQuality As Integer = 0
             Dim iterationCount As Integer = 0
             Dim maxIterations As Integer = 8
 
@@ -458,15 +451,12 @@ Public Class ExcelShape
 
                 ' 尝试中间质量
                 Dim testQuality As Integer = ((minQuality + maxQuality) \ 2)
-                Dim testBitmap As System.Drawing.Bitmap = CompressAsJpeg(originalBitmap, testQuality)
                 Dim testSize As Long = GetJpegSizeInBytes(originalBitmap, testQuality)
 
                 Log.Debug($"尝试 #{iterationCount}: 质量={testQuality}%, 大小={testSize \ 1024}KB")
 
                 ' 如果大小与目标相差在10%以内（已经足够接近），就用这个
                 If Math.Abs(testSize - targetSizeBytes) <= targetSizeBytes * 0.1 Then
-                    If bestResult IsNot Nothing Then bestResult.Dispose()
-                    bestResult = testBitmap
                     bestQuality = testQuality
                     Log.Debug($"找到合适质量: {bestQuality}%")
                     Exit While
@@ -474,34 +464,28 @@ Public Class ExcelShape
 
                 ' 如果大小未超过目标，尝试提高质量
                 If testSize <= targetSizeBytes Then
-                    If bestResult IsNot Nothing Then bestResult.Dispose()
-                    bestResult = testBitmap
                     bestQuality = testQuality
                     minQuality = testQuality + 1
                 Else
                     ' 否则降低质量
-                    testBitmap.Dispose()
                     maxQuality = testQuality - 1
                 End If
             End While
 
             ' 如果没有找到合适的质量，使用最低质量
-            If bestResult Is Nothing Then
+            If bestQuality = 0 Then
                 bestQuality = Math.Max(10, minQuality)
                 Log.Debug($"使用最低质量 {bestQuality}%")
-                bestResult = CompressAsJpeg(originalBitmap, bestQuality)
             End If
-
-            bestResult.Tag = bestQuality
 
             Dim finalSize As Long = GetJpegSizeInBytes(originalBitmap, bestQuality)
             Log.Debug($"WPS压缩完成: {originalSize \ 1024}KB → {finalSize \ 1024}KB")
 
-            Return bestResult
+            Return bestQuality
 
         Catch ex As Exception
             Log.Debug("WPS图片压缩失败: " & ex.ToString())
-            Return originalBitmap
+            Return 0
         End Try
     End Function
 
@@ -545,37 +529,6 @@ Public Class ExcelShape
         End Using
     End Function
 
-    ''' <summary>
-    ''' 将图片按指定质量压缩为 JPEG
-    ''' </summary>
-    Private Shared Function CompressAsJpeg(bmp As System.Drawing.Bitmap, quality As Integer) As System.Drawing.Bitmap
-        Try
-            ' 获取 JPEG 编码器
-            Dim jpgEncoder As System.Drawing.Imaging.ImageCodecInfo = GetEncoder(System.Drawing.Imaging.ImageFormat.Jpeg)
-            If jpgEncoder Is Nothing Then
-                Return bmp
-            End If
-
-            ' 创建编码器参数
-            Dim encoderParams As New System.Drawing.Imaging.EncoderParameters(1)
-            encoderParams.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, CLng(quality))
-
-            ' 在内存中保存
-            Using ms As New System.IO.MemoryStream()
-                bmp.Save(ms, jpgEncoder, encoderParams)
-                ms.Position = 0
-
-                ' 创建新的 Bitmap（从字节流加载）
-                Using loaded As New System.Drawing.Bitmap(ms)
-                    Return New System.Drawing.Bitmap(loaded)
-                End Using
-            End Using
-
-        Catch ex As Exception
-            Log.Debug("JPEG 压缩失败: " & ex.ToString())
-            Return bmp
-        End Try
-    End Function
 
     ''' <summary>
     ''' 获取图片编码器
