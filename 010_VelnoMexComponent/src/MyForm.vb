@@ -75,6 +75,9 @@ Public Class MyForm
 	Private Sub Form_Shown(a As Object, b As EventArgs) Handles MyBase.Shown
 		Try
 			If DesignMode = False Then
+				AddHandler tmr.Tick, AddressOf Timer1_Tick
+				tmr.Interval = 250
+				tmr.Start()
 
 				' Saved layout is applied in Shown, after the form is visible, and any failure is
 				' only logged so a bad saved setting never stops the form from opening.
@@ -94,6 +97,13 @@ Public Class MyForm
 	''' <param name="a">a</param>
 	''' <param name="b">b</param>
 	Private Sub Form_FormClosing(a As Object, b As FormClosingEventArgs) Handles MyBase.FormClosing
+
+		' The tip's timer and window go with the form.
+		tmr.Stop()
+		If ntForm IsNot Nothing Then
+			ntForm.Close()
+			ntForm = Nothing
+		End If
 
 		' 记录窗体的关闭
 		If UserActModel IsNot Nothing Then
@@ -152,8 +162,20 @@ Public Class MyForm
 	''' <param name="a">a</param>
 	''' <param name="b">b</param>
 	Private Sub Timer1_Tick(a As Object, b As EventArgs)
+		' Stops when the form was disposed without closing, or the user closed the tip with one of
+		' its buttons.
+		If IsDisposed OrElse (ntForm IsNot Nothing AndAlso ntForm.IsDisposed) Then
+			tmr.Stop()
+			If ntForm IsNot Nothing Then ntForm.Close()
+			ntForm = Nothing
+			Return
+		End If
 		If ntForm Is Nothing Then
 			ShownntForm()
+			If ntForm Is Nothing Then
+				tmr.Stop()
+				Return
+			End If
 		End If
 		' The text is refreshed on every fourth tick, starting with the first tick, because
 		' LoopTime starts at 0.
@@ -178,7 +200,9 @@ Public Class MyForm
 			End If
 		Next
 		If StepSecond < 0 Then
+			tmr.Stop()
 			ntForm.Close()
+			ntForm = Nothing
 			Dim strOpenTimes As Object = AppSettingHelper.GetValue(_subKeyWord, "窗体打开次数", CatelogType.UserType, "")
 			If strOpenTimes Is "" Then
 				strOpenTimes = 0
