@@ -105,13 +105,13 @@ Public Class MyWizard
             Me.lblCur.Text = "共" + Me.tabPages.TabPages.Count.ToString + "步"
         End If
         '更新导航按钮
-        If STP_CUR = 1 Then
+        If STP_CUR = 1 AndAlso STP_CUR <> Me.tabPages.TabPages.Count Then
             Me.btnPrev.Enabled = False
             Me.btnNext.Enabled = True
             Me.btnNext.Text = "下一步"
             Me.btnCancel.Text = "取消"
         ElseIf STP_CUR = Me.tabPages.TabPages.Count Then
-            Me.btnPrev.Enabled = True
+            Me.btnPrev.Enabled = STP_CUR <> 1
             Me.btnNext.Enabled = True
             Me.btnNext.Text = "完成"
             Me.btnCancel.Text = "关闭"
