@@ -23,10 +23,16 @@ Public Class NoviceTip
 
 		MyBase.OnPaint(e)
 		Dim blueBrush As Brush = New SolidBrush(Color.FromArgb(&H33, &H99, &HFF))
+		Dim oldPath As GraphicsPath = path
+		Dim oldRegion As Region = Region
+		Dim tipPath As GraphicsPath = getPath()
 		' The region is rebuilt on each paint, so pixels and clicks outside the bubble are cut
 		' away even after a resize.
-		Region = New Region(getPath())
-		e.Graphics.FillPath(blueBrush, getPath())
+		Region = New Region(tipPath)
+		If oldRegion IsNot Nothing Then oldRegion.Dispose()
+		If oldPath IsNot Nothing AndAlso oldPath IsNot tipPath Then oldPath.Dispose()
+		e.Graphics.FillPath(blueBrush, tipPath)
+		blueBrush.Dispose()
 	End Sub
 
 	''' <summary>
