@@ -67,7 +67,8 @@ Public Class NoviceTip_Form
         r = New Region(rsg)
         r.Exclude(Me.rect)
         g.FillRegion(Brush, r)
-        g.Dispose()
+        r.Dispose()
+        Brush.Dispose()
     End Sub
 
 End Class
