@@ -190,7 +190,7 @@ Public Class OutputList
         End If
 
         ' The /select switch opens the file's folder with the file highlighted.
-        System.Diagnostics.Process.Start("explorer.exe", "/select,   " & mb)
+        System.Diagnostics.Process.Start("explorer.exe", "/select,""" & mb & """")
 
     End Sub
 
@@ -225,11 +225,15 @@ Public Class OutputList
             txt = txt & IIf(txt = "", "", vbNewLine) & tptext
         Next
 
-        ' The writer appends, so choosing an existing file adds these rows after its current
+        ' The writer overwrites, so choosing an existing file replaces its current
         ' content.
-        Using sw As New System.IO.StreamWriter(logfile, True, System.Text.Encoding.UTF8)
+        Err.Clear()
+        Using sw As New System.IO.StreamWriter(logfile, False, System.Text.Encoding.UTF8)
             sw.Write(txt)
         End Using
+        If Err.Number <> 0 Then
+            CommHelper.MSGTT("导出失败：" & Err.Description)
+        End If
     End Sub
 
     Private Sub RefreshItems()
