@@ -661,6 +661,7 @@ Public Class ProAddins_Form
             End If
 
         Next
+        ReadAllItemsSetting()
 
     End Sub
 
