@@ -39,9 +39,9 @@ Public Class ProcessBaseMag
                 Backup_action(param.BackType, param.WriteRng)
             End If
 
-            ' The action's Boolean result is not checked, so write-back happens whatever it
-            ' returns.
-            dataAction(param)
+            ' The action's Boolean result is checked, and a False result skips backup,
+            ' write-back and formatting.
+            If dataAction(param) = False Then Return
 
             If param.IsWriteData Then
                 If param.BakOrder = BackupOrder.After Then
@@ -226,7 +226,7 @@ Public Class ProcessBaseMag
                     Dim rSplit As New RangeSplit(r, 0)
                     rSplit.SplitVisbleAndHidden()
                     For Each r1 As Range In rSplit.RangeList
-                        r1.NumberFormatLocal = param.NumFormat
+                        r1.NumberFormat = param.NumFormat
                     Next
                 Else
                     r.NumberFormat = param.NumFormat
