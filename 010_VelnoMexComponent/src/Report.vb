@@ -69,8 +69,9 @@ Public Class Report
         ' Pending window messages are processed before the modal dialog blocks the thread.
         Application.DoEvents()
         If isShowFlg Then
-            Dim rptFrm As New Report_Form(Me)
-            rptFrm.ShowDialog()
+            Using rptFrm As New Report_Form(Me)
+                rptFrm.ShowDialog()
+            End Using
         Else
         End If
 
