@@ -31,7 +31,7 @@ Partial Public Class ReportDetail_Form
             Me.lblError.Text = "共发现" & _Report.InfoMsgCount & "个提示信息。"
             Me.lblError.ForeColor = Color.Gray
         Else
-            Me.PictureBoxIcon.Image = My.Resources._error
+            Me.PictureBoxIcon.Image = My.Resources.ok_32
             Me.lblError.Text = ""
             Me.lblError.ForeColor = SystemColors.ControlText
         End If
@@ -140,7 +140,7 @@ Partial Public Class ReportDetail_Form
             Exit Sub
         End If
         ' "/select," opens the containing folder with the file highlighted.
-        System.Diagnostics.Process.Start("explorer.exe", "/select," + filename)
+        System.Diagnostics.Process.Start("explorer.exe", "/select,""" + filename + """")
     End Sub
 
     Private Sub ExportAll(sender As Object, e As EventArgs) Handles 全部导出ToolStripMenuItem.Click
@@ -168,10 +168,14 @@ Partial Public Class ReportDetail_Form
             Dim line As String = str & vbTab & item.SubItems(1).Text & vbTab & item.SubItems(2).Text & vbTab & item.SubItems(3).Text & vbTab & item.SubItems(4).Text
             sCopy = IIf(sCopy = "", "", sCopy & vbCrLf) & line
         Next
-        ' The writer opens in append mode, so picking an existing file adds the rows to its end.
-        Using src As New IO.StreamWriter(filename, True, System.Text.Encoding.UTF8)
+        Err.Clear()
+        ' The writer opens in overwrite mode, so picking an existing file replaces its contents.
+        Using src As New IO.StreamWriter(filename, False, System.Text.Encoding.UTF8)
             src.Write(sCopy)
         End Using
+        If Err.Number <> 0 Then
+            CommHelper.MSGTT("导出失败：" & Err.Description)
+        End If
     End Sub
 
 
