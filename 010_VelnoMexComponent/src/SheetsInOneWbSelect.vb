@@ -92,6 +92,15 @@ Public Class SheetsInOneWbSelect
         ' call RefreshCount themselves.
         RefreshCount()
     End Sub
+
+    ''' <summary>
+    '''       勾选状态变化,更新计数
+    ''' </summary>
+    Private Sub CkListBox1_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles CkListBox1.ItemCheck
+        On Error Resume Next
+        ' ItemCheck is raised before the new state is stored, so the count is read afterwards.
+        Me.BeginInvoke(New MethodInvoker(AddressOf RefreshCount))
+    End Sub
 #End Region
 
 #Region "表 - 动作"
