@@ -134,7 +134,7 @@ Public Class SheetsSelect
             For Each wsNode As TreeNode In wbNode.Nodes
                 If wsNode.Checked Then
                     Dim curWs As Worksheet = Utils.WorkSheetHelper.GetWs(curWb, wsNode.Text)
-                    lstWs.Add(curWs)
+                    If Not curWs Is Nothing Then lstWs.Add(curWs)
                 End If
             Next
             ' Workbooks with no checked sheet are left out of the dictionary.
@@ -380,9 +380,13 @@ Public Class SheetsSelect
                 End If
             End If
             Dim wbAdd As Workbook = GLB.xlApp.Workbooks.Open(f)
+            Dim listed As Boolean = False
+            For Each n As TreeNode In TreeView1.Nodes
+                If wbAdd IsNot Nothing AndAlso Convert.ToString(n.Tag) = wbAdd.FullName Then listed = True
+            Next
             If wbAdd Is Nothing Then
                 Utils.CommHelper.MSGTT("打开以下文件失败：" + f, MsgBoxStyle.Information, "")
-            Else
+            ElseIf Not listed Then
                 ' Added workbooks go after the existing nodes, with every sheet checked and
                 ' collapsed.
                 Dim curNode As TreeNode = TreeView1.Nodes.Add(wbAdd.Name)
@@ -444,14 +448,14 @@ Public Class SheetsSelect
         Dim inputVal As String = InputBox("请输入要筛选的表序号，如""1-5""筛选第1到第5张表", "表序号筛选", "")
         If inputVal.Trim = "" Then Exit Sub
         If Not IsNumeric(inputVal) Then
-            If inputVal.IndexOf(Chr(166)) <= 0 Then
+            If inputVal.IndexOf("-"c) <= 0 Then
                 Exit Sub
             End If
         End If
 
         Dim startIdx As Integer = 0
         Dim endIdx As Integer = 0
-        If inputVal.IndexOf(Chr(166)) > 0 Then
+        If inputVal.IndexOf("-"c) > 0 Then
             Dim idxNums As String() = inputVal.Split("-"c)
             If Not idxNums.Length = 2 Then Exit Sub
             startIdx = Convert.ToInt32(idxNums(0))

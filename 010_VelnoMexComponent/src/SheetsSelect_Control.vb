@@ -417,7 +417,7 @@ Public Class SheetsSelect_Control
 
 #Region "extend"
     ''' <summary>
-    ''' Each opened file is appended as a new root with all sheets checked and collapsed.
+    ''' Each opened file not yet listed is appended as a new root with all sheets checked and collapsed.
     ''' </summary>
     Private Sub 打开文件ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 打开文件ToolStripMenuItem1.Click
         On Error Resume Next
@@ -441,6 +441,11 @@ Public Class SheetsSelect_Control
                 CommHelper.MSGTT("打开文件失败" & vbCrLf & fn, MsgBoxStyle.Information, Mf3MtZm5eOsMLATkrJ.i6ANhArumRAtObpBwn.fFuPdULTPO(10908))
                 Continue For
             End If
+            Dim listed As Boolean = False
+            For Each n As TreeNode In TreeView1.Nodes
+                If Convert.ToString(n.Tag) = wb.FullName Then listed = True
+            Next
+            If listed Then Continue For
             Dim baseNode As TreeNode
             baseNode = TreeView1.Nodes.Add(wb.Name)
 
