@@ -10,10 +10,6 @@ Public Class SheetsSelectForm
     Public lstWs As List(Of Worksheet) = Nothing
 
     Private Sub formLoad(sender As Object, e As EventArgs) Handles Me.Load
-
-        Dim wb As Workbook = xlApp.ActiveWorkbook
-        Dim ws As Worksheet = xlApp.ActiveSheet
-
         Me.SheetsSelect1.InitWsList(lstWs)
     End Sub
 
