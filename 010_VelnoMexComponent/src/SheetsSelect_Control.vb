@@ -171,7 +171,7 @@ Public Class SheetsSelect_Control
             For Each nt In t.Nodes
                 If nt.Checked Then
                     Dim ws As Excel.Worksheet = WorkSheetHelper.GetWs(wb, nt.Text)
-                    lstWs.Add(ws)
+                    If ws IsNot Nothing Then lstWs.Add(ws)
                 End If
             Next
             If lstWs.Count > 0 Then wsdic.Add(wb, lstWs)
