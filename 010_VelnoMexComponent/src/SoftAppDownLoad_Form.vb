@@ -105,9 +105,12 @@ Public Class SoftAppDownLoad_Form
         If Not IO.Directory.Exists(IO.Path.Combine(GLB.AppPath, "ProAddins")) Then
             IO.Directory.CreateDirectory(IO.Path.Combine(GLB.AppPath, "ProAddins"))
         End If
+        Err.Clear()
         DownloadFile(urlFp, localFp, ProgressBar1, lblProgress)
+        Dim downloadFailed As Boolean = (Err.Number <> 0)
         If isUserCancel = True Then Exit Sub
-        If Not IO.File.Exists(localFp) Then
+        If downloadFailed Then IO.File.Delete(localFp)
+        If downloadFailed OrElse Not IO.File.Exists(localFp) Then
             MsgBox(My.Resources.MulLang.无法下载安装程序_, vbCritical, My.Resources.MulLang.安装程序)
             If MsgBox(My.Resources.MulLang.是否手动下载安装程序_, vbYesNo) = vbYes Then
                 System.Diagnostics.Process.Start(urlFp)
@@ -141,9 +144,12 @@ Public Class SoftAppDownLoad_Form
         If Not IO.Directory.Exists(IO.Path.Combine(GLB.AppPath, "Tools")) Then
             IO.Directory.CreateDirectory(IO.Path.Combine(GLB.AppPath, "Tools"))
         End If
+        Err.Clear()
         DownloadFile(urlFp, localFp, ProgressBar1, lblProgress)
+        Dim downloadFailed As Boolean = (Err.Number <> 0)
         If isUserCancel = True Then Exit Sub
-        If Not IO.File.Exists(localFp) Then
+        If downloadFailed Then IO.File.Delete(localFp)
+        If downloadFailed OrElse Not IO.File.Exists(localFp) Then
             MsgBox(My.Resources.MulLang.无法下载程序_, vbCritical, My.Resources.MulLang.安装程序)
             If MsgBox(My.Resources.MulLang.是否手动下载程序_, vbYesNo) = vbYes Then
                 System.Diagnostics.Process.Start(urlFp)
@@ -153,9 +159,12 @@ Public Class SoftAppDownLoad_Form
             Application.DoEvents()
             Dim fz As FastZip = New FastZip()
             Waiter.ShowMsg(My.Resources.MulLang.解压中, "", False, 0L, False, False)
+            Err.Clear()
             fz.ExtractZip(localFp, IO.Path.Combine(GLB.AppPath, "Tools\"), "")
+            Dim unzipFailed As Boolean = (Err.Number <> 0)
             Waiter.CloseForm()
             Me.Focus()
+            If unzipFailed Then Exit Sub
             lblProgress.Text = My.Resources.MulLang.完成安装
             System.IO.File.Delete(localFp)
             Application.DoEvents()
@@ -164,16 +173,19 @@ Public Class SoftAppDownLoad_Form
         End If
     End Sub
     Private Sub DownloadFile(ByVal URL As String, ByVal filename As String, ByVal prog As ProgressBar, ByVal label1 As Label)
+        Dim resp As System.Net.HttpWebResponse = Nothing
+        Dim st As System.IO.Stream = Nothing
+        Dim so As System.IO.Stream = Nothing
         Try
             Dim req As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create(URL)
-            Dim resp As System.Net.HttpWebResponse = req.GetResponse()
+            resp = req.GetResponse()
             Dim fileSize As Long = resp.ContentLength
             mContextPost.Post(Sub(value As Object)
                                   SetProgressMax(CInt(value))
                               End Sub, 100)
 
-            Dim st As System.IO.Stream = resp.GetResponseStream()
-            Dim so As System.IO.Stream = New System.IO.FileStream(filename, System.IO.FileMode.Create)
+            st = resp.GetResponseStream()
+            so = New System.IO.FileStream(filename, System.IO.FileMode.Create)
             Dim totalDownloadedByte As Long = 0
             Dim by As Byte() = New Byte(4096) {}
             Dim osize As Integer = st.Read(by, 0, CType(by.Length, Integer))
@@ -202,6 +214,10 @@ Public Class SoftAppDownLoad_Form
             st.Close()
         Catch ex As Exception
             Throw
+        Finally
+            If so IsNot Nothing Then so.Close()
+            If st IsNot Nothing Then st.Close()
+            If resp IsNot Nothing Then resp.Close()
         End Try
 
     End Sub
