@@ -64,7 +64,7 @@ Public Class TextBox_Formula
             ' A reference evaluates to a Range, so its value is tested instead.
             If (TypeName(obj)).ToLower = "range" Then
 
-                If IsNumeric(obj.value) Then
+                If IsNumeric(obj.value) AndAlso Not TypeOf obj.value Is Integer Then
                     '11 22
                     isNumberExp = True
                 Else
@@ -72,7 +72,7 @@ Public Class TextBox_Formula
                 End If
 
             Else
-                If IsNumeric(obj) Then
+                If IsNumeric(obj) AndAlso Not TypeOf obj Is Integer Then
                     '11 22
                     isNumberExp = True
                 Else

@@ -92,7 +92,7 @@ Public Class TextBox_Formula
             result = DirectCast(result, Microsoft.Office.Interop.Excel.Range).Cells(1, 1).Value
         End If
 
-        If IsNumeric(result) Then
+        If IsNumeric(result) AndAlso Not TypeOf result Is Integer Then
             num = Convert.ToDouble(result)
             Return True
         Else
@@ -107,13 +107,13 @@ Public Class TextBox_Formula
         Dim result = GLB.xlApp.Evaluate("=" & s)
         ' For a multi-cell range, .value is an array, so IsNumeric fails and the result is False.
         If TypeName(result).ToLower = "range" Then
-            If IsNumeric(result.value) Then
+            If IsNumeric(result.value) AndAlso Not TypeOf result.value Is Integer Then
                 Return True
             Else
                 Return False
             End If
         Else
-            If IsNumeric(result) Then
+            If IsNumeric(result) AndAlso Not TypeOf result Is Integer Then
                 Return True
             Else
                 Return False
