@@ -103,6 +103,8 @@ Public Class TextBox_Num
         iTemp = iTemp - 1
         If iTemp >= MinValue1 And iTemp <= MaxValue1 Then
             TextBox1.Text = iTemp.ToString()
+        ElseIf iTemp > MaxValue1 Then
+            TextBox1.Text = MaxValue1.ToString()
         Else
             TextBox1.Text = MinValue1.ToString()
         End If
@@ -116,6 +118,8 @@ Public Class TextBox_Num
         iTemp = iTemp + 1
         If iTemp >= MinValue1 And iTemp <= MaxValue1 Then
             TextBox1.Text = iTemp.ToString()
+        ElseIf iTemp < MinValue1 Then
+            TextBox1.Text = MinValue1.ToString()
         Else
             TextBox1.Text = MaxValue1.ToString()
         End If
