@@ -39,7 +39,7 @@ Public Class TextBox_RangeSheet
     End Sub
 
     Private Sub TextBox_RangeSheet_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Button1.Image = My.Resources.range
+        ChangeMode(isRangeSelect)
     End Sub
 
     Private Sub TextBox_RangeSheet_SizeChanged(sender As Object, e As EventArgs) Handles Me.Resize
@@ -56,6 +56,7 @@ Public Class TextBox_RangeSheet
         Else
             chooseSheet()
         End If
+        If Err.Number <> 0 Then MsgBox(Err.Description)
     End Sub
 
     Public Sub chooseRange()
@@ -65,8 +66,12 @@ Public Class TextBox_RangeSheet
         Me.FindForm().WindowState = FormWindowState.Minimized
         ' Type 8 makes the Excel prompt return a Range object. Cancel returns False, so TryCast
         ' yields Nothing and nothing changes.
-        Dim inputResult As Object = GLB.xlApp.InputBox("输入区域", "范围", rangeText, Type:=8)
-        Me.FindForm().WindowState = FormWindowState.Normal
+        Dim inputResult As Object = Nothing
+        Try
+            inputResult = GLB.xlApp.InputBox("输入区域", "范围", rangeText, Type:=8)
+        Finally
+            Me.FindForm().WindowState = FormWindowState.Normal
+        End Try
         Dim rangeObj As Excel.Range = TryCast(inputResult, Excel.Range)
         If rangeObj Is Nothing Then Exit Sub
         Dim ws As Excel.Worksheet = rangeObj.Worksheet
@@ -84,7 +89,7 @@ Public Class TextBox_RangeSheet
     End Sub
 
     Public Sub chooseSheet()
-        Dim cf As New SheetSelectForm
+        Using cf As New SheetSelectForm
         If cf.ShowDialog() = DialogResult.OK Then
             fp = cf.fp
             fn = cf.fn
@@ -95,6 +100,7 @@ Public Class TextBox_RangeSheet
             drawShowText()
             RaiseEvent RangeChanged(Nothing, New EventArgs())
         End If
+        End Using
     End Sub
 
     Private Sub drawShowText()

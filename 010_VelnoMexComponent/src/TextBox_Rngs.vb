@@ -548,7 +548,7 @@ Public Class TextBox_Rngs
     ''' OK. SheetChanged is raised only then.
     ''' </summary>
     Private Sub showMultiRangeSetForm()
-        Dim newDialog As New SheetsRngSelect_Form
+        Using newDialog As New SheetsRngSelect_Form
         newDialog.StartPosition = FormStartPosition.CenterParent
         newDialog.WsList = multiWs_Pri
         newDialog.RangeAddress = rngAddress_Pri
@@ -562,6 +562,7 @@ Public Class TextBox_Rngs
             setWsUI(multiWs_Pri, allWsYes_Pri, rngAddress_Pri)
             RaiseEvent SheetChanged(Me, New EventArgs)
         End If
+        End Using
     End Sub
 #End Region
 

@@ -70,7 +70,7 @@ Public Class TextBox_Sheets
 		Return GetSheets()
 	End Function
 	Private Sub SelectWS()
-		Dim frmWs As New SheetsSelectForm
+		Using frmWs As New SheetsSelectForm
 		frmWs.StartPosition = FormStartPosition.CenterParent
 		frmWs.lstWs = lstWS
 
@@ -82,6 +82,7 @@ Public Class TextBox_Sheets
 			RaiseEvent SheetChanged(Me, New System.EventArgs)
 			RaiseEvent SheetselectedChanged(Me, New System.EventArgs)
 		End If
+		End Using
 
 	End Sub
 
