@@ -164,8 +164,8 @@ Public Class TextBox_Rngs
         On Error Resume Next
         If (r IsNot Nothing) Then
             Me.sourceRange_Pri = CType(If(Me.allow1Cell_Pri, r.Cells(1, 1), r), Excel.Range)
-            tbContent.Text = rangeAddressSet(Me.sourceRange_Pri)
             Me.sourceWs_Pri = Me.sourceRange_Pri.Worksheet
+            tbContent.Text = rangeAddressSet(Me.sourceRange_Pri)
         Else
             Me.sourceRange_Pri = Nothing
             tbContent.Text = ""
@@ -512,10 +512,10 @@ Public Class TextBox_Rngs
         End If
 
         ' Type 8 makes Excel's InputBox return a Range object for the picked cells.
-        Dim rng As Excel.Range = GLB.xlApp.InputBox("选择成功", "选择区域", addr, , , , , 8)
+        Dim rng As Excel.Range = GLB.xlApp.InputBox(Me.prompt_Pri, Me.inputBoxTitle_pri, addr, , , , , 8)
         ' On cancel the form is restored and the stored range and text stay unchanged.
-        If rng Is Nothing And CurForm IsNot Nothing Then
-            CurForm.WindowState = FormWindowState.Normal
+        If rng Is Nothing Then
+            If CurForm IsNot Nothing Then CurForm.WindowState = FormWindowState.Normal
             Return
         End If
         ''对输入的rng进行处理
