@@ -82,8 +82,8 @@ Public Class TmpWorkZone
             Try
                 If isFormatWbOpened Then
                     If tmpWb.Worksheets.Count < 2 Then
-                        ' Without arguments Add puts the new sheet before the active sheet.
-                        tmpWs = tmpWb.Worksheets.Add()
+                        ' Adds the scratch sheet after the last sheet, so the template stays sheet 1.
+                        tmpWs = tmpWb.Worksheets.Add(, tmpWb.Worksheets(tmpWb.Worksheets.Count))
                     Else
                         tmpWs = tmpWb.Worksheets(2)
                     End If
