@@ -60,7 +60,7 @@ Public Class UDF
         On Error Resume Next
         IsChineseVersion = False
         Dim code As String = xlApp.ProductCode
-        If String.Equals("0804", code.Substring(20, 1), StringComparison.InvariantCulture) Then
+        If String.Equals("0804", code.Substring(20, 4), StringComparison.InvariantCulture) Then
             IsChineseVersion = True
         End If
     End Function
