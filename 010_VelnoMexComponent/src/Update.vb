@@ -24,8 +24,9 @@ Public Module Update
             If SoftwareVersion.isNeedUpdate(newVersionUrl) Then
                 VelnoMex.Utils.CommHelper.PR("检测到最新版本")
                 If VelnoMex.Utils.CommHelper.MSGTT("检测到有新版本，是否更新？", vbYesNo, "FFCell版本更新") = MsgBoxResult.Yes Then
-                    Dim dlg As New Update_Form()
-                    dlg.ShowDialog()
+                    Using dlg As New Update_Form()
+                        dlg.ShowDialog()
+                    End Using
                 End If
             End If
 
