@@ -59,7 +59,7 @@ Public Class Update_Form
                 Exit Sub
             End If
             bc.ReportProgress(5, "等待更新程序下载完成...")
-            Me.LvFiles.Items.Add(GetFilename(verfolder))
+            Me.Invoke(New Func(Of String, ListViewItem)(AddressOf Me.LvFiles.Items.Add), GetFilename(verfolder))
             If bc.CancellationPending Then
                 bc.ReportProgress(0, "下载已停止或取消")
                 e.Cancel = True
@@ -103,10 +103,11 @@ Public Class Update_Form
             e.Cancel = True
             Exit Sub
         End If
-        If Not IO.File.Exists(destPath) Then
+        If Not IO.File.Exists(destPath) OrElse e.Result IsNot Nothing Then
             If e.Result Is Nothing Then
                 e.Result = "下载更新包出错，请检查网络后，重新再试。"
             End If
+            If IO.File.Exists(destPath) Then IO.File.Delete(destPath)
             Exit Sub
         End If
         bc.ReportProgress(0, "下载完成，正在运行更新...")
@@ -120,14 +121,17 @@ Public Class Update_Form
     End Sub
     Private Sub DownloadFile(ByVal source As String, ByVal destination As String, bc As BackgroundWorker, ByRef e As DoWorkEventArgs)
         Dim curr As Single = 0
+        Dim response As HttpWebResponse = Nothing
+        Dim rs As Stream = Nothing
+        Dim ws As Stream = Nothing
 
         Try
             Dim request As HttpWebRequest = WebRequest.Create(source)
-            Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+            response = DirectCast(request.GetResponse(), HttpWebResponse)
             Dim flen As Long = response.ContentLength
-            Dim rs As Stream = response.GetResponseStream()
+            rs = response.GetResponseStream()
 
-            Dim ws As Stream = New FileStream(destination, FileMode.Create)
+            ws = New FileStream(destination, FileMode.Create)
 
             Dim Count As Long = 0
             Dim bytes(1023) As Byte
@@ -158,9 +162,15 @@ Public Class Update_Form
 
             ws.Close()
             rs.Close()
+            ' A connection that ends before the announced length is a broken download too.
+            If flen > 0 AndAlso Count < flen Then e.Result = "下载更新包出错，请检查网络后，重新再试。"
 
         Catch ex As Exception
             e.Result = ex.Message
+        Finally
+            If ws IsNot Nothing Then ws.Close()
+            If rs IsNot Nothing Then rs.Close()
+            If response IsNot Nothing Then response.Close()
         End Try
     End Sub
 
@@ -186,10 +196,10 @@ Public Class Update_Form
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         On Error Resume Next
         Button1.Text = "关闭"
-        If Not e.Result Is Nothing Then
-            CommHelper.MSGTT(e.Result.ToString, vbInformation, "工具")
-        ElseIf e.Cancelled Then
+        If e.Cancelled Then
             Me.Close()
+        ElseIf Not e.Result Is Nothing Then
+            CommHelper.MSGTT(e.Result.ToString, vbInformation, "工具")
         Else
             Me.Close()
         End If
