@@ -96,8 +96,8 @@ Public Class UploadLogMag
         Try
             If Not Directory.Exists(uploadCat) Then Directory.CreateDirectory(uploadCat)
             Dim simlogpath As String = CopyLogToTemp()
-            Dim isExsitsLogs = Directory.GetFiles(appLogPath).Length > 0
-            If String.IsNullOrWhiteSpace(simlogpath) AndAlso Not isExsitsLogs Then Return False
+            Dim isExsitsLogs = Directory.GetFiles(simlogpath, "*", SearchOption.AllDirectories).Length > 0
+            If String.IsNullOrWhiteSpace(simlogpath) OrElse Not isExsitsLogs Then Return False
             ' Only the temp copy folder is zipped, recursively, through the file filter. The
             ' sources were deleted while copying, so after the folder is removed those logs exist
             ' only in this zip.
@@ -120,20 +120,23 @@ Public Class UploadLogMag
     Private Function UploadZipLogs(client As OssClient) As Boolean
         Dim isok As Boolean = True
         Try
-            Dim loginName = LoginHelper.GetLocalUserName()
-            If String.IsNullOrWhiteSpace(loginName) Then
-                loginName = DateTime.Now.ToString(ObfStr.yyyyMMdd) & ObfStr.Sline_s & Guid.NewGuid.ToString & ObfStr.ZslibExt
-            Else
-                loginName = loginName & ObfStr.Sline_s & DateTime.Now.ToString(ObfStr.yyyyMMdd) & ObfStr.ZslibExt
-            End If
+            Dim userName = LoginHelper.GetLocalUserName()
 
             Dim findCat = Directory.GetFiles(uploadCat, ObfStr.All_Zips)
             For Each fileitem In findCat
                 ' Zips left from earlier runs also match and are sent again.
                 If Not fileitem.Contains(ObfStr.Logs_Package_Name) Then Continue For
+                ' Each zip is stored under the day taken from its own file name.
+                Dim zipDay = Path.GetFileName(fileitem).Replace(ObfStr.Logs_Package_Name, "").Replace(ObfStr.ZslibExt, "")
+                Dim loginName As String
+                If String.IsNullOrWhiteSpace(userName) Then
+                    loginName = zipDay & ObfStr.Sline_s & Guid.NewGuid.ToString & ObfStr.ZslibExt
+                Else
+                    loginName = userName & ObfStr.Sline_s & zipDay & ObfStr.ZslibExt
+                End If
                 Dim uploadok = UploadLogTOAliyunOSS(client, fileitem, loginName)
                 ' A zip whose put fails stays in the folder for a later run.
-                If uploadok Then File.Delete(fileitem)
+                If uploadok Then File.Delete(fileitem) Else isok = False
                 Thread.Sleep(2000)
             Next
 
@@ -152,6 +155,7 @@ Public Class UploadLogMag
             client.PutObject(upBucketName, oBName, filepath)
         Catch ex As Exception
             isOk = False
+            Log.Err(ObfStr.Failed_Upload & ex.ToString)
         End Try
         Return isOk
 
