@@ -65,8 +65,7 @@ Public Class UploadlogMag
 
             Dim copyLogPath As String = CopyLogFile()
 
-            Dim isError = Directory.GetFiles(logPath).Length > 0
-            If String.IsNullOrWhiteSpace(copyLogPath) AndAlso Not isError Then Return False
+            If String.IsNullOrWhiteSpace(copyLogPath) OrElse Directory.GetFiles(copyLogPath).Length = 0 Then Return False
 
             zip.CreateZip(zipName, copyLogPath, True, "")
             Directory.Delete(copyLogPath, True)
@@ -81,18 +80,21 @@ Public Class UploadlogMag
     Private Function UploadLog(ossClent As OssClient) As Boolean
         Dim isbel As Boolean = True
         Try
-            Dim username = NewMem.LoginHelper.GetLocalUserName()
-            If String.IsNullOrWhiteSpace(username) Then
-                username = DateTime.Now.ToString("yyyyMMdd") & "/" & Guid.NewGuid().ToString() & ".zip"
-            Else
-                username = username & "/" & DateTime.Now.ToString("yyyyMMdd") & ".zip"
-            End If
+            Dim loginName = NewMem.LoginHelper.GetLocalUserName()
 
             Dim fileNames = Directory.GetFiles(logZipPath, "*.zip")
             For Each item In fileNames
                 If Not item.Contains("log") Then Continue For
+                ' Each zip is stored under the day in its own name (log<yyyyMMdd>.zip).
+                Dim zipDay = Path.GetFileNameWithoutExtension(item).Replace("log", "")
+                Dim username As String
+                If String.IsNullOrWhiteSpace(loginName) Then
+                    username = zipDay & "/" & Guid.NewGuid().ToString() & ".zip"
+                Else
+                    username = loginName & "/" & zipDay & ".zip"
+                End If
                 Dim sig = PutObject(ossClent, item, username)
-                If sig Then File.Delete(item)
+                If sig Then File.Delete(item) Else isbel = False
                 System.Threading.Thread.Sleep(2000)
             Next
         Catch ex As Exception
@@ -109,6 +111,7 @@ Public Class UploadlogMag
             client.PutObject(bucketName, key, filePath)
         Catch ex As Exception
             isbel = False
+            Utils.Log.Err("PutObject:" & ex.ToString)
         End Try
         Return isbel
     End Function
@@ -142,7 +145,7 @@ Public Class UploadlogMag
         Try
             Dim wct = New WebConfigText
             Dim re1 = ""
-            Dim istrue = wct.GetUrlText("http://www.reports.example/WebService/app.aspx?action=userLogFileOssSecret", re1, errMsg)
+            Dim istrue = wct.GetUrlText("https://www.reports.example/WebService/app.aspx?action=userLogFileOssSecret", re1, errMsg)
 
             If Not istrue Then
                 Return ""
