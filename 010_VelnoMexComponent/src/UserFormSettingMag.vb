@@ -26,6 +26,8 @@ Public Class UserFormSettingMag
     ''' </summary>
     Private Shared LstExcludeForm As New Dictionary(Of String, Integer)
 
+    Private Shared tdReadInit As System.Threading.Thread
+
     '排除窗体
     Public Shared Sub SetExclude(frm As Form)
         ' Checking first avoids the exception Add throws on a duplicate key.
@@ -61,9 +63,8 @@ Public Class UserFormSettingMag
 
     '初始化
     Public Shared Sub Init()
-        ' Reading runs on a background thread, so Init returns at once. Until the thread finishes,
-        ' LstFormValue is still the initial empty list, and LoadCtrlInfo called that early loads
-        ' nothing.
+        ' Reading runs on a background thread, so Init returns at once. LoadCtrlInfo and
+        ' SaveCtrlInfo wait for the thread to finish before using LstFormValue.
         Dim tdRead As New System.Threading.Thread(
         Sub()
             Try
@@ -76,6 +77,7 @@ Public Class UserFormSettingMag
             End Try
         End Sub)
         tdRead.Start()
+        tdReadInit = tdRead
 
     End Sub
 
@@ -119,6 +121,7 @@ Public Class UserFormSettingMag
     '保存窗体UserForm相关控件信息
     Public Shared Sub SaveCtrlInfo(fm As Form)
         If IsExclude(fm.Name) Then Exit Sub
+        If tdReadInit IsNot Nothing Then tdReadInit.Join()
         Dim scm As New UserFormSetting
         scm.fmName = fm.Name
         scm.GetAllInfo(fm)
@@ -144,6 +147,7 @@ Public Class UserFormSettingMag
     Public Shared Sub LoadCtrlInfo(fm As Form)
         Try
             If IsExclude(fm.Name) Then Exit Sub
+            If tdReadInit IsNot Nothing Then tdReadInit.Join()
             If UserFormSettingMag.LstFormValue.Count = 0 Then Exit Sub
             Dim scm = UserFormSettingMag.LstFormValue.Where(Function(x) x.fmName = fm.Name).FirstOrDefault
             If scm Is Nothing Then Exit Sub
@@ -161,14 +165,14 @@ Public Class UserFormSettingMag
     End Sub
 
     ''' <summary>
-    ''' Reads a property of the control held in the non-public instance field named exactly
-    ''' ControlName. The property name match is case-sensitive. Returns Nothing when nothing matches
+    ''' Reads a property of the control held in the non-public instance field named ControlName,
+    ''' or else "_" &amp; ControlName. The property name match is case-sensitive. Returns Nothing when nothing matches
     ''' or the getter throws.
     ''' </summary>
     Public Shared Function GetValueControlProperty(ClassInstance As Object, ControlName As String, PropertyName As String) As Object
         Dim ret As Object = Nothing
         Dim myType As Type = ClassInstance.GetType()
-        Dim myFieldInfo As FieldInfo = myType.GetField(ControlName, BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim myFieldInfo As FieldInfo = If(myType.GetField(ControlName, BindingFlags.Instance Or BindingFlags.NonPublic), myType.GetField("_" & ControlName, BindingFlags.Instance Or BindingFlags.NonPublic))
         If myFieldInfo IsNot Nothing Then
             Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(myFieldInfo.FieldType)
             Dim myProperty As PropertyDescriptor = properties.Find(PropertyName, False)
@@ -193,8 +197,8 @@ Public Class UserFormSettingMag
         CommHelper.PR("SetValueControlProperty start")
         Dim myType As Type = ClassInstance.GetType()
         CommHelper.PR("type:" & myType.Name & " fields:" & CStr(myType.GetFields().Count()))
-        ' Unlike GetValueControlProperty, the field looked up here is "_" & ControlName, not the
-        ' name as given.
+        ' Unlike GetValueControlProperty, which tries the name as given first, the field looked
+        ' up here is only "_" & ControlName.
         Dim myFieldInfo As FieldInfo = myType.GetField("_" & ControlName, BindingFlags.Instance Or BindingFlags.NonPublic)
         For Each fi As FieldInfo In myType.GetFields()
             CommHelper.PR(fi.Name)
