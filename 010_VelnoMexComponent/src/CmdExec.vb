@@ -20,11 +20,12 @@ Module CmdExec
                     oProcess.WaitForExit()
                 Else
                     ' Zero waits without limit; otherwise the seconds are turned into the
-                    ' milliseconds that WaitForExit counts.
-                    oProcess.WaitForExit(seconds * 1000)
+                    ' milliseconds that WaitForExit counts, and a process still running then is
+                    ' ended.
+                    If Not oProcess.WaitForExit(seconds * 1000) Then oProcess.Kill()
                 End If
                 ' Only standard output is captured; error output is not redirected.
-                output = readTask.Result
+                If readTask.Wait(If(seconds = 0, Threading.Timeout.Infinite, seconds * 1000)) Then output = readTask.Result
             End If
         Catch ex As Exception
         Finally

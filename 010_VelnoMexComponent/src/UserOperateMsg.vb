@@ -42,9 +42,10 @@ Public Class UserOperateMag
 
             If File.Exists(MsgFilePath) Then
                 Dim json As String = File.ReadAllText(MsgFilePath)
-                ' This replaces the whole list. With no file for today, the empty list from
-                ' startup is kept.
-                MsgDataLst = JsonConvert.DeserializeObject(Of MsgDataList)(json)
+                ' This replaces the whole list. With no file for today, or a blank one, the empty
+                ' list from startup is kept.
+                Dim loaded = JsonConvert.DeserializeObject(Of MsgDataList)(json)
+                If loaded IsNot Nothing Then MsgDataLst = loaded
             End If
         Catch ex As Exception
             Log.Err("LoadEnvInfo 异常：" & ex.ToString)
@@ -54,7 +55,9 @@ Public Class UserOperateMag
         ' Loading and the environment entry run on one background thread, in that order, so
         ' the duplicate check sees entries loaded from today's file.
         Dim t As New Threading.Thread(Sub()
-                                          LoadMsgFile()
+                                          SyncLock m_lock
+                                              If MsgFilePath = "" Then LoadMsgFile()
+                                          End SyncLock
                                           AddEnvironmentMsg()
                                       End Sub)
         t.Start()
@@ -94,8 +97,10 @@ Public Class UserOperateMag
             model.ToolBoxVersion = "1.2.0.0"
             model.FormsLanchTime = DateTime.Now
             model.AddTime = Now
-            MsgDataLst.EnvLst.Add(model)
-            SaveMsg()
+            SyncLock m_lock
+                MsgDataLst.EnvLst.Add(model)
+                SaveMsg()
+            End SyncLock
         Catch ex As Exception
             Log.Err("保存环境信息异常：" & ex.ToString)
         End Try
@@ -108,9 +113,11 @@ Public Class UserOperateMag
             model.KeyId = Guid.NewGuid().ToString()
             ' Check before adding, so that a rollover puts this entry into the new list and
             ' file.
-            CheckCount()
-            MsgDataLst.FunBackLst.Add(model)
-            SaveMsg()
+            SyncLock m_lock
+                CheckCount()
+                MsgDataLst.FunBackLst.Add(model)
+                SaveMsg()
+            End SyncLock
         Catch ex As Exception
             Log.Err("保存函数库操作信息异常：" & ex.ToString)
         End Try
@@ -173,19 +180,21 @@ Public Class UserOperateMag
     End Sub
     Public Shared Sub UpdateFunAct(model As FunActModel, Optional filed As String = Nothing, Optional filedValue As Object = Nothing)
         Try
-            CheckCount()
-            ' After a rollover the new list holds none of the earlier records. A model created
-            ' before it therefore gets a new KeyId and is written again into the new file.
-            Dim any = MsgDataLst.FunActLst.Exists(Function(f) f.KeyId = model.KeyId)
-            If Not any Then
-                model.KeyId = Guid.NewGuid().ToString()
-                model.UserName = NewMem.LoginHelper.GetLocalUserName()
-                MsgDataLst.FunActLst.Add(model)
-            End If
-            ' The named property is set after the model is in the list, so the save below
-            ' includes it.
-            If filed IsNot Nothing Then model.SetPropertyValue(filed, filedValue)
-            SaveMsg()
+            SyncLock m_lock
+                CheckCount()
+                ' After a rollover the new list holds none of the earlier records. A model created
+                ' before it therefore gets a new KeyId and is written again into the new file.
+                Dim any = MsgDataLst.FunActLst.Exists(Function(f) f.KeyId = model.KeyId)
+                If Not any Then
+                    model.KeyId = Guid.NewGuid().ToString()
+                    model.UserName = NewMem.LoginHelper.GetLocalUserName()
+                    MsgDataLst.FunActLst.Add(model)
+                End If
+                ' The named property is set after the model is in the list, so the save below
+                ' includes it.
+                If filed IsNot Nothing Then model.SetPropertyValue(filed, filedValue)
+                SaveMsg()
+            End SyncLock
         Catch ex As Exception
             Log.Err("保存用户操作信息失败：" & ex.ToString)
         End Try
@@ -195,13 +204,15 @@ Public Class UserOperateMag
     Private Shared Sub SaveMsg()
         ' Each save starts its own thread and writes the whole list. m_lock keeps two writes
         ' from overlapping on the file.
+        Dim lst = MsgDataLst
+        Dim filePath = MsgFilePath
         Dim t = New Threading.Thread(Sub()
                                          Try
                                              Dim settings As New JsonSerializerSettings()
                                              settings.DateFormatString = "yyyy-MM-dd HH:mm:ss"
-                                             Dim json As String = JsonConvert.SerializeObject(MsgDataLst, settings)
                                              SyncLock m_lock
-                                                 File.WriteAllText(MsgFilePath, json)
+                                                 Dim json As String = JsonConvert.SerializeObject(lst, settings)
+                                                 File.WriteAllText(filePath, json)
                                              End SyncLock
                                          Catch ex As Exception
                                              ' Failures go only to the console, not to the log.
@@ -251,6 +262,9 @@ Public Class UserOperateMag
     End Sub
     Private Shared Sub CheckCount()
         Try
+            SyncLock m_lock
+                If MsgFilePath = "" Then LoadMsgFile()
+            End SyncLock
             ' The cap of 100 counts all three lists together, not each list on its own.
             If TotalCount < 100 Then Return
             ' The three characters before ".json" are the file index, so
@@ -326,14 +340,15 @@ Namespace Global.ShellUtils
             ' Any exception is swallowed, and an empty string is returned.
             Try
                 If myPro.Start Then
-                    ' A timeout of 0 waits without limit. Otherwise the output is read after the
-                    ' wait even if the process has not exited.
+                    ' A timeout of 0 waits without limit. Otherwise a process still running after
+                    ' the timeout is ended.
+                    Dim readTask = myPro.StandardOutput.ReadToEndAsync()
                     If timeoutMs = 0 Then
                         myPro.WaitForExit()
-                    Else
-                        myPro.WaitForExit(timeoutMs)
+                    ElseIf Not myPro.WaitForExit(timeoutMs) Then
+                        myPro.Kill()
                     End If
-                    strOutPut = myPro.StandardOutput.ReadToEnd
+                    If readTask.Wait(If(timeoutMs = 0, Threading.Timeout.Infinite, timeoutMs)) Then strOutPut = readTask.Result
                 End If
             Catch ex As Exception
 
