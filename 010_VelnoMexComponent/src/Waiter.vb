@@ -86,6 +86,13 @@ Public Class Waiter
 
         SyncLock _lockForm
             If Not showForm Then
+                If _form IsNot Nothing Then
+                    Try
+                        WaitFormSafeMethod.CloseForm(_form)
+                    Catch ex As Exception
+                        Log.Err("【Waiter多线程】CloseForm异常2:" + ex.ToString)
+                    End Try
+                End If
                 _isStop = True
                 _isUserCancel = False
                 _thread = Nothing
@@ -94,9 +101,9 @@ Public Class Waiter
             End If
 
             Try
-                ' If a session is already open, no second thread starts. The stored settings
-                ' change, but the open dialog keeps what it was built with.
-                If _isStop Then Exit Try
+                ' If a session with a dialog thread is already open, no second thread starts. The
+                ' stored settings change, but the open dialog keeps what it was built with.
+                If _isStop AndAlso _thread IsNot Nothing Then Exit Try
                 ' The window in front is saved before the dialog takes focus, so it can be brought
                 ' back when the dialog ends.
                 ' Without user32 (this host) there is no window to hand focus back to; the dialog
@@ -129,6 +136,7 @@ Public Class Waiter
 
             Try
                 SyncLock _lockForm
+                    If _thread IsNot Thread.CurrentThread Then Exit Sub
                     _form = New WaitForm
 
                     If Not String.IsNullOrEmpty(_title) Then
