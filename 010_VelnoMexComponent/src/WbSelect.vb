@@ -97,7 +97,7 @@ Public Class WbSelect
             _listFile.Add(_fullname)
             Dim _isactive = False
             ' Only the active workbook starts checked.
-            If _fullname = GLB.xlApp.ActiveWorkbook.FullName Then
+            If GLB.xlApp.ActiveWorkbook IsNot Nothing AndAlso _fullname = GLB.xlApp.ActiveWorkbook.FullName Then
                 _isactive = True
             End If
             If Not tsBtnFullname.Checked Then
@@ -139,7 +139,12 @@ Public Class WbSelect
                     End If
                 End If
                 ' The second argument is UpdateLinks; False opens without updating external links.
-                Dim _wb = GLB.xlApp.Workbooks.Open(list(i), False)
+                Dim _wb As Workbook = Nothing
+                Try
+                    _wb = GLB.xlApp.Workbooks.Open(list(i), False)
+                Catch ex As System.Runtime.InteropServices.COMException
+                    _wb = Nothing
+                End Try
                 If _wb Is Nothing Then
                     list.RemoveAt(i)
                 End If
