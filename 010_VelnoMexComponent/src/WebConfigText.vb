@@ -13,13 +13,14 @@ Public Class WebConfigText
             Dim req As HttpWebRequest = WebRequest.Create(serverUrl)
             req.Timeout = 3000
             Dim encoding As System.Text.Encoding = System.Text.Encoding.UTF8
-            Dim res As HttpWebResponse = req.GetResponse
-            Dim resStream As System.IO.Stream = res.GetResponseStream()
-            Dim sr As New System.IO.StreamReader(resStream, encoding)
-            Dim content As String = sr.ReadToEnd()
-            sr.Close()
-            resStream.Close()
-            ret = content
+            Using res As HttpWebResponse = req.GetResponse
+                Dim resStream As System.IO.Stream = res.GetResponseStream()
+                Dim sr As New System.IO.StreamReader(resStream, encoding)
+                Dim content As String = sr.ReadToEnd()
+                sr.Close()
+                resStream.Close()
+                ret = content
+            End Using
             rlt = True
         Catch ex As Exception
             errMsg = ex.Message
