@@ -223,8 +223,9 @@ Public Class WpsHelper
             ' Formats are tried in order: enhanced metafile, then PNG, then Bitmap. The first one
             ' that yields an image is returned.
             If (clipboardData.GetDataPresent(System.Windows.Forms.DataFormats.EnhancedMetafile)) Then
-                Dim mf = MetafileHelper.GetEnhMetafileOnClipboard(IntPtr.Zero)
-                tBmp = New Bitmap(mf)
+                Using mf = MetafileHelper.GetEnhMetafileOnClipboard(IntPtr.Zero)
+                    tBmp = New Bitmap(mf)
+                End Using
             End If
             If tBmp IsNot Nothing Then Return tBmp
             If (clipboardData.GetDataPresent("PNG")) Then
