@@ -16,7 +16,7 @@ Partial Public Class CloudFilePane
 #Region "文件管理"
 
     Public Sub FileCopySave(ByRef nApp As Excel.Application, ByVal sourceFileName As String, ByVal destFileName As String, ByVal overwrite As Boolean)
-        On Error Resume Next
+        On Error GoTo 0
         File.Copy(sourceFileName, destFileName, overwrite)
         If isExcelFile(destFileName) Then
             Dim nf As String = sourceFileName.Substring(OSSControl.LocalDirectory.Length + 1).Replace("\", "/")
@@ -72,8 +72,14 @@ Partial Public Class CloudFilePane
                     FriendIds.Add(selectF.FriendsCKB.CheckedItems(a).Tag)
                 Next
                 Waiter.ShowMsg("文件分享中....")
+                Err.Clear()
                 ServerHelp.SharedToFriends(fileList, FriendIds)
+                Dim shareFailed As Boolean = Err.Number <> 0
                 Waiter.CloseForm()
+                If shareFailed Then
+                    CommHelper.MSGTT("分享失败", MsgBoxStyle.OkOnly, "云表助手")
+                    Exit Sub
+                End If
                 CommHelper.MSGTT("分享成功", MsgBoxStyle.OkOnly, "云表助手")
 
             End If
@@ -146,7 +152,7 @@ Partial Public Class CloudFilePane
                     End If
 
 
-                    If rangePermissions.Count = 1 And rangePermissions(0)(0).ToString = "All" Then
+                    If rangePermissions.Count = 1 AndAlso rangePermissions(0)(0).ToString = "All" Then
                         SharedEditFileListAdd(fPath, fInfo)
                         wb = xlApp.Workbooks.Open(fPath, Password:=fPwd)
                     Else
@@ -155,8 +161,11 @@ Partial Public Class CloudFilePane
                         xlApp.DisplayAlerts = False
                         Dim EnableEventsOld = xlApp.EnableEvents
                         xlApp.EnableEvents = False
-                        wb.Save()
-                        xlApp.EnableEvents = EnableEventsOld
+                        Try
+                            wb.Save()
+                        Finally
+                            xlApp.EnableEvents = EnableEventsOld
+                        End Try
                     End If
 
                 End If

@@ -337,7 +337,7 @@ Partial Public Class CloudFilePane
                     End If
 
                     '只有一行并且第一个元素是'All'
-                    If rangePermission.Count = 1 And rangePermission(0)(0).ToString = "All" Then
+                    If rangePermission.Count = 1 AndAlso rangePermission(0)(0).ToString = "All" Then
                         TeamworkCommon.SharedEditFileListAdd(fullLocalTempFileName, jo)
                         ' filePwd is passed as the workbook open password.
                         openwb = GLB.xlApp.Workbooks.Open(fullLocalTempFileName, , , , filePwd)
@@ -349,8 +349,11 @@ Partial Public Class CloudFilePane
                         GLB.xlApp.DisplayAlerts = False
                         Dim EnableEventsbak = GLB.xlApp.EnableEvents
                         GLB.xlApp.EnableEvents = False
-                        openwb.Save()
-                        GLB.xlApp.EnableEvents = EnableEventsbak
+                        Try
+                            openwb.Save()
+                        Finally
+                            GLB.xlApp.EnableEvents = EnableEventsbak
+                        End Try
                     End If
 
                 End If
