@@ -18,6 +18,10 @@ Partial Public Class CloudFilePane
         Dim fileName = filePath.Split("/"c).Last()
         Dim password = CType(ORecord("filePwd"), String)
         Dim rangePermissions As JArray = ORecord("rangePermissions")
+        Dim displayAlerts As Boolean
+        Dim screenUpdating As Boolean
+        Dim settingsSaved As Boolean = False
+        Dim xlbook As Excel.Workbook = Nothing
         Try
             '获取一个开放的单文件访问权限的ACCESSTOKEN
             Dim accessToken = OSSControl.GetSharedFileRangeAccessToken(filePath)
@@ -30,14 +34,15 @@ Partial Public Class CloudFilePane
                 End If
             End If
             OSSControl.GetObject(filePath, localFilePath)
-            CType(GLB.xlApp, Excel._Application).DisplayAlerts = False
-            Dim xlbook As Excel.Workbook = CType(GLB.xlApp, Excel._Application).Workbooks.Open(localFilePath,,,,password)  'filePath
-
-            Dim displayAlerts As Boolean
-            Dim screenUpdating As Boolean
             With GLB.xlApp
                 displayAlerts = .DisplayAlerts
                 screenUpdating = .ScreenUpdating
+            End With
+            settingsSaved = True
+            CType(GLB.xlApp, Excel._Application).DisplayAlerts = False
+            xlbook = CType(GLB.xlApp, Excel._Application).Workbooks.Open(localFilePath,,,,password)  'filePath
+
+            With GLB.xlApp
                 .ScreenUpdating = False : .DisplayAlerts = False
             End With
             CType(GLB.xlApp, Excel._Application).Visible = False
@@ -133,6 +138,16 @@ Partial Public Class CloudFilePane
             End With
             Return xlbook
         Catch ex As Exception : Console.WriteLine(ex.Message)
+            If xlbook IsNot Nothing Then
+                CType(xlbook, Excel._Workbook).Close(False)
+            End If
+            If settingsSaved Then
+                With GLB.xlApp
+                    .DisplayAlerts = displayAlerts
+                    .ScreenUpdating = screenUpdating
+                    .Visible = True
+                End With
+            End If
         End Try
         Return Nothing
     End Function
