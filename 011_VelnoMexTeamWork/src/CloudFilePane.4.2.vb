@@ -15,6 +15,9 @@ Partial Public Class CloudFilePane
     ''' </summary>
     ''' <returns>返回创建的工作薄</returns>
     Public Shared Function OpenRangePermissionsFile(ORecord As Newtonsoft.Json.Linq.JObject, localFilePath As String) As Excel.Workbook
+        Dim oldDisplayAlerts As Boolean = GLB.xlApp.DisplayAlerts
+        Dim oldScreenUpdating As Boolean = GLB.xlApp.ScreenUpdating
+        Dim xlsx As Excel.Workbook = Nothing
         Try
             Dim remoteFilePath As String = CStr(ORecord("fileName"))
             Dim fileName = remoteFilePath.Split("/"c).Last
@@ -39,17 +42,12 @@ Partial Public Class CloudFilePane
 
             GLB.xlApp.DisplayAlerts = False
             ' The fifth argument is the password needed to open the file.
-            Dim xlsx = GLB.xlApp.Workbooks.Open(localFilePath,
+            xlsx = GLB.xlApp.Workbooks.Open(localFilePath,
                                                 Type.Missing, Type.Missing, Type.Missing, filePwd,
                                                 Type.Missing, Type.Missing, Type.Missing, Type.Missing,
                                                 Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing)
 
-            Dim oldDisplayAlerts, oldScreenUpdating
-
             With GLB.xlApp
-                oldDisplayAlerts = .DisplayAlerts
-                oldScreenUpdating = .ScreenUpdating
-
                 .ScreenUpdating = False
                 .DisplayAlerts = False
             End With
@@ -172,6 +170,15 @@ Partial Public Class CloudFilePane
             Return xlsx
         Catch ex As Exception
             Console.WriteLine(ex.Message)
+            Log.Err(ex.Message)
+            If xlsx IsNot Nothing Then
+                xlsx.Close(False)
+            End If
+            With GLB.xlApp
+                .DisplayAlerts = oldDisplayAlerts
+                .ScreenUpdating = oldScreenUpdating
+                .Visible = True
+            End With
         End Try
         Return Nothing
     End Function
