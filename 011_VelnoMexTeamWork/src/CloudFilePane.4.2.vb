@@ -192,7 +192,7 @@ Partial Public Class CloudFilePane
                 Return
             End If
             ' Only workbooks under this user's local cloud folder can be browsed.
-            If (Not curXlsxPath.StartsWith(Path.Combine(OSSControl.LocalDirectory, ServerHelp.GetuserName()))) Then
+            If (Not curXlsxPath.StartsWith(Path.Combine(OSSControl.LocalDirectory, ServerHelp.GetuserName()) & Path.DirectorySeparatorChar)) Then
                 CommHelper.MSGTT("无法进入当前工作簿所在目录", MsgBoxStyle.Information, "calvevo")
                 Return
             End If
@@ -210,7 +210,8 @@ Partial Public Class CloudFilePane
         If lvCloundFolder.Items.Count <= 0 Then
             Return
         End If
-        ' Items that were already selected are not cleared, so they stay in the selection.
+        ' Any earlier selection is cleared, so only the Excel files found here are opened.
+        lvCloundFolder.SelectedItems.Clear()
         For Each itm As ListViewItem In lvCloundFolder.Items
             Dim fp = itm.Name
             Try

@@ -88,7 +88,7 @@ Partial Public Class CloudFilePane
             End If
             ' This is a plain string prefix test. It only admits workbooks under this user's
             ' folder inside LocalDirectory.
-            If Not cwbname.StartsWith(Path.Combine(OSSControl.LocalDirectory, ServerHelp.GetuserName())) Then
+            If Not cwbname.StartsWith(Path.Combine(OSSControl.LocalDirectory, ServerHelp.GetuserName()) & Path.DirectorySeparatorChar) Then
                 CommHelper.MSGTT("无法进入当前工作簿所在目录", MsgBoxStyle.Information, "数据助手")
                 Return
             End If
@@ -102,6 +102,7 @@ Partial Public Class CloudFilePane
     End Sub
     Private Sub OpenExcelFiles()
         If lvCloundFolder.Items.Count <= 0 Then Return
+        lvCloundFolder.SelectedItems.Clear()
         For Each itm As ListViewItem In lvCloundFolder.Items
             ' The item Name holds the full local path.
             Dim clfile As String = itm.Name
@@ -109,7 +110,7 @@ Partial Public Class CloudFilePane
                 If File.Exists(clfile) Then
                     If isExcelDataFile(clfile) Then
                         ' Open is called with no arguments afterwards, so the selection is this
-                        ' loop's only output. Items already selected are not cleared.
+                        ' loop's only output. Any earlier selection is cleared before the loop.
                         itm.Selected = True
                     End If
                 End If
@@ -164,23 +165,28 @@ Partial Public Class CloudFilePane
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         If ofilelist.Count <= 0 Then
+            Waiter.CloseForm()
             CommHelper.MSGTT("没有发现可关闭的Excel文件", vbOKOnly, "数据助手")
             Return
         End If
         If ofilelist.Count >= 10 Then
             If CommHelper.MSGTT("需要关闭的Excel文件数量超过10个，确定全部关闭?", MsgBoxStyle.YesNo, "数据助手") = MsgBoxResult.No Then
+                Waiter.CloseForm()
                 Return
             End If
         End If
         ' Iterates backwards because closing a workbook removes it from the collection and shifts
         ' the later indices.
-        For i As Object = GLB.xlApp.Workbooks.Count To 1 Step -1
-            Dim wb As Workbook = GLB.xlApp.Workbooks(i)
-            If ofilelist.Contains(wb.FullName) Then
-                wb.Close()
-            End If
-        Next
-        Waiter.CloseForm()
+        Try
+            For i As Object = GLB.xlApp.Workbooks.Count To 1 Step -1
+                Dim wb As Workbook = GLB.xlApp.Workbooks(i)
+                If ofilelist.Contains(wb.FullName) Then
+                    wb.Close()
+                End If
+            Next
+        Finally
+            Waiter.CloseForm()
+        End Try
     End Sub
     Private Sub ExportFileList()
         If lvCloundFolder.Items.Count <= 0 Then Return

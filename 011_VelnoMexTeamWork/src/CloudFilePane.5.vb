@@ -56,12 +56,14 @@ Partial Public Class CloudFilePane
 
         ' Walk backwards because closing a workbook removes it from the collection and shifts the
         ' indexes of those after it.
-        For i = xlApp.Workbooks.Count To 1 Step -1
-            Dim wb As Excel.Workbook = xlApp.Workbooks.Item(i)
-            If wbList.Contains(wb.FullName) Then wb.Close()
-        Next
-
-        Waiter.CloseForm()
+        Try
+            For i = xlApp.Workbooks.Count To 1 Step -1
+                Dim wb As Excel.Workbook = xlApp.Workbooks.Item(i)
+                If wbList.Contains(wb.FullName) Then wb.Close()
+            Next
+        Finally
+            Waiter.CloseForm()
+        End Try
     End Sub
 
     Private Sub ExportFileList()
