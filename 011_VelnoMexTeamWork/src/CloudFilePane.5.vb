@@ -372,7 +372,6 @@ Public Class CloundFileMag
     Private Shared Sub Workbook_BeforeSave(Wb As Excel.Workbook, SaveAsUI As Boolean, ByRef Cancel As Boolean)
         If Not IsRunning() Then Exit Sub
         Try
-            Wb = xlApp.ActiveWorkbook
             Dim wCaption As String = Wb.Windows(1).Caption
             Dim curentWorkbookName As String = Path.GetFileNameWithoutExtension(wCaption)
             ' Cloud files are recognized by a four-character prefix on the first window's caption,

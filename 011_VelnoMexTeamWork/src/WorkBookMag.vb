@@ -492,9 +492,7 @@ Public Class CloundFileMag
 
         If Not IsRunning() Then Return
         Try
-            ' The Wb argument is replaced by the active workbook, and only its first window
-            ' caption is checked.
-            Wb = GLB.xlApp.ActiveWorkbook
+            ' Only the first window caption of the workbook being saved is checked.
             Dim fullname_ As String = Wb.Windows.Item(1).Caption
             Dim shownmae_ = Path.GetFileNameWithoutExtension(fullname_)
             ' "[云端]" is exactly four characters, so Left(…, 4) is a prefix test for cloud
