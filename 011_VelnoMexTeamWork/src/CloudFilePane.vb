@@ -78,7 +78,8 @@ Partial Public Class CloudFilePane
             Return True
         End If
 
-        If Not newpath.StartsWith(ServerHelp.GetuserName) Then
+        Dim uname As String = ServerHelp.GetuserName
+        If Not (newpath = uname OrElse newpath.StartsWith(uname & "\") OrElse newpath.StartsWith(uname & "/")) Then
             Return True
         End If
 
@@ -274,8 +275,10 @@ Partial Public Class CloudFilePane
                 ' save prompt, and then reloads it. Cancel returns the book as it is.
                 Dim mRes As DialogResult = MsgBox("此Excel文件已打开。重新加载还是继续编辑?" & vbCrLf & vbCrLf & vbCrLf & "确定：重新加载       取消：继续编辑", 1, "此Excel文件已经打开")
                 If mRes = DialogResult.OK Then
+                    Dim prevAlerts As Boolean = GLB.xlApp.DisplayAlerts
                     GLB.xlApp.DisplayAlerts = False
                     thisbook.Close()
+                    GLB.xlApp.DisplayAlerts = prevAlerts
                 Else
 
                     If mRes = DialogResult.Cancel Then
@@ -472,7 +475,12 @@ nonewfn:
         ' The local file is moved first and the list refreshed. Only then are the cloud object and
         ' the server record renamed with the old and new keys, e.g. "amy/a/b.xlsx" to
         ' "amy/a/new.xlsx".
+        Err.Clear()
         File.Move(fn, Path.Combine(fn.Substring(0, fn.Length - oldFileName.Length - 1), newfilename))
+        If Err.Number <> 0 Then
+            MessageBox.Show(Err.Description, "重命名错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
 
         ListUpdateCloudFolder(LocalRealCurrentPath(), False)
 
