@@ -76,7 +76,7 @@ Public Class ComBoxCheckTree
             '如果节点下还有阶段的话
             '进行递归，思路与上部分代码相同
             For Each node As TreeNode In _node.Nodes
-                NodeChildrenChecked(node, _node.Checked)
+                NodeChildrenChecked(node, _checked)
             Next
         Else
             '如果没有子节点的话，当前节点就是叶子节点
