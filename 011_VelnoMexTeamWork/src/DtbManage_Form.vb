@@ -223,8 +223,11 @@ Public Class DtbManage_Form
     End Sub
 
     Private Sub 清空记录ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 清空记录ToolStripMenuItem.Click
-        ' Only the selected rows are deleted, with no confirmation.
-        For Each lstitem As ListViewItem In DtbListView.SelectedItems
+        ' All rows are deleted, after confirmation.
+        If CommHelper.MSGTT("是否清空所有发布记录", MsgBoxStyle.OkCancel, "示例工具箱") = MsgBoxResult.Cancel Then
+            Return
+        End If
+        For Each lstitem As ListViewItem In DtbListView.Items
             Dim dstID As String = CStr(lstitem.Tag)
             If DelDstInfo(dstID) Then
 
