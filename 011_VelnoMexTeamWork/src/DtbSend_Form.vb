@@ -100,7 +100,8 @@ Public Class DtbSend_Form
             Dim jArr As JArray = ProcessData(rng)
 
             If jArr Is Nothing Then
-                MSGTT("标题不能为空，请检查第一行是否存在空值", MsgBoxStyle.OkOnly, "数据助手")
+                MSGTT("标题不能为空或重复，请检查第一行是否存在空值或重复值", MsgBoxStyle.OkOnly, "数据助手")
+                ServerHelp.DelDstInfo(id.ToString)
                 Return
             End If
 
@@ -124,7 +125,7 @@ Public Class DtbSend_Form
 
             For i As Integer = 1 To c
                 If rng.Cells(1, i).Value Is Nothing Then
-                    Return jArr
+                    Return Nothing
                 End If
                 ' Header texts become the JSON keys, so they must be unique; JObject.Add throws on
                 ' a repeated key.
@@ -150,6 +151,7 @@ Public Class DtbSend_Form
 
         Catch ex As Exception
             Console.WriteLine(ex.Message)
+            Return Nothing
         End Try
 
         Return jArr
