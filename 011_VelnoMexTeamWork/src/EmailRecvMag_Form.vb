@@ -75,6 +75,7 @@ Public Class EmailRecvMag_Form
         If (groupName = "全部") Then
             For Each cow In mlst
                 With ListView1.Items.Add(cow.name)
+                    .Tag = cow
                     .SubItems.Add(cow.mail)
                     .SubItems.Add(cow.group)
                 End With
@@ -86,6 +87,7 @@ Public Class EmailRecvMag_Form
                     ' as "未分组".
                     If cow.group = "" Or cow.group = "未分组" Then
                         With ListView1.Items.Add(cow.name)
+                            .Tag = cow
                             .SubItems.Add(cow.mail)
                             .SubItems.Add("未分组")
                         End With
@@ -95,6 +97,7 @@ Public Class EmailRecvMag_Form
                 For Each cow In mlst
                     If cow.group = groupName Then
                         With ListView1.Items.Add(cow.name)
+                            .Tag = cow
                             .SubItems.Add(cow.mail)
                             .SubItems.Add(cow.group)
                         End With
@@ -133,7 +136,7 @@ Public Class EmailRecvMag_Form
         End If
 
         Dim name = ListView1.SelectedItems(0).Text
-        Dim recver = MailRecverHelper.GetRecver(mlst, name)
+        Dim recver = TryCast(ListView1.SelectedItems(0).Tag, MailRecver)
         If IsNothing(recver) Then
             CommHelper.MSGTT("未能找到:" & name, MsgBoxStyle.OkOnly, "表格助手")
             Exit Sub
@@ -163,10 +166,10 @@ Public Class EmailRecvMag_Form
             Exit Sub
         End If
 
-        ' Each selected row is matched back to mlst by its displayed name.
+        ' Each selected row carries its own entry of mlst in Tag.
         For Each Item In ListView1.SelectedItems
             Dim name = Item.Text
-            Dim recver = MailRecverHelper.GetRecver(mlst, name)
+            Dim recver = TryCast(Item.Tag, MailRecver)
             If IsNothing(recver) Then
                 CommHelper.MSGTT("未能找到:" & name, MsgBoxStyle.OkOnly, "表格助手")
                 Exit Sub
@@ -175,6 +178,7 @@ Public Class EmailRecvMag_Form
         Next
 
         MailRecverHelper.WriteAllbSetting(mlst)
+        Call InitGroups(ComboBox1.Text)
         Call RefreshLv(ComboBox1.Text)
 
 
@@ -352,7 +356,7 @@ Public Class EmailRecvMag_Form
     Private Sub Txt_search_TextChanged(sender As Object, e As EventArgs) Handles Txt_search.TextChanged
         On Error Resume Next
         If Txt_search.Text = "" Then
-            Call RefreshLv("全部")
+            Call RefreshLv(ComboBox1.Text)
         ElseIf Txt_search.Text.Trim() = SEARCH_TIP Then
             Exit Sub
         Else
@@ -369,6 +373,7 @@ Public Class EmailRecvMag_Form
             ' searched.
             If cow.name Like "*" & searchTxt & "*" Then
                 With ListView1.Items.Add(cow.name)
+                    .Tag = cow
                     .SubItems.Add(cow.mail)
                     .SubItems.Add(cow.group)
                 End With
