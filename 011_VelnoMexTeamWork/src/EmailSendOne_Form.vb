@@ -126,7 +126,12 @@ Public Class EmailSendOne_Form
                     ' entry exactly are closed. Close(True) saves pending edits first, so the file
                     ' that is sent carries them.
                     If File.Exists(wb.FullName) And attachList.Contains(wb.FullName) Then
+                        Err.Clear()
                         wb.Close(True)
+                        If Err.Number <> 0 Then
+                            CommHelper.MSGTT("保存或关闭附件文件失败！" & Err.Description, MsgBoxStyle.OkOnly, "calvevo")
+                            Exit Sub
+                        End If
                     End If
                 Next
             End If
