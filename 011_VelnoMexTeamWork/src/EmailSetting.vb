@@ -21,9 +21,9 @@ Public Class EmailSetting
 		On Error Resume Next
 		Dim ls As List(Of String) = ReadRecentMailto()
 
-		' Drops the oldest entry once 8 are stored, so adding to a full list leaves 8. A duplicate
+		' Drops the oldest entry once maxCount are stored, so adding to a full list leaves maxCount. A duplicate
 		' address is still appended.
-		If ls.Count >= 8 Then
+		If ls.Count >= maxCount Then
 			ls.RemoveAt(0)
 		End If
 		If ls.Count >= 30 Then
