@@ -357,6 +357,9 @@ Public Class EmailSplit_Pane
         If Not bp3 Is Nothing Then
             bp3.Save(fp)
         End If
+        If Not bp1 Is Nothing Then bp1.Dispose()
+        If Not bp2 Is Nothing Then bp2.Dispose()
+        If Not bp3 Is Nothing Then bp3.Dispose()
 
         If Not File.Exists(fp) Then Return ""
         xlsFile = fp
@@ -403,7 +406,7 @@ Public Class EmailSplit_Pane
         For Each r As Excel.Range In uttRange.Cells
             Dim v As String = r.Value
             If v Is Nothing Then v = ""
-            str = str & "<td class='ftb'>" & v & "</td> "
+            str = str & "<td class='ftb'>" & System.Net.WebUtility.HtmlEncode(v) & "</td> "
         Next
 
 
@@ -414,7 +417,7 @@ Public Class EmailSplit_Pane
         For Each r As Excel.Range In sr.Cells
             Dim v As String = r.Value
             If v Is Nothing Then v = ""
-            str2 = str2 & "<td class='ftb'>" & v & "</td> "
+            str2 = str2 & "<td class='ftb'>" & System.Net.WebUtility.HtmlEncode(v) & "</td> "
         Next
 
 
