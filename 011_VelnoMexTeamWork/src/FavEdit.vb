@@ -110,7 +110,7 @@ Public Class FavEdit
         Dim m_group As String = ComboTree1.Text
         If m_id > 0 Then
             favItem = FavManager.Fav_GetTargetItem(m_id)
-            favItem.m_name = tb_name.Text
+            favItem.m_name = fName
             favItem.m_path = tb_path.Text
             favItem.m_group = m_group
 
@@ -131,7 +131,7 @@ Public Class FavEdit
         Else
             favItem = New FavManager.FavItem
             favItem.m_ID = FavManager.Fav_GenID()
-            favItem.m_name = tb_name.Text
+            favItem.m_name = fName
             favItem.m_path = tb_path.Text
             favItem.m_group = m_group
 
@@ -203,9 +203,11 @@ Public Class FavEdit
     ''' </summary>
     Function toShortPath(ByVal newPath As String) As String
         toShortPath = newPath
-        If newPath.ToLower.IndexOf(AppPath.ToLower) >= 0 Then
+        Dim appLow As String = AppPath.ToLower.TrimEnd("\"c, "/"c)
+        Dim idx As Integer = newPath.ToLower.IndexOf(appLow)
+        If idx >= 0 AndAlso idx + appLow.Length < newPath.Length AndAlso "\/".IndexOf(newPath(idx + appLow.Length)) >= 0 Then
             Dim newPath2 = newPath.ToLower.Replace(AppPath.ToLower, "")
-            If newPath2.Substring(0, 1) = "\" Or newPath2.Substring(0, 1) = "/" Then
+            If newPath2.Length > 0 AndAlso (newPath2.Substring(0, 1) = "\" Or newPath2.Substring(0, 1) = "/") Then
                 newPath2 = newPath2.Substring(1, newPath2.Length - 1)
             End If
 
@@ -237,7 +239,7 @@ Public Class FavEdit
     ''' cancelled.
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Dim f As New FavAddGroup_Form
+        Using f As New FavAddGroup_Form
         If f.ShowDialog() = DialogResult.OK Then
             Dim gName As String = f.m_NewGroupName
             ' Relies on initGroups having placed the root node at index 0.
@@ -252,5 +254,6 @@ Public Class FavEdit
             FavManager.WriteFavSetting2()
             FavManager.Fav_RefreshUI()
         End If
+        End Using
     End Sub
 End Class

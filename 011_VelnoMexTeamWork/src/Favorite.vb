@@ -374,12 +374,13 @@ Public Class Favorite
 
     Private Sub 新建分组ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 新建分组ToolStripMenuItem.Click
         '弹出一个窗体
-        Dim newform As New FavAddGroup_Form
-        If newform.ShowDialog <> DialogResult.OK Then
-            Exit Sub
-        End If
-
-        Dim newGroupName As String = newform.m_NewGroupName
+        Dim newGroupName As String
+        Using newform As New FavAddGroup_Form
+            If newform.ShowDialog <> DialogResult.OK Then
+                Exit Sub
+            End If
+            newGroupName = newform.m_NewGroupName
+        End Using
 
         ' The new group is appended, so it appears as the last node.
         FavManager.Fav_GetGroupList.Add(newGroupName)
