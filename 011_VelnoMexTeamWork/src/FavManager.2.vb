@@ -484,7 +484,8 @@ Label_err:
             Dim f1 As String = CStr(fp)
             company.xlApp.Workbooks.Open(f1)
         Catch ex As Exception
-            ' Open failures are ignored with no message.
+            ' Open failures are shown in the status display.
+            CommHelper.ShowState("调用出错:" & ex.Message)
             Exit Sub
         End Try
     End Sub

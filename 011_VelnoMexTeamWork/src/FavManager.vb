@@ -529,12 +529,12 @@ L0:
     End Sub
 
     Public Sub Fav_OpenFile(fp As Object)
-        ' Any failure to open is ignored silently.
+        ' A failure to open is shown in the status display.
         Try
             Dim filePath As String = fp
             GLB.xlApp.Workbooks.Open(filePath)
         Catch ex As Exception
-
+            CommHelper.ShowState("调用出错:" & ex.Message)
         End Try
 
     End Sub
