@@ -407,6 +407,7 @@ Module FavManager
             xmlNode = xmlNodes.Item(i)
             akey = xmlNode.Attributes.GetNamedItem("OrderNo").Value
             item = New FavItem
+            item.m_orderNo = xmlNode.Attributes.GetNamedItem("OrderNo").Value
             item.m_ID = xmlNode.Attributes.GetNamedItem("ID").Value
             item.m_group = xmlNode.Attributes.GetNamedItem("Group").Value
             item.m_name = xmlNode.Attributes.GetNamedItem("Name").Value
