@@ -205,6 +205,8 @@ Public Class FilePane
 
         Try
 
+            ' The folder is read before the list is cleared, so an unreadable path is reported.
+            Dim rootDirs As DirectoryInfo() = New DirectoryInfo(newPath).GetDirectories()
             ' 清除同名的图标
             For Each lvi As ListViewItem In listView1.Items
                 If lvi.Text.EndsWith(".exe") Then
@@ -336,10 +338,11 @@ Public Class FilePane
         If (listView1.SelectedItems.Count = 0) Then
             Return
         End If
-        sources = New String(99) {}
+        sources = New String(listView1.SelectedItems.Count) {}
         Dim i As Int32 = 0
         For Each lvi As ListViewItem In listView1.SelectedItems
-            sources(System.Math.Max(System.Threading.Interlocked.Increment(i), i - 1)) = lvi.Name
+            sources(i) = lvi.Name
+            i += 1
         Next
         IsMove = False
     End Sub
