@@ -308,7 +308,7 @@ Public Class FileShareEdit_QuickSelect_Form
             mQuickAdd.Invoke(rowArr)
             Me.Close()
         Catch ex As Exception
-            Console.WriteLine(ex.Message)
+            CommHelper.MSGTT(ex.Message, MsgBoxStyle.OkOnly, "表格助手")
         End Try
     End Sub
     ''' <summary>
@@ -432,7 +432,7 @@ Public Class FileShareEdit_QuickSelect_Form
             mQuickAdd.Invoke(rowArr)
             Me.Close()
         Catch ex As Exception
-            Console.WriteLine(ex.Message)
+            CommHelper.MSGTT(ex.Message, MsgBoxStyle.OkOnly, "表格助手")
         End Try
     End Sub
 
@@ -480,9 +480,13 @@ Public Class FileShareEdit_QuickSelect_Form
                 For Each sht As Excel.Worksheet In mWb.Worksheets
                     Dim shtName As String = sht.Name
                     ' When several names occur in the sheet name, the longest wins, and ties go to
-                    ' the first in list order. If none occurs, Max raises on the empty list, the
-                    ' Catch is reached and nothing is added.
+                    ' the first in list order. If none occurs, the sheet gets an empty name and is
+                    ' listed as unmatched later.
                     Dim qq2 = all.Where(Function(s) shtName.Contains(s)).ToList()
+                    If qq2.Count = 0 Then
+                        shts.Add({String.Empty, shtName})
+                        Continue For
+                    End If
                     Dim maxLen As Integer = qq2.Max(Function(s) s.Length)
 
                     Dim result = qq2.First(Function(s) s.Length = maxLen)
@@ -542,7 +546,7 @@ Public Class FileShareEdit_QuickSelect_Form
                 If qq_remark = "" Then Continue For
 
                 If qq_username = "" Then Continue For
-                If qq_nickname.Length > 0 Then
+                If qq_nickname.Length > 0 AndAlso Not qq.Contains(qq_nickname) Then
                     comRemark2UserName.Add(qq_nickname, qq_username)
                 End If
                 If Not qq.Contains(qq_username) Then
@@ -616,7 +620,7 @@ Public Class FileShareEdit_QuickSelect_Form
             mQuickAdd.Invoke(rowJarr)
             Me.Close()
         Catch ex As Exception
-            Console.WriteLine(ex.Message)
+            CommHelper.MSGTT(ex.Message, MsgBoxStyle.OkOnly, "表格助手")
         End Try
 
     End Sub
