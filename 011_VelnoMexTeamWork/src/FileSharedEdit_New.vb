@@ -23,6 +23,8 @@ Public Class FileSharedEdit_New
         Try
             ' This call is required by the designer.
             InitializeComponent()
+            mWb = wb
+            _setImg = setImg
 
             ' Add any initialization after the InitializeComponent() call. 好友名称：好友备注名
             Dim res As String = ServerHelp.GetFriends(Nothing)
@@ -34,20 +36,17 @@ Public Class FileSharedEdit_New
                 End If
                 Dim friendNoteName As String = jt("friendNoteName")
                 Dim displayName As String
-                If friendNoteName.Trim() = "" Then
+                If friendNoteName Is Nothing OrElse friendNoteName.Trim() = "" Then
                     displayName = friendName
                 Else
                     ' e.g. friend "u1" with note "n1" displays as "u1(n1)".
                     displayName = friendName & "(" & friendNoteName & ")"
                 End If
-                ' Add throws on a repeated name. The Catch then skips the rest, including setting
-                ' mWb.
-                allFriendsDic_DisplayName_Name.Add(displayName, friendName)
-                allFriendsDic_Name_DisplayName.Add(friendName, displayName)
+                ' A repeated name keeps the last entry.
+                allFriendsDic_DisplayName_Name(displayName) = friendName
+                allFriendsDic_Name_DisplayName(friendName) = displayName
             Next
 
-            mWb = wb
-            _setImg = setImg
             UpdateLV1()
         Catch ex As Exception
             Console.WriteLine(ex.Message)
@@ -137,7 +136,7 @@ Public Class FileSharedEdit_New
             End If
             Dim friendNoteName As String = jt("friendNoteName")
             Dim displayName As String
-            If friendNoteName.Trim() = "" Then
+            If friendNoteName Is Nothing OrElse friendNoteName.Trim() = "" Then
                 displayName = friendName
             Else
                 displayName = friendName & "(" & friendNoteName & ")"
@@ -194,6 +193,7 @@ Public Class FileSharedEdit_New
             Button4_Click(Nothing, Nothing) '清除以前标记
             Dim count As Integer = ListView1.Items.Count - 1
             For i As Integer = 0 To count
+              Try
                 Dim lvIem As ListViewItem = ListView1.Items(i)
                 ' Whole-workbook rows are matched by their displayed text and get no marker.
                 If lvIem.Text = "整个工作簿" Then
@@ -204,10 +204,10 @@ Public Class FileSharedEdit_New
                     isWrite = 1
                 End If
                 Dim rngName As String = lvIem.Name
-                ' e.g. "'a!b'!A1:B2" gives sheet "'a!b'". The quotes are stripped only when the
-                ' sheet part contains "!".
+                ' e.g. "'a!b'!A1:B2" gives sheet "'a!b'". The quotes are stripped when the
+                ' sheet part is quoted.
                 Dim shtName As String = rngName.Substring(0, rngName.LastIndexOf("!"))
-                If shtName.Contains("!") Then
+                If shtName.StartsWith("'") Then
                     shtName = shtName.Substring(1, shtName.Length - 2)
                 End If
                 Dim rngAddress As String = rngName.Substring(rngName.LastIndexOf("!") + 1)
@@ -222,7 +222,7 @@ Public Class FileSharedEdit_New
                 Dim rng As Range = sht.Range(rngAddress)
                 Dim rectShp As Shape = sht.Shapes.AddShape(Microsoft.Office.Core.MsoAutoShapeType.msoShapeRectangle, rng.Left, rng.Top, rng.Width, rng.Height)
                 rectShp.Fill.Visible = Microsoft.Office.Core.MsoTriState.msoFalse
-                Dim rnd As New Random
+                Static rnd As New Random
                 ' Each colour channel is 1 to 255 because Next's upper bound is exclusive.
                 Dim c As Integer = CommHelper.Color2Long(Color.FromArgb(rnd.Next(1, 256), rnd.Next(1, 256), rnd.Next(1, 256)))
                 rectShp.Line.ForeColor.RGB = c  ' 设置颜色
@@ -252,19 +252,23 @@ Public Class FileSharedEdit_New
                         shpe2.TextFrame2.TextRange.Text &= "," & shpeValue
                     End If
                 End If
+              Catch ex As Exception
+                Console.WriteLine(ex.Message)
+              End Try
             Next
         Catch ex As Exception
         End Try
     End Sub
     ''' <summary>
-    ''' Returns the first shape whose name starts with the prefix plus "sheet!address", or Nothing.
+    ''' Returns the first shape whose name starts with the prefix plus "sheet!address" and does not
+    ''' continue that address, or Nothing.
     ''' </summary>
     Private Function IsExistsRangeShape(sheetName As String, rngName As String) As Shape
         Dim sht As Worksheet = mWb.Worksheets(sheetName)
         Dim scrRngName As String = sheetName & "!" & rngName
         Dim tarRngName As String = shapeProfix & scrRngName
         For Each shp As Shape In sht.Shapes
-            If shp.Name.StartsWith(tarRngName) Then
+            If shp.Name.StartsWith(tarRngName) AndAlso Not (shp.Name.Length > tarRngName.Length AndAlso ":,$0123456789".IndexOf(shp.Name(tarRngName.Length)) >= 0) Then
                 Return shp
             End If
         Next
@@ -274,7 +278,8 @@ Public Class FileSharedEdit_New
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Try
             For Each sht As Worksheet In mWb.Worksheets
-                For Each shp As Shape In sht.Shapes
+                For j As Integer = sht.Shapes.Count To 1 Step -1
+                    Dim shp As Shape = sht.Shapes.Item(j)
                     If shp.Name.StartsWith(shapeProfix) Then
                         shp.Delete()
                     End If
@@ -499,8 +504,11 @@ Public Class FileSharedEdit_New
             ' forced to True.
             Dim oldEnableEvents As Boolean = GLB.xlApp.EnableEvents
             GLB.xlApp.EnableEvents = False
-            mWb.Save()
-            GLB.xlApp.EnableEvents = oldEnableEvents
+            Try
+                mWb.Save()
+            Finally
+                GLB.xlApp.EnableEvents = oldEnableEvents
+            End Try
             TeamworkCommon.TeamworkFileBeforeSaveEvent(mWb, False, False)
             Dim uInfo As New JObject
             uInfo.Add("fileName", JToken.FromObject(fileFullName))
@@ -528,11 +536,12 @@ Public Class FileSharedEdit_New
             Exit Sub
         End If
         Dim shtName As String = rngName.Substring(0, rngName.LastIndexOf("!"))
-        If shtName.Contains("!") Then
+        If shtName.StartsWith("'") Then
             shtName = shtName.Substring(1, shtName.Length - 2)
         End If
         Dim rngAddress As String = rngName.Substring(rngName.LastIndexOf("!") + 1)
         Dim rng As Range = mWb.Worksheets(shtName).Range(rngAddress)
+        rng.Worksheet.Activate()
         rng.Select()
     End Sub
 
