@@ -22,7 +22,7 @@ Partial Public Class FrmFav
 
     ''' <summary>
     ''' Fill cmb_favData before calling this, so the stored group name can be selected. If the ID is
-    ''' unknown, the fields stay empty and saving still edits, not adds.
+    ''' unknown, the fields stay empty and saving neither adds nor edits an item.
     ''' </summary>
     Sub Init(ByVal nItemID As Integer)
         Me.m_itemid = nItemID
@@ -73,7 +73,7 @@ Partial Public Class FrmFav
             newItem.m_mso = "FileNew"
             ' Items start with button size "1" and icon "FileNew".
             FavManager.Fav_GetFavList.Add(newItem)
-        Else
+        ElseIf orgItem IsNot Nothing Then
 
             ' orgItem is the object held in the favourites list, so editing it in place updates
             ' the list without adding it again.
@@ -150,8 +150,7 @@ Partial Public Class FrmFav
 
     '新的收藏分组的获取
     Private Function Fav_GetNewFavGroupName() As String
-        ' The first candidate is "新分组1"; on a clash n is replaced by a random value between -n and
-        ' n.
+        ' The first candidate is "新分组1"; on a clash n is increased by one.
         Dim n As Integer = 1
 
         While (True)
@@ -171,7 +170,7 @@ Partial Public Class FrmFav
                 Next
 
                 If isExist = True Then
-                    n = VelnoMex.Utils.CRandom.GetRndInteger(n * (-1), n)
+                    n = n + 1
                 Else
                     '可用
                     Return susscName
