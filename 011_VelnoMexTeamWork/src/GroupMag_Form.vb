@@ -40,7 +40,9 @@ Public Class GroupMag_Form
         Dim recvers As New List(Of MailRecver)()
         ' Reads the file again so the change applies to the stored book, not to the names shown in
         ' this list.
+        Err.Clear()
         MailRecverHelper.ReadAllbSetting(recvers)
+        If Err.Number <> 0 Then Exit Sub
         For Each m As MailRecver In recvers
             ' If newName is already a group, the two groups merge into one.
             If m.group = oldName Then
@@ -64,7 +66,9 @@ Public Class GroupMag_Form
             Exit Sub
         End If
         Dim recvers As New List(Of MailRecver)()
+        Err.Clear()
         MailRecverHelper.ReadAllbSetting(recvers)
+        If Err.Number <> 0 Then Exit Sub
         For Each m As MailRecver In recvers
             If m.group = delName Then
                 ' Members stay in the book; only their group changes.
