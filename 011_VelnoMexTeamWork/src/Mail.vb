@@ -14,7 +14,7 @@ Public Class MailSenderHelper
 
     Private Shared SENDER_XML As String = "Config/TeamworkConfig/MailSender.xml"
 
-    Private Shared VelnoMexSenderMail As MailSender = New MailSender With {.mail = "sender@mailer.example", .name = "sender", .port = 25, .pwd = "<SMTP_PASSWORD>", .smtp = "smtpdm.aliyun.com", .enSSL = True}
+    Private Shared VelnoMexSenderMail As MailSender = New MailSender With {.mail = "sender@mailer.example", .name = "sender", .port = 25, .pwd = "", .smtp = "smtpdm.aliyun.com", .enSSL = True}
 
     Public Shared Function GetVelnoMexSenderMail() As String
         Return VelnoMexSenderMail.mail
