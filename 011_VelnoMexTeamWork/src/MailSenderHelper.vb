@@ -4,7 +4,7 @@ Imports VelnoMex.Constant
 
 Public Class MailSenderHelper
     Private Shared SENDER_XML As String = "Config/TeamworkConfig/MailSender.xml"
-    Private Shared VelnoMexSenderMail As MailSender = New MailSender With {.mail = "generalmail@mailer.example", .name = "defaultsender", .port = (25), .pwd = "<SMTP_PASSWORD>", .smtp = "smtpdm.aliyun.com", .enSSL = 1}
+    Private Shared VelnoMexSenderMail As MailSender = New MailSender With {.mail = "generalmail@mailer.example", .name = "defaultsender", .port = (25), .pwd = "", .smtp = "smtpdm.aliyun.com", .enSSL = 1}
 
     Public Shared Function GetSender(lst As List(Of MailSender), mail As String) As MailSender
         On Error Resume Next
