@@ -43,6 +43,7 @@ Public Class MyAccountForm
         Catch ex As Exception
             ' Any failure while loading, including a reply that is not a JSON object, logs the
             ' user out before showing the message and closing.
+            Waiter.CloseForm()
             Logout()
             CommHelper.MSGTT(ex.Message, MsgBoxStyle.OkOnly, "表单工具箱")
             Close()
