@@ -37,10 +37,11 @@ Partial Public Class MailHelper
             SmtpC.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
             SmtpC.Timeout = 8000
         Catch ex As Exception
-            ' A failing step is only logged. The client is still returned with the settings
-            ' applied before the failure; for example, a non-numeric port leaves Port at its
-            ' default.
+            ' A failing step is logged and the exception is passed on to the caller, so no
+            ' partially configured client is returned; for example, a non-numeric port throws.
             Log.Err(ex.StackTrace + vbCrLf + ex.Message)
+            SmtpC.Dispose()
+            Throw
         End Try
 
         Return SmtpC
@@ -98,6 +99,7 @@ Partial Public Class MailHelper
                               ByVal attachmentsPath As String,
                               ByVal imgsPath As String,
     Optional ByRef errMsg As String = Nothing) As Boolean
+        Dim mailMessage As MailMessage = Nothing
         Try
 
 
@@ -108,7 +110,7 @@ Partial Public Class MailHelper
                 Return False
             End If
 
-            Dim mailMessage As New MailMessage()
+            mailMessage = New MailMessage()
             mailMessage.From = New MailAddress(mailFrom)
             Dim mailTos As String() = mailTo.Split(New Char() {","c, ";"c})
 
@@ -186,6 +188,13 @@ Partial Public Class MailHelper
 
             errMsg = ex.Message
             Return False
+        Finally
+            If mailMessage IsNot Nothing Then
+                ' The attachments are disposed on their own as well: Mono's MailMessage.Dispose
+                ' leaves their files open.
+                mailMessage.Attachments.Dispose()
+                mailMessage.Dispose()
+            End If
         End Try
 
     End Function
@@ -199,13 +208,14 @@ Partial Public Class MailHelper
                               ByVal imgsPath As String,
                               mSender As VelnoMex.TeamWork.MailSender,
                   Optional ByRef errmsg As String = "") As Boolean
+        Dim _mailMessage As MailMessage = Nothing
         Try
             If mailTo = "" Then
                 errmsg = "收件人未填写"
                 Return False
             End If
 
-            Dim _mailMessage As New MailMessage()
+            _mailMessage = New MailMessage()
             _mailMessage.From = New MailAddress(mailFrom)
 
             Dim mailTos As String() = mailTo.Split(New Char() {","c, ";"c})
@@ -280,11 +290,15 @@ Partial Public Class MailHelper
             Catch ex As System.Net.Mail.SmtpException
                 errmsg = ex.Message
             Finally
-                _mailMessage.Dispose()
                 _smtp.Dispose()
             End Try
         Catch ex As Exception
             errmsg = ex.Message
+        Finally
+            If _mailMessage IsNot Nothing Then
+                _mailMessage.Attachments.Dispose()
+                _mailMessage.Dispose()
+            End If
         End Try
 
         ' Reached after any failure, with errmsg already set.
@@ -410,8 +424,9 @@ Partial Public Class MailHelper
         End If
 
         For start As Integer = 0 To files.Length - 1
-            ' Paths are not trimmed here, unlike attachment paths, and missing files are skipped
+            ' Paths are trimmed here, as attachment paths are, and missing files are skipped
             ' without error.
+            files(start) = files(start).Trim()
             If (IO.File.Exists(files(start)) = False) Then
                 Continue For
             End If
