@@ -1,5 +1,6 @@
 Imports Aliyun
 Imports Aliyun.OSS
+Imports System.Linq
 Imports VelnoMex.Utils
 Imports System.IO
 Imports System.Threading
@@ -88,6 +89,7 @@ Partial Public Class OSSControl
 		Loop While objectListing.IsTruncated
 		' Every key is followed by vbLf, so the trailing one is removed before splitting, which
 		' avoids an empty last element.
+		If dires.Length = 0 Then Return New String() {}
 		Return dires.Remove(dires.Count - 1, 1).Split(New Char() {Chr(10)})
 	End Function
 
@@ -160,7 +162,10 @@ Partial Public Class OSSControl
 				If s.EndsWith("\") Then
 					If Directory.Exists(s.Substring(0, s.Length - 1)) Then
 						' Non-recursive, so only folders that are already empty are removed.
-						Directory.Delete(s.Substring(0, s.Length - 1))
+						Try
+							Directory.Delete(s.Substring(0, s.Length - 1))
+						Catch ex As IOException
+						End Try
 					End If
 				Else
 					If File.Exists(s) Then
@@ -197,7 +202,7 @@ Partial Public Class OSSControl
 			' The local copy takes the cloud modification time, not the download time.
 			tfinfo.LastWriteTimeUtc = GetObjectResult.Metadata.LastModified
 		Catch ex As System.Exception
-
+			Throw
 		End Try
 	End Sub
 
@@ -235,7 +240,9 @@ Partial Public Class OSSControl
 	Public Shared Sub VersionObjectToLatVersion(objectName As String, versionID As String)
 		Try
 			Dim client As OssClient = New OssClient(endpoint, accessKeyId, accessKeySecret, securityToken)
-			Dim req0 As CopyObjectRequest = New CopyObjectRequest(bucketName, objectName, bucketName, objectName)
+			Dim req0 As CopyObjectRequest = New CopyObjectRequest(bucketName, objectName, bucketName, objectName) With {
+				.SourceVersionId = versionID
+			}
 			client.CopyObject(req0)
 		Catch ex As System.Exception
 			CommHelper.MSGTT("版本文件设置为最新失败" & ex.Message, MsgBoxStyle.OkOnly, "协作助手")
@@ -343,7 +350,7 @@ Partial Public Class OSSControl
 		}
 
 		Dim versionList As ObjectVersionList = client.ListObjectVersions(listVersionRequest)
-		Return versionList.ObjectVersionSummaries
+		Return versionList.ObjectVersionSummaries.Where(Function(v) v.Key = objectName)
 	End Function
 
 	Public Shared Function GetSharedFileAccessToken(fileName As String) As Integer

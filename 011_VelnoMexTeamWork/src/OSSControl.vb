@@ -186,9 +186,13 @@ Public Class OSSControl
             If dict(t) = 1 Then
                 '没有被阅读的文件夹/文件，删除
                 If t.EndsWith("\") Then
-                    ' Directory.Delete without recursion throws if the folder still holds entries.
+                    ' Directory.Delete without recursion throws if the folder still holds entries;
+                    ' such a folder is skipped.
                     If IO.Directory.Exists(t.Substring(0, t.Length - 1)) Then
-                        IO.Directory.Delete(t.Substring(0, t.Length - 1))
+                        Try
+                            IO.Directory.Delete(t.Substring(0, t.Length - 1))
+                        Catch ex As IOException
+                        End Try
                     End If
                 Else
                     If IO.File.Exists(t) Then
@@ -383,7 +387,7 @@ Public Class OSSControl
         }
 
         Dim list = client.ListObjectVersions(req)
-        Return list.ObjectVersionSummaries
+        Return list.ObjectVersionSummaries.Where(Function(v) v.Key = objectName)
     End Function
     ''' <summary>
     ''' 把本地文件夹更新到云端
