@@ -160,6 +160,7 @@ Public Class SelectAttachs_Form
         ' under Resume Next, and tarRng stays Nothing.
         Dim tarRng As Excel.Range = GLB.xlApp.InputBox("选择一个起始单元格，用于存放附件", "存放位置", , , , , , 8)
         If tarRng Is Nothing Then Exit Sub
+        On Error GoTo WriteFailed
         ' Only the top-left cell anchors the output.
         tarRng = tarRng.Cells(1, 1)
         '附件
@@ -183,7 +184,9 @@ Public Class SelectAttachs_Form
             DoImportAtts_Regular(lst, orgrng, tarRng)
         End If
 
-
+        Exit Sub
+WriteFailed:
+        CommHelper.MSGTT("写入结果失败：" & Err.Description, MsgBoxStyle.OkOnly, "办公助手")
     End Sub
 
     'mohu
@@ -232,6 +235,7 @@ Public Class SelectAttachs_Form
 
         Next
         '结果输出
+        On Error GoTo 0
         For i As Integer = 0 To matchresault.Count - 1
             ' One output row per cell of the match range, blank when nothing matched, so rows stay
             ' aligned with the cells even for a multi-column range.
@@ -308,6 +312,7 @@ Public Class SelectAttachs_Form
 
         Next
         '结果输出
+        On Error GoTo 0
         For i As Integer = 0 To matchresault.Count - 1
             tar.Offset(i, 0).Value = matchresault(i) '不加超链接
         Next
