@@ -20,6 +20,10 @@ Public Class SelectOneAttach_Form
         If ofd.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
         Dim path As String = ofd.FileName
         Dim rng As Excel.Range = Textbox_rng1.GetRange
+        If rng Is Nothing Then
+            MsgBox("请选择有效的目标单元格")
+            Exit Sub
+        End If
         ' Only the top-left cell receives the path, even when the chosen range spans several
         ' cells.
         rng.Cells(1, 1).value = path
