@@ -50,7 +50,7 @@ Public Class SelecteFriend
                 Dim friendNoteName As String = ItemOR_("friendNoteName")
 
                 Dim showText As String
-                If friendNoteName.Trim = "" Then
+                If friendNoteName Is Nothing OrElse friendNoteName.Trim = "" Then
                     showText = tempname
                 Else
                     ' Example: name "Li" with note "Boss" shows as "Li(Boss)".

@@ -484,7 +484,7 @@ Partial Public Class TeamworkCommon
                     Dim addTime As String = myfriend("addTime")
 
                     Dim showStr As String = ""
-                    If friendNoteName.Trim() = "" Then
+                    If friendNoteName Is Nothing OrElse friendNoteName.Trim() = "" Then
                         showStr = friendName
                     Else
                         ' With a note name the display is "note(friendName)". Otherwise it is the

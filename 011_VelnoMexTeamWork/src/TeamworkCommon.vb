@@ -431,7 +431,7 @@ Public Class TeamworkCommon
                 Dim addTime As String = CType(fobj("addTime"), String)
 
                 Dim DisplayName As String = ""
-                If fnoteName.Trim() = "" Then
+                If fnoteName Is Nothing OrElse fnoteName.Trim() = "" Then
                     DisplayName = friendstr
                 Else
                     DisplayName = fnoteName + "(" + friendstr + ")"
