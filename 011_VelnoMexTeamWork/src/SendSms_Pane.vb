@@ -194,10 +194,13 @@ Public Class SendSms_Pane
 
         Me.Button1.Text = "正在发送"
         Me.Button1.Enabled = False
-        ' Runs synchronously. The button is enabled again only after every row has been posted.
-        Me.DoSendNormal()
-        Me.Button1.Text = "开始发送"
-        Me.Button1.Enabled = True
+        ' Runs synchronously. The button is enabled again once sending ends.
+        Try
+            Me.DoSendNormal()
+        Finally
+            Me.Button1.Text = "开始发送"
+            Me.Button1.Enabled = True
+        End Try
     End Sub
 
     Private Sub DoSendNormal()
@@ -205,6 +208,7 @@ Public Class SendSms_Pane
         If rowEnd <= 2 Then Exit Sub
 
         For i = 3 To rowEnd
+            Try
             Dim JO As New JObject
             JO.Add("accessKeyId", key.Split(",")(0))
             JO.Add("accessKeySecret", key.Split(",")(1))
@@ -226,7 +230,6 @@ Public Class SendSms_Pane
             JO.Add("TemplateParam", JsonConvert.SerializeObject(JCO))
 
             Dim url As String = smsServerHost + "/SMS/SendSms"
-            Try
                 Dim rtnMsg As String = ServerHelp.Post(url, JsonConvert.SerializeObject(JO))
 
                 Dim j As JObject = JsonConvert.DeserializeObject(rtnMsg)
@@ -345,6 +348,8 @@ Public Class SendSms_Pane
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Dim frm As New SmsKeySetting_Form
-        frm.Show()
+        frm.ShowDialog()
+        key = RegistryHelper.GetValue("SmsSend", "AliyunAccessKey", "")
+        If Not String.IsNullOrWhiteSpace(key) Then SendSms_Pane_Load(Me, EventArgs.Empty)
     End Sub
 End Class
