@@ -220,8 +220,12 @@ Public Class ServerHelp
             obj.Add("serverToken", serverToken)
             Dim res As String = String.Empty
             res = MyPost(url, obj)
+            If (res = "False") Then
+                Throw New Exception("添加分组失败")
+            End If
         Catch ex As Exception
             Console.WriteLine(ex.Message)
+            Throw ex
         End Try
     End Sub
 
@@ -301,7 +305,7 @@ Public Class ServerHelp
         Catch ex As Exception
             Throw ex
         End Try
-        Return True
+        Return res <> "False"
     End Function
 
     Public Shared Function DeleteObjects(ByVal fNamelst As List(Of String)) As Boolean
@@ -324,7 +328,7 @@ Public Class ServerHelp
         Catch ex As Exception
             Throw ex
         End Try
-        Return True
+        Return res <> "False"
     End Function
 
     Public Shared Sub ReNameObject(ByVal oldName As String, ByVal newName As String)
@@ -354,7 +358,7 @@ Public Class ServerHelp
         Catch ex As Exception
             Throw ex
         End Try
-        Return True
+        Return res <> "False"
     End Function
     Public Shared Function GetFilePwd(ByVal fName As String) As String
         Dim jObj As New JObject()
@@ -727,7 +731,7 @@ Public Class ServerHelp
         Try
             Dim url As String = http + webApiHost + "/v2/Destribute/DelDstInfo"
             Dim back As String = MyPost(url, jObj)
-            If (back = "") Then
+            If (back = "" Or back = "False") Then
                 Return False
             End If
             Return True
