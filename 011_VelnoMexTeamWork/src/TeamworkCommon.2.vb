@@ -96,6 +96,10 @@ Partial Public Class TeamworkCommon
             mCurWb = wb
             ' The activation is deferred about 200 ms. The timer fires once, since its handler
             ' disables and disposes it. Only the last workbook passed is activated.
+            If timerReActive IsNot Nothing Then
+                timerReActive.Enabled = False
+                timerReActive.Dispose()
+            End If
             timerReActive = New System.Timers.Timer With {.Enabled = True, .Interval = 200}
             AddHandler timerReActive.Elapsed, AddressOf ActiveWbEvent
         Catch ex As Exception
@@ -159,12 +163,12 @@ Partial Public Class TeamworkCommon
             ' checking the key.
             Dim ossfileName As String = mCloudFileList(Wb.FullName)
             OSSControl.UpdataObject(ossfileName, FileName)
+            Waiter.ShowMsg("保存完成", "", False, 0L, False, False)
 
         Catch ex As Exception
             Log.Err(ex.Message)
         End Try
-        ' These run even when the upload failed, because they sit outside the Try.
-        Waiter.ShowMsg("保存完成", "", False, 0L, False, False)
+        ' This runs even when the upload failed, because it sits outside the Try.
         Waiter.CloseForm()
     End Sub
 
@@ -226,6 +230,7 @@ Partial Public Class TeamworkCommon
                     Dim tempFileFullName As String = FileHelper.GenNearlyFullFileName(IO.Path.Combine(OSSControl.TempDirectory, Wb.Name))
                     Wb.SaveCopyAs(tempFileFullName)
                     OSSControl.UpdataObject(ossfileName, tempFileFullName)
+                    IO.File.Delete(tempFileFullName)
                     CommHelper.MSGTT("修改已更新", MsgBoxStyle.OkOnly, "表格助手")
                 End If
 
@@ -290,6 +295,7 @@ Partial Public Class TeamworkCommon
             MsgBox(ex.Message, MsgBoxStyle.Information)
         Finally
             Waiter.CloseForm()
+            GLB.xlApp.EnableEvents = EnableEvents
             GLB.xlApp.DisplayAlerts = dps
             GLB.xlApp.ScreenUpdating = screenbool
             If GLB.isWPS = False Then GLB.xlApp.Visible = HSbool
@@ -306,6 +312,7 @@ Partial Public Class TeamworkCommon
         Dim FileName As String = VelnoMex.Utils.FileHelper.GenNearlyFullFileName(IO.Path.Combine(OSSControl.TempDirectory, wb.Name))
         wb.SaveCopyAs(FileName)
         OSSControl.UpdataObject(ossfullName, FileName)
+        IO.File.Delete(FileName)
         CommHelper.MSGTT("修改已更新", MsgBoxStyle.OkOnly, "表格助手")
         ' Events are off so this Save does not raise BeforeSave again and upload a second time.
         GLB.xlApp.EnableEvents = False
@@ -338,28 +345,34 @@ Partial Public Class TeamworkCommon
         OSSControl.GetObject(ossfullName, fileName)
 
         GLB.xlApp.ScreenUpdating = False
-        Dim newwb As Excel.Workbook = GLB.xlApp.Workbooks.Open(fileName, Password:=filePwd)
-        GLB.xlApp.Visible = False
+        Dim newwb As Excel.Workbook = Nothing
+        Try
+            newwb = GLB.xlApp.Workbooks.Open(fileName, Password:=filePwd)
+            GLB.xlApp.Visible = False
 
-        For Each shName As String In shWrRng.Keys
-            For Each rng As Excel.Range In shWrRng(shName).Areas
-                ' The target sheet is found by name, so a sheet renamed locally makes this line
-                ' throw.
-                rng.Copy(newwb.Worksheets(shName).Range(rng.Address()))
+            For Each shName As String In shWrRng.Keys
+                For Each rng As Excel.Range In shWrRng(shName).Areas
+                    ' The target sheet is found by name, so a sheet renamed locally makes this line
+                    ' throw.
+                    rng.Copy(newwb.Worksheets(shName).Range(rng.Address()))
+                Next
             Next
-        Next
-        GLB.xlApp.EnableEvents = False
-        GLB.xlApp.DisplayAlerts = False
-        newwb.Save()
-        newwb.Close()
-        OSSControl.UpdataObject(ossfullName, fileName)
-        IO.File.Delete(fileName)
+            GLB.xlApp.EnableEvents = False
+            GLB.xlApp.DisplayAlerts = False
+            newwb.Save()
+            newwb.Close()
+            newwb = Nothing
+            OSSControl.UpdataObject(ossfullName, fileName)
 
-        wb.Save()
-        GLB.xlApp.EnableEvents = True
-        ' Visible and ScreenUpdating are set to True here, not back to their earlier values.
-        GLB.xlApp.Visible = True
-        GLB.xlApp.ScreenUpdating = True
+            wb.Save()
+        Finally
+            If newwb IsNot Nothing Then newwb.Close(False)
+            IO.File.Delete(fileName)
+            GLB.xlApp.EnableEvents = True
+            ' Visible and ScreenUpdating are set to True here, not back to their earlier values.
+            GLB.xlApp.Visible = True
+            GLB.xlApp.ScreenUpdating = True
+        End Try
 
     End Sub
     Public Delegate Sub DSetTwoWbPosition(ByVal osswb As Excel.Workbook, ByVal wb As Excel.Workbook)
@@ -383,13 +396,20 @@ Partial Public Class TeamworkCommon
         OSSControl.GetSharedFileRangeAccessToken(ossfullName)
         Dim NowOssLastWriteTimeUtc As Date = OSSControl.GetObjectMeta(ossfullName).LastModified
         ' If the remote copy changed again while the conflict view was open, the whole save check
-        ' runs again. A literal is passed for the ByRef Cancel, so its result is dropped.
+        ' runs again. If it does not cancel, no Excel save follows, so the local file is saved here.
         If lastWriteTime < NowOssLastWriteTimeUtc Then
-            TeamworkFileBeforeSaveEvent(wb, False, False)
+            Dim rerunCancel As Boolean = False
+            TeamworkFileBeforeSaveEvent(wb, False, rerunCancel)
+            If Not rerunCancel Then
+                GLB.xlApp.EnableEvents = False
+                wb.Save()
+                GLB.xlApp.EnableEvents = True
+            End If
         Else
             Dim FileName As String = VelnoMex.Utils.FileHelper.GenNearlyFullFileName(IO.Path.Combine(OSSControl.TempDirectory, wb.Name))
             wb.SaveCopyAs(FileName)
             OSSControl.UpdataObject(ossfullName, FileName)
+            IO.File.Delete(FileName)
             CommHelper.MSGTT("修改已更新", MsgBoxStyle.OkOnly, "表格助手")
             GLB.xlApp.EnableEvents = False
             wb.Save()

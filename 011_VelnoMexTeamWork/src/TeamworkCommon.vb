@@ -176,6 +176,7 @@ Public Class TeamworkCommon
                     Dim bakRefstr As String = FileHelper.GenNearlyFullFileName(IO.Path.Combine(OSSControl.TempDirectory, Wb.Name))
                     Wb.SaveCopyAs(bakRefstr)
                     OSSControl.UpdataObject(ossfileName, bakRefstr)
+                    File.Delete(bakRefstr)
                     CommHelper.MSGTT("修改已更新", vbOKOnly, "calvevo")
                 End If
                 Return
@@ -251,6 +252,7 @@ Public Class TeamworkCommon
         Dim bakRefstr As String = FileHelper.GenNearlyFullFileName(IO.Path.Combine(OSSControl.TempDirectory, wb.Name))
         wb.SaveCopyAs(bakRefstr)
         OSSControl.UpdataObject(ossfullName, bakRefstr)
+        File.Delete(bakRefstr)
         CommHelper.MSGTT("修改已更新", vbOKOnly, "calvevo")
         ' Events are off so this local save does not run the before-save handler again and
         ' re-upload.
@@ -282,25 +284,32 @@ Public Class TeamworkCommon
         Dim bakFullName As String = FileHelper.GenNearlyFullFileName(IO.Path.Combine(bakDirectory, wb.Name))
         OSSControl.GetObject(ossfullName, bakFullName)
         GLB.xlApp.ScreenUpdating = False
-        Dim backWbb As Excel.Workbook = GLB.xlApp.Workbooks.Open(bakFullName, , , , filePwd)
-        GLB.xlApp.Visible = False
-        For Each subName As String In shWrRng.Keys
-            For Each ra As Excel.Range In shWrRng(subName).Areas
-                ra.Copy(backWbb.Worksheets(subName).Range(ra.Address))
+        Dim backWbb As Excel.Workbook = Nothing
+        Try
+            backWbb = GLB.xlApp.Workbooks.Open(bakFullName, , , , filePwd)
+            GLB.xlApp.Visible = False
+            For Each subName As String In shWrRng.Keys
+                For Each ra As Excel.Range In shWrRng(subName).Areas
+                    ra.Copy(backWbb.Worksheets(subName).Range(ra.Address))
+                Next
             Next
-        Next
-        ' Events are off so that wb.Save below does not re-enter TeamworkFileBeforeSaveEvent and
-        ' upload again.
-        GLB.xlApp.EnableEvents = False
-        GLB.xlApp.DisplayAlerts = False
-        backWbb.Save()
-        backWbb.Close()
-        OSSControl.UpdataObject(ossfullName, bakFullName)
-        File.Delete(bakFullName)
-        wb.Save()
-        GLB.xlApp.EnableEvents = True
-        GLB.xlApp.Visible = True
-        GLB.xlApp.ScreenUpdating = True
+            ' Events are off so that wb.Save below does not re-enter TeamworkFileBeforeSaveEvent and
+            ' upload again.
+            GLB.xlApp.EnableEvents = False
+            GLB.xlApp.DisplayAlerts = False
+            backWbb.Save()
+            backWbb.Close()
+            backWbb = Nothing
+            OSSControl.UpdataObject(ossfullName, bakFullName)
+            wb.Save()
+        Finally
+            ' A failed step still closes the server copy, deletes it and shows Excel again.
+            If backWbb IsNot Nothing Then backWbb.Close(False)
+            File.Delete(bakFullName)
+            GLB.xlApp.EnableEvents = True
+            GLB.xlApp.Visible = True
+            GLB.xlApp.ScreenUpdating = True
+        End Try
     End Sub
 
     Public Shared Sub SetTwoWbPositionSub(ByVal osswb As Excel.Workbook, ByVal wb As Excel.Workbook)
@@ -320,13 +329,21 @@ Public Class TeamworkCommon
         OSSControl.GetSharedFileRangeAccessToken(ossfullName)
         Dim GMTTime As DateTime = OSSControl.GetObjectMeta(ossfullName).LastModified
         ' The server is checked again after the form. If it is still newer than the time passed
-        ' in, the whole save check runs again and may show the form again.
+        ' in, the whole save check runs again and may show the form again. If it does not cancel,
+        ' no Excel save follows, so the local file is saved here.
         If lastWriteTime < GMTTime Then
-            TeamworkFileBeforeSaveEvent(wb, False, False)
+            Dim rerunCancel As Boolean = False
+            TeamworkFileBeforeSaveEvent(wb, False, rerunCancel)
+            If Not rerunCancel Then
+                GLB.xlApp.EnableEvents = False
+                wb.Save()
+                GLB.xlApp.EnableEvents = True
+            End If
         Else
             Dim bakRefstr As String = FileHelper.GenNearlyFullFileName(IO.Path.Combine(OSSControl.TempDirectory, wb.Name))
             wb.SaveCopyAs(bakRefstr)
             OSSControl.UpdataObject(ossfullName, bakRefstr)
+            File.Delete(bakRefstr)
             CommHelper.MSGTT("修改已更新", vbOKOnly, "calvevo")
             GLB.xlApp.EnableEvents = False
             wb.Save()
