@@ -107,11 +107,10 @@ Public Class TeamworkCommon
             File.Delete(bakwbFullName)
             Wb.SaveCopyAs(bakwbFullName)
             OSSControl.UpdataObject(mCloudFileList(Wb.FullName), bakwbFullName)
+            Waiter.ShowMsg("保存完成", "", False, 0, False, False)
         Catch ex As Exception
             Log.Err(ex.Message)
         End Try
-        ' This message is shown even when the upload above failed and was only logged.
-        Waiter.ShowMsg("保存完成", "", False, 0, False, False)
         Waiter.CloseForm()
     End Sub
 
@@ -237,6 +236,7 @@ Public Class TeamworkCommon
         Finally
             Waiter.CloseForm()
             GLB.xlApp.DisplayAlerts = tDisplayAlerts
+            GLB.xlApp.EnableEvents = tEnableEvents
             GLB.xlApp.ScreenUpdating = tisS
             If Not GLB.isWPS Then
                 GLB.xlApp.Visible = tvisible
@@ -573,7 +573,8 @@ Public Class TeamworkCommon
         Try
             mCurWb = wb
             timerReActive = New System.Timers.Timer With
-            {.Enabled = True,
+            {.AutoReset = False,
+                .Enabled = True,
                 .Interval = 200
             }
             AddHandler timerReActive.Elapsed, AddressOf ActiveWbEvent
@@ -633,6 +634,7 @@ Public Class TeamworkCommon
             If HideMsg = False Then
                 CommHelper.MSGTT(ret, MsgBoxStyle.OkOnly, "calvevo")
             End If
+            Waiter.CloseForm()
             Return
         End If
         OSSControl.RefreshDirectory(Nothing)
