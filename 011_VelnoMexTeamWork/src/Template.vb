@@ -57,7 +57,7 @@ Module Template
             iIndex += 1
             ' The tag holds showName, which is the key later used to find the item; ids are
             ' numbered from 1 in list order.
-            xmlRibbon += "<button id=""btn_TemplateItem" & iIndex & """ onAction=""btn_TemplateItem_act"" label=""" & it.showName & """  tag=""" & it.showName & """  />"
+            xmlRibbon += "<button id=""btn_TemplateItem" & iIndex & """ onAction=""btn_TemplateItem_act"" label=""" & System.Security.SecurityElement.Escape(it.showName) & """  tag=""" & System.Security.SecurityElement.Escape(it.showName) & """  />"
         Next
 
         xmlRibbon += "<menuSeparator id=""msep_Template0"" />"
@@ -78,9 +78,6 @@ Module Template
         End If
 
         Dim xlSheet = CType(GLB.xlApp.ActiveSheet, Worksheet)
-
-        ' Marks the active workbook as changed so the user is asked to save after the paste.
-        GLB.xlApp.ActiveWorkbook.Saved = False
 
         If m_bInit = False Then Template_Init()
 
@@ -108,7 +105,7 @@ Module Template
         ' Reuses a workbook the user already has open, so only one opened here is closed
         ' afterwards.
         For Each x As Microsoft.Office.Interop.Excel.Workbook In GLB.xlApp.Workbooks
-            If x.FullName = tmpItem.fp Then
+            If String.Equals(x.FullName, tmpItem.fp, StringComparison.OrdinalIgnoreCase) Then
                 wbxl = x
                 Exit For
             End If
@@ -136,6 +133,9 @@ Module Template
                 If wbxl IsNot Nothing Then wbxl.Close(False)
             End If
         Else
+            ' Marks the active workbook as changed so the user is asked to save after the paste.
+            CType(xlSheet.Parent, Workbook).Saved = False
+
             ' Each area is copied on its own to the same address on the active sheet, so a
             ' multi-area template keeps its layout.
             For Each rg As Microsoft.Office.Interop.Excel.Range In rng.Areas
@@ -177,7 +177,7 @@ Module Template
         Dim bOpened As Boolean = False
         Dim wbxl As Microsoft.Office.Interop.Excel.Workbook = Nothing
         For Each x As Microsoft.Office.Interop.Excel.Workbook In GLB.xlApp.Workbooks
-            If x.FullName = tmpItem.fp Then
+            If String.Equals(x.FullName, tmpItem.fp, StringComparison.OrdinalIgnoreCase) Then
                 wbxl = x
                 Exit For
             End If
