@@ -360,6 +360,7 @@ Public Class CloundFileMag
     ''' </summary>
     Public Shared Sub SaveStateBar()
         IsDisplayStatusBarLast = xlApp.DisplayStatusBar
+        xlApp.DisplayStatusBar = True
         xlApp.StatusBar = "云端文件保存中..."
     End Sub
 

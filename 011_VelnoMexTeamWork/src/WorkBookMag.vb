@@ -471,6 +471,7 @@ Public Class CloundFileMag
         ' Stores the current status bar setting so RecoverStateBar can put it back. Each call must
         ' be paired with RecoverStateBar.
         IsDisplayStatusBarLast = GLB.xlApp.DisplayStatusBar
+        GLB.xlApp.DisplayStatusBar = True
         GLB.xlApp.StatusBar = "云端文件保存中..."
     End Sub
     ''' <summary>
