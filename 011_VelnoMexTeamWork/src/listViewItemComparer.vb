@@ -17,7 +17,7 @@ Public Class listViewItemComparer
         End If
     End Function
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Int32 Implements IComparer.Compare
-        ' y minus x puts higher priorities first; an Int16 difference always fits Int32.
-        Return converet(y.Text) - converet(x.Text)
+        ' y minus x puts higher priorities first; both are widened to Int32 so the difference always fits.
+        Return CInt(converet(y.Text)) - CInt(converet(x.Text))
     End Function
 End Class
