@@ -60,6 +60,8 @@ Public Class userFriendsForm
         ' key check.
         If TreeView1.Nodes.ContainsKey(groupName) Then
             MsgBox("分组已存在，请重命名")
+        ElseIf groupName.Trim = "" Then
+            MsgBox("分组名为空，请重新输入")
         ElseIf groupName.Length > 20 Then
             MsgBox("分组过长，请重命名")
         Else
@@ -72,8 +74,14 @@ Public Class userFriendsForm
             temp.Add("friendGroup", groupName)
             temp.Add("relationship", 0)
 
+            Err.Clear()
             ServerHelp.AddGroup(temp)
-            ToolStripTextBox1.Text = ""
+            If Err.Number <> 0 Then
+                TreeView1.Nodes.RemoveByKey(groupName)
+                MsgBox(Err.Description)
+            Else
+                ToolStripTextBox1.Text = ""
+            End If
         End If
 
     End Sub
@@ -283,6 +291,7 @@ Public Class userFriendsForm
                     ' Matching group nodes are skipped, but their children are still searched
                     ' below.
                     If node.Parent Is Nothing Then
+                        SearchNodes(node.Nodes, keyword, newTree)
                         Continue For
                     Else
                         ' Matches are added at root level, so results lose their group parent.
