@@ -303,8 +303,12 @@ Public Class Translate
 
 					' Items are replaced by their translated strings, so the original item
 					' objects are lost.
+					Dim idx As Integer = cb.SelectedIndex
 					cb.Items.Clear()
 					cb.Items.AddRange(ls.ToArray())
+					If idx >= 0 Then
+						cb.SelectedIndex = idx
+					End If
 
 				Case "NumericUpDown", "TextBox_Num"
 					Exit Select
