@@ -30,7 +30,7 @@ Public Class AddinReger
                 Exit Sub
             End If
 
-            Dim classesRoot As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey( _
+            Using classesRoot As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -44,6 +44,7 @@ Public Class AddinReger
             ' 3 makes Excel load the add-in at startup.
             classesRoot.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
             classesRoot.SetValue("Manifest", "file:///" & sAddinFullName & "|vstolocal")
+            End Using
             ' This clears Excel's whole disabled list, including entries for other add-ins, so a
             ' previously disabled copy does not keep this one off.
             AddinReger.DelAllForbiden()
@@ -85,10 +86,10 @@ Public Class AddinReger
             ' Both keys are in LocalMachine, one per registry view, so 32-bit and 64-bit Excel
             ' each find the entry. Writing here needs administrator rights; a denied write lands
             ' in the Catch.
-            Dim hkcu32 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
-            Dim hkcu64 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
+            Using hkcu32 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
+            Using hkcu64 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
 
-            Dim classesRoot As Microsoft.Win32.RegistryKey = hkcu32.CreateSubKey( _
+            Using classesRoot As Microsoft.Win32.RegistryKey = hkcu32.CreateSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -100,8 +101,9 @@ Public Class AddinReger
             classesRoot.SetValue("FriendlyName", addinName)
             classesRoot.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
             classesRoot.SetValue("Manifest", "file:///" & sAddinFullName & "|vstolocal")
+            End Using
 
-            Dim classesRoot64 As Microsoft.Win32.RegistryKey = hkcu64.CreateSubKey( _
+            Using classesRoot64 As Microsoft.Win32.RegistryKey = hkcu64.CreateSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -113,6 +115,9 @@ Public Class AddinReger
             classesRoot64.SetValue("FriendlyName", addinName)
             classesRoot64.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
             classesRoot64.SetValue("Manifest", "file:///" & sAddinFullName & "|vstolocal")
+            End Using
+            End Using
+            End Using
             AddinReger.DelAllForbiden()
             MsgBox("已重新注册插件" & addinName & "。 请重启Excel")
         Catch ex As Exception
@@ -159,6 +164,7 @@ Public Class AddinReger
             addinName _
             )
         Dim manUrl As String = TryCast(classesRoot.GetValue("Manifest"), String)
+        classesRoot.Close()
         If Not String.IsNullOrEmpty(manUrl) Then
             If (manUrl.Length > s1.Length + s2.Length) Then
                 Return manUrl.Substring(s1.Length, manUrl.Length - s1.Length - s2.Length)
@@ -180,6 +186,7 @@ Public Class AddinReger
         ' DoUnRegAddin still counts as registered.
         If (Not classesRoot Is Nothing) Then
             Dim vv As Object = classesRoot.GetValue("LoadBehavior")
+            classesRoot.Close()
             If Not vv Is Nothing Then
                 Return True
             End If
@@ -200,6 +207,7 @@ Public Class AddinReger
         ' "3".
         If (Not classesRoot Is Nothing) Then
             Dim vv As Object = classesRoot.GetValue("LoadBehavior")
+            classesRoot.Close()
             If Not vv Is Nothing Then
                 Return vv.ToString()
             End If
