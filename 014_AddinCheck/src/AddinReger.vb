@@ -66,6 +66,7 @@ Public Class AddinReger
         ' Only LoadBehavior is set to 0 and the key is kept, so the Manifest stays and DoRegAddin
         ' can still read the path afterwards. CreateSubKey creates the key if it is missing.
         classesRoot.SetValue("LoadBehavior", 0, RegistryValueKind.DWord)
+        classesRoot.Close()
 
     End Sub
 
@@ -146,6 +147,8 @@ Public Class AddinReger
                 "Addins" & Chr(92) & _
                 addinName, True _
             )
+        hkcu32.Close()
+        hkcu64.Close()
 
     End Sub
     Public Shared Function GetAddinFullPath(ByVal addinName As String) As String

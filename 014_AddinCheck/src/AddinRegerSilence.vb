@@ -28,6 +28,7 @@ Public Class AddinRegerSilence
             ' This is the exact shape GetAddinFullPath strips: 8 characters of prefix and 10 of
             ' suffix around the path.
             rgKey.SetValue("Manifest", "file:///" + fullPath + "|vstolocal")
+            rgKey.Close()
 
             ' Runs only after all four values are written, so Excel's disabled list is cleared
             ' only for a complete registration.
@@ -47,6 +48,7 @@ Public Class AddinRegerSilence
         ' afterwards, and GetAddinFullPath still finds the path.
         Dim rgKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Office\Excel\Addins\" & addinName, RegistryKeyPermissionCheck.ReadWriteSubTree)
         rgKey.SetValue("LoadBehavior", 0, RegistryValueKind.DWord) 'Does not load automatically when Excel starts.
+        rgKey.Close()
 
     End Sub
     ''' <summary>
@@ -78,6 +80,10 @@ Public Class AddinRegerSilence
             rgKey64.SetValue("FriendlyName", addinName)
             rgKey64.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
             rgKey64.SetValue("Manifest", "file:///" + fullPath + "|vstolocal")
+            rgKey.Close()
+            rgKey64.Close()
+            rgKeyx86.Close()
+            rgKeyx64.Close()
 
             DelAllForbiden()
         Catch ex As Exception
@@ -99,6 +105,8 @@ Public Class AddinRegerSilence
         ' the second delete run.
         rgKeyx86.DeleteSubKey("Software\Microsoft\Office\Excel\Addins\" & addinName, True) '卸载完毕！
         rgKeyx64.DeleteSubKey("Software\Microsoft\Office\Excel\Addins\" & addinName, True)
+        rgKeyx86.Close()
+        rgKeyx64.Close()
     End Sub
 
     ''' <summary>
@@ -116,6 +124,7 @@ Public Class AddinRegerSilence
         ' Manifest still Nothing, so the result is "".
         Dim rgKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Office\Excel\Addins\" & addinName)
         Dim Manifest As String = TryCast(rgKey.GetValue("Manifest"), String)
+        rgKey.Close()
         If String.IsNullOrEmpty(Manifest) Then
             Return ""
         Else
@@ -138,6 +147,7 @@ Public Class AddinRegerSilence
         If rgKey IsNot Nothing Then
             ' True for any LoadBehavior value, including 0 after DoUnRegAddin.
             Dim loadBh As Object = rgKey.GetValue("LoadBehavior")
+            rgKey.Close()
             If loadBh IsNot Nothing Then
                 Return True
             Else
@@ -160,6 +170,7 @@ Public Class AddinRegerSilence
             ' The value is returned as text, e.g. "3". An empty string covers both a missing key
             ' and a missing value.
             Dim loadBh As Object = rgKey.GetValue("LoadBehavior")
+            rgKey.Close()
             If loadBh IsNot Nothing Then
                 Return loadBh.ToString
             Else
