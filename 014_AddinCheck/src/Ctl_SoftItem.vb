@@ -14,7 +14,9 @@ Public Class Ctl_SoftItem
 
     Private Sub Ctl_SoftItem_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Draws a light gray one-pixel line along the bottom edge as a separator.
-        e.Graphics.DrawLine(New Pen(Color.FromArgb(220, 220, 220), 1), 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+        Using linePen As New Pen(Color.FromArgb(220, 220, 220), 1)
+            e.Graphics.DrawLine(linePen, 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+        End Using
     End Sub
 
     Private Sub Ctl_SoftItem_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
