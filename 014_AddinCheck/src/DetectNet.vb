@@ -80,7 +80,7 @@ Public Class DetectNet
         Dim flag As Boolean = False
         Try
             Dim rk As RegistryKey = Registry.LocalMachine
-            Dim subKey As RegistryKey = rk.OpenSubKey(path)
+            Using subKey As RegistryKey = rk.OpenSubKey(path)
             If subKey IsNot Nothing Then
                 ' A DWORD comes back as an Integer, and CStr turns it into text for TryParse. For
                 ' example, 1 becomes "1".
@@ -89,6 +89,7 @@ Public Class DetectNet
                     Return Integer.TryParse(value1, value)
                 End If
             End If
+            End Using
         Catch ex As Exception
             flag = False
         End Try
