@@ -457,7 +457,7 @@ Public Class ExcelHelper
         If startCell Is Nothing Then Return False
         If cols < 0 Then Return False
         Dim iMaxRows As Long = startCell.Worksheet.Rows.Count
-        If startCell.Column + cols >= iMaxRows Then
+        If startCell.Column + cols - 1 > startCell.Worksheet.Columns.Count Then
             Return False
         End If
         r = Nothing

@@ -844,7 +844,7 @@ Public Class RangeHelper
         If startCell Is Nothing Then Return False
         If cols < 0 Then Return False
         Dim maxrowCount As Long = startCell.Worksheet.Rows.Count
-        If startCell.Column + cols >= maxrowCount Then Return False
+        If startCell.Column + cols - 1 > startCell.Worksheet.Columns.Count Then Return False
         r = Nothing
         Dim i As Long
         Dim maxRow As Long = 1, tmp As Long
@@ -1546,6 +1546,7 @@ Public Class RangeHelper
         If bCopy.GetDataPresent(DataFormats.EnhancedMetafile) Then
             Dim meta As System.Drawing.Imaging.Metafile = MetafileHelper.GetEnhMetafileOnClipboard(IntPtr.Zero)
             bmp = New System.Drawing.Bitmap(meta)
+            If meta IsNot Nothing Then meta.Dispose()
         End If
         If Not bmp Is Nothing Then
             Return bmp

@@ -1041,7 +1041,7 @@ Public Class RangeHelper
 		If startCell Is Nothing Then Return False
 		If cols < 0 Then Return False
 		Dim maxRow As Long = startCell.Worksheet.Rows.Count
-		If startCell.Column + cols >= maxRow Then Return False
+		If startCell.Column + cols - 1 > startCell.Worksheet.Columns.Count Then Return False
 		' r is cleared only after the guards, so an early False leaves the caller's r as it was.
 		r = Nothing
 		Dim lastRow As Long = 1
@@ -1755,7 +1755,7 @@ Public Class RangeHelper
 				' Same descending order, so RemoveAt does not shift the columns still to be
 				' removed.
 				For i As Integer = hiddencol.Count - 1 To 0 Step -1
-					dt.Columns.RemoveAt(hiddencol(i) - 1)
+					dt.Columns.RemoveAt(hiddencol(i) - 1 + If(IsRowIndex, 1, 0))
 				Next
 			End If
 			dt.AcceptChanges()
@@ -1851,6 +1851,7 @@ Public Class RangeHelper
         If dat.GetDataPresent(DataFormats.EnhancedMetafile) Then
             Dim mf As Metafile = MetafileHelper.GetEnhMetafileOnClipboard(IntPtr.Zero)
             newBMP = New Bitmap(mf)
+            If mf IsNot Nothing Then mf.Dispose()
         End If
         If newBMP IsNot Nothing Then Return newBMP
         If dat.GetDataPresent(DataFormats.Bitmap) Then
