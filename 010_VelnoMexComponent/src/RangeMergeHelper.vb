@@ -151,7 +151,7 @@ Partial Public Class RangeMergeHelper
         'Envelope range of the selected range
         Dim validArea As Excel.Range = GetAroundRectRange(rng)
         'Grid search
-        Dim mat_rangeFlag = FillRectRangeFlag(validArea)
+        Dim mat_rangeFlag = FillRectRangeFlag(rng)
         Dim ws As Excel.Worksheet = validArea.Worksheet
         '''''''''GetValues
         Dim rectsrng As List(Of Excel.Range) = New List(Of Excel.Range)
