@@ -270,4 +270,280 @@ Public Class ComponentTests
         Assert.Equal("z", ws.Range("A4").Value)
         Assert.Null(other.Range("A2").Value)
     End Sub
+
+    <Fact>
+    Public Sub NumberBoxStepsAnOutOfRangeValueToTheNearestBound()
+        Using box As New TextBox_Num()
+            box.MinValue = 10
+            box.MaxValue = 20
+            Dim text = DirectCast(box.Controls.Find("TextBox1", True)(0), TextBox)
+            Dim click = Sub(name As String) GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box.Controls.Find(name, True)(0), {EventArgs.Empty})
+            text.Text = "3"
+            click("btnAdd")
+            Assert.Equal("10", text.Text)
+            text.Text = "50"
+            click("btnDec")
+            Assert.Equal("20", text.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FormulaBoxDoesNotTakeAnErrorValueForANumber()
+        Dim ws = NewSheet()
+        ws.Range("A1").Formula = "=1/0"
+        ws.Range("A2").Value = 4
+        Dim num As Double
+        Assert.False(TextBox_Formula.TryGetNumberValueByExp("1/0", num))
+        Assert.False(TextBox_Formula.TryGetNumberValueByExp("A1", num))
+        Assert.False(TextBox_Formula.isNumberExp("1/0"))
+        Assert.False(TextBox_Formula.isNumberExp("A1"))
+        Assert.True(TextBox_Formula.TryGetNumberValueByExp("A2*2", num))
+        Assert.Equal(8.0, num)
+        Assert.True(TextBox_Formula.isNumberExp("A2"))
+        ' An empty expression is the empty text literal.
+        Using box As New TextBox_Formula()
+            box.myIsExp = True
+            Assert.Equal("""""", box.GetExp())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RangesBoxShowsTheSheetOfTheRangeItWasGiven()
+        Dim ws = NewSheet()
+        Dim other As Excel.Worksheet = ws.Parent.Worksheets.Add()
+        Using box As New TextBox_Rngs()
+            box.AddressStyle = RangeAddressStyle.WsRange
+            Dim text = DirectCast(box.Controls.Find("tbContent", True)(0), TextBox)
+            box.SetRange(ws.Range("A1:B2"))
+            Assert.Equal(ws.Name & "!A1:B2", text.Text)
+            box.SetRange(other.Range("C3"))
+            Assert.Equal(other.Name & "!C3", text.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SheetListCountFollowsACheckOfTheSelectedItem()
+        Dim ws = NewSheet()
+        ws.Parent.Worksheets.Add()
+        Using f As New Form(), box As New SheetsInOneWbSelect()
+            f.Controls.Add(box)
+            f.Show()
+            box.InitWb(ws.Parent)
+            Dim label = box.Controls.OfType(Of ToolStrip)().SelectMany(Function(t) t.Items.Cast(Of ToolStripItem)()).First(Function(i) i.Name = "ToolStripLabel1")
+            Assert.Equal("已选中2个", label.Text)
+            Dim list = DirectCast(box.Controls.Find("CkListBox1", True)(0), CheckedListBox)
+            list.SetSelected(0, True)
+            list.SetItemChecked(0, False)
+            ' The count is refreshed from a posted call; give the message loop a moment to run it.
+            For i = 1 To 100
+                Application.DoEvents()
+                If label.Text <> "已选中2个" Then Exit For
+                Threading.Thread.Sleep(10)
+            Next
+            Assert.Equal("已选中1个", label.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SheetTreeFiltersSheetsByARangeOfPositions()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        wb.Worksheets.Add(, wb.Worksheets(wb.Worksheets.Count), 3)
+        Using f As New Form(), tree As New SheetsSelect()
+            f.Controls.Add(tree)
+            f.Show()
+            tree.InitWsTree()
+            Dim answer As EventHandler = Sub(s, e)
+                                             For Each o As Form In Application.OpenForms
+                                                 If o Is f OrElse o.AcceptButton Is Nothing Then Continue For
+                                                 o.Controls.OfType(Of TextBox)().First().Text = "2-3"
+                                                 o.AcceptButton.PerformClick()
+                                                 Return
+                                             Next
+                                         End Sub
+            AddHandler Application.Idle, answer
+            GetType(SheetsSelect).GetMethod("ToolStripButtonFilterIndex_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {Nothing, EventArgs.Empty})
+            RemoveHandler Application.Idle, answer
+            Dim picked = tree.GetSelectedWsDic()(wb)
+            Assert.Equal({wb.Worksheets(2).Name, wb.Worksheets(3).Name}, picked.Select(Function(x) x.Name).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScratchSheetMadeAgainLeavesTheTemplateFirst()
+        NewSheet()
+        Dim book As Excel.Workbook = GLB.xlApp.Workbooks.Add()
+        book.Worksheets(1).Range("A1").Value = "template"
+        IO.Directory.CreateDirectory(IO.Path.Combine(GLB.AppPath, "excel"))
+        book.SaveAs(IO.Path.Combine(GLB.AppPath, "excel", "tmp.xlsx"))
+        TmpWorkZone.GenTmpWs().Delete()
+        book.Worksheets(1).Activate()
+        Dim scratch = TmpWorkZone.GenTmpWs()
+        Assert.Same(scratch, TmpWorkZone.GenTmpWs())
+        Assert.Equal("template", book.Worksheets(1).Range("A1").Value)
+        Assert.Same(book.Worksheets(2), scratch)
+    End Sub
+
+    <Fact>
+    Public Sub WaitWindowOpensAfterAStartWithoutItAndClosesOnACallWithoutIt()
+        NewSheet()
+        ' A task started without the window is not cancelled; a later start with it shows it.
+        Waiter.ShowMsg("a", "", False)
+        Assert.False(Waiter.IsStop)
+        Waiter.ShowMsg("b", "t", True)
+        Assert.NotNull(WaitWindow(True))
+        ' A start without the window closes the one shown.
+        Waiter.ShowMsg("c", "", False)
+        Assert.Null(WaitWindow(False))
+        Waiter.CloseForm()
+    End Sub
+
+    ''' <summary>The wait window once it is shown on its own thread (or gone), waiting up to 5 s.</summary>
+    Private Shared Function WaitWindow(shown As Boolean) As WaitForm
+        For i = 1 To 100
+            Dim f = Application.OpenForms.OfType(Of WaitForm)().FirstOrDefault()
+            If (f IsNot Nothing AndAlso f.InvokeRequired) = shown Then Return f
+            Threading.Thread.Sleep(50)
+        Next
+        Return Application.OpenForms.OfType(Of WaitForm)().FirstOrDefault()
+    End Function
+
+    <Fact>
+    Public Sub ActRecordedBeforeTheStartupLoadIsSavedOverABlankDayFile()
+        NewSheet()
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        Dim dirPath = CStr(GetType(UserOperateMag).GetField("MsgDirPath", flags).GetValue(Nothing))
+        IO.Directory.CreateDirectory(dirPath)
+        Dim dayFile = IO.Path.Combine(dirPath, "UserMsg" & Date.Now.ToString("yyyyMMdd") & ".json")
+        ' Today's file is blank and the startup load has not run yet.
+        IO.File.WriteAllText(dayFile, "")
+        GetType(UserOperateMag).GetField("MsgFilePath", flags).SetValue(Nothing, "")
+        UserOperateMag.MsgDataLst = New MsgDataList()
+        Dim act = UserOperateMag.AddNewAct("btnBlankDay", Date.Now)
+        Assert.Contains(act, UserOperateMag.MsgDataLst.FunActLst)
+        ' The save runs on its own thread.
+        For i = 1 To 100
+            If IO.File.ReadAllText(dayFile).Contains("btnBlankDay") Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Assert.Contains("btnBlankDay", IO.File.ReadAllText(dayFile))
+    End Sub
+
+    <Fact>
+    Public Sub WorkbookListIsBuiltWhenOnlyHiddenWorkbooksAreOpen()
+        NewSheet()
+        Dim keep = GLB.xlApp
+        Try
+            ' Like a personal macro workbook: open, its window hidden, so no workbook is active.
+            GLB.xlApp = New Excel.Application
+            GLB.xlApp.Workbooks.Add().Windows(1).Visible = False
+            Assert.Null(GLB.xlApp.ActiveWorkbook)
+            Using sel As New WbSelect()
+                sel.InitData()
+                Dim box = DirectCast(sel.Controls.Find("ckLBoxBook", True)(0), CheckedListBox)
+                Assert.Equal(1, box.Items.Count)
+                Assert.Equal(0, box.CheckedItems.Count)
+            End Using
+        Finally
+            GLB.xlApp = keep
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UpdateBrokenOffMidDownloadLeavesNoInstallerToRun()
+        NewSheet()
+        Dim listener = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port = DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port
+        ' The server promises 1 MB, sends 4 KB and drops the connection.
+        Dim server = Threading.Tasks.Task.Run(
+            Sub()
+                Using client = listener.AcceptTcpClient()
+                    Dim st = client.GetStream()
+                    Dim buf(4095) As Byte
+                    st.Read(buf, 0, buf.Length)
+                    Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 1048576" & vbCrLf & vbCrLf)
+                    st.Write(head, 0, head.Length)
+                    st.Write(buf, 0, buf.Length)
+                    st.Flush()
+                    client.Client.LingerState = New Net.Sockets.LingerOption(True, 0)
+                End Using
+            End Sub)
+        Dim bc As New System.ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}
+        Dim args As Object() = {"http://127.0.0.1:" & port & "/setup_new.exe", bc, New System.ComponentModel.DoWorkEventArgs(Nothing)}
+        Using dlg As New Update_Form()
+            GetType(Update_Form).GetMethod("DownLoadRemoteUpdate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, args)
+        End Using
+        server.Wait(5000)
+        listener.Stop()
+        Assert.NotNull(DirectCast(args(2), System.ComponentModel.DoWorkEventArgs).Result)
+        Assert.False(IO.File.Exists(IO.Path.Combine(GLB.AppPath, "tmpfp\setup_new.exe")))
+    End Sub
+
+    <Fact>
+    Public Sub BlankRowSearchAndTableReadStayInsideTheSheetAndItsVisibleColumns()
+        Dim ws = NewSheet()
+        ' Three columns from XFC would reach past the sheet's last column (16384).
+        Dim r As Excel.Range = Nothing
+        Assert.False(RangeHelper.GetLastBlankRow(ws.Cells(1, 16383), 3, r))
+        Assert.True(RangeHelper.GetLastBlankRow(ws.Cells(1, 16383), 2, r))
+        ' With the row index column in front, the hidden column B is the one left out.
+        ws.Range("A1:C2").Value = New Object(,) {{"a", "b", "c"}, {1, 2, 3}}
+        ws.Columns(2).Hidden = True
+        Dim dt = RangeHelper.RangeToDt(ws.Range("A1:C2"), True, True, True, True)
+        Assert.Equal({"RowIndex", "a", "c"}, dt.Columns.Cast(Of System.Data.DataColumn)().Select(Function(c) c.ColumnName).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub NoRepeatRangeKeepsOnlyTheSelectedCells()
+        Dim ws = NewSheet()
+        Assert.Equal(2, RangeMergeHelper.NoRepeatRange(ws.Range("A1,C3")).Cells.Count)
+    End Sub
+
+    <Fact>
+    Public Sub RangeActionThatFailsLeavesTheSheetAsItWas()
+        Dim ws = NewSheet()
+        ws.Range("A1:A2").Value = New Object(,) {{1}, {2}}
+        Dim param As New ParamRng() With {.Title = "fail", .SourceRng = ws.Range("A1:A2"), .WriteRng = ws.Range("A1:A2"), .CkCustomCond = New List(Of CheckCond)}
+        Dim mag As New ProcessBaseMag()
+        mag.ProccessDataBase(Function(p)
+                                 p.AreaOpear.rectData(1, 1) = 99
+                                 Return False
+                             End Function, param)
+        Assert.Equal(1.0, CDbl(ws.Range("A1").Value))
+    End Sub
+
+    Private Class PaintedMask
+        Inherits NoviceTip_Form
+        Sub New()
+            MyBase.New(125, False, New Drawing.Rectangle(0, 0, 10, 10), 0, 0)
+        End Sub
+        Sub PaintOn(g As Drawing.Graphics)
+            OnPaint(New PaintEventArgs(g, New Drawing.Rectangle(0, 0, 40, 40)))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub NoviceTipShowsOverAFormAndGoesWithIt()
+        NewSheet()
+        ' The mask's paint leaves the paint event's graphics to its owner.
+        Using bmp As New Drawing.Bitmap(40, 40), g = Drawing.Graphics.FromImage(bmp), mask As New PaintedMask()
+            mask.PaintOn(g)
+            g.FillRectangle(Drawing.Brushes.Red, 0, 0, 5, 5)
+        End Using
+        ' A form shows the tip shortly after it opens, and closing the form closes the tip.
+        Dim f As New MyForm()
+        f.Show()
+        Dim tip As NoviceTip_Form = Nothing
+        For i = 1 To 100
+            Application.DoEvents()
+            tip = Application.OpenForms.OfType(Of NoviceTip_Form)().FirstOrDefault()
+            If tip IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(20)
+        Next
+        Assert.NotNull(tip)
+        f.Close()
+        Application.DoEvents()
+        Assert.Empty(Application.OpenForms.OfType(Of NoviceTip_Form)())
+    End Sub
 End Class

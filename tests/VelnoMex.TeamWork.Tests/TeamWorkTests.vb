@@ -245,6 +245,32 @@ Public Class TeamWorkTests
     End Sub
 
     <Fact>
+    Sub SharedEdit_MarkACellAndARangeStartingThere_EachKeepsItsLabel()
+        SignIn("tw_mk2")
+        SignIn("tw_mk1")
+        ServerHelp.AddFriends(New JArray("tw_mk2"), Nothing, "")
+        Dim ctl As New OSSControl()
+        Dim key = "tw_mk1/云端文件夹/mark.xlsx"
+        Dim src = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        Dim first = Path.Combine(Root, "mark.xlsx")
+        src.SaveAs(first) : src.Close()
+        OSSControl.UpdataObject(key, first)
+        OSSControl.RefreshDirectory()
+        Dim wb = CloudFilePane.OpenFile(Path.Combine(OSSControl.LocalDirectory, key), key)
+        Dim sht = CType(wb.Worksheets(1), Excel.Worksheet)
+        Dim frm As New FileSharedEdit_New(wb, Nothing)
+        frm.Show()
+        ' Writable A1:B2, then read-only A1 alone, as the quick-select form hands them over; 标记选中 draws them.
+        frm.QuickAddFunc(New JArray(New JArray(sht.Name & "!A1:B2", "tw_mk2", 1), New JArray(sht.Name & "!A1", "tw_mk2", 0)))
+        Field(Of Button)(frm, "Button3").PerformClick()
+        Dim labels = sht.Shapes.Cast(Of Excel.Shape)().Select(Function(s) s.TextFrame2.TextRange.Text).Where(Function(t) t <> "").OrderBy(Function(t) t).ToList()
+        frm.Close()
+        wb.Close(False)
+        ' Each range has its own callout.
+        Assert.Equal("tw_mk2:只读|tw_mk2:可读写", String.Join("|", labels))
+    End Sub
+
+    <Fact>
     Sub Publish_AddCountListDelete()
         SignIn("tw_amy")
         Dim before = CInt(ServerHelp.GetPublishNum())
@@ -274,6 +300,28 @@ Public Class TeamWorkTests
             Assert.Contains("zs@mail.test", sent)
             Assert.Contains("ls@mail.test", sent)
             Assert.Contains("a2.txt", sent)
+        Finally
+            smtp.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub Mail_SentFileIsReleased_AndPicturesListedWithSpacesGoToo()
+        Dim box = Path.Combine(Root, "maildir-pics")
+        Dim smtp = StartSmtp(box)
+        Try
+            Dim book = Path.Combine(Root, "sent-book.txt"), p1 = Path.Combine(Root, "pic1.png"), p2 = Path.Combine(Root, "pic2.png")
+            File.WriteAllText(book, "b") : File.WriteAllText(p1, "1") : File.WriteAllText(p2, "2")
+            Dim mail As New MyEmail.MailHelper("127.0.0.1", "2525", False, "me@mail.test", "pw")
+            Dim err As String = ""
+            ' Pictures as a user lists them in the sheet: a space after the semicolon.
+            Assert.True(mail.SendEmail("张三<zs@mail.test>;", "", "", "图表", "见图", book, p1 & "; " & p2, err), err)
+            ' Once sent, the attached file can be written again (the user saves the book on).
+            Using f = File.Open(book, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            End Using
+            Dim sent = File.ReadAllText(Directory.GetFiles(Path.Combine(box, "new")).Single())
+            Assert.Contains("pic1.png", sent)
+            Assert.Contains("pic2.png", sent)
         Finally
             smtp.Kill()
         End Try
@@ -347,6 +395,30 @@ Public Class TeamWorkTests
         host.Close()
         Assert.True(shown.Count = 0, String.Join(" | ", shown))
         Assert.Equal("已发送", CStr(ws.Range("L3").Value))
+    End Sub
+
+    <Fact>
+    Sub Sms_ABlankRowBetween_TheOthersAreStillSent()
+        VelnoMex.RegistryHelper.SetValue("SmsSend", "AliyunAccessKey", "key-id,key-secret")
+        CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Activate()
+        Dim pane As New SendSms_Pane
+        Dim host As New Form
+        host.Controls.Add(pane)
+        host.Show()
+        pane.DoInit()
+        Dim ws = CType(GLB.xlApp.ActiveWorkbook.Worksheets("发送短信"), Excel.Worksheet)
+        ' Row 4 left empty between two filled rows.
+        For Each r In {3, 5}
+            ws.Range("A" & r).Value = "1380000000" & r : ws.Range("B" & r).Value = "团队协作" : ws.Range("C" & r).Value = "通知"
+            ws.Range("D" & r).Value = "张三" : ws.Range("E" & r).Value = "明天开会"
+        Next
+        Dim shown = Dismissing(Sub() Field(Of Button)(pane, "Button1").PerformClick())
+        Dim button = Field(Of Button)(pane, "Button1")
+        Dim ready = button.Enabled AndAlso button.Text = "开始发送"
+        host.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Equal("已发送|已发送", CStr(ws.Range("L3").Value) & "|" & CStr(ws.Range("L5").Value))
+        Assert.True(ready)
     End Sub
 
     <Fact>

@@ -114,6 +114,28 @@ Public Class TeamWorkTests3
     End Sub
 
     <Fact>
+    Sub CloudPane_RenameToAnEmptyName_KeepsTheCloudFile()
+        Dim f = Path.Combine(Root, "keep-name.txt")
+        File.WriteAllText(f, "k")
+        Using host As New Form
+            Dim pane = ShowCloudPane("tw_ren2", host, f)
+            SelectOnly(Field(Of ListView)(pane, "lvCloundFolder"), "keep-name.txt")
+            Dim answered = False
+            Dim shown = Replying(Function(d)
+                                     If TypeOf d IsNot ReNameInput OrElse answered Then Return False
+                                     answered = True
+                                     CType(d, ReNameInput).TextBox1.Text = ""
+                                     d.DialogResult = DialogResult.OK
+                                     Return True
+                                 End Function, Sub() Field(Of ToolStripMenuItem)(pane, "ToolStripMenuItemRename").PerformClick())
+            ' The local file cannot be moved onto its folder: the user is told, and the cloud is left as it was.
+            Assert.True(shown.Count = 1 AndAlso shown(0).StartsWith("重命名错误"), String.Join(" | ", shown))
+        End Using
+        Assert.True(File.Exists(Path.Combine(OSSControl.LocalDirectory, "tw_ren2", "云端文件夹", "keep-name.txt")))
+        Assert.True(OSSControl.DoseObjectExits("tw_ren2/云端文件夹/keep-name.txt"))
+    End Sub
+
+    <Fact>
     Sub CloudPane_SaveAsIntoAFolder()
         Dim f = Path.Combine(Root, "keep.txt")
         File.WriteAllText(f, "saved")
@@ -209,6 +231,22 @@ Public Class TeamWorkTests3
         Dim back = Path.Combine(Root, "ver-back.txt")
         OSSControl.GetObject(key, back)
         Assert.Equal("v1", File.ReadAllText(back))
+    End Sub
+
+    <Fact>
+    Sub CloudPane_VersionsOfABookWhoseNameStartsAnother()
+        Dim xls = Path.Combine(Root, "plan.xls"), xlsx = Path.Combine(Root, "plan.xlsx")
+        File.WriteAllText(xls, "old") : File.WriteAllText(xlsx, "new")
+        Using host As New Form
+            Dim pane = ShowCloudPane("tw_vpx", host, xls, xlsx)
+            SelectOnly(Field(Of ListView)(pane, "lvCloundFolder"), "plan.xls")
+            Field(Of ToolStripMenuItem)(pane, "查看历史版本ToolStripMenuItem").PerformClick()
+            Dim frm = Application.OpenForms.OfType(Of ObjectVersions_Form)().Single()
+            Dim listed = Field(Of ListView)(frm, "ListView1").Items.Count
+            frm.Close()
+            ' plan.xls was uploaded once; plan.xlsx's version is not one of its versions.
+            Assert.Equal(1, listed)
+        End Using
     End Sub
 
     ''' <summary>Adds a favourite through the manager's 新建 (FavEdit), then shows it selected in the manager.</summary>
@@ -356,6 +394,34 @@ Public Class TeamWorkTests3
     End Sub
 
     <Fact>
+    Sub Friends_SearchAWordAlsoInTheirGroupsName()
+        SignIn("tw_sr2")
+        SignIn("tw_sr1")
+        ServerHelp.AddFriends(New Newtonsoft.Json.Linq.JArray("tw_sr2"), "同事", "同事小李")
+        CallBack.btn_MyAccount_act(New Ctl("btn_MyFriends"))
+        Dim frm = Application.OpenForms.OfType(Of userFriendsForm)().Single()
+        Field(Of TextBox)(frm, "TextBox2").Text = "同事"
+        Field(Of Button)(frm, "Button1").PerformClick()
+        Dim found = Field(Of TreeView)(frm, "TreeView1").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList()
+        frm.Close()
+        Assert.Contains("同事小李(tw_sr2)", found)
+    End Sub
+
+    <Fact>
+    Sub Friends_NewGroupWithAnEmptyName_IsNotAdded()
+        SignIn("tw_grp")
+        CallBack.btn_MyAccount_act(New Ctl("btn_MyFriends"))
+        Dim frm = Application.OpenForms.OfType(Of userFriendsForm)().Single()
+        ' 添加分组 confirmed with the box left empty.
+        Field(Of ToolStripTextBox)(frm, "ToolStripTextBox1").Text = ""
+        Dim shown = Replying(Function(d) False, Sub() Field(Of ToolStripMenuItem)(frm, "确定ToolStripMenuItem").PerformClick())
+        Dim groups = Field(Of TreeView)(frm, "TreeView1").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList()
+        frm.Close()
+        Assert.Contains(shown, Function(s) s.Contains("分组名为空"))
+        Assert.DoesNotContain("", groups)
+    End Sub
+
+    <Fact>
     Sub ManyAttachments_MatchedToTheNamesInTheSheet()
         Dim dir = Path.Combine(Root, "atts")
         Directory.CreateDirectory(dir)
@@ -492,5 +558,140 @@ Public Class TeamWorkTests3
         Finally
             smtp.Kill()
         End Try
+    End Sub
+
+    <Fact>
+    Sub Publish_ClearAllRecords_AfterConfirming()
+        SignIn("tw_clr")
+        Assert.True(ServerHelp.AddDtbManage(Guid.NewGuid(), "tw_clr", "一月", "姓名"))
+        Assert.True(ServerHelp.AddDtbManage(Guid.NewGuid(), "tw_clr", "二月", "姓名"))
+        Dim mng As New DtbManage_Form
+        mng.Show()
+        ' Nothing selected: 清空记录 asks once, then deletes every record listed.
+        Dim shown = Replying(Function(d) AnswerBox(d, "是否清空", DialogResult.OK), Sub() Field(Of ToolStripMenuItem)(mng, "清空记录ToolStripMenuItem").PerformClick())
+        Dim left = Field(Of ListView)(mng, "DtbListView").Items.Count
+        mng.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.Equal(0, left)
+        Assert.Equal("[]", Newtonsoft.Json.Linq.JArray.Parse(ServerHelp.GetDstInfo("tw_clr")).ToString(Newtonsoft.Json.Formatting.None))
+    End Sub
+
+    <Fact>
+    Sub Publish_RepeatedHeader_IsRefusedAndLeavesNoRecord()
+        SignIn("tw_dup")
+        Dim ws = CType(CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Worksheets(1), Excel.Worksheet)
+        ws.Range("A1:B1").Value = New Object() {"姓名", "姓名"}
+        ws.Range("A2:B2").Value = New Object() {"张三", "李四"}
+        ws.Range("A3:B3").Value = New Object() {"王五", "赵六"}
+        ' The form saves its range address on closing (MyForm's layout): A1:B3, as Publish_FromTheSheetThenManage picks.
+        ws.Range("A1:B3").Select()
+        Dim send As New DtbSend_Form
+        send.Show()
+        Field(Of TextBox)(send, "TextTitle").Text = "名单"
+        Field(Of CheckedListBox)(send, "ckbCondition").SetItemChecked(0, True)
+        Field(Of CheckedListBox)(send, "ckbConditionVal").SetItemChecked(1, True)
+        Dim shown = Replying(Function(d) False, Sub() Field(Of Button)(send, "Button1").PerformClick())
+        send.Close()
+        ' The user is told about the header row and no publication is left on the server.
+        Assert.True(shown.Count = 1 AndAlso shown(0).Contains("重复"), String.Join(" | ", shown))
+        Assert.Equal("[]", Newtonsoft.Json.Linq.JArray.Parse(ServerHelp.GetDstInfo("tw_dup")).ToString(Newtonsoft.Json.Formatting.None))
+    End Sub
+
+    Private Function RecipientMails(name As String) As String
+        Dim lst As New List(Of MailRecver)
+        MailRecverHelper.ReadAllbSetting(lst)
+        Return String.Join(",", lst.Where(Function(r) r.name = name).Select(Function(r) r.mail))
+    End Function
+
+    <Fact>
+    Sub RecipientBook_TwoOfOneName_EditAndDeleteTheRowPicked()
+        Dim lst As New List(Of MailRecver)
+        MailRecverHelper.ReadAllbSetting(lst)
+        lst.Add(New MailRecver With {.name = "赵六", .mail = "zl1@mail.test", .group = "销售"})
+        lst.Add(New MailRecver With {.name = "赵六", .mail = "zl2@mail.test", .group = "销售"})
+        MailRecverHelper.WriteAllbSetting(lst)
+        Try
+            Dim frm As New EmailRecvMag_Form
+            frm.Show()
+            Dim lv = Field(Of ListView)(frm, "ListView1")
+            ' The second 赵六 gets a new mail; the first stays as it was.
+            For Each i As ListViewItem In lv.Items
+                i.Selected = (i.SubItems(1).Text = "zl2@mail.test")
+            Next
+            Dim shown = Answering(Of MailRever_Form)(Sub(d)
+                                                          Fld(Of TextBox)(d, "txtMail").Text = "zl3@mail.test"
+                                                          d.Controls.OfType(Of Button)().First(Function(b) b.Text = "确定").PerformClick()
+                                                      End Sub, Sub() Field(Of Button)(frm, "btnEdit").PerformClick())
+            Dim edited = RecipientMails("赵六")
+            ' Deleting that row takes it out, not the first 赵六.
+            For Each i As ListViewItem In lv.Items
+                i.Selected = (i.SubItems(1).Text = "zl3@mail.test")
+            Next
+            shown.AddRange(Replying(Function(d) AnswerBox(d, "确认删除", DialogResult.Yes), Sub() Field(Of Button)(frm, "btnDel").PerformClick()))
+            frm.Close()
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+            Assert.Equal("zl1@mail.test,zl3@mail.test", edited)
+            Assert.Equal("zl1@mail.test", RecipientMails("赵六"))
+        Finally
+            lst.Clear()
+            MailRecverHelper.ReadAllbSetting(lst)
+            lst.RemoveAll(Function(r) r.name = "赵六")
+            MailRecverHelper.WriteAllbSetting(lst)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub Favourites_NameTrimmedAndOrderKeptWhenReadBack()
+        Dim target = Path.Combine(Root, "weekly.txt")
+        File.WriteAllText(target, "w")
+        Dim frm As New FavEdit With {.m_id = 0}
+        frm.Show()
+        Field(Of TextBox)(frm, "tb_name").Text = " 周报 "
+        Field(Of TextBox)(frm, "tb_path").Text = target
+        Dim tree = Field(Of DevComponents.DotNetBar.Controls.ComboTree)(frm, "ComboTree1")
+        tree.SelectedNode = tree.Nodes(0)
+        Dim shown = Dismissing(Sub() Field(Of Button)(frm, "Button1").PerformClick())
+        frm.Close()
+        Try
+            Assert.True(shown.Count = 0, String.Join(" | ", shown))
+            ' Read back from the saved file, as at the next start.
+            Run("FavManager", "Fav_Init")
+            Dim saved = CType(Run("FavManager", "Fav_GetFavList"), IList).Cast(Of Object)().Single(Function(x) CStr(x.GetType().GetField("m_path").GetValue(x)) = target)
+            Assert.Equal("周报", CStr(saved.GetType().GetField("m_name").GetValue(saved)))
+            Assert.Equal(1, CInt(saved.GetType().GetField("m_orderNo").GetValue(saved)))
+        Finally
+            Dim favs = CType(Run("FavManager", "Fav_GetFavList"), IList)
+            For Each x In favs.Cast(Of Object)().Where(Function(f) CStr(f.GetType().GetField("m_path").GetValue(f)) = target).ToList()
+                favs.Remove(x)
+            Next
+            Run("FavManager", "WriteFavSetting2")
+            Run("FavManager", "Fav_RefreshUI")
+        End Try
+    End Sub
+
+    <Fact>
+    Sub SharedEdit_QuickSelect_SheetNamedAfterAFriend_OtherSheetsSkipped()
+        SignIn("tw_qs2")
+        SignIn("tw_qs1")
+        ServerHelp.AddFriends(New Newtonsoft.Json.Linq.JArray("tw_qs2"), Nothing, "小王")
+        Dim wb = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        CType(wb.Worksheets(1), Excel.Worksheet).Name = "小王的表"
+        CType(wb.Worksheets.Add(After:=wb.Worksheets(1)), Excel.Worksheet).Name = "汇总"
+        Dim got As Newtonsoft.Json.Linq.JArray = Nothing
+        Dim frm As New FileShareEdit_QuickSelect_Form(wb, New FileSharedEdit_New.GetFriendGroups(Function() New String() {}),
+                                                      New FileSharedEdit_New.GetFriendsFromGroup(Function(g) New String() {}),
+                                                      New FileSharedEdit_New.QuickAdd(Function(r)
+                                                                                          got = r
+                                                                                          Return True
+                                                                                      End Function))
+        frm.Show()
+        ' 表名包含好友昵称或备注 (third tab): 小王的表 goes to tw_qs2, the summary sheet matches no friend.
+        Field(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+        Field(Of RadioButton)(frm, "RadioButton10").Checked = True
+        Dim shown = Replying(Function(d) False, Sub() Field(Of Button)(frm, "Button6").PerformClick())
+        frm.Close()
+        Assert.True(shown.Count = 1 AndAlso shown(0).Contains("汇总"), String.Join(" | ", shown))
+        Assert.NotNull(got)
+        Assert.Equal("tw_qs2", CStr(got.Single()(1)))
     End Sub
 End Class
