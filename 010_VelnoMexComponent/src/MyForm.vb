@@ -99,11 +99,7 @@ Public Class MyForm
 	Private Sub Form_FormClosing(a As Object, b As FormClosingEventArgs) Handles MyBase.FormClosing
 
 		' The tip's timer and window go with the form.
-		tmr.Stop()
-		If ntForm IsNot Nothing Then
-			ntForm.Close()
-			ntForm = Nothing
-		End If
+		StopTip()
 
 		' 记录窗体的关闭
 		If UserActModel IsNot Nothing Then
@@ -165,9 +161,7 @@ Public Class MyForm
 		' Stops when the form was disposed without closing, or the user closed the tip with one of
 		' its buttons.
 		If IsDisposed OrElse (ntForm IsNot Nothing AndAlso ntForm.IsDisposed) Then
-			tmr.Stop()
-			If ntForm IsNot Nothing Then ntForm.Close()
-			ntForm = Nothing
+			StopTip()
 			Return
 		End If
 		If ntForm Is Nothing Then
@@ -200,9 +194,7 @@ Public Class MyForm
 			End If
 		Next
 		If StepSecond < 0 Then
-			tmr.Stop()
-			ntForm.Close()
-			ntForm = Nothing
+			StopTip()
 			Dim strOpenTimes As Object = AppSettingHelper.GetValue(_subKeyWord, "窗体打开次数", CatelogType.UserType, "")
 			If strOpenTimes Is "" Then
 				strOpenTimes = 0
@@ -220,6 +212,15 @@ Public Class MyForm
 		' With a 250 ms interval, 250 * 4 / 1000 = 1, so each update takes one second off the
 		' count, matching the four ticks that have passed.
 		StepSecond -= tmr.Interval * 4 / 1000
+	End Sub
+
+	''' <summary>
+	''' Stops the tip's timer and closes the tip window, if one is open.
+	''' </summary>
+	Private Sub StopTip()
+		tmr.Stop()
+		If ntForm IsNot Nothing Then ntForm.Close()
+		ntForm = Nothing
 	End Sub
 
 	''' <summary>
