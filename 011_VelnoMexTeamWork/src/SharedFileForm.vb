@@ -20,7 +20,12 @@ Public Class SharedFileForm
         ' On Error Resume Next swallows each failing statement and continues, so with no shared
         ' files the selection of row 0 fails silently and both lists stay empty.
         On Error Resume Next
-        If Not TryGetSharedEditFileList() Then Exit Sub
+        Err.Clear()
+        fileList = ServerHelp.GetSharedEditFileList()
+        If Err.Number <> 0 Then
+            MessageBox.Show(Err.Description)
+            Exit Sub
+        End If
         filedic.Clear()
         TeamworkCommon.SetSharedEditFileDic(fileList, filedic)
         ListView1.Items.Clear()
@@ -136,28 +141,13 @@ Public Class SharedFileForm
             [Friend].Add("permission", permission)
             friendlist.Add([Friend])
         Next
-        If Not TrySharedToEdit(fileList, friendlist) Then Exit Sub
+        Err.Clear()
+        ServerHelp.SharedToEdit(fileList, friendlist)
+        If Err.Number <> 0 Then
+            MessageBox.Show(Err.Description)
+            Exit Sub
+        End If
         Initlv1()
         RefreashLv2()
     End Sub
-
-    Private Function TryGetSharedEditFileList() As Boolean
-        Try
-            fileList = ServerHelp.GetSharedEditFileList()
-            Return True
-        Catch ex As Exception
-            MessageBox.Show(ex.Message)
-            Return False
-        End Try
-    End Function
-
-    Private Function TrySharedToEdit(files As JArray, friends As JArray) As Boolean
-        Try
-            ServerHelp.SharedToEdit(files, friends)
-            Return True
-        Catch ex As Exception
-            MessageBox.Show(ex.Message)
-            Return False
-        End Try
-    End Function
 End Class
