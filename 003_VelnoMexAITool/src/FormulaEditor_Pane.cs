@@ -63,8 +63,8 @@ namespace VelnoMex.AITool
                 if (range == null)
                     return;
 
-                string text = range.get_Address();
-                ActiveCell.Text = "活跃单元格:" + text;
+                string address = range.get_Address();
+                ActiveCell.Text = "活跃单元格:" + address;
 
                 var formula = range.Formula.ToString();
 
@@ -86,9 +86,9 @@ namespace VelnoMex.AITool
             StringBuilder stringBuilder = new StringBuilder();
             // True inside a quoted string, so brackets and commas in text literals keep their
             // place. A doubled quote toggles twice and leaves the state unchanged.
-            bool flag = false;
-            int num = 1;
-            int num2 = 0;
+            bool inQuotes = false;
+            int position = 1;
+            int depth = 0;
             try
             {
 
@@ -96,40 +96,40 @@ namespace VelnoMex.AITool
                 {
                     // Indent for the depth before this character. A comma uses it so the next
                     // argument lines up with the previous one.
-                    string text = new string('\t', num2);
+                    string indent = new string('\t', depth);
                     stringBuilder.Append(c);
                     // Character codes 40, 34, 44 and 41 are "(", a double quote, "," and ")".
-                    if (Strings.Asc(c) == 40 && !flag)
+                    if (Strings.Asc(c) == 40 && !inQuotes)
                     {
-                        num2++;
-                        string text2 = new string('\t', num2);
+                        depth++;
+                        string innerIndent = new string('\t', depth);
                             stringBuilder.Append("\n");
-                            stringBuilder.Append(text2);
+                            stringBuilder.Append(innerIndent);
                     }
                     else if (Strings.Asc(c) == 34)
                     {
-                        flag = !flag;
+                        inQuotes = !inQuotes;
                     }
-                    else if (Strings.Asc(c) == 44 && !flag)
+                    else if (Strings.Asc(c) == 44 && !inQuotes)
                     {
                             stringBuilder.Append("\n");
-                            stringBuilder.Append(text);
+                            stringBuilder.Append(indent);
                     }
-                    else if (Strings.Asc(c) == 41 && !flag)
+                    else if (Strings.Asc(c) == 41 && !inQuotes)
                     {
                             // Takes back the ")" appended above so it can follow the line break
                             // and the outer indent.
                             stringBuilder.Remove(stringBuilder.Length - 1, 1);
                         // An unmatched ")" takes the depth below zero. new string then throws, and
                         // the catch returns the text built so far.
-                        num2--;
-                        string text3 = new string('\t', num2);
+                        depth--;
+                        string outerIndent = new string('\t', depth);
                             stringBuilder.Append("\n");
-                            stringBuilder.Append(text3);
+                            stringBuilder.Append(outerIndent);
                             stringBuilder.Append(c);
                     }
 
-                    num++;
+                    position++;
                 }
             }
             catch (Exception ex)
@@ -210,15 +210,15 @@ namespace VelnoMex.AITool
         private StringBuilder RemoveWrap(string text)
         {
             var output = new StringBuilder();
-            var CRASS = Strings.Asc("\n");
-            var TBASS = Strings.Asc("\t");
+            var lineFeedCode = Strings.Asc("\n");
+            var tabCode = Strings.Asc("\t");
 
             try
             {
 
                 foreach (char c in text)
                 {
-                    if (Strings.Asc(c) == CRASS || Strings.Asc(c) == TBASS)
+                    if (Strings.Asc(c) == lineFeedCode || Strings.Asc(c) == tabCode)
                     {
                         continue;
                     }
