@@ -409,7 +409,7 @@ namespace VelnoMex.AITool
         }
         private string ReplaceAction(Match m)
         {
-            string text1 = m.Value;
+            string funName = m.Value;
             string result = "";
             try
             {
@@ -419,17 +419,17 @@ namespace VelnoMex.AITool
                 }
                 else
                 {
-                    FunItem funItm = funDic[text1];
+                    FunItem funItm = funDic[funName];
                     string btnInfo = funItm.buttonID + "," + funItm.action;
                     string link_1 = @"<a href=""#"" onclick=""ShowFunDlg('" + btnInfo + @"')"">";
                     string link_1_end = @"</a>";
-                    result = link_1 + text1 + link_1_end;
+                    result = link_1 + funName + link_1_end;
                 }
                 
             }
             catch (Exception ex)
             {
-                result = text1;
+                result = funName;
             }
             return result;
         }
