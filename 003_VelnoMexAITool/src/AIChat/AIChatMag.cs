@@ -48,7 +48,7 @@ namespace VelnoMex.AITool.AIChat
             // Init runs at creation when the base returns an already visible pane; a hidden
             // new pane is initialised the first time it is shown. The cast throws
             // InvalidCastException if the hosted control is not an AIChat_Pane.
-            WhenShown(ctp, () => ((AIChat_Pane)(object)CustomPanesMag.GetUserControl(ctp)).Init());
+            WhenShown(ctp, () => ((AIChat_Pane)CustomPanesMag.GetUserControl(ctp)).Init());
             return ctp;
         }
 
@@ -68,7 +68,7 @@ namespace VelnoMex.AITool.AIChat
             {
                 ctp.Visible = true;
             }
-            AIChat_Pane pane = (AIChat_Pane)(object)CustomPanesMag.GetUserControl(ctp);
+            AIChat_Pane pane = (AIChat_Pane)CustomPanesMag.GetUserControl(ctp);
             pane.ShowModel(model);
         }
     }
