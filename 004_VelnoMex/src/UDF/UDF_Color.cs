@@ -205,7 +205,7 @@ Description = "背景颜色求个数，支持条件格式产生的颜色", Categ
             int rgb = Convert.ToInt32(BgColor(oneCellRef));
             ExcelReference areaRef = area as ExcelReference;
             Range sArea = null;
-            long num = 0;
+            long count = 0;
 
             try
             {
@@ -222,11 +222,11 @@ Description = "背景颜色求个数，支持条件格式产生的颜色", Categ
 
                     if (color == rgb)
                     {
-                        num++;
+                        count++;
                     }
                 }
 
-                return num;
+                return count;
 
             }
 
@@ -257,7 +257,7 @@ Description = "字体颜色求个数，支持条件格式产生的颜色", Categ
             ExcelReference areaRef = area as ExcelReference;
             if (areaRef == null) return ExcelError.ExcelErrorNA;
             Range sArea = null;
-            long num = 0;
+            long count = 0;
 
             try
             {
@@ -273,11 +273,11 @@ Description = "字体颜色求个数，支持条件格式产生的颜色", Categ
 
                     if (color == rgb)
                     {
-                        num++;
+                        count++;
                     }
                 }
 
-                return num;
+                return count;
 
             }
 
