@@ -151,7 +151,7 @@ namespace VelnoMex.UDF
             int i = 0; 
             int j = 0;
 
-            double[,] array = new double[rows, columns];
+            double[,] runningSums = new double[rows, columns];
 
             // Cumulative sums down each column, starting from the first data row: values 2, 3, 5
             // become 2, 5, 10.
@@ -161,11 +161,11 @@ namespace VelnoMex.UDF
                 {
                     if (i == 2)
                     {
-                        array[i - 1,j-1] = double.Parse(Convert.ToString(valueArray[i - 1, j - 1]));
+                        runningSums[i - 1,j-1] = double.Parse(Convert.ToString(valueArray[i - 1, j - 1]));
                     }
                     else
                     {
-                        array[i - 1, j-1] = array[i - 2 , j -1] + double.Parse(Convert.ToString(valueArray[i - 1, j - 1]));
+                        runningSums[i - 1, j-1] = runningSums[i - 2 , j -1] + double.Parse(Convert.ToString(valueArray[i - 1, j - 1]));
                     }
                     
                 }
@@ -203,7 +203,7 @@ namespace VelnoMex.UDF
                         }
                         else
                         {
-                            result[ i, j] = array[ i, r ];
+                            result[ i, j] = runningSums[ i, r ];
                         }
 
                     }
