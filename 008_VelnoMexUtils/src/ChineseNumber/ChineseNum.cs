@@ -24,22 +24,22 @@ namespace VelnoMex.Utils.ChineseNumber
             double Ipow = 10;
             foreach (var scent in src)
             {
-                int num = s1.IndexOf(scent.ToString());
+                int digit = s1.IndexOf(scent.ToString());
                 // Capital digits are tried first, then ordinary Chinese digits, then ASCII;
                 // several circle and letter O forms also count as zero.
-                if (num <= -1)
-                    num = s2.IndexOf(scent.ToString());
-                if (num <= -1)
-                    num = s3.IndexOf(scent.ToString());
-                if (num <= -1)
+                if (digit <= -1)
+                    digit = s2.IndexOf(scent.ToString());
+                if (digit <= -1)
+                    digit = s3.IndexOf(scent.ToString());
+                if (digit <= -1)
                     if (scent.ToString() == "○" | scent.ToString() == "O"|
                         scent.ToString()=="o" |scent.ToString() == "ｏ"|
                         scent.ToString() == "Ｏ")
-                        num = 0;
+                        digit = 0;
                 // A character can never equal "", so only a recognised digit enters this branch.
-                if (num >= 0 | scent.ToString() == "")
+                if (digit >= 0 | scent.ToString() == "")
                 {
-                    strtmp = strtmp + num;
+                    strtmp = strtmp + digit;
                     // After "." each digit steps down one decimal place, 0.1 then 0.01; before it,
                     // digits append in base 10, so 12 reads as 12.
                     if (bfloat)
@@ -49,7 +49,7 @@ namespace VelnoMex.Utils.ChineseNumber
                         Ipow = 10;
                     }
 
-                    Itmp1 = bfloat ? Itmp1 + num * Ipow : Itmp1 * Ipow + num;
+                    Itmp1 = bfloat ? Itmp1 + digit * Ipow : Itmp1 * Ipow + digit;
                     
                 }
                 else
@@ -185,13 +185,13 @@ namespace VelnoMex.Utils.ChineseNumber
             bool bt = false;
             foreach (var scent in src)
             {
-                int num = s1.IndexOf(scent.ToString());
-                if (num >= 0)
+                int digit = s1.IndexOf(scent.ToString());
+                if (digit >= 0)
                 {
-                    strtmp = strtmp + num;
+                    strtmp = strtmp + digit;
                     // Only the most recent digit is kept, because capital amounts write one digit
                     // before each unit.
-                    Itmp1 = num;
+                    Itmp1 = digit;
                     bRMB = true;
                 }
                 else
