@@ -69,17 +69,17 @@ namespace VelnoMex.Utils
                 {
                     // Subfolders are handled first, and an error in one only stops that subfolder.
                     foreach (var s in dirList)
-                        GetFileList(Conversions.ToString(s), ext, ref d, bRecursive);
+                        GetFileList(s, ext, ref d, bRecursive);
                 }
                 var l = Strings.Len(ext);
                 foreach(var f1 in fileList)
                 {
                     // The extension is compared against the end of the full path with case taken
                     // into account, so pass ".xlsx" including the dot.
-                    if (Operators.CompareString(Strings.Right(Conversions.ToString(f1), l), ext, false) == 0)
+                    if (Operators.CompareString(Strings.Right(f1, l), ext, false) == 0)
                     {
                         // Adding a path already in d throws and ends this folder's scan early.
-                        d.Add(Conversions.ToString(f1), Path.GetFileName(Conversions.ToString(f1)));
+                        d.Add(f1, Path.GetFileName(f1));
                     }
                 }
                 returnRetVal = 0;
