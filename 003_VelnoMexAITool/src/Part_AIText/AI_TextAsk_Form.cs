@@ -821,7 +821,7 @@ namespace VelnoMex.AITool.Part_AIText
 
             // When StartTask refuses, nothing runs. Once it succeeds, the finally block always
             // calls CompleteTask, including on the early returns below.
-            if (!_taskManager.StartTask(0, text => this.UIInvoke(() => splitButton1.Text = text))) return;
+            if (!_taskManager.StartTask(TaskType.Preview, text => this.UIInvoke(() => splitButton1.Text = text))) return;
 
             try
             {
@@ -922,7 +922,7 @@ namespace VelnoMex.AITool.Part_AIText
                             return;
                         }
 
-                        if (!_taskManager.StartTask(0, text => this.UIInvoke(() => splitButton1.Text = text))) return;
+                        if (!_taskManager.StartTask(TaskType.Preview, text => this.UIInvoke(() => splitButton1.Text = text))) return;
 
                         try
                         {

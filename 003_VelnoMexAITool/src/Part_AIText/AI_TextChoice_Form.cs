@@ -182,7 +182,7 @@ namespace VelnoMex.AITool.Part_AIText
                             MessageBox.Show("任务正在运行中，请稍候", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information);
                             return;
                         }
-                        if (!_taskManager.StartTask(totalSteps: 0, progressCallback: (text) => this.UIInvoke(() => splitButton1.Text = text)))
+                        if (!_taskManager.StartTask(totalSteps: TaskType.Preview, progressCallback: (text) => this.UIInvoke(() => splitButton1.Text = text)))
                             return;
                         
                         try
@@ -442,7 +442,7 @@ namespace VelnoMex.AITool.Part_AIText
                 return;
             }
             
-            if (!_taskManager.StartTask(totalSteps: 0, progressCallback: (text) => this.UIInvoke(() => splitButton1.Text = text))) return;
+            if (!_taskManager.StartTask(totalSteps: TaskType.Preview, progressCallback: (text) => this.UIInvoke(() => splitButton1.Text = text))) return;
             
             try
             {
@@ -938,7 +938,7 @@ namespace VelnoMex.AITool.Part_AIText
                 return;
             }
             
-            if (!_taskManager.StartTask(totalSteps: 0, progressCallback: (text) => this.UIInvoke(() => splitButton1.Text = text))) return;
+            if (!_taskManager.StartTask(totalSteps: TaskType.Preview, progressCallback: (text) => this.UIInvoke(() => splitButton1.Text = text))) return;
             
             try
             {

@@ -185,7 +185,7 @@ namespace VelnoMex.AITool.Part_AIText
                             // This mirrors splitButton1_Click. StartTask must succeed before any
                             // work starts, and CompleteTask in finally ends the task on every
                             // path.
-                            bool started = _taskManager.StartTask(0, text =>
+                            bool started = _taskManager.StartTask(TaskType.Preview, text =>
                                 this.UIInvoke(() => splitButton1.Text = text));
                             if (started)
                             {
@@ -937,7 +937,7 @@ namespace VelnoMex.AITool.Part_AIText
                 return;
             }
 
-            bool started = _taskManager.StartTask(0, text =>
+            bool started = _taskManager.StartTask(TaskType.Preview, text =>
                 this.UIInvoke(() => splitButton1.Text = text));
             if (!started) return;
 

@@ -131,7 +131,7 @@ namespace VelnoMex.AITool.Part_AIText
                         // The menu path bypasses SplitButton1_Click, so it starts and completes
                         // the task itself. ExecutePreviewAsync repeats the network and login
                         // checks for this path.
-                        if (!_taskManager.StartTask(0, text => this.UIInvoke(() => splitButton1.Text = text, false)))
+                        if (!_taskManager.StartTask(TaskType.Preview, text => this.UIInvoke(() => splitButton1.Text = text, false)))
                             return;
                         try
                         {
@@ -177,7 +177,7 @@ namespace VelnoMex.AITool.Part_AIText
                 return;
             }
 
-            if (!_taskManager.StartTask(0, text => this.UIInvoke(() => splitButton1.Text = text, false)))
+            if (!_taskManager.StartTask(TaskType.Preview, text => this.UIInvoke(() => splitButton1.Text = text, false)))
                 return;
             try
             {
