@@ -191,7 +191,7 @@ namespace VelnoMex.AITool.Part_Analysis
                 return;
             }
             Excel.Worksheet sheet = targetRange.Worksheet;
-            Excel.Workbook book = sheet != null ? (object)sheet.Parent as Excel.Workbook : null;
+            Excel.Workbook book = sheet != null ? sheet.Parent as Excel.Workbook : null;
             if (sheet == null || book == null)
                 throw new InvalidOperationException("无法获取嵌入报告区域所在的工作表。");
 
