@@ -169,11 +169,11 @@ namespace WebApi.AIComponent.AliAI.Model
                     client.DefaultRequestHeaders.Accept.Add(new System.Net.Http.Headers.MediaTypeWithQualityHeaderValue("application/json"));
                     client.DefaultRequestHeaders.Add("Authorization", "Bearer " + apiKey);
                     var content = new StringContent(jsonContent, Encoding.UTF8, "application/json");
-                    var request2 = new HttpRequestMessage(HttpMethod.Post, endpoint);
-                    request2.Content = content;
+                    var httpRequest = new HttpRequestMessage(HttpMethod.Post, endpoint);
+                    httpRequest.Content = content;
                     // ResponseHeadersRead lets lines be read as they arrive instead of after the
                     // whole body is buffered.
-                    var response = await client.SendAsync(request2, HttpCompletionOption.ResponseHeadersRead);
+                    var response = await client.SendAsync(httpRequest, HttpCompletionOption.ResponseHeadersRead);
                     if (!response.IsSuccessStatusCode)
                     {
                         int statusCode = (int)response.StatusCode;
