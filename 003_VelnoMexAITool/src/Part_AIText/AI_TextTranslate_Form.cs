@@ -641,9 +641,9 @@ namespace VelnoMex.AITool.Part_AIText
                         var translatedText = valAnsMap[valAnsKvp];
                         foreach (var locTuple in valLocDic[valAnsKvp])
                         {
-                            int rrr = locTuple.row;
-                            int ccc = locTuple.col;
-                            ((object[,])mdr.rectData)[rrr, ccc] = translatedText;
+                            int row = locTuple.row;
+                            int col = locTuple.col;
+                            ((object[,])mdr.rectData)[row, col] = translatedText;
                         }
                     }
                 }
