@@ -251,9 +251,7 @@ namespace VelnoMex.AITool
         /// </summary>
         public static bool GetVisible_Action(IRibbonControl control)
         {
-            bool visible_Result = true;
-
-            return visible_Result;
+            return true;
         }
     }
 }
