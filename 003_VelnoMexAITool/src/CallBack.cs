@@ -247,7 +247,7 @@ namespace VelnoMex.AITool
 
 
         /// <summary>
-        /// Always returns false, so every control wired to this callback is hidden whatever its id.
+        /// Always returns true, so every control wired to this callback is shown whatever its id.
         /// </summary>
         public static bool GetVisible_Action(IRibbonControl control)
         {
