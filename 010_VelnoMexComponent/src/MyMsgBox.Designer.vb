@@ -35,7 +35,7 @@ Partial Class MyMsgBox
         '
         Me.Button1.Location = New System.Drawing.Point(23, 15)
         Me.Button1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
-        Me.Button1.Name = "WTdTRpFvWM"
+        Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(105, 50)
         Me.Button1.TabIndex = 0
         Me.Button1.Text = "左侧按钮"
@@ -45,7 +45,7 @@ Partial Class MyMsgBox
         '
         Me.Button2.Location = New System.Drawing.Point(160, 15)
         Me.Button2.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
-        Me.Button2.Name = "J1RToEdM04"
+        Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(101, 50)
         Me.Button2.TabIndex = 1
         Me.Button2.Text = "中间按钮"
@@ -56,7 +56,7 @@ Partial Class MyMsgBox
         Me.Button3.AutoSize = True
         Me.Button3.Location = New System.Drawing.Point(289, 15)
         Me.Button3.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
-        Me.Button3.Name = "q4YTfkaJOO"
+        Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(101, 50)
         Me.Button3.TabIndex = 2
         Me.Button3.Text = "右侧按钮"
@@ -69,7 +69,7 @@ Partial Class MyMsgBox
         Me.Panel1.Controls.Add(Me.Button3)
         Me.Panel1.Location = New System.Drawing.Point(31, 149)
         Me.Panel1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
-        Me.Panel1.Name = "fPLSqcqX1p"
+        Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(407, 76)
         Me.Panel1.TabIndex = 4
         '
@@ -78,7 +78,7 @@ Partial Class MyMsgBox
         Me.Panel2.BackColor = System.Drawing.Color.White
         Me.Panel2.Location = New System.Drawing.Point(-3, -2)
         Me.Panel2.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
-        Me.Panel2.Name = "dOv8ogWH8c"
+        Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(469, 145)
         Me.Panel2.TabIndex = 5
         '
@@ -87,7 +87,7 @@ Partial Class MyMsgBox
         Me.Label1.BackColor = System.Drawing.Color.White
         Me.Label1.Location = New System.Drawing.Point(28, 50)
         Me.Label1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.Label1.Name = "k5LJZcxJ1N"
+        Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(409, 79)
         Me.Label1.TabIndex = 4
         Me.Label1.Text = "显示内容"
@@ -105,7 +105,7 @@ Partial Class MyMsgBox
         Me.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "CbyLTeapdxqcb8C8CZ"
+        Me.Name = "MyMsgBox"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "提示"
         Me.Panel1.ResumeLayout(False)
