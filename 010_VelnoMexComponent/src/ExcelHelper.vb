@@ -440,10 +440,10 @@ Public Class ExcelOpenXML
         Dim shtData As SheetData = wsht.Elements(Of SheetData)().First()
         For Each r As Row In shtData.Elements(Of Row)()
             For Each c As DocumentFormat.OpenXml.Spreadsheet.Cell In r.Elements(Of Cell)()
-                Dim cellm As String = SheetName & "!" & CType(c, Cell).CellReference.Value
-                Dim strValue = CType(c, Cell).CellValue?.Text
+                Dim cellm As String = SheetName & "!" & c.CellReference.Value
+                Dim strValue = c.CellValue?.Text
                 '处理空白单元格
-                If Not CType(c, Cell).DataType Is Nothing AndAlso CType(c, Cell).DataType.Value = CellValues.SharedString Then
+                If Not c.DataType Is Nothing AndAlso c.DataType.Value = CellValues.SharedString Then
                     ' The cell value of a shared-string cell is an index into the shared string
                     ' table. Whitespace-only text is treated as blank, and strValue is cleared so
                     ' the cell can also qualify as format-only.
@@ -454,11 +454,11 @@ Public Class ExcelOpenXML
                     End If
                 End If
 
-                If Not CType(c, Cell).StyleIndex Is Nothing Then
+                If Not c.StyleIndex Is Nothing Then
                     AllStyleLst.Add(cellm) '拿到所有单元格后,判断是否只有格式
                     ' A cell counts as format-only when its style applies a fill or border and it
                     ' has no value.
-                    If lstFillBorder.Contains(CType(c, Cell).StyleIndex.Value) And String.IsNullOrEmpty(strValue) Then '设置背景色及边框的筛选
+                    If lstFillBorder.Contains(c.StyleIndex.Value) And String.IsNullOrEmpty(strValue) Then '设置背景色及边框的筛选
                         FillBorderLst.Add(cellm)
                     End If
                 End If
@@ -476,7 +476,7 @@ Public Class ExcelOpenXML
         Dim css As Stylesheet = WbPart.WorkbookStylesPart.Stylesheet
         For Each r As Row In shtData.Elements(Of Row)()
             For Each c As DocumentFormat.OpenXml.Spreadsheet.Cell In r.Elements(Of Cell)()
-                text = CType(c, Cell).CellValue.Text
+                text = c.CellValue.Text
 
             Next
         Next
