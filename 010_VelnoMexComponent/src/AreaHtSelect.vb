@@ -35,8 +35,7 @@ Public Class AreaHtSelect
     End Function
 
     Public Function GetHeaderRows() As Integer
-        Dim b111 As Integer = Me.b1.Value
-        Return b111
+        Return Me.b1.Value
     End Function
 
     Public Function GetHeaderRange(ws As Microsoft.Office.Interop.Excel.Worksheet) As Microsoft.Office.Interop.Excel.Range
@@ -58,8 +57,7 @@ Public Class AreaHtSelect
     End Function
 
     Public Function GetTailRows() As Integer
-        Dim b222 As Integer = Me.b2.Value
-        Return b222
+        Return Me.b2.Value
     End Function
 
     Public Function GetTailRange(ws As Microsoft.Office.Interop.Excel.Worksheet) As Microsoft.Office.Interop.Excel.Range
