@@ -130,8 +130,7 @@ Public Class FieldsDT
         If colIdx > dt.Count - 1 Then Return Nothing
         Dim vLst As List(Of Object) = dt(colIdx)
         If rowIdx > vLst.Count - 1 Then Return Nothing
-        Dim v = vLst(rowIdx)
-        Return v
+        Return vLst(rowIdx)
 
     End Function
     Public Function Adjust() As Boolean
