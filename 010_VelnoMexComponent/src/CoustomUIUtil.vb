@@ -8,8 +8,7 @@ Public Class CoustomUIUtil
     End Function
 
     Public Shared Function GetGroupID(ByVal xml As String, ByVal id As String) As String
-        Dim Sid As String = XmlHelper.GetParentId(xml, "group", id)
-        Return Sid
+        Return XmlHelper.GetParentId(xml, "group", id)
     End Function
 
     Public Shared Function GetCoustomUIXml(ByVal xmlPath As String, Optional ByVal coustomXml As String = "") As String
