@@ -17,8 +17,7 @@ Public Class MyMsgBox
 
         ' Every button returns OK and closing the window returns Cancel; SelectResult tells which
         ' button was pressed.
-        Dim result = ShowDialog()
-        Return result
+        Return ShowDialog()
     End Function
 
     Public Sub ResetControls(title As String, prompt As String, btn1 As String, btn2 As String, Optional btn3 As String = "")
