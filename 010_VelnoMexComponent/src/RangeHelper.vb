@@ -1070,16 +1070,14 @@ Public Class RangeHelper
 		' A2:C5.
 		If rng.Areas.Count > 1 Then rng = rng.Areas(1)
 		If rng.Rows.Count = 1 Then Return Nothing
-		Dim re As Excel.Range = rng.Worksheet.Range(rng.Cells(2, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count))
-		Return re
+		Return rng.Worksheet.Range(rng.Cells(2, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count))
 	End Function
 	Public Shared Function GetWithoutFirstCol(rng As Excel.Range) As Excel.Range
 		On Error Resume Next
 		If rng Is Nothing Then Return Nothing
 		If rng.Areas.Count > 1 Then rng = rng.Areas(1)
 		If rng.Columns.Count = 1 Then Return Nothing
-		Dim re As Excel.Range = rng.Worksheet.Range(rng.Cells(1, 2), rng.Cells(rng.Rows.Count, rng.Columns.Count))
-		Return re
+		Return rng.Worksheet.Range(rng.Cells(1, 2), rng.Cells(rng.Rows.Count, rng.Columns.Count))
 	End Function
     ''' <summary>
     ''' 获取不包含最后一行的区域
@@ -1092,8 +1090,7 @@ Public Class RangeHelper
 		If rng Is Nothing Then Return Nothing
 		If rng.Areas.Count > 1 Then rng = rng.Areas(1)
 		If rng.Rows.Count = 1 Then Return Nothing
-		Dim re As Excel.Range = rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count - 1, rng.Columns.Count))
-		Return re
+		Return rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count - 1, rng.Columns.Count))
 	End Function
 	''' <summary>
 	'''获取不包含最后一列的区域
@@ -1106,8 +1103,7 @@ Public Class RangeHelper
 		If rng Is Nothing Then Return Nothing
 		If rng.Areas.Count > 1 Then rng = rng.Areas(1)
 		If rng.Columns.Count = 1 Then Return Nothing
-		Dim re As Excel.Range = rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count - 1))
-		Return re
+		Return rng.Worksheet.Range(rng.Cells(1, 1), rng.Cells(rng.Rows.Count, rng.Columns.Count - 1))
 	End Function
     ''' <summary>
     ''' 获取单元格在区域内的相对索引范围
@@ -1172,8 +1168,7 @@ Public Class RangeHelper
 			r = sh.Range(s)
 			rngs.Add(r)
 		Next
-		Dim br As Excel.Range = RangeMergeHelper.UnionRange(rngs)
-		Return br
+		Return RangeMergeHelper.UnionRange(rngs)
 	End Function
 	''' <summary>
 	''' 生成区域，适用于创建大区域
@@ -1220,8 +1215,7 @@ Public Class RangeHelper
 		Next
 
 		'合并所有创建的区域
-		Dim br As Excel.Range = RangeMergeHelper.UnionRange(rngs)
-		Return br
+		Return RangeMergeHelper.UnionRange(rngs)
 	End Function
     ''' <summary>
     ''' 拆分已隐藏和未隐藏的区域
@@ -1855,8 +1849,7 @@ Public Class RangeHelper
         End If
         If newBMP IsNot Nothing Then Return newBMP
         If dat.GetDataPresent(DataFormats.Bitmap) Then
-            Dim tmp As Object = dat.GetData(DataFormats.Bitmap)
-            newBMP = CType(tmp, Bitmap)
+            newBMP = CType(dat.GetData(DataFormats.Bitmap), Bitmap)
         End If
 		Return newBMP
 	End Function
