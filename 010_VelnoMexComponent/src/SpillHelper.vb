@@ -112,8 +112,7 @@ Public Class SpillHelper
         For Each r As Excel.Range In rng
             groups.Add(r)
         Next
-        Dim ret = RangeMergeHelper.IntersectGroupRange(flagGroupRange, groups, MergeRangeStyle.Union)
-        Return ret
+        Return RangeMergeHelper.IntersectGroupRange(flagGroupRange, groups, MergeRangeStyle.Union)
     End Function
     ''' <summary>
     ''' 剔除溢出
@@ -136,8 +135,7 @@ Public Class SpillHelper
         For Each r As Excel.Range In rng
             groups.Add(r)
         Next
-        Dim ret = RangeMergeHelper.IntersectGroupRange(flagGroupRange, groups, MergeRangeStyle.Union)
-        Return ret
+        Return RangeMergeHelper.IntersectGroupRange(flagGroupRange, groups, MergeRangeStyle.Union)
     End Function
     ''' <summary>
     ''' 将选区内在的所有全溢出区域返回list
