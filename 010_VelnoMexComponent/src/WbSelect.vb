@@ -201,8 +201,7 @@ Public Class WbSelect
             Return Nothing
         End If
         Dim _fullname = _listFile(ckLBoxBook.SelectedIndex)
-        Dim _wb = WorkBookHelper.GetTargetWbFullName(_fullname)
-        Return _wb
+        Return WorkBookHelper.GetTargetWbFullName(_fullname)
     End Function
 
     Public Function GetCurrentWbName() As String
@@ -210,8 +209,7 @@ Public Class WbSelect
             ' Returns an empty string, not Nothing, when no row is highlighted.
             Return ""
         End If
-        Dim _fullname = _listFile(ckLBoxBook.SelectedIndex)
-        Return _fullname
+        Return _listFile(ckLBoxBook.SelectedIndex)
     End Function
 
 #End Region
