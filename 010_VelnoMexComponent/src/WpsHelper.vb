@@ -173,10 +173,9 @@ Public Class WpsHelper
 
     Public Shared Function getMsoImage(control As Microsoft.Office.Core.IRibbonControl) As Bitmap
         On Error Resume Next
-        ' An id absent from mDic makes the lookup fail; the error is skipped, bmp stays Nothing
-        ' and Nothing is returned.
-        Dim bmp = GetImg(mDic(control.Id))
-        Return bmp
+        ' An id absent from mDic makes the lookup fail; the error is skipped and Nothing is
+        ' returned.
+        Return GetImg(mDic(control.Id))
     End Function
 
     Private Shared _WpsMSO As OfficeMSO.WpsMSO = Nothing
@@ -252,8 +251,7 @@ Public Class WpsHelper
         ' Checks Bitmap before PNG, the reverse of GetRangeBitMapWPS, and reads the clipboard
         ' without clearing or copying first.
         If Clipboard.GetDataObject().GetDataPresent(DataFormats.Bitmap) Then
-            Dim m As Bitmap = Clipboard.GetImage()
-            Return m
+            Return Clipboard.GetImage()
         ElseIf Clipboard.GetDataObject.GetDataPresent("PNG") Then
             Dim data = Clipboard.GetDataObject.GetData("PNG")
             Return System.Drawing.Image.FromStream(CType(data, IO.Stream))
