@@ -188,7 +188,7 @@ Public Class SoftAppDownLoad_Form
             so = New System.IO.FileStream(filename, System.IO.FileMode.Create)
             Dim totalDownloadedByte As Long = 0
             Dim by As Byte() = New Byte(4096) {}
-            Dim osize As Integer = st.Read(by, 0, CType(by.Length, Integer))
+            Dim osize As Integer = st.Read(by, 0, by.Length)
             Dim oldPursent As Integer = 0
             Dim newPursent As Double = 0
             While (osize > 0)
@@ -203,7 +203,7 @@ Public Class SoftAppDownLoad_Form
                     Return
                 End If
 
-                osize = st.Read(by, 0, CType(by.Length, Integer))
+                osize = st.Read(by, 0, by.Length)
                 newPursent = System.Math.Round(totalDownloadedByte / fileSize * 100, 0)
                 If newPursent > oldPursent Then
                     backgroundWorker1.ReportProgress(CType(newPursent, Integer))
