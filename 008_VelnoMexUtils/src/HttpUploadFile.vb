@@ -33,7 +33,7 @@ Public Class HttpUploadFile
         ' The array bound is length minus one, so an empty file gives a zero-length array; a file
         ' longer than Integer.MaxValue bytes makes CInt throw OverflowException.
         Dim arry(CInt(fileStream.Length) - 1) As Byte
-        fileStream.Read(arry, 0, CInt(arry.Length))
+        fileStream.Read(arry, 0, arry.Length)
         fileStream.Close()
         Dim requestStream As IO.Stream = request.GetRequestStream
         Call requestStream.Write(serverBfp, 0, serverBfp.Length)
@@ -75,7 +75,7 @@ Public Class HttpUploadFile
         Dim streamHead As Byte() = System.Text.Encoding.UTF8.GetBytes(strml.ToString)
         Dim fileStream As New FileStream(path, FileMode.Open, FileAccess.Read)
         Dim arry(CInt(fileStream.Length) - 1) As Byte
-        fileStream.Read(arry, 0, CInt(arry.Length))
+        fileStream.Read(arry, 0, arry.Length)
         fileStream.Close()
 
         Dim requestStream As IO.Stream = request.GetRequestStream
