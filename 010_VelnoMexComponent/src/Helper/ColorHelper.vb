@@ -112,9 +112,9 @@ Namespace Global.Helper
             End If
 
             ' Convert.ToInt32 rounds half to even, so 0.5 * 255 = 127.5 gives 128.
-            r = CInt(Convert.ToInt32(rd * 255))
-            g = CInt(Convert.ToInt32(gd * 255))
-            b = CInt(Convert.ToInt32(bd * 255))
+            r = Convert.ToInt32(rd * 255)
+            g = Convert.ToInt32(gd * 255)
+            b = Convert.ToInt32(bd * 255)
 
         End Sub
 
@@ -249,9 +249,9 @@ Namespace Global.Helper
         Public Shared Sub RgbToHsvF(r As Integer, g As Integer, b As Integer, ByRef h As Double,
             ByRef s As Double, ByRef v As Double)
 
-            Dim r1 As Single = CSng(r * 1.0F / 255.0F)
-            Dim g1 As Single = CSng(g * 1.0F / 255.0F)
-            Dim b1 As Single = CSng(b * 1.0F / 255.0F)
+            Dim r1 As Single = r * 1.0F / 255.0F
+            Dim g1 As Single = g * 1.0F / 255.0F
+            Dim b1 As Single = b * 1.0F / 255.0F
             Dim max As Single
             Dim min As Single = Math.Min(r1, g1)
             Dim min1 As Single = Math.Min(min, b1)
