@@ -33,28 +33,28 @@ Public Class SheetsSelect_Control
         End If
         TreeView1.Nodes.Clear()
         Dim wb As Excel.Workbook
-        Dim ttf As Boolean
-        Dim tsselected As Boolean
+        Dim allSelected As Boolean
+        Dim anySelected As Boolean
         For Each wb In GLB.xlApp.Workbooks
-            ttf = True
-            tsselected = False
+            allSelected = True
+            anySelected = False
             Dim newnode As TreeNode
             newnode = TreeView1.Nodes.Add(wb.Name)
 
             Dim ws As Excel.Worksheet
             For Each ws In wb.Worksheets
                 If lstWs.Contains(ws) Then
-                    tsselected = True
+                    anySelected = True
                 Else
-                    ttf = False
+                    allSelected = False
                 End If
                 newnode.Nodes.Add(ws.Name).Checked = lstWs.Contains(ws)
 
             Next
             newnode.Tag = wb.FullName
-            newnode.Checked = ttf
+            newnode.Checked = allSelected
 
-            If tsselected Or wb.Name = GLB.xlApp.ActiveWorkbook.Name Then
+            If anySelected Or wb.Name = GLB.xlApp.ActiveWorkbook.Name Then
                 newnode.Expand()
             Else
                 newnode.Collapse()
