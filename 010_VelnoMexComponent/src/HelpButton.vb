@@ -144,10 +144,10 @@ GetType(System.Drawing.Design.UITypeEditor))>
         Next
     End Sub
 
-    Private Sub HelpMenuClick(a As Object, b As EventArgs)
+    Private Sub HelpMenuClick(sender As Object, e As EventArgs)
         ' The sender is the clicked ToolStripMenuItem, so handlers can tell entries apart by its
         ' Text.
-        RaiseEvent ItemClick(a, b)
+        RaiseEvent ItemClick(sender, e)
     End Sub
 
     Private Sub HelpTsMenuItem_Click(sender As Object, e As EventArgs) Handles HelpTsMenuItem.Click

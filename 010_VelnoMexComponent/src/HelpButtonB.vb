@@ -70,9 +70,9 @@ Public Class HelpButtonB
     ''' <summary>
     ''' 加载控件
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub HelpButtonB_Load(a As Object, b As EventArgs) Handles Me.Load
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub HelpButtonB_Load(sender As Object, e As EventArgs) Handles Me.Load
         '可见性
         helpSpan1.Text = _ButtonText
         ' These flags are read once at load; changing them afterwards does not change the menu.
@@ -106,12 +106,12 @@ Public Class HelpButtonB
     ''' <summary>
     ''' 自定义菜单项事件
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub MenuItemClick(ByVal a As Object, ByVal b As EventArgs)
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub MenuItemClick(ByVal sender As Object, ByVal e As EventArgs)
         ' The sender is the clicked ToolStripMenuItem, so listeners can tell custom entries apart
         ' by their Text.
-        RaiseEvent ItemClick(a, b)
+        RaiseEvent ItemClick(sender, e)
     End Sub
 
     <Category("UserControl")>
@@ -127,9 +127,9 @@ Public Class HelpButtonB
     ''' <summary>
     ''' 帮助
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub HelpTsMenuItem_Click(a As Object, b As EventArgs) Handles HelpTsMenuItem.Click
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub HelpTsMenuItem_Click(sender As Object, e As EventArgs) Handles HelpTsMenuItem.Click
         ' Help opens only when the parent form shows its help button, and the form's Name selects
         ' the link.
         If (Me.ParentForm.HelpButton) Then
@@ -140,45 +140,45 @@ Public Class HelpButtonB
     ''' <summary>
     ''' 保存用户设置
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub SaveSettingTsMenuItem_Click(a As Object, b As EventArgs) Handles SaveSettingTsMenuItem.Click
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub SaveSettingTsMenuItem_Click(sender As Object, e As EventArgs) Handles SaveSettingTsMenuItem.Click
         UserFormSettingMag.SaveCtrlInfo(Me.ParentForm)
     End Sub
 
     ''' <summary>
     ''' 使用公式
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub UseFormulaTsMenuItem_Click(a As Object, b As EventArgs) Handles UseFormulaTsMenuItem.Click
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub UseFormulaTsMenuItem_Click(sender As Object, e As EventArgs) Handles UseFormulaTsMenuItem.Click
 
     End Sub
 
     ''' <summary>
     ''' 应用到所有工作表
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub ApplyWsTsMenuItem_Click(a As Object, b As EventArgs) Handles ApplyWsTsMenuItem.Click
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub ApplyWsTsMenuItem_Click(sender As Object, e As EventArgs) Handles ApplyWsTsMenuItem.Click
 
     End Sub
 
     ''' <summary>
     ''' 打分
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub ScoreTsMenuItem_Click(a As Object, b As EventArgs) Handles ScoreTsMenuItem.Click
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub ScoreTsMenuItem_Click(sender As Object, e As EventArgs) Handles ScoreTsMenuItem.Click
 
     End Sub
 
     ''' <summary>
     ''' 关闭全部窗体
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub CloseAllFormTsMenuItem_Click(a As Object, b As EventArgs) Handles CloseAllFormTsMenuItem.Click
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub CloseAllFormTsMenuItem_Click(sender As Object, e As EventArgs) Handles CloseAllFormTsMenuItem.Click
         CloseAllWindows()
     End Sub
 
@@ -202,21 +202,21 @@ Public Class HelpButtonB
     ''' <summary>
     ''' 设置
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub helpSpan1_Click(a As Object, b As EventArgs)
-        OnClick(b)
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub helpSpan1_Click(sender As Object, e As EventArgs)
+        OnClick(e)
     End Sub
 
-    Private Sub helpMenu_Opening(a As Object, b As CancelEventArgs) Handles helpMenu.Opening
+    Private Sub helpMenu_Opening(sender As Object, e As CancelEventArgs) Handles helpMenu.Opening
     End Sub
 
     ''' <summary>
     ''' 上报
     ''' </summary>
-    ''' <param name="a"></param>
-    ''' <param name="b"></param>
-    Private Sub IsReportTsMenuItem_Click(a As Object, b As EventArgs) Handles IsReportTsMenuItem.Click
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    Private Sub IsReportTsMenuItem_Click(sender As Object, e As EventArgs) Handles IsReportTsMenuItem.Click
         ' Checked is flipped by hand, and the new value is then written through ReportManage.
         IsReportTsMenuItem.Checked = Not IsReportTsMenuItem.Checked
         ReportManage.WriteIsReport(IsReportTsMenuItem.Checked)
