@@ -70,9 +70,9 @@ Public Class MyForm
 	''' <summary>
 	''' 窗体shown事件
 	''' </summary>
-	''' <param name="a">a</param>
-	''' <param name="b">b</param>
-	Private Sub Form_Shown(a As Object, b As EventArgs) Handles MyBase.Shown
+	''' <param name="sender">sender</param>
+	''' <param name="e">e</param>
+	Private Sub Form_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
 		Try
 			If DesignMode = False Then
 				AddHandler tmr.Tick, AddressOf Timer1_Tick
@@ -94,9 +94,9 @@ Public Class MyForm
 	''' <summary>
 	''' 窗体close事件
 	''' </summary>
-	''' <param name="a">a</param>
-	''' <param name="b">b</param>
-	Private Sub Form_FormClosing(a As Object, b As FormClosingEventArgs) Handles MyBase.FormClosing
+	''' <param name="sender">sender</param>
+	''' <param name="e">e</param>
+	Private Sub Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
 		' The tip's timer and window go with the form.
 		StopTip()
@@ -117,9 +117,9 @@ Public Class MyForm
 	''' <summary>
 	''' 启用窗体按键预览，以便响应 F1 帮助
 	''' </summary>
-	''' <param name="a">a</param>
-	''' <param name="b">b</param>
-	Private Sub Form_Load(a As Object, b As EventArgs) Handles MyBase.Load
+	''' <param name="sender">sender</param>
+	''' <param name="e">e</param>
+	Private Sub Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 		If DesignMode = False Then
 			' Without KeyPreview, F1 pressed while a child control has focus would never reach the
 			' form's KeyDown.
@@ -130,10 +130,10 @@ Public Class MyForm
 	''' <summary>
 	''' 当任意窗口快捷键是：F1 时，打开该窗体相关文档
 	''' </summary>
-	''' <param name="a">a</param>
-	''' <param name="b">b</param>
-	Private Sub Form_KeyDown(a As Object, b As KeyEventArgs) Handles Me.KeyDown
-		If b.KeyCode = Keys.F1 Then
+	''' <param name="sender">sender</param>
+	''' <param name="e">e</param>
+	Private Sub Form_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+		If e.KeyCode = Keys.F1 Then
 			' The form Name is the help key; the help button uses the same key, so both open the
 			' same document.
 			Dim strActName = Name
@@ -155,9 +155,9 @@ Public Class MyForm
 	''' <summary>
 	''' 定时事件
 	''' </summary>
-	''' <param name="a">a</param>
-	''' <param name="b">b</param>
-	Private Sub Timer1_Tick(a As Object, b As EventArgs)
+	''' <param name="sender">sender</param>
+	''' <param name="e">e</param>
+	Private Sub Timer1_Tick(sender As Object, e As EventArgs)
 		' Stops when the form was disposed without closing, or the user closed the tip with one of
 		' its buttons.
 		If IsDisposed OrElse (ntForm IsNot Nothing AndAlso ntForm.IsDisposed) Then

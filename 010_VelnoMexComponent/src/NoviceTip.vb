@@ -109,7 +109,7 @@ Public Class NoviceTip
 		Return path
 	End Function
 
-	Private Sub btnNoptice_Click(a As Object, b As EventArgs) Handles btnIKnow.Click
+	Private Sub btnNoptice_Click(sender As Object, e As EventArgs) Handles btnIKnow.Click
 		Dim par = CType(Parent, NoviceTip_Form)
 		par.Close()
 		Dim strOpenTimes As Object = AppSettingHelper.GetValue(_subKeyWord, "窗体打开次数", CatelogType.UserType, "")
@@ -127,7 +127,7 @@ Public Class NoviceTip
 		AppSettingHelper.SetValue(_subKeyWord, "窗体打开次数", CatelogType.UserType, CStr(strOpenTimes))
 	End Sub
 
-	Private Sub btnNeverRemind_Click(a As Object, b As EventArgs) Handles btnNoPromptAgain.Click
+	Private Sub btnNeverRemind_Click(sender As Object, e As EventArgs) Handles btnNoPromptAgain.Click
 		' Any error is skipped and the next statement runs, so the setting is still written if
 		' closing fails.
 		On Error Resume Next
@@ -136,7 +136,7 @@ Public Class NoviceTip
 		AppSettingHelper.SetValue(_subKeyWord, "显示小贴士", CatelogType.UserType, "TRUE")
 	End Sub
 
-	Private Sub NoviceTip_Load(a As Object, b As EventArgs) Handles MyBase.Load
+	Private Sub NoviceTip_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 		Label1.Text = "您可以点击此处快速跳转到本功能知识库帮助文档！"
 		' AutoSize is off so the label and buttons keep their designer sizes and the wrapped text
 		' stays centred.
