@@ -28,13 +28,13 @@ End Sub
 Private Shared Function OnAssemblyResolve(ByVal sender As Object, ByVal args As ResolveEventArgs) As Assembly
 	' The lock serialises cache reads and writes across concurrent resolve events.
 	SyncLock loadedAssemblyCache
-		Dim dllShortName = args.Name.Trim()
+		Dim requestedName = args.Name.Trim()
 		' The key is the full requested name; a missing key gives Nothing.
-		Dim loadedAssemblies = loadedAssemblyCache(dllShortName)
+		Dim cachedAssembly = loadedAssemblyCache(requestedName)
 
-		If loadedAssemblies Is Nothing Then
+		If cachedAssembly Is Nothing Then
 			Try
-				Dim shortName = GetShortName(dllShortName)
+				Dim shortName = GetShortName(requestedName)
 				Dim assemblies = AppDomain.CurrentDomain.GetAssemblies()
 				' Reuses an already loaded assembly whose simple name matches, ignoring case and
 				' version.
@@ -48,10 +48,10 @@ Private Shared Function OnAssemblyResolve(ByVal sender As Object, ByVal args As 
 			End Try
 		End If
 
-		If loadedAssemblies Is Nothing Then
+		If cachedAssembly Is Nothing Then
 			Try
 				RSACryptoServiceProvider.UseMachineKeyStore = True
-				Dim shortName = GetShortName(dllShortName)
+				Dim shortName = GetShortName(requestedName)
 				Dim PathByName = Encoding.Unicode.GetBytes(shortName)
 				' The resource name depends only on the short name, so versions are not
 				' distinguished.
@@ -95,9 +95,9 @@ Private Shared Function OnAssemblyResolve(ByVal sender As Object, ByVal args As 
 							End If
 
 							loadedAssembly = System.Reflection.Assembly.LoadFile(tempFilePath)
-							loadedAssemblyCache.Add(dllShortName, loadedAssembly)
+							loadedAssemblyCache.Add(requestedName, loadedAssembly)
 						Else
-							loadedAssemblyCache.Add(dllShortName, loadedAssembly)
+							loadedAssemblyCache.Add(requestedName, loadedAssembly)
 						End If
 
 						Return loadedAssembly
@@ -107,7 +107,7 @@ Private Shared Function OnAssemblyResolve(ByVal sender As Object, ByVal args As 
 			Catch
 			End Try
 		Else
-			Return CType(loadedAssemblies, [Assembly])
+			Return CType(cachedAssembly, [Assembly])
 		End If
 
 		Return Nothing
