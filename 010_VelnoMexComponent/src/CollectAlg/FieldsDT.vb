@@ -145,58 +145,58 @@ Public Class FieldsDT
                 Case FTypeV.sum
                     Dim j As Integer
                     For j = 0 To Me.Rows - 1
-                        Dim vvv = Me.ReadValue(j, i)
+                        Dim cellValue = Me.ReadValue(j, i)
                         ' Empty cells stay Nothing rather than becoming 0 or "".
-                        If vvv Is Nothing Then
+                        If cellValue Is Nothing Then
                         Else
-                            Me.WriteValue(j, i, SumValues(vvv))
+                            Me.WriteValue(j, i, SumValues(cellValue))
                         End If
                     Next
                 Case FTypeV.concat
                     Dim j As Integer
                     For j = 0 To Me.Rows - 1
-                        Dim vvv = Me.ReadValue(j, i)
-                        If vvv Is Nothing Then
+                        Dim cellValue = Me.ReadValue(j, i)
+                        If cellValue Is Nothing Then
                         Else
-                            Me.WriteValue(j, i, ConcatValues(vvv))
+                            Me.WriteValue(j, i, ConcatValues(cellValue))
                         End If
                     Next
                 Case FTypeV.concat_set
                     Dim j As Integer
                     For j = 0 To Me.Rows - 1
-                        Dim vvv = Me.ReadValue(j, i)
-                        If vvv Is Nothing Then
+                        Dim cellValue = Me.ReadValue(j, i)
+                        If cellValue Is Nothing Then
                         Else
                             ' concat_set gives per-value counts, summary gives distinct values,
                             ' and summary_unit gives the first value.
-                            Me.WriteValue(j, i, ConcatCountedValues(vvv))
+                            Me.WriteValue(j, i, ConcatCountedValues(cellValue))
                         End If
                     Next
                 Case FTypeV.summary
                     Dim j As Integer
                     For j = 0 To Me.Rows - 1
-                        Dim vvv = Me.ReadValue(j, i)
-                        If vvv Is Nothing Then
+                        Dim cellValue = Me.ReadValue(j, i)
+                        If cellValue Is Nothing Then
                         Else
-                            Me.WriteValue(j, i, ConcatDistinctValues(vvv))
+                            Me.WriteValue(j, i, ConcatDistinctValues(cellValue))
                         End If
                     Next
                 Case FTypeV.summary_unit
                     Dim j As Integer
                     For j = 0 To Me.Rows - 1
-                        Dim vvv = Me.ReadValue(j, i)
-                        If vvv Is Nothing Then
+                        Dim cellValue = Me.ReadValue(j, i)
+                        If cellValue Is Nothing Then
                         Else
-                            Me.WriteValue(j, i, FirstValue(vvv))
+                            Me.WriteValue(j, i, FirstValue(cellValue))
                         End If
                     Next
                 Case FTypeV.count
                     Dim j As Integer
                     For j = 0 To Me.Rows - 1
-                        Dim vvv = Me.ReadValue(j, i)
-                        If vvv Is Nothing Then
+                        Dim cellValue = Me.ReadValue(j, i)
+                        If cellValue Is Nothing Then
                         Else
-                            Me.WriteValue(j, i, CountValues(vvv))
+                            Me.WriteValue(j, i, CountValues(cellValue))
                         End If
                     Next
 
