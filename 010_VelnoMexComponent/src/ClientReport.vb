@@ -45,10 +45,10 @@ Module ClientReport
     Private Function GetAddins() As String
         On Error Resume Next
         Dim addinsStr As String = ""
-        Dim num As Integer = 0
+        Dim addinCount As Integer = 0
         For Each comAddin As COMAddIn In Constant.GLB.xlApp.COMAddIns
-            num += 1
-            If num >= 15 Then Exit For
+            addinCount += 1
+            If addinCount >= 15 Then Exit For
             addinsStr = addinsStr & "-" & comAddin.ProgId
         Next
         Return addinsStr
@@ -57,8 +57,8 @@ Module ClientReport
 
     Private Function isCanReport() As Boolean
         Dim reportDT As Date = ReadReportDate() '最后一次上传时间
-        Dim num = (Date.Now - reportDT).TotalDays
-        If num > 5 Then Return True
+        Dim daysSinceReport = (Date.Now - reportDT).TotalDays
+        If daysSinceReport > 5 Then Return True
         Return False
     End Function
 
