@@ -337,7 +337,7 @@ Public Class FileSelect
             If x.Length < y.Length Then minLen = x.Length Else minLen = y.Length
 
             Dim c1, c2 As Char
-            Dim flag As Integer = 0
+            Dim result As Integer = 0
             For i As Integer = 0 To minLen - 1
                 c1 = x(i)
                 c2 = y(i)
@@ -350,27 +350,27 @@ Public Class FileSelect
 
                     If IsNumeric(s1) And IsNumeric(s2) Then
                         If CDbl(s1) > CDbl(s2) Then
-                            flag = 1
+                            result = 1
                             Exit For
                         ElseIf CDbl(s1) < CDbl(s2) Then
-                            flag = -1
+                            result = -1
                             Exit For
                         Else
                             Exit For
                         End If
 
                     ElseIf IsNumeric(s1) And Not IsNumeric(s2) Then
-                        flag = -1
+                        result = -1
                         Exit For
                     ElseIf Not IsNumeric(s1) And IsNumeric(s2) Then
-                        flag = 1
+                        result = 1
                         Exit For
                     Else
                         If s1 > s2 Then
-                            flag = 1
+                            result = 1
                             Exit For
                         ElseIf s1 < s2 Then
-                            flag = -1
+                            result = -1
                             Exit For
                         Else
 
@@ -394,10 +394,10 @@ Public Class FileSelect
                 Else
 
                     If c1 > c2 Then
-                        flag = 1
+                        result = 1
                         Exit For
                     ElseIf c1 < c2 Then
-                        flag = -1
+                        result = -1
                         Exit For
                     Else
 
@@ -409,16 +409,16 @@ Public Class FileSelect
 
             ' With an equal common prefix, the shorter name sorts first. List.Sort reads only the
             ' sign, so -11 acts as -1.
-            If flag = 0 Then
+            If result = 0 Then
                 If x.Length > y.Length Then
-                    flag = 1
+                    result = 1
                 ElseIf x.Length < y.Length Then
-                    flag = -11
+                    result = -11
                 End If
             End If
 
 
-            Return flag
+            Return result
 
         End Function
         Private Function CalcNum(ByVal a As String, ByVal b As Integer) As String
@@ -490,7 +490,7 @@ Public Class FileSelect
             If x.Length < y.Length Then minLen = x.Length Else minLen = y.Length
 
             Dim c1, c2 As Char
-            Dim flag As Integer = 0
+            Dim result As Integer = 0
             For i As Integer = 0 To minLen - 1
                 c1 = x(i)
                 c2 = y(i)
@@ -500,10 +500,10 @@ Public Class FileSelect
                     Dim s1 = DCalcNum(x, i)
                     Dim s2 = DCalcNum(y, i)
                     If Convert.ToDecimal(s1) > Convert.ToDecimal(s2) Then
-                        flag = 1
+                        result = 1
                         Exit For    '没有比较出来大小，就继续依次比较下面的字符，如果没有比较出大小，说明一致，则进行截断 s1.Length - 1
                     ElseIf Convert.ToDecimal(s1) < Convert.ToDecimal(s2) Then
-                        flag = -1
+                        result = -1
                         Exit For
                     Else
 
@@ -524,10 +524,10 @@ Public Class FileSelect
 
                 Else
                     If c1 > c2 Then
-                        flag = 1
+                        result = 1
                         Exit For
                     ElseIf c1 < c2 Then
-                        flag = -1
+                        result = -1
                         Exit For
                     Else
 
@@ -536,16 +536,16 @@ Public Class FileSelect
 
             Next
 
-            If flag = 0 Then
+            If result = 0 Then
                 If x.Length > y.Length Then
-                    flag = 1
+                    result = 1
                 ElseIf x.Length < y.Length Then
-                    flag = -11
+                    result = -11
                 End If
             End If
 
 
-            Return flag
+            Return result
 
         End Function
         Private Function DCalcNum(ByVal a As String, ByVal b As Integer) As String
