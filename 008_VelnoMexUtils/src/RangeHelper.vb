@@ -1552,8 +1552,7 @@ Public Class RangeHelper
             Return bmp
         End If
         If bCopy.GetDataPresent(DataFormats.Bitmap) Then
-            Dim obj As Object = bCopy.GetData(DataFormats.Bitmap)
-            bmp = CType(obj, System.Drawing.Bitmap)
+            bmp = CType(bCopy.GetData(DataFormats.Bitmap), System.Drawing.Bitmap)
         End If
 
         Return bmp
