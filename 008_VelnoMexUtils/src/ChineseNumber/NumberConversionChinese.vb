@@ -244,7 +244,7 @@ Public Class ChineseToNumber
                 Dim ch As Char = s(0)(i)
                 If _numberMap.ContainsKey(ch) Then
                     value = _numberMap(ch)
-                    part = CType(value * unit, Decimal) * 1000000000000.0 + part
+                    part = value * unit * 1000000000000.0 + part
                 ElseIf _unitMap.ContainsKey(ch) Then
                     unit = _unitMap(ch)
                 Else '出现单位之外的字符则停止解析
@@ -257,7 +257,7 @@ Public Class ChineseToNumber
                 Dim ch As Char = wan.Chars(i)
                 If _numberMap.ContainsKey(ch) Then
                     value = _numberMap(ch)
-                    wpart = CType(value * unit, Decimal) + wpart
+                    wpart = value * unit + wpart
                 ElseIf _unitMap.ContainsKey(ch) Then
                     unit = _unitMap(ch)
                     ' 万 and 亿 are kept in bigUnit. Smaller units to their left are multiplied by
@@ -280,7 +280,7 @@ Public Class ChineseToNumber
                 Dim ch As Char = s(0)(i)
                 If _numberMap.ContainsKey(ch) Then
                     value = _numberMap(ch)
-                    sum = CType(value * unit, Decimal) + sum
+                    sum = value * unit + sum
                 ElseIf _unitMap.ContainsKey(ch) Then
                     unit = _unitMap(ch)
 
