@@ -304,10 +304,10 @@ Partial Public Class MailHelper
         ' Reached after any failure, with errmsg already set.
         Return False
     End Function
-    Shared Function ValidateServerCertificate(sender As Object, certificate As System.Security.Cryptography.X509Certificates.X509Certificate, chain As System.Security.Cryptography.X509Certificates.X509Chain, sslPolicyErrors__1 As System.Net.Security.SslPolicyErrors) As Boolean
+    Shared Function ValidateServerCertificate(sender As Object, certificate As System.Security.Cryptography.X509Certificates.X509Certificate, chain As System.Security.Cryptography.X509Certificates.X509Chain, sslPolicyErrors As System.Net.Security.SslPolicyErrors) As Boolean
 
 
-        If sslPolicyErrors__1 = System.Net.Security.SslPolicyErrors.None Then
+        If sslPolicyErrors = System.Net.Security.SslPolicyErrors.None Then
 
 
             Return True
@@ -315,7 +315,7 @@ Partial Public Class MailHelper
         Else
 
 
-            Console.WriteLine("Certificate error: {0}", sslPolicyErrors__1)
+            Console.WriteLine("Certificate error: {0}", sslPolicyErrors)
 
 
             Return False
