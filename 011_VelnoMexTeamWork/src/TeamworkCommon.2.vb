@@ -305,10 +305,10 @@ Partial Public Class TeamworkCommon
     Public Delegate Sub DTwoWbEqual(ByVal osswb As Excel.Workbook, ByVal wb As Excel.Workbook, ByVal ossfullName As String)
     Public Shared Sub TwoWbEqualSub(ByVal osswb As Excel.Workbook, ByVal wb As Excel.Workbook, ByVal ossfullName As String)
 
-        Dim sss1 As String = osswb.FullName
+        Dim ossfileFullName As String = osswb.FullName
         GLB.xlApp.DisplayAlerts = False
         osswb.Close()
-        IO.File.Delete(sss1)
+        IO.File.Delete(ossfileFullName)
         Dim FileName As String = VelnoMex.Utils.FileHelper.GenNearlyFullFileName(IO.Path.Combine(OSSControl.TempDirectory, wb.Name))
         wb.SaveCopyAs(FileName)
         OSSControl.UpdataObject(ossfullName, FileName)
@@ -320,10 +320,10 @@ Partial Public Class TeamworkCommon
         GLB.xlApp.EnableEvents = True
     End Sub
     Public Shared Sub SharedRangeTwoWbEqualSub(ByVal osswb As Excel.Workbook, ByVal wb As Excel.Workbook, ByVal ossfullName As String)
-        Dim sss1 As String = osswb.FullName
+        Dim ossfileFullName As String = osswb.FullName
         GLB.xlApp.DisplayAlerts = False
         osswb.Close()
-        IO.File.Delete(sss1)
+        IO.File.Delete(ossfileFullName)
         Dim ajson = sharedRangeFileList.Item(wb.FullName)
         Dim filePwd As String = ajson("filePwd")
         Dim rangePermissions As JArray = ajson("rangePermissions")
@@ -389,10 +389,10 @@ Partial Public Class TeamworkCommon
 
     Public Delegate Sub DTwoWbNotEqual(ByVal osswb As Excel.Workbook, ByVal wb As Excel.Workbook, ByVal ossfullName As String, ByVal thisLatWrite As DateTime)
     Public Shared Sub TwoWbNotEqualSub(ByVal osswb As Excel.Workbook, ByVal wb As Excel.Workbook, ByVal ossfullName As String, ByVal lastWriteTime As DateTime)
-        Dim sss1 As String = osswb.FullName
+        Dim ossfileFullName As String = osswb.FullName
         GLB.xlApp.DisplayAlerts = False
         osswb.Close()
-        IO.File.Delete(sss1)
+        IO.File.Delete(ossfileFullName)
         OSSControl.GetSharedFileRangeAccessToken(ossfullName)
         Dim NowOssLastWriteTimeUtc As Date = OSSControl.GetObjectMeta(ossfullName).LastModified
         ' If the remote copy changed again while the conflict view was open, the whole save check
@@ -418,10 +418,10 @@ Partial Public Class TeamworkCommon
     End Sub
 
     Public Shared Sub SharedRangeTwoWbNotEqualSub(ByVal osswb As Excel.Workbook, ByVal wb As Excel.Workbook, ByVal ossfullName As String, ByVal lastWriteTime As DateTime)
-        Dim sss1 As String = osswb.FullName
+        Dim ossfileFullName As String = osswb.FullName
         GLB.xlApp.DisplayAlerts = False
         osswb.Close()
-        IO.File.Delete(sss1)
+        IO.File.Delete(ossfileFullName)
         OSSControl.GetSharedFileRangeAccessToken(ossfullName)
         Dim NowOssLastWriteTimeUtc As Date = OSSControl.GetObjectMeta(ossfullName).LastModified
         If lastWriteTime < NowOssLastWriteTimeUtc Then
