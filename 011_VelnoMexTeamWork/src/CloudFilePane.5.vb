@@ -147,7 +147,7 @@ Partial Public Class CloudFilePane
             End If
         Else
             If tsMenu.Text = "显示" Then
-                listupdate_Filter5()
+                listupdate_FilterRecursive()
                 tsMenu.Text = "停止"
             Else
                 ListUpdate(Path.Combine(OSSControl.LocalDirectory, currentPath))

@@ -249,7 +249,7 @@ Partial Public Class CloudFilePane
         Next
     End Sub
 
-    Private Sub listupdate_Filter5()
+    Private Sub listupdate_FilterRecursive()
         On Error Resume Next
         ' The received and shared views are only filtered in place. The cloud view gets a
         ' recursive search from the current path.
@@ -297,7 +297,7 @@ Partial Public Class CloudFilePane
         ' the button text toggles, and the second click reloads the unfiltered folder.
         If ToolStripMenuItem4.Checked Then
             If tsMenu.Text = "显示" Then
-                listupdate_Filter5()
+                listupdate_FilterRecursive()
                 tsMenu.Text = "停止"
             Else
                 ListUpdate(Path.Combine(OSSControl.LocalDirectory, currentPath))
@@ -317,7 +317,7 @@ Partial Public Class CloudFilePane
     End Sub
     Private Sub toolStripButton7_Click(sender As Object, e As EventArgs)
         On Error Resume Next
-        Dim t = CStr(toolStripComboBox1.Text)
+        Dim t = toolStripComboBox1.Text
         If IsBadPath(t) Then
             CommHelper.MSGTT("无效的路径", vbOKOnly, "数据助手")
             Return
