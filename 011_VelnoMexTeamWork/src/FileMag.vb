@@ -153,15 +153,15 @@ Module FileMag
 
     Public Function ReadUsalPaths() As List(Of String)
         On Error Resume Next
-        Dim str1 As String
+        Dim savedPaths As String
 
-        str1 = GetSetting(m_RegSectionName, "FileManager", "paths", "")
-        If str1 Is Nothing Then str1 = ""
-        Dim strs = str1.Split("*"c)
+        savedPaths = GetSetting(m_RegSectionName, "FileManager", "paths", "")
+        If savedPaths Is Nothing Then savedPaths = ""
+        Dim strs = savedPaths.Split("*"c)
         Dim strsDBList As New List(Of String)
         ' Splitting an empty string yields one empty element, so an empty setting must give an
         ' empty list. Example: "a*b" gives {"a", "b"}.
-        If str1 <> "" Then strsDBList.AddRange(strs)
+        If savedPaths <> "" Then strsDBList.AddRange(strs)
         Return strsDBList
     End Function
 
@@ -172,14 +172,14 @@ Module FileMag
 
     Public Function ReadUsalExts() As List(Of String)
         On Error Resume Next
-        Dim str1 As String
+        Dim savedExts As String
 
-        str1 = GetSetting(m_RegSectionName, "FileManager", "exts", "")
-        If str1 Is Nothing Then str1 = ""
-        Dim strs = str1.Split("/"c)
+        savedExts = GetSetting(m_RegSectionName, "FileManager", "exts", "")
+        If savedExts Is Nothing Then savedExts = ""
+        Dim strs = savedExts.Split("/"c)
         Dim strsDBList As New List(Of String)
         ' Same rule with "/" as separator: "" gives an empty list, ".csv/.txt" gives two entries.
-        If str1 <> "" Then strsDBList.AddRange(strs)
+        If savedExts <> "" Then strsDBList.AddRange(strs)
         Return strsDBList
     End Function
 
