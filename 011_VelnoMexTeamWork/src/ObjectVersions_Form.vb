@@ -54,10 +54,10 @@ Public Class ObjectVersions_Form
         Dim strFileNameWithoutext As String = System.IO.Path.GetFileNameWithoutExtension(objversions(0).Key)
         Dim strExt As String = System.IO.Path.GetExtension(objversions(0).Key)
         '检测是否重名，特别是之前改名的情况，重名后名称要加（1）标识
-        Dim s1 As String = GetUniquePath(sPath, strFileNameWithoutext, strExt, Me.ListView1.SelectedItems(0).SubItems(1).Text)
+        Dim copyPath As String = GetUniquePath(sPath, strFileNameWithoutext, strExt, Me.ListView1.SelectedItems(0).SubItems(1).Text)
         '下载副本到路径
-        OSSControl.GetVersionObject(objversions(0).Key, Me.ListView1.SelectedItems(0).Name, s1)
-        Process.Start(s1)
+        OSSControl.GetVersionObject(objversions(0).Key, Me.ListView1.SelectedItems(0).Name, copyPath)
+        Process.Start(copyPath)
     End Sub
 
     ''' <summary>
@@ -92,11 +92,11 @@ Public Class ObjectVersions_Form
         Dim strFileNameWithoutext As String = System.IO.Path.GetFileNameWithoutExtension(objversions(0).Key)
         Dim strExt As String = System.IO.Path.GetExtension(objversions(0).Key)
         '检测是否重名，特别是之前改名的情况，重名后名称要加（1）标识
-        Dim s1 As String = GetUniquePath(sPath, strFileNameWithoutext, strExt, Me.ListView1.SelectedItems(0).SubItems(1).Text)
+        Dim copyPath As String = GetUniquePath(sPath, strFileNameWithoutext, strExt, Me.ListView1.SelectedItems(0).SubItems(1).Text)
         '下载副本到路径
-        OSSControl.GetVersionObject(objversions(0).Key, Me.ListView1.SelectedItems(0).Name, s1)
+        OSSControl.GetVersionObject(objversions(0).Key, Me.ListView1.SelectedItems(0).Name, copyPath)
         '上传到OSS中，产生新的版本
-        OSSControl.UpdataObject(objversions(0).Key, s1)
+        OSSControl.UpdataObject(objversions(0).Key, copyPath)
         '更新版本列表
         objversions = OSSControl.GetObjectVersionList(objversions(0).Key)
         UpdateLV(Me.ListView1, objversions)
