@@ -791,7 +791,7 @@ Public Class ServerHelp
         End While
 
 
-        If (Convert.ToString(CType(result("statuscode").ToString(), String)) <> Convert.ToString(CInt(HttpStatusCode.OK))) Then
+        If (Convert.ToString(result("statuscode").ToString()) <> Convert.ToString(CInt(HttpStatusCode.OK))) Then
             Throw New Exception(CType(result("message"), String))
         End If
         Return result("data").ToString()
