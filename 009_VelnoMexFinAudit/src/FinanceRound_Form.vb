@@ -58,17 +58,17 @@ NextCell:
         Next
         '设置数字格式
         Dim dc2 As Integer = Math.Abs(Convert.ToInt32(digCount))
-        Dim Rgb_format As String = "0"
+        Dim decimalFormat As String = "0"
         If dc2 > 0 Then
-            Rgb_format += "."
-            For Rgb_i = 1 To dc2
-                Rgb_format += "0"
+            decimalFormat += "."
+            For k = 1 To dc2
+                decimalFormat += "0"
             Next
         End If
         ' Backing up before the write keeps the original values restorable.
         Backup.Backup_Rng(all)
         UnUseExcelHelper.WriteRange(all, vArr, all.Rows.Count, all.Columns.Count)
-        all.NumberFormat = Rgb_format
+        all.NumberFormat = decimalFormat
         Backup.Backup_DoOK("四舍六入五成双")
         Me.Close()
     End Sub
@@ -80,11 +80,11 @@ NextCell:
         target = target.Cells(1, 1)
         '设置数字格式
         Dim dc2 As Integer = Math.Abs(Convert.ToInt32(digCount))
-        Dim Rgb_format As String = "0"
+        Dim decimalFormat As String = "0"
         If dc2 > 0 Then
-            Rgb_format += "."
-            For Rgb_i = 1 To dc2
-                Rgb_format += "0"
+            decimalFormat += "."
+            For k = 1 To dc2
+                decimalFormat += "0"
             Next
         End If
         '构建公式
@@ -100,7 +100,7 @@ NextCell:
         '结果写入目标单元格
         Backup.Backup_Rng(target)
         target.Formula = f
-        target.NumberFormat = Rgb_format
+        target.NumberFormat = decimalFormat
         Backup.Backup_DoOK("四舍六入五成双")
         CommHelper.MSGTT("已录入公式，请下拉应用到其他单元格。", MsgBoxStyle.OkOnly, "办公助手")
     End Sub
