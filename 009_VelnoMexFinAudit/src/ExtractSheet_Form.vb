@@ -101,9 +101,9 @@ Public Class ExtractSheet_Form
         On Error Resume Next
         Dim filePath As String
         Dim rtn As Boolean = False
-        Dim enum5 As System.Collections.IEnumerator = Me.ListBox1.Items.GetEnumerator
-        While enum5.MoveNext
-            filePath = enum5.Current
+        Dim fileEnum As System.Collections.IEnumerator = Me.ListBox1.Items.GetEnumerator
+        While fileEnum.MoveNext
+            filePath = fileEnum.Current
             If VelnoMex.Utils.FileHelper.IsExcelFile(filePath) = False Then Continue While
             If File.Exists(filePath) = False Then Continue While
             If filePath.IndexOf("[") >= 0 Or filePath.IndexOf("]") >= 0 Then
@@ -119,9 +119,9 @@ Public Class ExtractSheet_Form
     Private Function GetFileList() As List(Of String)
         On Error Resume Next
         Dim rtn As New List(Of String)
-        Dim enum5 As System.Collections.IEnumerator = Me.ListBox1.Items.GetEnumerator
-        While enum5.MoveNext
-            Dim itmObj As Object = enum5.Current
+        Dim fileEnum As System.Collections.IEnumerator = Me.ListBox1.Items.GetEnumerator
+        While fileEnum.MoveNext
+            Dim itmObj As Object = fileEnum.Current
             ' Keeps only Excel paths that exist, in list order. The extraction runs use this list.
             If VelnoMex.Utils.FileHelper.IsExcelFile(itmObj) = False Then Continue While
             If File.Exists(itmObj) = False Then Continue While
