@@ -140,8 +140,7 @@ Public Class HighLightArea
             If text = "" Then
                 Return False
             End If
-            Dim tmp As KeyCombine = KeyCombine.FromText(text)
-            kc = tmp
+            kc = KeyCombine.FromText(text)
         Catch ex As Exception
             Return False
         End Try

@@ -107,8 +107,7 @@ Public Class PasteNumFmt
             kc.isAlt = False
             kc.nkey = 68
             If (str = "") Then Return False
-            Dim parsedKc As KeyCombine = KeyCombine.FromText(str)
-            kc = parsedKc
+            kc = KeyCombine.FromText(str)
         Catch ex As Exception
             Return False
         End Try
