@@ -409,8 +409,7 @@ Public Class VATInvoiceForm
             ms.Position = 0
             ms.Read(arr, 0, ms.Length)
             ms.Close()
-            Dim outstr As String = Convert.ToBase64String(arr)
-            ImgToBase64String = outstr
+            ImgToBase64String = Convert.ToBase64String(arr)
         Catch ex As Exception
             ' An empty string tells BtnOK_Click that this image failed to encode.
             Return ""
