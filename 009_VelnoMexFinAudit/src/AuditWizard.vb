@@ -35,8 +35,7 @@ Public Class AuditWizard
         ' Every stored page is added to P_Main again, not just the new ones. Visibility is not set
         ' here; call StepInto afterwards.
         For i As Integer = 0 To Me.mPanels.Count - 1
-            Dim tmp As Panel = Me.mPanels(i)
-            Me.P_Main.Controls.Add(tmp)
+            Me.P_Main.Controls.Add(Me.mPanels(i))
         Next
     End Sub
     '增加页面标题
