@@ -77,8 +77,7 @@ Module FileMag
             If m_FileManagerPane Is Nothing Then
                 Dim FileMagPane As New FilePane
                 m_FileManagerPane = CustomPanesMag.AddPane(FileMagPane, "文件管理器", GLB.xlApp.ActiveWindow)
-                ' 0 docks the pane on the left.
-                m_FileManagerPane.DockPosition = 0
+                m_FileManagerPane.DockPosition = MsoCTPDockPosition.msoCTPDockPositionLeft
 
 
                 AddHandler m_FileManagerPane.VisibleChanged, AddressOf FileManagerPane_VisibleChanged
@@ -127,7 +126,7 @@ Module FileMag
         If m_dic.TryGetValue(wb.Hwnd, filepane) = False Then
             Dim FileMagPane As New FilePane
             filepane = CustomPanesMag.AddPane(FileMagPane, "文件管理器", wb)
-            filepane.DockPosition = 0
+            filepane.DockPosition = MsoCTPDockPosition.msoCTPDockPositionLeft
             filepane.Width = 280
             m_dic.Add(wb.Hwnd, filepane)
 
