@@ -119,16 +119,16 @@ Module FileMag
     End Function
 
     Private Function GetCurrentPanel2013() As CustomTaskPane
-        Dim wb As Excel.Window
+        Dim wnd As Excel.Window
         Dim filepane As CustomTaskPane = Nothing
 
-        wb = GLB.xlApp.ActiveWindow
-        If m_dic.TryGetValue(wb.Hwnd, filepane) = False Then
+        wnd = GLB.xlApp.ActiveWindow
+        If m_dic.TryGetValue(wnd.Hwnd, filepane) = False Then
             Dim FileMagPane As New FilePane
-            filepane = CustomPanesMag.AddPane(FileMagPane, "文件管理器", wb)
+            filepane = CustomPanesMag.AddPane(FileMagPane, "文件管理器", wnd)
             filepane.DockPosition = MsoCTPDockPosition.msoCTPDockPositionLeft
             filepane.Width = 280
-            m_dic.Add(wb.Hwnd, filepane)
+            m_dic.Add(wnd.Hwnd, filepane)
 
             AddHandler filepane.VisibleChanged, AddressOf FileManagerPane_VisibleChanged
             If System.IO.File.Exists(GLB.xlApp.ActiveWorkbook.FullName) Then
