@@ -713,8 +713,8 @@ Module MainFun
         Dim findDup = False
         Dim dupCnt = 0
         '检查用户数据
-        For Each ws As Workbook In GLB.xlApp.Workbooks
-            For Each sht As Worksheet In ws.Worksheets
+        For Each wb As Workbook In GLB.xlApp.Workbooks
+            For Each sht As Worksheet In wb.Worksheets
                 If sht.Name = saveName Then ws2 = sht : dupCnt += 1
             Next
         Next
@@ -747,8 +747,8 @@ Module MainFun
         Dim findDup = False
         Dim dupCnt = 0
         '检查用户数据
-        For Each ws As Workbook In GLB.xlApp.Workbooks
-            For Each sht As Worksheet In ws.Worksheets
+        For Each wb As Workbook In GLB.xlApp.Workbooks
+            For Each sht As Worksheet In wb.Worksheets
                 If sht.Name = saveName Then ws2 = sht : dupCnt += 1
             Next
         Next
