@@ -368,13 +368,13 @@ Public Class EmailSplit_Pane
 
     Private Function GenInnerTxt(dataws As Excel.Worksheet, rowIndex As Integer, uttRange As Excel.Range) As String
         On Error Resume Next
-        Dim str As String = ""
-        Dim str2 As String = ""
+        Dim headText As String = ""
+        Dim rowText As String = ""
 
         For Each r As Excel.Range In uttRange.Cells
             Dim v As String = r.Value
             If v Is Nothing Then v = ""
-            str = str & v & vbTab
+            headText = headText & v & vbTab
         Next
 
 
@@ -385,12 +385,12 @@ Public Class EmailSplit_Pane
         For Each r As Excel.Range In sr.Cells
             Dim v As String = r.Value
             If v Is Nothing Then v = ""
-            str2 = str2 & v & vbTab
+            rowText = rowText & v & vbTab
         Next
 
 
-        If str.Trim = "" And str2.Trim = "" Then Return ""
-        Return str & "<br /> " & vbCrLf & str2
+        If headText.Trim = "" And rowText.Trim = "" Then Return ""
+        Return headText & "<br /> " & vbCrLf & rowText
     End Function
 
 
@@ -400,13 +400,13 @@ Public Class EmailSplit_Pane
     ''' </summary>
     Private Function GenInnerTxt_TableFmt(dataws As Excel.Worksheet, rowIndex As Integer, uttRange As Excel.Range) As String
         On Error Resume Next
-        Dim str As String = ""
-        Dim str2 As String = ""
+        Dim headText As String = ""
+        Dim rowText As String = ""
 
         For Each r As Excel.Range In uttRange.Cells
             Dim v As String = r.Value
             If v Is Nothing Then v = ""
-            str = str & "<td class='ftb'>" & System.Net.WebUtility.HtmlEncode(v) & "</td> "
+            headText = headText & "<td class='ftb'>" & System.Net.WebUtility.HtmlEncode(v) & "</td> "
         Next
 
 
@@ -417,14 +417,14 @@ Public Class EmailSplit_Pane
         For Each r As Excel.Range In sr.Cells
             Dim v As String = r.Value
             If v Is Nothing Then v = ""
-            str2 = str2 & "<td class='ftb'>" & System.Net.WebUtility.HtmlEncode(v) & "</td> "
+            rowText = rowText & "<td class='ftb'>" & System.Net.WebUtility.HtmlEncode(v) & "</td> "
         Next
 
 
         ' All-blank header and data give "", which DoSendHigh reports as a failure for that row.
-        If str.Trim = "" And str2.Trim = "" Then Return ""
+        If headText.Trim = "" And rowText.Trim = "" Then Return ""
         Return "<style type='text/css'>.ftb{text-align:center;padding:4px 8px;}</style>" &
-        "<table border='1'cellspacing='0' cellpadding='0' ><tr>" & str & "</tr><tr>" & str2 & "</tr></table>"
+        "<table border='1'cellspacing='0' cellpadding='0' ><tr>" & headText & "</tr><tr>" & rowText & "</tr></table>"
     End Function
 
     Public Sub DoInit()
