@@ -39,13 +39,13 @@ Partial Public Class CloudFilePane
                 screenUpdating = .ScreenUpdating
             End With
             settingsSaved = True
-            CType(GLB.xlApp, Excel._Application).DisplayAlerts = False
-            xlbook = CType(GLB.xlApp, Excel._Application).Workbooks.Open(localFilePath,,,,password)  'filePath
+            GLB.xlApp.DisplayAlerts = False
+            xlbook = GLB.xlApp.Workbooks.Open(localFilePath,,,,password)  'filePath
 
             With GLB.xlApp
                 .ScreenUpdating = False : .DisplayAlerts = False
             End With
-            CType(GLB.xlApp, Excel._Application).Visible = False
+            GLB.xlApp.Visible = False
 
             Dim rangeAddressList = New Dictionary(Of String, Excel.Range)()
             For i As Integer = 0 To rangePermissions.Count - 1
@@ -56,31 +56,31 @@ Partial Public Class CloudFilePane
                 Dim strRangeName As String = singleRange(1)
                 Dim writePermission As Integer = list(1)
                 If rangeAddressList.ContainsKey(strSheetName) Then
-                    rangeAddressList(strSheetName) = CType(GLB.xlApp, Excel._Application).Union(rangeAddressList(strSheetName),
-                                                                                                 CType(xlbook, Excel._Workbook).Worksheets(strSheetName).Range(strRangeName))
+                    rangeAddressList(strSheetName) = GLB.xlApp.Union(rangeAddressList(strSheetName),
+                                                                     xlbook.Worksheets(strSheetName).Range(strRangeName))
                 Else
-                    rangeAddressList.Add(strSheetName, CType(xlbook, Excel._Workbook).Worksheets(strSheetName).Range(strRangeName))
+                    rangeAddressList.Add(strSheetName, xlbook.Worksheets(strSheetName).Range(strRangeName))
                 End If
             Next
 
             '仅留下有相关授权的sheet页
-            For Each xlSheet As Excel.Worksheet In CType(xlbook, Excel._Workbook).Worksheets
+            For Each xlSheet As Excel.Worksheet In xlbook.Worksheets
                 If Not rangeAddressList.ContainsKey(xlSheet.Name) Then
-                    CType(GLB.xlApp, Excel._Application).DisplayAlerts = False
-                    CType(xlSheet, Excel._Worksheet).Delete()
+                    GLB.xlApp.DisplayAlerts = False
+                    xlSheet.Delete()
                 End If
             Next
 
             '将授权的区域复制到新的sheet页
             For Each sheetName As String In rangeAddressList.Keys
-                Dim newSheet As Excel.Worksheet = CType(xlbook, Excel._Workbook).Worksheets.Add(Type.Missing, CType(xlbook, Excel._Workbook).Worksheets(sheetName), Type.Missing, Type.Missing)
+                Dim newSheet As Excel.Worksheet = xlbook.Worksheets.Add(Type.Missing, xlbook.Worksheets(sheetName), Type.Missing, Type.Missing)
                 '遍历所有的Area区域
                 For Each rng As Excel.Range In rangeAddressList(sheetName).Areas
                     rng.Copy(newSheet.Range(rng.Address(, , Excel.XlReferenceStyle.xlA1)))
                 Next
-                CType(GLB.xlApp, Excel._Application).DisplayAlerts = False
+                GLB.xlApp.DisplayAlerts = False
 
-                CType(xlbook, Excel._Workbook).Worksheets(sheetName).Delete()
+                xlbook.Worksheets(sheetName).Delete()
                 newSheet.Name = sheetName
             Next
 
@@ -98,19 +98,19 @@ Partial Public Class CloudFilePane
 
                 If writePermission = 1 Then
                     If VisibilerangeAddressList.ContainsKey(strSheetName) Then
-                        VisibilerangeAddressList(strSheetName) = CType(GLB.xlApp, Excel._Application).Union(VisibilerangeAddressList(strSheetName),
-                                                                                                             CType(xlbook, Excel._Workbook).Worksheets(strSheetName).Range(strRangeName))
+                        VisibilerangeAddressList(strSheetName) = GLB.xlApp.Union(VisibilerangeAddressList(strSheetName),
+                                                                                 xlbook.Worksheets(strSheetName).Range(strRangeName))
 
                     Else
-                        VisibilerangeAddressList.Add(strSheetName, CType(xlbook, Excel._Workbook).Worksheets(strSheetName).Range(strRangeName))
+                        VisibilerangeAddressList.Add(strSheetName, xlbook.Worksheets(strSheetName).Range(strRangeName))
                     End If
                 End If
 
                 If rangeAddressList.ContainsKey(strSheetName) Then
-                    rangeAddressList(strSheetName) = CType(GLB.xlApp, Excel._Application).Union(rangeAddressList(strSheetName),
-                                                                                                 CType(xlbook, Excel._Workbook).Worksheets(strSheetName).Range(strRangeName))
+                    rangeAddressList(strSheetName) = GLB.xlApp.Union(rangeAddressList(strSheetName),
+                                                                     xlbook.Worksheets(strSheetName).Range(strRangeName))
                 Else
-                    rangeAddressList.Add(strSheetName, CType(xlbook, Excel._Workbook).Worksheets(strSheetName).Range(strRangeName))
+                    rangeAddressList.Add(strSheetName, xlbook.Worksheets(strSheetName).Range(strRangeName))
                 End If
             Next
             '将未授权的区域隐藏掉
@@ -124,12 +124,12 @@ Partial Public Class CloudFilePane
             '为每个sheet设置保护
             For Each sheetName As String In rangeAddressList.Keys
                 Dim sheetPwd = RandomHelper.GetRandomStr(6, "")
-                CType(xlbook, Excel._Workbook).Worksheets(sheetName).Protect(sheetPwd, True, True, True)
+                xlbook.Worksheets(sheetName).Protect(sheetPwd, True, True, True)
             Next
             Dim bookPwd = RandomHelper.GetRandomStr(6, "")
-            CType(xlbook, Excel._Workbook).Protect(bookPwd, True)
+            xlbook.Protect(bookPwd, True)
             '定位到第一个sheet
-            CType(CType(xlbook, Excel._Workbook).Worksheets(rangeAddressList.Keys.First()), Excel._Worksheet).Activate()
+            CType(xlbook.Worksheets(rangeAddressList.Keys.First()), Excel._Worksheet).Activate()
 
             With GLB.xlApp
                 .DisplayAlerts = displayAlerts
@@ -139,7 +139,7 @@ Partial Public Class CloudFilePane
             Return xlbook
         Catch ex As Exception : Console.WriteLine(ex.Message)
             If xlbook IsNot Nothing Then
-                CType(xlbook, Excel._Workbook).Close(False)
+                xlbook.Close(False)
             End If
             If settingsSaved Then
                 With GLB.xlApp
