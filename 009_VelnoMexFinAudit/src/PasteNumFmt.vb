@@ -99,13 +99,13 @@ Public Class PasteNumFmt
         Try
             Dim str As String = AppSettingHelper.GetValue("Audit", "Paste", "KC", "")
             If kc Is Nothing Then Return False
-            ' The default of Ctrl with key code 68 is written before the setting is read. An
+            ' The default of Ctrl+D is written before the setting is read. An
             ' empty or unparsable setting therefore leaves that default in place and returns
             ' False.
             kc.isControl = True
             kc.isShift = False
             kc.isAlt = False
-            kc.nkey = 68
+            kc.nkey = Keys.D
             If (str = "") Then Return False
             kc = KeyCombine.FromText(str)
         Catch ex As Exception
