@@ -62,7 +62,7 @@ Partial Public Class PicPasteToCell
 			kc.isControl = False
 			kc.isShift = False
 			kc.isAlt = False
-			kc.nkey = 119
+			kc.nkey = System.Windows.Forms.Keys.F8
 			If txt = "" Then
 				Return False
 			Else
