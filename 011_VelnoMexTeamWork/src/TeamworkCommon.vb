@@ -185,8 +185,8 @@ Public Class TeamworkCommon
                 Dim ossfileName As String = CType(sharedRangeFileInfo("fileName"), String)
                 Dim fileName As String = ossfileName.Split("/"c).Last
                 Dim filePassword As String = sharedRangeFileInfo("filePwd")
-                Dim rng As Newtonsoft.Json.Linq.JArray = sharedRangeFileInfo("rangePermissions")
-                Dim shWrRng As Dictionary(Of String, Excel.Range) = CloudFilePane.GetSheetRangeWriteDic(Wb, rng)
+                Dim rangePermissions As Newtonsoft.Json.Linq.JArray = sharedRangeFileInfo("rangePermissions")
+                Dim shWrRng As Dictionary(Of String, Excel.Range) = CloudFilePane.GetSheetRangeWriteDic(Wb, rangePermissions)
                 ' With no writable range, Cancel stays False. Excel then does an ordinary local
                 ' save and nothing is uploaded.
                 If shWrRng.Count = 0 Then Return
@@ -267,8 +267,8 @@ Public Class TeamworkCommon
         File.Delete(ossfileFullName)
         Dim sharedRangeFileInfo As Newtonsoft.Json.Linq.JObject = sharedRangeFileList(wb.FullName)
         Dim filePassword As String = sharedRangeFileInfo("filePwd")
-        Dim rng As Newtonsoft.Json.Linq.JArray = sharedRangeFileInfo("rangePermissions")
-        Dim shWrRng As Dictionary(Of String, Excel.Range) = CloudFilePane.GetSheetRangeWriteDic(wb, rng)
+        Dim rangePermissions As Newtonsoft.Json.Linq.JArray = sharedRangeFileInfo("rangePermissions")
+        Dim shWrRng As Dictionary(Of String, Excel.Range) = CloudFilePane.GetSheetRangeWriteDic(wb, rangePermissions)
         UpadteRange(wb, ossfullName, filePassword, shWrRng)
         CommHelper.MSGTT("修改已更新", vbOKOnly, "calvevo")
     End Sub
@@ -364,8 +364,8 @@ Public Class TeamworkCommon
         Else
             Dim sharedRangeFileInfo As Newtonsoft.Json.Linq.JObject = sharedRangeFileList(wb.FullName)
             Dim filePassword As String = sharedRangeFileInfo("filePwd")
-            Dim rng As Newtonsoft.Json.Linq.JArray = sharedRangeFileInfo("rangePermissions")
-            Dim shWrRng As Dictionary(Of String, Excel.Range) = CloudFilePane.GetSheetRangeWriteDic(wb, rng)
+            Dim rangePermissions As Newtonsoft.Json.Linq.JArray = sharedRangeFileInfo("rangePermissions")
+            Dim shWrRng As Dictionary(Of String, Excel.Range) = CloudFilePane.GetSheetRangeWriteDic(wb, rangePermissions)
             UpadteRange(wb, ossfullName, filePassword, shWrRng)
         End If
     End Sub
