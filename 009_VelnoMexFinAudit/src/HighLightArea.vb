@@ -12,7 +12,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ''' </summary>
 Public Class HighLightArea
     Public Const FunName As String = "高亮选区"
-    Public Shared idEnableKc As Boolean = False
+    Public Shared isEnableKc As Boolean = False
     Public Shared hlKc As New KeyCombine
     ''' <summary>
     ''' RGB puts red in the low byte, so 255 + 255*256 + 128*65536 = &amp;H80FFFF. This is the same
@@ -21,7 +21,7 @@ Public Class HighLightArea
     Public Shared hlColor As Long = RGB(255, 255, 128)
 
     Public Shared Sub Init()
-        ReadSetting(idEnableKc, hlColor)
+        ReadSetting(isEnableKc, hlColor)
         ReadKC(hlKc)
         UpdateHotKeyManagr()
     End Sub
@@ -30,7 +30,7 @@ Public Class HighLightArea
     ''' a settings change.
     ''' </summary>
     Public Shared Sub UpdateHotKeyManagr()
-        If idEnableKc Then
+        If isEnableKc Then
             HotKeyManagr.RemoveHotKeyByName(FunName)
             HotKeyManagr.AddHotKey(hlKc, FunName, "", AddressOf HotKeyMsgHandler, False)
             RemoveHandler HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited

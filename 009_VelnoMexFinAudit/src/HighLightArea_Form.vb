@@ -8,8 +8,8 @@ Public Class HighLightArea_Form
     ''' </summary>
     Private Sub HL_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         HighLightArea.ReadKC(HighLightArea.hlKc)
-        HighLightArea.ReadSetting(HighLightArea.idEnableKc, HighLightArea.hlColor)
-        Me.ck_pasteV.Checked = HighLightArea.idEnableKc
+        HighLightArea.ReadSetting(HighLightArea.isEnableKc, HighLightArea.hlColor)
+        Me.ck_pasteV.Checked = HighLightArea.isEnableKc
         Me.TB_FastPasteKc.Text = KeyCombine.ToText(HighLightArea.hlKc)
         Me.Text1.BackColor = CommHelper.Long2Color(HighLightArea.hlColor)
         AddHandler Component.HotKeyManagr.HotkeyEdited, AddressOf HotKeyEdited
@@ -49,8 +49,8 @@ Public Class HighLightArea_Form
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         HighLightArea.hlColor = CommHelper.Color2Long(Me.Text1.BackColor)
-        HighLightArea.idEnableKc = Me.ck_pasteV.Checked
-        HighLightArea.SaveSetting(HighLightArea.idEnableKc, HighLightArea.hlColor)
+        HighLightArea.isEnableKc = Me.ck_pasteV.Checked
+        HighLightArea.SaveSetting(HighLightArea.isEnableKc, HighLightArea.hlColor)
 
         Dim kc As New KeyCombine
         kc = KeyCombine.FromText(Me.TB_FastPasteKc.Text)

@@ -11,7 +11,7 @@ Public Class HotKeyEditTests
         Plugin().Btn_Action("btn_AuditHelp_act", New Ctl("btn_Audit_SettingCenter"))
         Dim f = Application.OpenForms.OfType(Of AuditSetting_Form)().Single()
         ' The highlight hotkey switched on (after the plug-in's start, which reads the saved switch).
-        HighLightArea.idEnableKc = True
+        HighLightArea.isEnableKc = True
         HighLightArea.hlKc = KeyCombine.FromText("Ctrl+Q")
         HighLightArea.UpdateHotKeyManagr()
         Dim paste = KeyCombine.ToText(PasteNumFmt.pasteKc)
@@ -35,7 +35,7 @@ Public Class HotKeyEditTests
             f.Close()
             HighLightArea.SaveKC(KeyCombine.FromText("Ctrl+Q"))
             HighLightArea.ReadKC(HighLightArea.hlKc)
-            HighLightArea.idEnableKc = False
+            HighLightArea.isEnableKc = False
             HighLightArea.UpdateHotKeyManagr()
         End Try
     End Sub
