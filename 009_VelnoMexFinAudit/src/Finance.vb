@@ -44,13 +44,13 @@ Partial Module Finance
             CommHelper.MSGTT("请选择有效区域", MsgBoxStyle.Information, "数据助手")
             Return False
         End If
-        Dim strIn As Excel.Range = xlApp.InputBox("请选择存放位置（选一个单元格）", "存放结果", all.Address, Type:=8)
-        If strIn Is Nothing Then
+        Dim destRng As Excel.Range = xlApp.InputBox("请选择存放位置（选一个单元格）", "存放结果", all.Address, Type:=8)
+        If destRng Is Nothing Then
             Return False
         End If
         ' Only the top-left cell of the chosen destination counts, and it is resized to the source
         ' shape later.
-        strIn = strIn.Cells(1, 1)
+        destRng = destRng.Cells(1, 1)
 
         Dim vArr As Object(,) = Nothing
         UnUseExcelHelper.ReadRange(all, vArr)
@@ -72,11 +72,11 @@ Partial Module Finance
                 End If
             Next
         Next
-        strIn = strIn.Resize(all.Rows.Count, all.Columns.Count)
+        destRng = destRng.Resize(all.Rows.Count, all.Columns.Count)
         ' The destination is backed up before being overwritten, then the step is recorded under
         ' its label.
-        Backup.Backup_RngValue(strIn)
-        UnUseExcelHelper.WriteRange(strIn, vArr, all.Rows.Count, all.Columns.Count)
+        Backup.Backup_RngValue(destRng)
+        UnUseExcelHelper.WriteRange(destRng, vArr, all.Rows.Count, all.Columns.Count)
         Backup.Backup_DoOK("金额大写")
         Return True
     End Function
@@ -91,12 +91,12 @@ Partial Module Finance
             CommHelper.MSGTT("请选择有效区域", MsgBoxStyle.Information, "数据助手")
             Return False
         End If
-        Dim strIn As Excel.Range = xlApp.InputBox("请选择存放位置（选一个单元格）", "存放结果", all.Address,
-                                                  Type:=8)
-        If strIn Is Nothing Then
+        Dim destRng As Excel.Range = xlApp.InputBox("请选择存放位置（选一个单元格）", "存放结果", all.Address,
+                                                    Type:=8)
+        If destRng Is Nothing Then
             Return False
         End If
-        strIn = strIn.Cells(1, 1)
+        destRng = destRng.Cells(1, 1)
 
         Dim vArr As Object(,) = Nothing
         UnUseExcelHelper.ReadRange(all, vArr)
@@ -125,9 +125,9 @@ Partial Module Finance
             Next
         Next
 
-        strIn = strIn.Resize(all.Rows.Count, all.Columns.Count)
-        Backup.Backup_RngValue(strIn)
-        UnUseExcelHelper.WriteRange(strIn, vArr, all.Rows.Count, all.Columns.Count)
+        destRng = destRng.Resize(all.Rows.Count, all.Columns.Count)
+        Backup.Backup_RngValue(destRng)
+        UnUseExcelHelper.WriteRange(destRng, vArr, all.Rows.Count, all.Columns.Count)
         Backup.Backup_DoOK("金额大写")
         Return True
     End Function
@@ -141,11 +141,11 @@ Partial Module Finance
             CommHelper.MSGTT("请选择有效区域", MsgBoxStyle.Information, "数据助手")
             Return False
         End If
-        Dim strIn As Excel.Range = xlApp.InputBox("请选择存放位置（选一个单元格）", "存放结果", all.Address, Type:=8)
-        If strIn Is Nothing Then
+        Dim destRng As Excel.Range = xlApp.InputBox("请选择存放位置（选一个单元格）", "存放结果", all.Address, Type:=8)
+        If destRng Is Nothing Then
             Return False
         End If
-        strIn = strIn.Cells(1, 1)
+        destRng = destRng.Cells(1, 1)
         Dim vArr As Object(,) = Nothing
         UnUseExcelHelper.ReadRange(all, vArr)
         Dim v As String
@@ -163,9 +163,9 @@ Partial Module Finance
                 End If
             Next
         Next
-        strIn = strIn.Resize(all.Rows.Count, all.Columns.Count)
-        Backup.Backup_RngValue(strIn)
-        UnUseExcelHelper.WriteRange(strIn, vArr, all.Rows.Count, all.Columns.Count)
+        destRng = destRng.Resize(all.Rows.Count, all.Columns.Count)
+        Backup.Backup_RngValue(destRng)
+        UnUseExcelHelper.WriteRange(destRng, vArr, all.Rows.Count, all.Columns.Count)
         Backup.Backup_DoOK("金额转英文")
         Return True
     End Function
@@ -205,8 +205,8 @@ Partial Module Finance
             Dim s As Object
             s = target.Cells(1, 1).value
             If IsNumeric(s) Then
-                Dim i As String = showFNum(s, m_showFormate)
-                CommHelper.StatusBaxShow(i, 5)
+                Dim numText As String = showFNum(s, m_showFormate)
+                CommHelper.StatusBaxShow(numText, 5)
                 Return True
             End If
         End If
