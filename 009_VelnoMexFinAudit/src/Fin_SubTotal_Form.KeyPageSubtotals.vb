@@ -97,7 +97,7 @@ Partial Public Class Fin_SubTotal_Form
         Dim page_key As String = ""
         Dim preR As Integer = i + 1
         Dim rCount As Integer = 1
-        Dim dicAddrGroup As String = ""
+        Dim addrGroup As String = ""
 
         ' maxR grows with every inserted row, so the bound is rechecked each pass.
         While Not ((i + 1) > maxR)
@@ -124,7 +124,7 @@ Partial Public Class Fin_SubTotal_Form
                 Else
 
                     '达到分页
-                    insertTotal(newws, i, maxR, pageR, dicAddrGroup, dicsum, tarTitle, tarTail)
+                    insertTotal(newws, i, maxR, pageR, addrGroup, dicsum, tarTitle, tarTail)
                     rCount = 2
                 End If
 
@@ -144,11 +144,11 @@ Partial Public Class Fin_SubTotal_Form
                     maxR = maxR + (pageR - rCount + 1)
                 End If
 
-                insertTotal(newws, i, maxR, pageR, dicAddrGroup, dicsum, tarTitle, tarTail)
+                insertTotal(newws, i, maxR, pageR, addrGroup, dicsum, tarTitle, tarTail)
 
                 preR = i
                 rCount = 2
-                dicAddrGroup = ""
+                addrGroup = ""
             End If
 
         End While
@@ -171,7 +171,7 @@ Partial Public Class Fin_SubTotal_Form
             End If
 
 
-            insertTotal(newws, i, maxR, pageR, dicAddrGroup, dicsum, tarTitle, tarTail)
+            insertTotal(newws, i, maxR, pageR, addrGroup, dicsum, tarTitle, tarTail)
         End If
 
 
