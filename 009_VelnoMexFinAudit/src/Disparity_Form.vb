@@ -31,7 +31,7 @@ Public Class Disparity_Form
 
         ' The full path and the quoted sheet name make the link work from another workbook and
         ' with spaces in the name.
-        Dim sstr As String = Wb.FullName & "#" & "'" & Ws.Name & "'"
+        Dim linkPrefix As String = Wb.FullName & "#" & "'" & Ws.Name & "'"
         Dim ischeck As Boolean = CheckBox1.Checked
         Dim num As Integer = TextBox_Num1.GetNum
 
@@ -72,19 +72,19 @@ Public Class Disparity_Form
 
         For Each cll As Excel.Range In Rng
             ' Empty cells read as Nothing and are skipped.
-            Dim sss As String = cll.Value
-            If sss Is Nothing Then
+            Dim cellText As String = cll.Value
+            If cellText Is Nothing Then
                 Continue For
             Else
-                If IsNumeric(sss) Then
-                    Dim num_d As Double = Convert.ToDouble(sss)
+                If IsNumeric(cellText) Then
+                    Dim num_d As Double = Convert.ToDouble(cellText)
 
                     ' A cell is reported only when rounding to num places changes it, e.g. with
                     ' num = 2, 1.234 is listed and 1.23 is not.
                     If num <= 15 AndAlso Not num_d = Math.Round(num_d, num) Then
                         Dim addrs As String = cll.Address.ToString.Replace("$", "")
-                        lg_rng.Offset(p, 0).Formula = "=HYPERLINK(""" & sstr & "!" & addrs & """,""" & addrs & """)"
-                        lg_rng.Offset(p, 1).Value = sss
+                        lg_rng.Offset(p, 0).Formula = "=HYPERLINK(""" & linkPrefix & "!" & addrs & """,""" & addrs & """)"
+                        lg_rng.Offset(p, 1).Value = cellText
                         p = p + 1
 
                         If ischeck Then
