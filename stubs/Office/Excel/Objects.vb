@@ -1085,13 +1085,13 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class HPageBreaks
         Inherits XlList(Of PageBreak)
-        Friend ReadOnly Items1 As New List(Of PageBreak)
+        Friend ReadOnly List As New List(Of PageBreak)
         Protected Overrides Function Items() As IList(Of PageBreak)
-            Return Items1
+            Return List
         End Function
         Public Function Add(Before As Object) As PageBreak
             Dim p As New PageBreak With {.Location = DirectCast(Before, Range)}
-            Items1.Add(p)
+            List.Add(p)
             Return p
         End Function
     End Class

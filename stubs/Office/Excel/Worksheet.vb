@@ -394,7 +394,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             FieldHidden.Clear()
         End Sub
         Public Sub ResetAllPageBreaks() Implements _Worksheet.ResetAllPageBreaks
-            HPageBreaks.Items1.Clear()
+            HPageBreaks.List.Clear()
         End Sub
         Public Function Evaluate(Name As Object) As Object Implements _Worksheet.Evaluate
             Dim text = CStr(Name).Trim()
