@@ -783,7 +783,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return Convert.ToDouble(o).ToString("R", Globalization.CultureInfo.InvariantCulture)
         End Function
         ''' <summary>Evaluates FN(args) on the active sheet; an error result raises an error, as WorksheetFunction does.</summary>
-        Private Function Call1(fn As String, ParamArray args() As Object) As Object
+        Private Function CallWorksheetFunction(fn As String, ParamArray args() As Object) As Object
             Dim ws = If(_app.ActiveBook?.ActiveWs, New WorkbookClass().ActiveWs)
             Dim used = args.ToList()
             Do While used.Count > 0 AndAlso used(used.Count - 1) Is Nothing
@@ -794,46 +794,46 @@ Namespace Microsoft.Office.Interop.Excel
             Return r
         End Function
         Public Function Sum(Arg1 As Object, ParamArray Args() As Object) As Double
-            Return CDbl(Call1("SUM", {Arg1}.Concat(Args).ToArray()))
+            Return CDbl(CallWorksheetFunction("SUM", {Arg1}.Concat(Args).ToArray()))
         End Function
         Public Function Count(Arg1 As Object, ParamArray Args() As Object) As Double
-            Return CDbl(Call1("COUNT", {Arg1}.Concat(Args).ToArray()))
+            Return CDbl(CallWorksheetFunction("COUNT", {Arg1}.Concat(Args).ToArray()))
         End Function
         Public Function CountA(Arg1 As Object, ParamArray Args() As Object) As Double
-            Return CDbl(Call1("COUNTA", {Arg1}.Concat(Args).ToArray()))
+            Return CDbl(CallWorksheetFunction("COUNTA", {Arg1}.Concat(Args).ToArray()))
         End Function
         Public Function CountBlank(Arg1 As Range) As Double
-            Return CDbl(Call1("COUNTBLANK", Arg1))
+            Return CDbl(CallWorksheetFunction("COUNTBLANK", Arg1))
         End Function
         Public Function CountIf(Arg1 As Range, Arg2 As Object) As Double
-            Return CDbl(Call1("COUNTIF", Arg1, Arg2))
+            Return CDbl(CallWorksheetFunction("COUNTIF", Arg1, Arg2))
         End Function
         Public Function Max(Arg1 As Object, ParamArray Args() As Object) As Double
-            Return CDbl(Call1("MAX", {Arg1}.Concat(Args).ToArray()))
+            Return CDbl(CallWorksheetFunction("MAX", {Arg1}.Concat(Args).ToArray()))
         End Function
         Public Function Min(Arg1 As Object, ParamArray Args() As Object) As Double
-            Return CDbl(Call1("MIN", {Arg1}.Concat(Args).ToArray()))
+            Return CDbl(CallWorksheetFunction("MIN", {Arg1}.Concat(Args).ToArray()))
         End Function
         Public Function Average(Arg1 As Object, ParamArray Args() As Object) As Double
-            Return CDbl(Call1("AVERAGE", {Arg1}.Concat(Args).ToArray()))
+            Return CDbl(CallWorksheetFunction("AVERAGE", {Arg1}.Concat(Args).ToArray()))
         End Function
         Public Function Round(Arg1 As Double, Arg2 As Double) As Double
-            Return CDbl(Call1("ROUND", Arg1, Arg2))
+            Return CDbl(CallWorksheetFunction("ROUND", Arg1, Arg2))
         End Function
         Public Function RoundUp(Arg1 As Double, Arg2 As Double) As Double
-            Return CDbl(Call1("ROUNDUP", Arg1, Arg2))
+            Return CDbl(CallWorksheetFunction("ROUNDUP", Arg1, Arg2))
         End Function
         Public Function RoundDown(Arg1 As Double, Arg2 As Double) As Double
-            Return CDbl(Call1("ROUNDDOWN", Arg1, Arg2))
+            Return CDbl(CallWorksheetFunction("ROUNDDOWN", Arg1, Arg2))
         End Function
         Public Function Ceiling(Arg1 As Double, Arg2 As Double) As Double
-            Return CDbl(Call1("CEILING", Arg1, Arg2))
+            Return CDbl(CallWorksheetFunction("CEILING", Arg1, Arg2))
         End Function
         Public Function Floor(Arg1 As Double, Arg2 As Double) As Double
-            Return CDbl(Call1("FLOOR", Arg1, Arg2))
+            Return CDbl(CallWorksheetFunction("FLOOR", Arg1, Arg2))
         End Function
         Public Function Match(Arg1 As Object, Arg2 As Object, Optional Arg3 As Object = Nothing) As Double
-            Return CDbl(Call1("MATCH", Arg1, Arg2, Arg3))
+            Return CDbl(CallWorksheetFunction("MATCH", Arg1, Arg2, Arg3))
         End Function
         ''' <summary>INDEX of a range (a cell of it) or an array: row 0 or a left-out column gives the whole column/row as an array.</summary>
         Public Function Index(Arg1 As Object, Arg2 As Double, Optional Arg3 As Object = Nothing, Optional Arg4 As Object = Nothing) As Object
@@ -862,10 +862,10 @@ Namespace Microsoft.Office.Interop.Excel
             Return res
         End Function
         Public Function VLookup(Arg1 As Object, Arg2 As Object, Arg3 As Object, Optional Arg4 As Object = Nothing) As Object
-            Return Call1("VLOOKUP", Arg1, Arg2, Arg3, Arg4)
+            Return CallWorksheetFunction("VLOOKUP", Arg1, Arg2, Arg3, Arg4)
         End Function
         Public Function Trim(Arg1 As String) As String
-            Return CStr(Call1("TRIM", Arg1))
+            Return CStr(CallWorksheetFunction("TRIM", Arg1))
         End Function
         Public Function IfError(Arg1 As Object, Arg2 As Object) As Object
             Return If(XlAddr.IsErrorValue(Arg1), Arg2, Arg1)
