@@ -53,7 +53,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Private Function Cell(Optional create As Boolean = False) As ICell
             Return Ws.GetCell(A0.R1, A0.C1, create)
         End Function
-        Private Function Sub1(r As Integer, c As Integer) As Range
+        Private Function OneCell(r As Integer, c As Integer) As Range
             Return New Range(Ws, New Area(r, c, r, c))
         End Function
 
@@ -208,7 +208,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Dim a = A0
             If Not IsNone(ColumnIndex) Then
                 Dim c = If(TypeOf ColumnIndex Is String, XlAddr.ColIndex(CStr(ColumnIndex)), CInt(ColumnIndex))
-                Return Sub1(a.R1 + CInt(RowIndex) - 1, a.C1 + c - 1)
+                Return OneCell(a.R1 + CInt(RowIndex) - 1, a.C1 + c - 1)
             End If
             If TypeOf RowIndex Is String AndAlso (ByRows OrElse ByColumns) Then
                 ' Rows("2:4"), Columns("B"), Columns("B:D"): whole rows/columns counted from this range.
@@ -220,7 +220,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Dim n = CInt(RowIndex) - 1
             If ByRows Then Return New Range(Ws, New Area(a.R1 + n, a.C1, a.R1 + n, a.C2))
             If ByColumns Then Return New Range(Ws, New Area(a.R1, a.C1 + n, a.R2, a.C1 + n))
-            Return Sub1(a.R1 + n \ a.Cols, a.C1 + n Mod a.Cols)
+            Return OneCell(a.R1 + n \ a.Cols, a.C1 + n Mod a.Cols)
         End Function
 
         Public ReadOnly Property Address(Optional RowAbsolute As Object = Nothing, Optional ColumnAbsolute As Object = Nothing, Optional ReferenceStyle As XlReferenceStyle = XlReferenceStyle.xlA1, Optional External As Object = Nothing, Optional RelativeTo As Object = Nothing) As String Implements XL.Range.Address
@@ -339,7 +339,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                     Loop
                     If dc > 0 AndAlso Not filled(r, c) Then c = Ws.MaxCol
                 End If
-                Return Sub1(r, c)
+                Return OneCell(r, c)
             End Get
         End Property
         Friend Shared Function IsBlank(ce As ICell) As Boolean
@@ -386,14 +386,14 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Public ReadOnly Property MergeArea As XL.Range Implements XL.Range.MergeArea
             Get
                 Dim i = MergedAt(A0.R1, A0.C1)
-                If i < 0 Then Return Sub1(A0.R1, A0.C1)
+                If i < 0 Then Return OneCell(A0.R1, A0.C1)
                 Dim m = Ws.Sh.GetMergedRegion(i)
                 Return New Range(Ws, New Area(m.FirstRow + 1, m.FirstColumn + 1, m.LastRow + 1, m.LastColumn + 1))
             End Get
         End Property
         Public ReadOnly Property [Next] As XL.Range Implements XL.Range.Next
             Get
-                Return Sub1(A0.R1, A0.C1 + 1)
+                Return OneCell(A0.R1, A0.C1 + 1)
             End Get
         End Property
         Public ReadOnly Property SpillingToRange As XL.Range Implements XL.Range.SpillingToRange
@@ -462,10 +462,10 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Function
         Public Property FormulaR1C1 As Object Implements XL.Range.FormulaR1C1
             Get
-                Return Grid(Function(r, c) Book.App.ConvertFormula(FormulaOf(Ws.GetCell(r, c)), XlReferenceStyle.xlA1, XlReferenceStyle.xlR1C1, XlReferenceType.xlRelative, Sub1(r, c)))
+                Return Grid(Function(r, c) Book.App.ConvertFormula(FormulaOf(Ws.GetCell(r, c)), XlReferenceStyle.xlA1, XlReferenceStyle.xlR1C1, XlReferenceType.xlRelative, OneCell(r, c)))
             End Get
             Set(v As Object)
-                Fill(v, Sub(r, c, x) WriteCell(r, c, If(TypeOf x Is String, Book.App.ConvertFormula(x, XlReferenceStyle.xlR1C1, XlReferenceStyle.xlA1, XlReferenceType.xlRelative, Sub1(r, c)), x)))
+                Fill(v, Sub(r, c, x) WriteCell(r, c, If(TypeOf x Is String, Book.App.ConvertFormula(x, XlReferenceStyle.xlR1C1, XlReferenceStyle.xlA1, XlReferenceType.xlRelative, OneCell(r, c)), x)))
             End Set
         End Property
         Public Property FormulaArray As Object Implements XL.Range.FormulaArray
@@ -734,12 +734,12 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         End Property
         Public ReadOnly Property Height As Object Implements XL.Range.Height
             Get
-                Return Enumerable.Range(A0.R1, Math.Min(A0.Rows, 100000)).Sum(Function(r) CDbl(Sub1(r, A0.C1).RowHeight))
+                Return Enumerable.Range(A0.R1, Math.Min(A0.Rows, 100000)).Sum(Function(r) CDbl(OneCell(r, A0.C1).RowHeight))
             End Get
         End Property
         Public ReadOnly Property Width As Object Implements XL.Range.Width
             Get
-                Return Enumerable.Range(A0.C1, A0.Cols).Sum(Function(c) If(CDbl(Sub1(A0.R1, c).ColumnWidth) > 0, (CDbl(Sub1(A0.R1, c).ColumnWidth) * 7 + 5) * 0.75, 0))
+                Return Enumerable.Range(A0.C1, A0.Cols).Sum(Function(c) If(CDbl(OneCell(A0.R1, c).ColumnWidth) > 0, (CDbl(OneCell(A0.R1, c).ColumnWidth) * 7 + 5) * 0.75, 0))
             End Get
         End Property
         Public ReadOnly Property Left As Object Implements XL.Range.Left
@@ -864,13 +864,13 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Dim sel = Ws.SelectionRange
             Dim x As Area
             If Ws.WB.ActiveWs Is Ws AndAlso sel IsNot Nothing AndAlso sel.AreaList.Any(Function(a) a.Intersect(New Area(A0.R1, A0.C1, A0.R1, A0.C1), x)) AndAlso A0.Rows = 1 AndAlso A0.Cols = 1 Then
-                Ws.ActiveCellRange = Sub1(A0.R1, A0.C1)
+                Ws.ActiveCellRange = OneCell(A0.R1, A0.C1)
                 Return True
             End If
             Return [Select]()
         End Function
         Public Function [Select]() As Object Implements XL.Range.Select
-            Ws.SetSelection(Me, Sub1(A0.R1, A0.C1))
+            Ws.SetSelection(Me, OneCell(A0.R1, A0.C1))
             Return True
         End Function
         Public Function Clear() As Object Implements XL.Range.Clear
@@ -1109,7 +1109,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Dim scope As Range = If(Count = 1, DirectCast(Ws.UsedRange, Range), Me)
             If Type = XlCellType.xlCellTypeLastCell Then
                 Dim u = Ws.UsedArea()
-                Return Sub1(u.R2, u.C2)
+                Return OneCell(u.R2, u.C2)
             End If
             Dim kinds = If(IsNone(Value), 23, CInt(Value))
             Dim hits As New List(Of Area)
@@ -1137,12 +1137,12 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Private Shared Sub AddCell(hits As List(Of Area), r As Integer, c As Integer)
             If hits.Count > 0 Then
                 Dim l = hits(hits.Count - 1)
-                If l.R1 = r AndAlso l.R2 = r AndAlso l.C2 = c - 1 Then l.C2 = c : hits(hits.Count - 1) = l : Merge1(hits) : Return
+                If l.R1 = r AndAlso l.R2 = r AndAlso l.C2 = c - 1 Then l.C2 = c : hits(hits.Count - 1) = l : JoinBlockAbove(hits) : Return
             End If
             hits.Add(New Area(r, c, r, c))
-            Merge1(hits)
+            JoinBlockAbove(hits)
         End Sub
-        Private Shared Sub Merge1(hits As List(Of Area))
+        Private Shared Sub JoinBlockAbove(hits As List(Of Area))
             ' A finished row segment joins the block above it with the same columns.
             Dim n = hits.Count
             If n < 2 Then Return
@@ -1183,11 +1183,11 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                     text = If(ce?.CellComment?.String?.String, "")
                     If text = "" Then Continue For
                 ElseIf Not IsNone(LookIn) AndAlso CInt(LookIn) = XlFindLookIn.xlValues Then
-                    text = CStr(Sub1(p(0), p(1)).Text)
+                    text = CStr(OneCell(p(0), p(1)).Text)
                 Else
                     text = CStr(FormulaOf(ce))
                 End If
-                If rx.IsMatch(text) Then Return Sub1(p(0), p(1))
+                If rx.IsMatch(text) Then Return OneCell(p(0), p(1))
             Next
             Return Nothing
         End Function
@@ -1224,7 +1224,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Ws.FieldHidden(col) = mine
             Dim crit1 = If(TypeOf Criteria1 Is Array, DirectCast(Criteria1, Array).Cast(Of Object)().Select(Function(o) CStr(o)).ToList(), Nothing)
             For r = area.R1 + 1 To area.R2
-                Dim text = CStr(Sub1(r, col).Text)
+                Dim text = CStr(OneCell(r, col).Text)
                 Dim keep As Boolean
                 If IsNone(Criteria1) Then
                     keep = True
@@ -1338,7 +1338,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             If ByRows Then Return AreaList.SelectMany(Function(a) Enumerable.Range(a.R1, a.Rows).Select(Function(r) New Range(Ws, New Area(r, a.C1, r, a.C2)))).GetEnumerator()
             If ByColumns Then Return AreaList.SelectMany(Function(a) Enumerable.Range(a.C1, a.Cols).Select(Function(c) New Range(Ws, New Area(a.R1, c, a.R2, c)))).GetEnumerator()
-            Return CellRC().Select(Function(p) Sub1(p(0), p(1))).GetEnumerator()
+            Return CellRC().Select(Function(p) OneCell(p(0), p(1))).GetEnumerator()
         End Function
 
         Public Overrides Function ToString() As String
