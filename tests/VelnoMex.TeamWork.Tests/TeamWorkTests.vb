@@ -170,7 +170,7 @@ Public Class TeamWorkTests
         SignIn("tw_dan")
         Dim ctl As New OSSControl()
         Dim key = "tw_dan/云端文件夹/sales.xlsx"
-        Dim src = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        Dim src = GLB.xlApp.Workbooks.Add()
         CType(src.Worksheets(1), Excel.Worksheet).Range("A1").Value = 1
         Dim first = Path.Combine(Root, "sales.xlsx")
         src.SaveAs(first) : src.Close()
@@ -185,7 +185,7 @@ Public Class TeamWorkTests
         Assert.Equal(2, OSSControl.GetObjectVersionList(key).Count())
         Dim back = Path.Combine(Root, "sales-back.xlsx")
         OSSControl.GetObject(key, back)
-        Dim got = CType(GLB.xlApp.Workbooks.Open(back), Excel.Workbook)
+        Dim got = GLB.xlApp.Workbooks.Open(back)
         Assert.Equal(99.0, CDbl(CType(got.Worksheets(1), Excel.Worksheet).Range("A1").Value))
         got.Close(False)
     End Sub
@@ -221,7 +221,7 @@ Public Class TeamWorkTests
         ServerHelp.AddFriends(New JArray("tw_fay"), Nothing, "")
         Dim ctl As New OSSControl()
         Dim key = "tw_eve/云端文件夹/co.xlsx"
-        Dim src = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        Dim src = GLB.xlApp.Workbooks.Add()
         Dim first = Path.Combine(Root, "co.xlsx")
         src.SaveAs(first) : src.Close()
         OSSControl.UpdataObject(key, first)
@@ -251,7 +251,7 @@ Public Class TeamWorkTests
         ServerHelp.AddFriends(New JArray("tw_mk2"), Nothing, "")
         Dim ctl As New OSSControl()
         Dim key = "tw_mk1/云端文件夹/mark.xlsx"
-        Dim src = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        Dim src = GLB.xlApp.Workbooks.Add()
         Dim first = Path.Combine(Root, "mark.xlsx")
         src.SaveAs(first) : src.Close()
         OSSControl.UpdataObject(key, first)
@@ -382,7 +382,7 @@ Public Class TeamWorkTests
     <Fact>
     Sub Sms_FromTheSheet_ThroughTheGateway()
         VelnoMex.RegistryHelper.SetValue("SmsSend", "AliyunAccessKey", "key-id,key-secret")
-        CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Activate()
+        GLB.xlApp.Workbooks.Add().Activate()
         Dim pane As New SendSms_Pane
         Dim host As New Form
         host.Controls.Add(pane)
@@ -400,7 +400,7 @@ Public Class TeamWorkTests
     <Fact>
     Sub Sms_ABlankRowBetween_TheOthersAreStillSent()
         VelnoMex.RegistryHelper.SetValue("SmsSend", "AliyunAccessKey", "key-id,key-secret")
-        CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Activate()
+        GLB.xlApp.Workbooks.Add().Activate()
         Dim pane As New SendSms_Pane
         Dim host As New Form
         host.Controls.Add(pane)

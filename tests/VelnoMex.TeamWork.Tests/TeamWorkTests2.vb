@@ -97,7 +97,7 @@ Public Class TeamWorkTests2
         Dim smtp = StartSmtp(box)
         Try
             AddSender("hr@mail.test")
-            CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Activate()
+            GLB.xlApp.Workbooks.Add().Activate()
             Dim pane As New EmailSplit_Pane
             Dim host As New Form
             host.Controls.Add(pane)
@@ -147,7 +147,7 @@ Public Class TeamWorkTests2
         Dim row = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "赵六")
         grid.ClearSelection()
         row.Selected = True
-        Dim ws = CType(CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Worksheets(1), Excel.Worksheet)
+        Dim ws = CType(GLB.xlApp.Workbooks.Add().Worksheets(1), Excel.Worksheet)
         ws.Range("C5").Select()
         again.WriteSelected()
         again.Close()
@@ -182,7 +182,7 @@ Public Class TeamWorkTests2
     Sub FilePane_BrowseFilterThenOpenAWorkbook()
         Dim dir = Path.Combine(Root, "pane1")
         Directory.CreateDirectory(Path.Combine(dir, "sub"))
-        Dim wb = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        Dim wb = GLB.xlApp.Workbooks.Add()
         wb.SaveAs(Path.Combine(dir, "a.xlsx")) : wb.Close()
         File.WriteAllText(Path.Combine(dir, "b.txt"), "x")
         Dim host As Form = Nothing

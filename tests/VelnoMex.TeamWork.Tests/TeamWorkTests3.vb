@@ -268,7 +268,7 @@ Public Class TeamWorkTests3
     <Fact>
     Sub Favourites_OpenFromTheManager()
         Dim book = Path.Combine(Root, "favbook.xlsx")
-        Dim wb = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        Dim wb = GLB.xlApp.Workbooks.Add()
         CType(wb.Worksheets(1), Excel.Worksheet).Range("A1").Value = "fav"
         wb.SaveAs(book) : wb.Close()
         Dim frm = ManagerWithFavourite("月报簿", book)
@@ -318,7 +318,7 @@ Public Class TeamWorkTests3
     <Fact>
     Sub Publish_FromTheSheetThenManage()
         SignIn("tw_pub")
-        Dim ws = CType(CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Worksheets(1), Excel.Worksheet)
+        Dim ws = CType(GLB.xlApp.Workbooks.Add().Worksheets(1), Excel.Worksheet)
         ws.Range("A1:B1").Value = New Object() {"姓名", "成绩"}
         ws.Range("A2:B2").Value = New Object() {"张三", "90"}
         ws.Range("A3:B3").Value = New Object() {"李四", "85"}
@@ -427,7 +427,7 @@ Public Class TeamWorkTests3
         Directory.CreateDirectory(dir)
         Dim zs = Path.Combine(dir, "张三.txt"), ls = Path.Combine(dir, "李四.pdf")
         File.WriteAllText(zs, "z") : File.WriteAllText(ls, "l")
-        Dim ws = CType(CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Worksheets(1), Excel.Worksheet)
+        Dim ws = CType(GLB.xlApp.Workbooks.Add().Worksheets(1), Excel.Worksheet)
         ws.Range("A3:A5").Value = New Object(,) {{"李四"}, {"王五"}, {"张三"}}
         ws.Range("A3:A5").Select()
         Dim frm As New SelectAttachs_Form
@@ -449,7 +449,7 @@ Public Class TeamWorkTests3
 
     <Fact>
     Sub Templates_Manage_MoveUpThenDelete()
-        Dim src = CType(CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Worksheets(1), Excel.Worksheet)
+        Dim src = CType(GLB.xlApp.Workbooks.Add().Worksheets(1), Excel.Worksheet)
         src.Range("A1").Value = "甲"
         CType(src.Parent, Excel.Workbook).SaveAs(Path.Combine(Root, "tmpl-manage.xlsx"))
         Dim shown As New List(Of String)
@@ -491,9 +491,9 @@ Public Class TeamWorkTests3
         Dim smtp = StartSmtp(box)
         Try
             AddSender("one@mail.test")
-            Dim other = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+            Dim other = GLB.xlApp.Workbooks.Add()
             other.SaveAs(Path.Combine(Root, "other-book.xlsx"))
-            Dim active = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+            Dim active = GLB.xlApp.Workbooks.Add()
             active.SaveAs(Path.Combine(Root, "active-book.xlsx"))
             active.Activate()
             Dim frm As New EmailSendOne_Form
@@ -529,7 +529,7 @@ Public Class TeamWorkTests3
             AddSender("team@mail.test")
             Dim a1 = Path.Combine(Root, "att-one.txt"), a2 = Path.Combine(Root, "att-two.txt")
             File.WriteAllText(a1, "1") : File.WriteAllText(a2, "2")
-            CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Activate()
+            GLB.xlApp.Workbooks.Add().Activate()
             Dim pane As New EmailMulti_Pane
             Dim host As New Form
             host.Controls.Add(pane)
@@ -579,7 +579,7 @@ Public Class TeamWorkTests3
     <Fact>
     Sub Publish_RepeatedHeader_IsRefusedAndLeavesNoRecord()
         SignIn("tw_dup")
-        Dim ws = CType(CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook).Worksheets(1), Excel.Worksheet)
+        Dim ws = CType(GLB.xlApp.Workbooks.Add().Worksheets(1), Excel.Worksheet)
         ws.Range("A1:B1").Value = New Object() {"姓名", "姓名"}
         ws.Range("A2:B2").Value = New Object() {"张三", "李四"}
         ws.Range("A3:B3").Value = New Object() {"王五", "赵六"}
@@ -674,7 +674,7 @@ Public Class TeamWorkTests3
         SignIn("tw_qs2")
         SignIn("tw_qs1")
         ServerHelp.AddFriends(New Newtonsoft.Json.Linq.JArray("tw_qs2"), Nothing, "小王")
-        Dim wb = CType(GLB.xlApp.Workbooks.Add(), Excel.Workbook)
+        Dim wb = GLB.xlApp.Workbooks.Add()
         CType(wb.Worksheets(1), Excel.Worksheet).Name = "小王的表"
         CType(wb.Worksheets.Add(After:=wb.Worksheets(1)), Excel.Worksheet).Name = "汇总"
         Dim got As Newtonsoft.Json.Linq.JArray = Nothing
