@@ -6,7 +6,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Windows.Forms
 Imports Xunit
 
-Module Env2
+Module FormAndMailEnv
     ''' <summary>Runs act; the first time a form of type F shows, answer fills it in (e.g. presses its OK).</summary>
     Function Answering(Of F As Form)(answer As Action(Of F), act As Action) As List(Of String)
         Dim done As New HashSet(Of Form)

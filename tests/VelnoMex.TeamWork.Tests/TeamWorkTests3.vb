@@ -7,7 +7,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Windows.Forms
 Imports Xunit
 
-Module Env3
+Module DialogAndPaneEnv
     ''' <summary>
     ''' Runs act; the topmost modal form or message box is handed to reply, which answers it
     ''' (returns True) or not; those not answered are noted and closed.
