@@ -53,17 +53,17 @@ Public Class AuditTests
         Sel(ws.Range("C3"))
         Audit("btn_ws_asyncArea")
         ws2.Activate()
-        Assert.Equal("$C$3", CStr(DirectCast(VelnoMex.Constant.GLB.xlApp.Selection, Excel.Range).Address))
+        Assert.Equal("$C$3", DirectCast(VelnoMex.Constant.GLB.xlApp.Selection, Excel.Range).Address)
         Sel(ws2.Range("A1"))
         Audit("btn_ws_hide")
-        Assert.Equal(Excel.XlSheetVisibility.xlSheetHidden, CType(ws2.Visible, Excel.XlSheetVisibility))
+        Assert.Equal(Excel.XlSheetVisibility.xlSheetHidden, ws2.Visible)
         Sel(ws.Range("A1"))
         Audit("btn_ws_unhide")
         Dim f = Application.OpenForms.OfType(Of SheetUnHide_Form)().Single()
         Assert.Equal(1, Ctl(Of CheckedListBox)(f, "cklst_ws").Items.Count)
         Dismissing(Sub() Click(f, "Button1"))
         f.Close()
-        Assert.Equal(Excel.XlSheetVisibility.xlSheetVisible, CType(ws2.Visible, Excel.XlSheetVisibility))
+        Assert.Equal(Excel.XlSheetVisibility.xlSheetVisible, ws2.Visible)
     End Sub
 
     <Fact>
@@ -116,7 +116,7 @@ Public Class AuditTests
         Assert.Equal("旧表", list.Range("A4").Value)
         list.Range("B4").Value = "新表"
         Dismissing(Sub() Audit("btn_ws_rename"))
-        Assert.Equal("新表", CStr(DirectCast(wb.Worksheets(1), Excel.Worksheet).Name))
+        Assert.Equal("新表", DirectCast(wb.Worksheets(1), Excel.Worksheet).Name)
     End Sub
 
     <Fact>

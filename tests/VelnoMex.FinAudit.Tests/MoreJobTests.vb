@@ -159,7 +159,7 @@ Public Class MoreJobTests
         Dismissing(Sub() Click(Ctl(Of AuditWizard)(f, "MyWizard1"), "btnNext"))
         f.Close()
         Dim wb = VelnoMex.Constant.GLB.xlApp.ActiveWorkbook
-        Assert.Equal("List", CStr(DirectCast(wb.Worksheets(1), Excel.Worksheet).Name))
+        Assert.Equal("List", DirectCast(wb.Worksheets(1), Excel.Worksheet).Name)
         Dim copy As Excel.Worksheet = wb.Worksheets("Data")
         Assert.Equal("名称", CStr(copy.Range("A1").Value))
         Assert.Equal(7.0, CDbl(copy.Range("B2").Value))
