@@ -33,7 +33,7 @@ Public Class P002WsTests
 
     <Fact>
     Public Sub MultiReplaceReplacesByTheRuleSheet()
-        Dim rules As Excel.Worksheet = CType(f.App.Workbooks.Add(), Excel.Workbook).Worksheets(1)
+        Dim rules As Excel.Worksheet = f.App.Workbooks.Add().Worksheets(1)
         rules.Range("A6").Value = "find" : rules.Range("B6").Value = "replace"
         rules.Range("A7").Value = "cat" : rules.Range("B7").Value = "dog"
         Dim ws = f.NewSheet("a cat", "cow")
