@@ -84,7 +84,7 @@ Public Class UdfTests
         Assert.Equal(7.0, CDbl(udf.EvaluateExp("1+2*3")))
         ' EvaluateRange reads the active sheet of the Excel the add-in was first connected to, which
         ' is UniqueTests' own when that class runs first.
-        Dim ws = CType(CType(VelnoMex.Constant.GLB.xlApp, Application).Workbooks.Add().Worksheets(1), Worksheet)
+        Dim ws = CType(VelnoMex.Constant.GLB.xlApp.Workbooks.Add().Worksheets(1), Worksheet)
         ws.Range("A1").Value = 1
         ws.Range("A12").Value = 5
         ws.Activate()
