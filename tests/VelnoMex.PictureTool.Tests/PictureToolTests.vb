@@ -382,14 +382,14 @@ Public Class PictureToolTests
         Dim a = AddPic(ws, "B2", Color.Red), b = AddPic(ws, "H20", Color.Blue)
         ws.Range("A1:C3").Select()
         Run(New PicSelect_Form())
-        Dim sel = DirectCast(app.Selection, Object).ShapeRange
+        Dim sel = app.Selection.ShapeRange
         Assert.Equal(1, CInt(sel.Count))
         Assert.Equal(a.Name, CStr(sel.Item(1).Name))
         ws.Range("A1").Select()
         Dim f As New PicSelect_Form()
         f.chkAll.Checked = True
         Run(f)
-        Assert.Equal(2, CInt(DirectCast(app.Selection, Object).ShapeRange.Count))
+        Assert.Equal(2, CInt(app.Selection.ShapeRange.Count))
     End Sub
 
     <Fact>
