@@ -10,15 +10,15 @@ Namespace VelnoMex
 Partial Public Class WorkHour_Form
     Inherits Component.MyForm
 
-    Private ReadOnly OgRLAf6ifDq As Object
+    Private ReadOnly overtimeMark As Object
     Private keySeparator As String
     Private resultLines As Dictionary(Of String, List(Of ResultLine))
     Private rowNotes As Dictionary(Of String, String)
-    Private ReadOnly s4oLACt9N0u As Object
-    Private ReadOnly Tp4LAm1Mm3Z As Object
-    Private ReadOnly Gl2LAeML9A2 As Object
+    Private ReadOnly oddCountNote As Object
+    Private ReadOnly sameKindPairNote As Object
+    Private ReadOnly missingNameOrTimeNote As Object
 
-    Private Sub Calculate_Time(ByVal a As Excel.Range, ByVal WTlst As List(Of WorkTimeNS.GradeItem))
+    Private Sub Calculate_Time(ByVal dataRange As Excel.Range, ByVal WTlst As List(Of WorkTimeNS.GradeItem))
 
         On Error Resume Next
 
@@ -29,37 +29,37 @@ Partial Public Class WorkHour_Form
         Dim xApp1 As New AppFast(False)
         xApp1.Enter()
 
-        Dim orgWs As Excel.Worksheet = a.Worksheet
+        Dim orgWs As Excel.Worksheet = dataRange.Worksheet
         Dim t_ws As Excel.Worksheet = Nothing
         Dim t_wb As Excel.Workbook = DirectCast(orgWs.Parent, Excel.Workbook)
 
         t_ws = DirectCast(t_wb.Worksheets.Add(Missing.Value, orgWs), Excel.Worksheet)
         t_ws.Name = WorkSheetHelper.GetNearlyValidWsName(t_wb, XPara.Text_WorkTime_Ws)
 
-        a.Copy(t_ws.Cells(1, 1))
-        ' From here a refers to the copy, so every row index below is a row of the new sheet and
+        dataRange.Copy(t_ws.Cells(1, 1))
+        ' From here dataRange refers to the copy, so every row index below is a row of the new sheet and
         ' the source sheet is left unchanged.
-        a = RangeHelper.GetDataRange(t_ws.UsedRange)
+        dataRange = RangeHelper.GetDataRange(t_ws.UsedRange)
 
         ' Excel will not sort a range that holds merged cells, so columns 1 and 2 are unmerged
         ' before SortTimeSheet.
-        area_unmerge(GLB.xlApp.Union(a.Columns(1), a.Columns(2)))
+        area_unmerge(GLB.xlApp.Union(dataRange.Columns(1), dataRange.Columns(2)))
 
 
         ' Sorting by column 1, then 2, then 3 keeps each person's rows together and in order;
         ' DataCompute pairs consecutive entries and depends on this.
-        SortTimeSheet(t_ws, a)
+        SortTimeSheet(t_ws, dataRange)
 
 
         Dim T_His_dict As New Dictionary(Of String, List(Of TimePeriod))
 
-        Dim b As Object(,) = Nothing
+        Dim values As Object(,) = Nothing
 
-        ' DataCompute reads b(i, 1) from i = 2, which treats b as indexed from 1 with the header
+        ' DataCompute reads values(i, 1) from i = 2, which treats values as indexed from 1 with the header
         ' in row 1.
-        UnUseExcelHelper.ReadRange(a, b)
+        UnUseExcelHelper.ReadRange(dataRange, values)
         '数据整理
-        DataCompute(a, b, T_His_dict)
+        DataCompute(dataRange, values, T_His_dict)
         Calulate_BeginEnd_T_Dif(T_His_dict)
 
 
@@ -67,7 +67,7 @@ Partial Public Class WorkHour_Form
         ' the five result columns are D:H.
         Dim r_ind As Integer = 3
 
-        Dim Row_Cnt As Integer = a.Rows.Count
+        Dim Row_Cnt As Integer = dataRange.Rows.Count
         Dim Col_Cnt As Integer = 5
 
 
@@ -79,7 +79,7 @@ Partial Public Class WorkHour_Form
         TitleInfo(arr)
 
         ' All results are written in one Value assignment instead of cell by cell.
-        CType(a.Cells(1, 1).Offset(0, r_ind).Resize(Row_Cnt, Col_Cnt), Excel.Range).Value = arr
+        CType(dataRange.Cells(1, 1).Offset(0, r_ind).Resize(Row_Cnt, Col_Cnt), Excel.Range).Value = arr
 
 
         '乙方把计算结果放在左侧，甲方将结果放在右侧必须标记，以便提取
@@ -119,14 +119,14 @@ Partial Public Class WorkHour_Form
         End With
     End Sub
 
-    Private Sub TitleInfo(ByRef a As Object(,))
+    Private Sub TitleInfo(ByRef result As Object(,))
 
         '这里不要改名改顺序，打印依赖了
-        a(0, 0) = XPara.Text_XingMing '姓名
-        a(0, 1) = XPara.Text_RiQi '日期
-        a(0, 2) = XPara.Text_ShiJian '时间
-        a(0, 3) = XPara.Text_DiDian '地点
-        a(0, 4) = XPara.FWNMag_Title
+        result(0, 0) = XPara.Text_XingMing '姓名
+        result(0, 1) = XPara.Text_RiQi '日期
+        result(0, 2) = XPara.Text_ShiJian '时间
+        result(0, 3) = XPara.Text_DiDian '地点
+        result(0, 4) = XPara.FWNMag_Title
 
         For Each key As String In resultLines.Keys
             Dim lst As List(Of ResultLine) = resultLines(key)
@@ -139,10 +139,10 @@ Partial Public Class WorkHour_Form
             ' Every item is written to the same row, so only the last item's values remain.
             For i1 As Integer = 0 To lst.Count - 1
 
-                a(r_nd - 1, 0) = lst(i1).Name
-                a(r_nd - 1, 1) = lst(i1).WorkDate
-                a(r_nd - 1, 2) = lst(i1).Hours
-                a(r_nd - 1, 3) = lst(i1).Place
+                result(r_nd - 1, 0) = lst(i1).Name
+                result(r_nd - 1, 1) = lst(i1).WorkDate
+                result(r_nd - 1, 2) = lst(i1).Hours
+                result(r_nd - 1, 3) = lst(i1).Place
             Next
         Next
 
@@ -150,16 +150,16 @@ Partial Public Class WorkHour_Form
 
             Dim row_ind As Integer = CInt(Split(item, keySeparator)(1))
 
-            a(row_ind - 1, 4) = rowNotes(item)
+            result(row_ind - 1, 4) = rowNotes(item)
 
         Next
 
     End Sub
 
 
-    Function NameTrim(ByVal a As String) As String
+    Function NameTrim(ByVal value As String) As String
 
-        Dim s As String = a
+        Dim s As String = value
 
         ' Nothing becomes an empty string; any other value is returned as it is, spaces included.
         If s Is Nothing Then
@@ -174,11 +174,11 @@ Partial Public Class WorkHour_Form
     End Function
 
 
-    Private Sub DataCompute(ByVal a As Excel.Range, ByVal b As Object, ByRef c As Dictionary(Of String, List(Of TimePeriod)))
+    Private Sub DataCompute(ByVal dataRange As Excel.Range, ByVal values As Object, ByRef periods As Dictionary(Of String, List(Of TimePeriod)))
 
         On Error Resume Next
         '申请人、签到时间、签退时间（如果缺失或姓名为空白则不用计算，不再程序提示）
-        Dim ds As Excel.Range = a
+        Dim ds As Excel.Range = dataRange
 
         '把所有的签到信息按人员归纳，然后按时间顺序排列
         Dim d As New Dictionary(Of String, List(Of DayMark))
@@ -196,19 +196,19 @@ Partial Public Class WorkHour_Form
         Dim jgc1 As Object
         For i As Integer = 2 To ds.Rows.Count
             Dim lst As New List(Of DayMark)
-            c1 = b(i, 1) '姓名
+            c1 = values(i, 1) '姓名
             row_ind = i
-            row_str = b(i, 2) '时间
+            row_str = values(i, 2) '时间
 
             ' Rows missing a name or a time get a note and are left out of pairing. When the name
             ' is Nothing, the key starts with the separator.
             If c1 Is Nothing Or row_str Is Nothing Then
                 '姓名或时间为空
-                rowNotes.Add(c1 & keySeparator & i, Gl2LAeML9A2)
+                rowNotes.Add(c1 & keySeparator & i, missingNameOrTimeNote)
                 Continue For
             End If
 
-            jgc1 = b(i, 3) '结果
+            jgc1 = values(i, 3) '结果
 
             ' Rows with an empty column 3 are not counted as clock entries and do not flip
             ' r_sgnin.
@@ -246,7 +246,7 @@ Partial Public Class WorkHour_Form
             ' With an odd count no pairs are built for this person, and a single note is put on
             ' their first kept row.
             If lst.Count Mod 2 <> 0 Then
-                rowNotes.Add(key & keySeparator & lst(0).Number, s4oLACt9N0u)
+                rowNotes.Add(key & keySeparator & lst(0).Number, oddCountNote)
                 '签到、签退数量不匹配用字典记录下这个元素的键值，错误代码
                 Continue For
             End If
@@ -263,7 +263,7 @@ Partial Public Class WorkHour_Form
 
                 If lst(j).Kind = lst(j + 1).Kind Then
                     ' After a same-flag pair, the rest of this person's pairs are skipped.
-                    rowNotes.Add(str_key, Tp4LAm1Mm3Z)
+                    rowNotes.Add(str_key, sameKindPairNote)
                     Exit For
                 End If
 
@@ -275,14 +275,14 @@ Partial Public Class WorkHour_Form
                 t_bde.PeriodStart = DB1
                 t_bde.PeriodEnd = de1
 
-                If c.ContainsKey(str_key) Then
-                    Dim t_lst1 As List(Of TimePeriod) = c(str_key)
+                If periods.ContainsKey(str_key) Then
+                    Dim t_lst1 As List(Of TimePeriod) = periods(str_key)
                     t_lst1.Add(t_bde)
 
                 Else
                     Dim t_lst1 As New List(Of TimePeriod)
                     t_lst1.Add(t_bde)
-                    c.Add(str_key, t_lst1)
+                    periods.Add(str_key, t_lst1)
 
                 End If
 
@@ -296,14 +296,14 @@ Partial Public Class WorkHour_Form
     End Sub
 
 
-    Private Sub AddToDict(ByVal a As String, ByVal info As List(Of ResultLine), ByRef b As Dictionary(Of String, List(Of ResultLine)))
+    Private Sub AddToDict(ByVal key As String, ByVal info As List(Of ResultLine), ByRef dict As Dictionary(Of String, List(Of ResultLine)))
 
         On Error Resume Next
-        If b.ContainsKey(a) Then
-            Dim lst As List(Of ResultLine) = b(a)
+        If dict.ContainsKey(key) Then
+            Dim lst As List(Of ResultLine) = dict(key)
             lst.AddRange(info)
         Else
-            b.Add(a, info)
+            dict.Add(key, info)
         End If
 
     End Sub
@@ -324,30 +324,30 @@ Partial Public Class WorkHour_Form
     End Function
 
 
-    Private Function AddNumber(ByVal a As Double, ByVal b As Object) As Double
+    Private Function AddNumber(ByVal total As Double, ByVal value As Object) As Double
 
-        If b Is Nothing Then
-            Return a
+        If value Is Nothing Then
+            Return total
         Else
 
-            If IsNumeric(b) Then
-                a += Convert.ToDouble(b)
+            If IsNumeric(value) Then
+                total += Convert.ToDouble(value)
             End If
-            Return a
+            Return total
         End If
     End Function
 
 
-    Private Function CountNonZero(ByVal a As Double, ByVal b As Object) As Double
+    Private Function CountNonZero(ByVal count As Double, ByVal value As Object) As Double
 
-        If b Is Nothing Then
-            Return a
+        If value Is Nothing Then
+            Return count
         Else
 
-            If b <> 0 Then
-                a += 1
+            If value <> 0 Then
+                count += 1
             End If
-            Return a
+            Return count
         End If
     End Function
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -370,7 +370,7 @@ Partial Public Class WorkHour_Form
         If mng Then
             ' A row always gets a fourth subitem, either the marker or an empty string, so every
             ' row has the same number of columns.
-            bd.SubItems.Add(OgRLAf6ifDq)
+            bd.SubItems.Add(overtimeMark)
         Else
             bd.SubItems.Add("")
         End If
@@ -428,7 +428,7 @@ Partial Public Class WorkHour_Form
                     bd.SubItems.Add(item.min)
                     bd.SubItems.Add(item.max)
                     If item.jb Then
-                        bd.SubItems.Add(OgRLAf6ifDq)
+                        bd.SubItems.Add(overtimeMark)
                     Else
                         bd.SubItems.Add("")
                     End If
