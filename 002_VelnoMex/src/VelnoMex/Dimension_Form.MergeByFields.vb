@@ -80,7 +80,7 @@ Partial Public Class Dimension_Form
     End Sub
 
     Private Function doit_by_byField(ByVal rlst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal a As UnUseExcelDatar, ByRef b As DataTableEx, ByVal dicR As Dictionary(Of String, String), dicC As Dictionary(Of String, String), ByVal rowsIsSource As Integer, ByVal rowIndex As Integer, ByVal colIndex As Integer, ByRef regLst As Dictionary(Of Integer, List(Of Integer))) As Boolean
-        Dim flag As Boolean = False
+        Dim hasMatch As Boolean = False
 
         Dim sr As New List(Of String)
         ' rowIndex - rowsIsSource is the ordinal of this data row among the row keys. Past the
@@ -132,7 +132,7 @@ Partial Public Class Dimension_Form
                             ' is above zero, the cell is marked in regLst and the function returns
                             ' True.
                             MatchCnt = svL.Count
-                            If MatchCnt > 0 And flag = False Then flag = True
+                            If MatchCnt > 0 And hasMatch = False Then hasMatch = True
 
                             If Slst.Count > 0 Then
                                 Dim _sid = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + col - 1, oRange.Row + colSor - 1, True)
@@ -174,7 +174,7 @@ Partial Public Class Dimension_Form
                     '特殊数据检查
                     Dim svL = RegexHelper.RegexGetLst(CellValue, ",")
                     MatchCnt = svL.Count
-                    If MatchCnt > 0 And flag = False Then flag = True
+                    If MatchCnt > 0 And hasMatch = False Then hasMatch = True
 
                     If Slst.Count > 0 Then
                         Dim _sid = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + col - 1, oRange.Row + index - 1, True)
@@ -197,7 +197,7 @@ Partial Public Class Dimension_Form
             Next
         End If
 
-        Return flag
+        Return hasMatch
     End Function
 
     Private Sub mergeIndex(ByRef dayR As Dictionary(Of String, String), ByRef dayC As Dictionary(Of String, String), a As UnUseExcelDatar, rlst As List(Of Integer), clst As List(Of Integer))
