@@ -13,7 +13,7 @@ Namespace NavigationPanes
         Private _initialized As Boolean = False
         Public _isDisabled As Boolean = False
 
-        Private Sub OnPaneVisibleChanged(ByVal a As Object, ByVal b As EventArgs)
+        Private Sub OnPaneVisibleChanged(ByVal sender As Object, ByVal e As EventArgs)
             DebugLog.DebugLog.Log("由于用户手动隐藏，任务窗格    1: ")
 
             If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
@@ -45,11 +45,11 @@ Namespace NavigationPanes
 
         End Function
 
-        Public Function SetNavPaneVisible(a As Boolean)
+        Public Function SetNavPaneVisible(visible As Boolean)
             On Error Resume Next
             ' This is set on the first call, whether showing or hiding.
             _initialized = True
-            _wantVisible = a
+            _wantVisible = visible
             If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
                 ApplyPanePerWindow()
             Else
@@ -184,18 +184,18 @@ Namespace NavigationPanes
                 DebugLog.DebugLog.Log("任务窗格左 传递宽度: " & _paneWidth.ToString())
             End If
         End Sub
-        Private Sub ApplyPaneWidth(a As CustomTaskPane)
+        Private Sub ApplyPaneWidth(pane As CustomTaskPane)
             On Error Resume Next
 
             ' While this flag is set, OnPaneSizeChanged returns early, so a width set by code is
             ' not treated as a user resize.
             _isSettingWidth = True
-            a.Width = _paneWidth
+            pane.Width = _paneWidth
             _isSettingWidth = False
             DebugLog.DebugLog.Log("任务窗格左 设置宽度: " & _paneWidth)
         End Sub
 
-        Public Function OnPaneSizeChanged(a As navPane) As Boolean
+        Public Function OnPaneSizeChanged(paneControl As navPane) As Boolean
             On Error Resume Next
             If _isSettingWidth Then
                 Return False
@@ -214,7 +214,7 @@ Namespace NavigationPanes
             Dim newWidth As Integer = 0
             For Each windowPane As CustomTaskPane In _windowPanes.Values
                 ' The control's handle identifies which window's pane the user resized.
-                If windowPane.Control.Handle = a.Handle Then
+                If windowPane.Control.Handle = paneControl.Handle Then
                     newWidth = windowPane.Width
 
                     _resizedPane = windowPane
@@ -231,16 +231,16 @@ Namespace NavigationPanes
             ' stored.
             _syncThread = New Threading.Thread(AddressOf DelayedSyncPaneWidths)
             _syncThread.IsBackground = True
-            _syncThread.Start(a)
+            _syncThread.Start(paneControl)
             DebugLog.DebugLog.Log("其他任务窗格 启动线程")
 
             Return result
         End Function
 
-        Private Sub DelayedSyncPaneWidths(a As Object)
+        Private Sub DelayedSyncPaneWidths(paneControl As Object)
             On Error Resume Next
             System.Threading.Thread.Sleep(100)
-            DirectCast(a, navPane).BeginInvoke(New Action(AddressOf SyncPaneWidths))
+            DirectCast(paneControl, navPane).BeginInvoke(New Action(AddressOf SyncPaneWidths))
         End Sub
 
         Private Sub SyncPaneWidths()
@@ -322,7 +322,7 @@ Namespace NavigationPanes
             Return
         End Sub
 
-        Private Function ReadPaneWidth(a As Integer) As Integer
+        Private Function ReadPaneWidth(defaultWidth As Integer) As Integer
             On Error Resume Next
             Dim storedWidth As String = RegistryHelper.GetValue("Software\VelnoMex", "nav-width", "")
             ' An empty or blank stored value falls back to the default passed in, which is 180
@@ -330,7 +330,7 @@ Namespace NavigationPanes
             If storedWidth.Trim() = "" Then
                 DebugLog.DebugLog.Log("rdxk")
 
-                Return a
+                Return defaultWidth
             Else
                 DebugLog.DebugLog.Log("rdrs" & storedWidth)
 
@@ -339,15 +339,15 @@ Namespace NavigationPanes
 
         End Function
 
-        Private Sub SavePaneWidth(a As Integer)
+        Private Sub SavePaneWidth(width As Integer)
             On Error Resume Next
 
-            DebugLog.DebugLog.Log("srsvxk" & a)
+            DebugLog.DebugLog.Log("srsvxk" & width)
             ' Zero or negative widths are never written.
-            If a <= 0 Then
+            If width <= 0 Then
                 Exit Sub
             End If
-            RegistryHelper.SetValue("Software\VelnoMex", "nav-width", a.ToString())
+            RegistryHelper.SetValue("Software\VelnoMex", "nav-width", width.ToString())
         End Sub
 
 
