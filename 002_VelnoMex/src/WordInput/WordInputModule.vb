@@ -22,8 +22,8 @@ Module WordInputModule
         End If
     End Function
 
-    Public Sub SetAddinWin(a As Boolean)
-        If (a = False) Then
+    Public Sub SetAddinWin(visible As Boolean)
+        If (visible = False) Then
             HideAddinWin()
         Else
             ShowAddinWin(True)
@@ -111,27 +111,27 @@ Module WordInputModule
 
     End Sub
 
-    Private Function GetInputRangeExist(a As Excel.Worksheet, b As Excel.Worksheet, c As Excel.Range) As Excel.Range
+    Private Function GetInputRangeExist(configSheet As Excel.Worksheet, sheet As Excel.Worksheet, target As Excel.Range) As Excel.Range
         On Error Resume Next   ' 发生错误时继续执行下一行代码
 
-        If (a Is Nothing) Then
+        If (configSheet Is Nothing) Then
             Return Nothing
         End If
 
         ' The configuration sheet has one rule per row. Column 1 is a sheet name and column 2 a
         ' range on that sheet. Columns 3 and 4 give the sheet and range that supply the list.
-        Dim data As Object(,) = DirectCast(a.UsedRange.Value, Object(,))
+        Dim data As Object(,) = DirectCast(configSheet.UsedRange.Value, Object(,))
         Dim i As Integer
-        Dim wb As Excel.Workbook = b.Parent
+        Dim wb As Excel.Workbook = sheet.Parent
         ' The loop starts at row 2, which skips the header row. The first matching rule wins.
         For i = 2 To UBound(data, 1)
             If (String.IsNullOrEmpty(data(i, 1))) Then
                 Continue For
             End If
             ' Under Option Compare Text this comparison ignores case.
-            If (data(i, 1).ToString = b.Name) Then
-                Dim rg As Excel.Range = b.Range(CStr(data(i, 2)))
-                If wb.Application.Intersect(c, rg) IsNot Nothing Then
+            If (data(i, 1).ToString = sheet.Name) Then
+                Dim rg As Excel.Range = sheet.Range(CStr(data(i, 2)))
+                If wb.Application.Intersect(target, rg) IsNot Nothing Then
                     Return wb.Worksheets.Item(data(i, 3)).Range(data(i, 4))
                 End If
             End If
