@@ -140,7 +140,7 @@ Partial Public Class SameOrDifferent_Form
     ''' </summary>
     ''' <param name="fdItemLst"></param>
     Private Sub MarkAddr(ByVal fdItemLst As List(Of FieldItem),
-                          ByVal a As Microsoft.Office.Interop.Excel.Worksheet)
+                          ByVal sheet As Microsoft.Office.Interop.Excel.Worksheet)
         On Error Resume Next
 
         Dim LstAddr = New List(Of String)
@@ -150,7 +150,7 @@ Partial Public Class SameOrDifferent_Form
 
         ' ToOle gives the BGR integer Excel expects, e.g. pure red RGB(255,0,0) becomes 255.
         Dim ClrOleNum = System.Drawing.ColorTranslator.ToOle(Me.lblColorField.BackColor)
-        MarkAddrByColr(LstAddr, a, ClrOleNum)
+        MarkAddrByColr(LstAddr, sheet, ClrOleNum)
     End Sub
 
 #End Region
@@ -326,12 +326,12 @@ Partial Public Class SameOrDifferent_Form
     ''' 根据颜色标记
     ''' </summary>
     Private Sub MarkAddrByColr(ByVal LstAddr As List(Of String),
-                  ByVal a As Microsoft.Office.Interop.Excel.Worksheet,
-                  ByVal b As Integer)
+                  ByVal sheet As Microsoft.Office.Interop.Excel.Worksheet,
+                  ByVal oleColor As Integer)
         On Error Resume Next
 
         ' A missing sheet shows a message and paints nothing.
-        If a Is Nothing Then
+        If sheet Is Nothing Then
             CommHelper.MSGTT(Nq24gwLG8nXaoprOmf.CH7Xjc1qjUGAhTTkXY.g6n4gCgK4PP(), MsgBoxStyle.OkOnly, "请先确定数据区域！")
             Exit Sub
         End If
@@ -339,19 +339,19 @@ Partial Public Class SameOrDifferent_Form
         ' An empty list leaves the sheet untouched.
         If LstAddr.Count = 0 Then Exit Sub
         Dim fullAdd = ""
-        With a
+        With sheet
             For k = 0 To LstAddr.Count - 1
                 Dim addr = LstAddr(k)
                 ' Addresses under 60 characters are painted in one call; longer ones are split on
                 ' commas and painted in groups of 10 pieces, so each string passed to Range stays
                 ' short.
                 If addr.Length < 60 Then  '少于60不分组
-                    .Range(addr).Interior.Color = b
+                    .Range(addr).Interior.Color = oleColor
                 Else
                     Dim field() As String = addr.Split(CChar(","))
                     Dim nameLst = SplitToGroups(field.ToList, 10)
                     For Each name As String In nameLst
-                        .Range(name).Interior.Color = b
+                        .Range(name).Interior.Color = oleColor
                     Next
                 End If
             Next
@@ -359,23 +359,23 @@ Partial Public Class SameOrDifferent_Form
     End Sub
 
     ''' <summary>
-    ''' 将地址列表按每组a个拼接
+    ''' 将地址列表按每组groupSize个拼接
     ''' </summary>
     ''' <param name="lst"></param>
-    ''' <param name="a"></param>
+    ''' <param name="groupSize"></param>
     ''' <returns></returns>
-    Private Function SplitToGroups(ByVal lst As List(Of String), ByVal a As Integer) As List(Of String)
+    Private Function SplitToGroups(ByVal lst As List(Of String), ByVal groupSize As Integer) As List(Of String)
         On Error Resume Next
 
-        Dim step1 = a, strTemp As String = nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(180972)
+        Dim step1 = groupSize, strTemp As String = nOISMmvmrKMpuXtXEDh.l1baPxvVuraQsopaNGn.FNxH38eafDP(180972)
         SplitToGroups = New List(Of String)
-        ' Each pass takes items s to s+a-1: Take grows by a each time while Skip jumps by a, so
-        ' with a = 10 and 25 addresses the groups hold 10, 10 and 5 items; an empty list yields no
+        ' Each pass takes items s to s+groupSize-1: Take grows by groupSize each time while Skip jumps by groupSize, so
+        ' with groupSize = 10 and 25 addresses the groups hold 10, 10 and 5 items; an empty list yields no
         ' groups.
-        For s = 0 To lst.Count - 1 Step a
+        For s = 0 To lst.Count - 1 Step groupSize
             Dim nameTemp = New List(Of String)
             nameTemp = lst.Take(step1).Skip(s).ToList
-            step1 += a
+            step1 += groupSize
             SplitToGroups.Add(String.Join(strTemp, nameTemp))
         Next
     End Function

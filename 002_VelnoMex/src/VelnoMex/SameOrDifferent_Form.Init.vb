@@ -302,7 +302,7 @@ Partial Public Class SameOrDifferent_Form
         Next
     End Sub
 
-    Private Sub Button6_Click(a As Object, b As EventArgs) Handles Button6.Click
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         On Error Resume Next
         Me.TbRngExact1.GetRange.Font.ColorIndex = Excel.XlColorIndex.xlColorIndexAutomatic
         Me.TbRngExact2.GetRange.Font.ColorIndex = Excel.XlColorIndex.xlColorIndexAutomatic
@@ -339,7 +339,7 @@ Partial Public Class SameOrDifferent_Form
     End Function
 
     ''' <summary>Compares the two ranges: only in 1 (ListBox1), only in 2 (ListBox2), in both (ListBox3).</summary>
-    Private Sub Button1_Click(a As Object, b As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim rng1 = Me.TextboxRngExist1.GetRange
         Dim rng2 = Me.TextboxRngExist2.GetRange
         If rng1 Is Nothing Or rng2 Is Nothing Then
@@ -370,56 +370,56 @@ Partial Public Class SameOrDifferent_Form
         Next
     End Sub
 
-    Private Sub Button2_Click(a As Object, b As EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         MarkExist(exist1, exist2, True, Me.TextboxRngExist1.GetRange)
         MarkExist(exist2, exist1, True, Me.TextboxRngExist2.GetRange)
     End Sub
 
-    Private Sub Button3_Click(a As Object, b As EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         MarkExist(exist1, exist2, False, Me.TextboxRngExist1.GetRange)
     End Sub
 
-    Private Sub Button4_Click(a As Object, b As EventArgs) Handles Button4.Click
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         MarkExist(exist2, exist1, False, Me.TextboxRngExist2.GetRange)
     End Sub
 
-    Private Sub Button7_Click(a As Object, b As EventArgs) Handles Button7.Click
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         On Error Resume Next
         Me.TextboxRngExist1.GetRange.Interior.Pattern = Excel.XlPattern.xlPatternNone
         Me.TextboxRngExist2.GetRange.Interior.Pattern = Excel.XlPattern.xlPatternNone
     End Sub
 
-    Private Sub Button8_Click(a As Object, b As EventArgs) Handles Button8.Click, Button14.Click
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click, Button14.Click
         MyBase.Close()
     End Sub
 
-    Private Sub TextboxRngExist_RangeChanged(a As Object, b As EventArgs) Handles TextboxRngExist1.RangeChanged, TextboxRngExist2.RangeChanged
+    Private Sub TextboxRngExist_RangeChanged(sender As Object, e As EventArgs) Handles TextboxRngExist1.RangeChanged, TextboxRngExist2.RangeChanged
         ListBox1.Items.Clear() : ListBox2.Items.Clear() : ListBox3.Items.Clear()
         PanelBtn2.Enabled = False
         PanelBtn3.Enabled = False
     End Sub
 
     ''' <summary>Copies a result list to the clipboard, one entry a line.</summary>
-    Private Sub LinkLabel_LinkClicked(a As Object, b As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked, LinkLabel2.LinkClicked, LinkLabel3.LinkClicked
-        Dim lb = If(a Is LinkLabel1, ListBox1, If(a Is LinkLabel2, ListBox2, ListBox3))
+    Private Sub LinkLabel_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked, LinkLabel2.LinkClicked, LinkLabel3.LinkClicked
+        Dim lb = If(sender Is LinkLabel1, ListBox1, If(sender Is LinkLabel2, ListBox2, ListBox3))
         If lb.Items.Count > 0 Then Clipboard.SetText(String.Join(vbCrLf, lb.Items.Cast(Of Object)))
     End Sub
 
     ''' <summary>Swaps the two ranges.</summary>
-    Private Sub LinkLabel4_LinkClicked(a As Object, b As LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
+    Private Sub LinkLabel4_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         Dim r1 = Me.TextboxRngExist1.GetRange, r2 = Me.TextboxRngExist2.GetRange
         If r2 IsNot Nothing Then Me.TextboxRngExist1.SetRange(r2)
         If r1 IsNot Nothing Then Me.TextboxRngExist2.SetRange(r1)
     End Sub
 
-    Private Sub lblColor_Click(a As Object, b As EventArgs) Handles lblColorBgExist.Click, lblColorField.Click
+    Private Sub lblColor_Click(sender As Object, e As EventArgs) Handles lblColorBgExist.Click, lblColorField.Click
         Dim cd = New ColorDialog()
-        If cd.ShowDialog() = DialogResult.OK Then CType(a, Label).BackColor = cd.Color
+        If cd.ShowDialog() = DialogResult.OK Then CType(sender, Label).BackColor = cd.Color
     End Sub
 #End Region
 
     ''' <summary>Compares the rows of the two ranges by their key column (NB1) on all columns or column NB2.</summary>
-    Private Sub Button13_Click(a As Object, b As EventArgs) Handles Button13.Click
+    Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
         Dim rng = TbRngFd1.GetRange(), rng2 = TbRngFd2.GetRange()
         If rng Is Nothing Or rng2 Is Nothing Then
             CommHelper.MSGTT(ResText.CommSelectRange, vbInformation, FWW_VelnoMex)

@@ -15,14 +15,14 @@ Partial Public Class SameOrDifferent_Form: Inherits Component.MyForm
     Friend WithEvents PanelBtn1 As Panel
     Friend WithEvents Label13 As Label
     
-    Private Sub SameOrDifferent_Form_Load(a As Object, b As EventArgs) Handles MyBase.Load
+    Private Sub SameOrDifferent_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next 
         Me._LoadShowIcon()
         Me._LoadChangeSelectOkCancel()
         Me.InitShowDefaultTabPage()
     End Sub
     
-    Private Sub _LoadTabControlSizeChangedSetPicture(a As Object, b As EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub _LoadTabControlSizeChangedSetPicture(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         Me._SendPictureToBox()
     End Sub
     
@@ -43,15 +43,15 @@ Partial Public Class SameOrDifferent_Form: Inherits Component.MyForm
         End Select
     End Sub
     
-    Private Sub rdByCell_CheckedChanged(a As Object, b As EventArgs) Handles rdByCell.CheckedChanged
+    Private Sub rdByCell_CheckedChanged(sender As Object, e As EventArgs) Handles rdByCell.CheckedChanged
         Me._SendPictureToBox()
     End Sub
     
-    Private Sub rdByRow_CheckedChanged(a As Object, b As EventArgs) Handles rdByRow.CheckedChanged
+    Private Sub rdByRow_CheckedChanged(sender As Object, e As EventArgs) Handles rdByRow.CheckedChanged
         Me._SendPictureToBox()
     End Sub
     
-    Private Sub BtnOK1_Click(a As Object, b As EventArgs) Handles BtnOK1.Click
+    Private Sub BtnOK1_Click(sender As Object, e As EventArgs) Handles BtnOK1.Click
         On Error Resume Next 
         Dim rng1 As Excel.Range = Me.TbRngExact1.GetRange
         Dim rng2 As Excel.Range = Me.TbRngExact2.GetRange
@@ -80,7 +80,7 @@ Partial Public Class SameOrDifferent_Form: Inherits Component.MyForm
         End If
     End Sub
     
-    Private Sub BtnClose1_Click(a As Object, b As EventArgs) Handles BtnClose1.Click
+    Private Sub BtnClose1_Click(sender As Object, e As EventArgs) Handles BtnClose1.Click
         MyBase.Close()
     End Sub
     
@@ -128,7 +128,7 @@ Partial Public Class SameOrDifferent_Form: Inherits Component.MyForm
         Me.Lv1.EndUpdate()
     End Sub
     
-    Private Sub lblColorExact_Click(a As Object, b As EventArgs) Handles lblColorExact.Click
+    Private Sub lblColorExact_Click(sender As Object, e As EventArgs) Handles lblColorExact.Click
         On Error Resume Next 
         Dim cd = new ColorDialog()
         If Not cd.ShowDialog() = DialogResult.OK Then
@@ -137,7 +137,7 @@ Partial Public Class SameOrDifferent_Form: Inherits Component.MyForm
         Me.lblColorExact.BackColor = cd.Color
     End Sub
     
-    Private Sub BtnColorExact1_Click(a As Object, b As EventArgs) Handles Button10.Click
+    Private Sub BtnColorExact1_Click(sender As Object, e As EventArgs) Handles Button10.Click
         On Error Resume Next 
         Dim rng1 As Excel.Range = Me.TbRngExact1.GetRange
         Dim rng2 As Excel.Range = Me.TbRngExact2.GetRange
@@ -155,7 +155,7 @@ Partial Public Class SameOrDifferent_Form: Inherits Component.MyForm
         End If
     End Sub
     
-    Private Sub BtnColorExact2_Click(a As Object, b As EventArgs) Handles Button5.Click
+    Private Sub BtnColorExact2_Click(sender As Object, e As EventArgs) Handles Button5.Click
         On Error Resume Next 
         Dim rng1 As Excel.Range = Me.TbRngExact1.GetRange
         Dim rng2 As Excel.Range = Me.TbRngExact2.GetRange
