@@ -9,10 +9,10 @@ Partial Public Class AreaTS_Form
 
 #Region "复制时添加前缀、按序号递增、按空行"
     '复制时添加前缀、按序号递增
-    Private Sub rbNum_CheckedChanged(a As Object, b As EventArgs) Handles rbNum.CheckedChanged, rbNum1.CheckedChanged
+    Private Sub rbNum_CheckedChanged(sender As Object, e As EventArgs) Handles rbNum.CheckedChanged, rbNum1.CheckedChanged
         ' Shared by rbNum and rbNum1, told apart by Name, which Option Compare Text makes
         ' case-insensitive. Any other sender takes the Else branch.
-        If CType(a, RadioButton).Name = "rbNum" Then
+        If CType(sender, RadioButton).Name = "rbNum" Then
             numFix.Visible = rbNum.Checked
             lblFix.Visible = rbNum.Checked
             ' When checked, the label text is left out because lblFix shows beside the box. When
@@ -27,8 +27,8 @@ Partial Public Class AreaTS_Form
         UpdatePreview()
     End Sub
     '复制时添加前缀、按指定值递增
-    Private Sub rbKey_CheckedChanged(a As Object, b As EventArgs) Handles rbKey.CheckedChanged, rbKey1.CheckedChanged
-        If CType(a, RadioButton).Name = "rbKey" Then
+    Private Sub rbKey_CheckedChanged(sender As Object, e As EventArgs) Handles rbKey.CheckedChanged, rbKey1.CheckedChanged
+        If CType(sender, RadioButton).Name = "rbKey" Then
             cbKey.Visible = rbKey.Checked
             txtKey.Visible = rbKey.Checked
             lblKey.Visible = rbKey.Checked
@@ -43,8 +43,8 @@ Partial Public Class AreaTS_Form
         UpdatePreview()
     End Sub
     '复制时添加前缀、按类型递增
-    Private Sub rbKeyType_CheckedChanged(a As Object, b As EventArgs) Handles rbKeyType.CheckedChanged, rbKeyType1.CheckedChanged
-        If CType(a, RadioButton).Name = "rbKeyType" Then
+    Private Sub rbKeyType_CheckedChanged(sender As Object, e As EventArgs) Handles rbKeyType.CheckedChanged, rbKeyType1.CheckedChanged
+        If CType(sender, RadioButton).Name = "rbKeyType" Then
             cbNumType.Visible = rbKeyType.Checked
             cbTxtType.Visible = rbKeyType.Checked
             numNo.Visible = rbKeyType.Checked
@@ -65,21 +65,21 @@ Partial Public Class AreaTS_Form
         End If
         UpdatePreview()
     End Sub
-    Private Sub rbBlank_CheckedChanged(a As Object, b As EventArgs) Handles rbBlank.CheckedChanged
+    Private Sub rbBlank_CheckedChanged(sender As Object, e As EventArgs) Handles rbBlank.CheckedChanged
         ckIgoreBlank1.Enabled = Not rbBlank.Checked
         ' Turning rbBlank on also clears the checkbox. Turning it off does not restore an earlier
         ' tick.
         ckIgoreBlank1.Checked = Not rbBlank.Checked AndAlso ckIgoreBlank1.Checked
         UpdatePreview()
     End Sub
-    Private Sub rbBlank1_CheckedChanged(a As Object, b As EventArgs) Handles rbBlank1.CheckedChanged
+    Private Sub rbBlank1_CheckedChanged(sender As Object, e As EventArgs) Handles rbBlank1.CheckedChanged
         ckIgoreBlank11.Enabled = Not rbBlank1.Checked
         ckIgoreBlank11.Checked = Not rbBlank1.Checked AndAlso ckIgoreBlank11.Checked
         UpdatePreview()
     End Sub
 #End Region
     '退出
-    Private Sub btnCancel_Click(a As Object, b As EventArgs) Handles btnCancel1.Click, btnCancel2.Click, btnCancel3.Click, btnCancel11.Click
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel1.Click, btnCancel2.Click, btnCancel3.Click, btnCancel11.Click
         Me.Close()
     End Sub
 
@@ -121,10 +121,10 @@ Partial Public Class AreaTS_Form
         ''' <summary>
         ''' Copies only the three flags. AreaKind and subclass fields are left unchanged.
         ''' </summary>
-        Public Sub CopyCommon(a As AreaSetting)
-            IgnoreBlank = a.IgnoreBlank
-            HasComment = a.HasComment
-            ByRow = a.ByRow
+        Public Sub CopyCommon(source As AreaSetting)
+            IgnoreBlank = source.IgnoreBlank
+            HasComment = source.HasComment
+            ByRow = source.ByRow
         End Sub
     End Class
 
