@@ -10,7 +10,7 @@ Namespace VelnoMex
 Partial Public Class MatchColsAdv_Form
     Inherits Component.MyForm
 
-    Private Sub btnSingleOk_Click(a As Object, b As EventArgs) Handles btnSingleOk.Click
+    Private Sub btnSingleOk_Click(sender As Object, e As EventArgs) Handles btnSingleOk.Click
         Try
             Dim tipstr = LangText.Text
             If Not Task.Prepare(tipstr, Me, TabPage1.Text, "") Then Return
