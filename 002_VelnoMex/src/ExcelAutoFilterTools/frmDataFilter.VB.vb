@@ -108,7 +108,7 @@ Module AutoFilterCommands
     ''' <summary>
     ''' 一次筛选大类, 忽略子类
     ''' </summary>
-    Private Sub FilterByValues(b As Excel.Range, c As Integer, lst As List(Of String))
+    Private Sub FilterByValues(afrng As Excel.Range, FieldIndex As Integer, lst As List(Of String))
 
         On Error Resume Next
 
@@ -120,8 +120,8 @@ Module AutoFilterCommands
 
             Dim l0 = lst(0)
 
-            b.AutoFilter(
-                                   Field:=c,
+            afrng.AutoFilter(
+                                   Field:=FieldIndex,
                                    Criteria1:=l0,
                                    Operator:=Excel.XlAutoFilterOperator.xlAnd)
 
@@ -130,16 +130,16 @@ Module AutoFilterCommands
             Dim l0 = lst(0)
             Dim l1 = lst(1)
 
-            b.AutoFilter(
-                                   Field:=c,
+            afrng.AutoFilter(
+                                   Field:=FieldIndex,
                                    Criteria1:=l0,
                                    Operator:=Excel.XlAutoFilterOperator.xlOr,
                                    Criteria2:=l1)
 
         ElseIf lst.Count >= 3 Then
 
-            b.AutoFilter(
-                              Field:=c,
+            afrng.AutoFilter(
+                              Field:=FieldIndex,
                               Criteria1:=lst.ToArray,
                               Operator:=Excel.XlAutoFilterOperator.xlFilterValues)
 
@@ -150,12 +150,12 @@ Module AutoFilterCommands
     ''' <summary>
     ''' 空白单元格时 filter , 20240309 测试通过
     ''' </summary>
-    Private Sub FilterBlanks(b As Excel.Range, c As Integer)
+    Private Sub FilterBlanks(afrng As Excel.Range, FieldIndex As Integer)
 
         On Error Resume Next
 
-        b.AutoFilter(
-                                   Field:=c,
+        afrng.AutoFilter(
+                                   Field:=FieldIndex,
                                    Criteria1:=LookupNames.MemberNameTable.GetText(19824),
                                    Operator:=Excel.XlAutoFilterOperator.xlAnd
                                    )
