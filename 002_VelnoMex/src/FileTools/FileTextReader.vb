@@ -15,21 +15,19 @@ Friend Module FileTextReader
     ''' <summary>
     ''' A missing or unreadable path throws, and nothing catches it here.
     ''' </summary>
-    Public Function ReadFileText(ByVal b As String) As String
+    Public Function ReadFileText(ByVal path As String) As String
         ' Encoding.Default is this machine's ANSI code page, so decoding can differ between
         ' systems; a byte order mark in the file overrides it.
-        Using streamWriter = New System.IO.StreamReader(b, Encoding.Default)
-            If Not streamWriter Is Nothing Then
-                Return streamWriter.ReadToEnd()
+        Using streamReader = New System.IO.StreamReader(path, Encoding.Default)
+            If Not streamReader Is Nothing Then
+                Return streamReader.ReadToEnd()
             End If
             Return Nothing
         End Using
     End Function
 
     Public Function LoadDefaultText() As String
-        Dim str As String = ""
-        str = ContentProvider.GetDefaultText()
-        Return str
+        Return ContentProvider.GetDefaultText()
     End Function
 
 End Module
