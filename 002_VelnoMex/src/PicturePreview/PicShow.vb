@@ -16,9 +16,9 @@ Module PicShow
     Public Function IsPreviewVisible() As Boolean
         Return PreviewVisible
     End Function
-    Public Sub SetPreviewVisible(ByVal b As Boolean)
+    Public Sub SetPreviewVisible(ByVal visible As Boolean)
         On Error Resume Next
-        PreviewVisible = b
+        PreviewVisible = visible
         If Not PreviewVisible Then
             If PicShowForm IsNot Nothing Then
                 PicShowForm.Close()
