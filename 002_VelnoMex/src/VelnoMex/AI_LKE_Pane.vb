@@ -122,9 +122,9 @@ Public Class AI_LKE_Pane
 
 #End Region
 
-    Private Function get_full_macro_context(ByVal a As String) As String
+    Private Function get_full_macro_context(ByVal content As String) As String
 
-        Return a.Replace("<", "\<").Replace(">", "\>").Replace("{", "\{").Replace("}", "\}").Replace("|", "\|")
+        Return content.Replace("<", "\<").Replace(">", "\>").Replace("{", "\{").Replace("}", "\}").Replace("|", "\|")
 
     End Function
 

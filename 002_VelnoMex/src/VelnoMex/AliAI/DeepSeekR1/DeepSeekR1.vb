@@ -13,10 +13,10 @@ Public Class DeepSeekR1
 
     Dim HisMsgs As List(Of RequestMessage) = New List(Of RequestMessage)
 
-    Private Sub AddHistroyUserText(a As String)
+    Private Sub AddHistroyUserText(content As String)
         Dim r As New RequestMessage
         r.role = "user"
-        r.content = a
+        r.content = content
         HisMsgs.Add(r)
 
         ' History keeps at most four entries: adding a fifth makes the count reach 5, so the
