@@ -72,10 +72,10 @@ Public Class BankIDHidePart_Form
         Component.Backup.Backup_DoOK(CHS.BIHPF_name)
     End Sub
 
-    Private Function GetMaskChars(ByVal a As String, ByVal count As Integer) As String
+    Private Function GetMaskChars(ByVal maskChar As String, ByVal count As Integer) As String
         Dim t As String = ""
         For i As Integer = 1 To count
-            t &= a
+            t &= maskChar
         Next
         Return t
     End Function
