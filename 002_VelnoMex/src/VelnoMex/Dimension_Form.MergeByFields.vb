@@ -18,7 +18,7 @@ Partial Public Class Dimension_Form
     ''' </summary>
     Dim Slst        As List(Of String())
 
-    Private Sub doit_by_merge(ByVal rlst As List(Of Integer), ByVal clst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal dvlst As List(Of String), ByVal a As UnUseExcelDatar, ByRef b As DataTableEx, dicC As Dictionary(Of String, String), ByVal rowsIsSource As Integer, ByVal ToDTRowMax As Integer, ByVal rowIndex As Integer, ByVal colIndex As Integer)
+    Private Sub doit_by_merge(ByVal rlst As List(Of Integer), ByVal clst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal dvlst As List(Of String), ByVal srcData As UnUseExcelDatar, ByRef outTable As DataTableEx, dicC As Dictionary(Of String, String), ByVal rowsIsSource As Integer, ByVal ToDTRowMax As Integer, ByVal rowIndex As Integer, ByVal colIndex As Integer)
 
         Dim k As String
         ' Only the row just above the first data row carries the row-field captions, taken from
@@ -26,9 +26,9 @@ Partial Public Class Dimension_Form
         If rowIndex = rowsIsSource - 1 Then
 
             For colIndex = 0 To rlst.Count - 1
-                b.SetValue(rowIndex, colIndex, a.data(1, rlst(colIndex)))
+                outTable.SetValue(rowIndex, colIndex, srcData.data(1, rlst(colIndex)))
                 If Slst.Count > 0 Then
-                    ' a.data is 1-based within oRange, so the -1 turns a data column index into a
+                    ' srcData.data is 1-based within oRange, so the -1 turns a data column index into a
                     ' sheet column. Captions always come from oRange.Row.
                     Dim _Sid = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + rlst(colIndex) - 1, oRange.Row, True)
                     Updateslstcell(Slst, _Sid, rowIndex, colIndex)
@@ -39,7 +39,7 @@ Partial Public Class Dimension_Form
                 Dim indexDv As Integer = 0
                 ' Fills every column up to ToDTRowMax, repeating the data field names in order.
                 Do Until colIndex >= ToDTRowMax
-                    b.SetValue(rowIndex, colIndex, dvlst(indexDv))
+                    outTable.SetValue(rowIndex, colIndex, dvlst(indexDv))
                     If Slst.Count > 0 Then
                         Dim _Sid = VelnoMex.Component.RangeHelper.GenerateCellAddress(oRange.Column + dlst(indexDv) - 1, oRange.Row, True)
                         Updateslstcell(Slst, _Sid, rowIndex, colIndex)
@@ -62,7 +62,7 @@ Partial Public Class Dimension_Form
                 Dim karr() As String = key.Split(CType("|", Char))
                 If karr.Length > rowIndex Then
                     For indexDv = 0 To dlst.Count - 1
-                        b.SetValue(rowIndex, colIndex, karr(rowIndex))
+                        outTable.SetValue(rowIndex, colIndex, karr(rowIndex))
                         If Slst.Count > 0 Then
                             Dim varr() As String = dicC(key).Split(CType("|", Char))
                             For Each val As String In varr
@@ -79,7 +79,7 @@ Partial Public Class Dimension_Form
 
     End Sub
 
-    Private Function doit_by_byField(ByVal rlst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal a As UnUseExcelDatar, ByRef b As DataTableEx, ByVal dicR As Dictionary(Of String, String), dicC As Dictionary(Of String, String), ByVal rowsIsSource As Integer, ByVal rowIndex As Integer, ByVal colIndex As Integer, ByRef regLst As Dictionary(Of Integer, List(Of Integer))) As Boolean
+    Private Function doit_by_byField(ByVal rlst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal srcData As UnUseExcelDatar, ByRef outTable As DataTableEx, ByVal dicR As Dictionary(Of String, String), dicC As Dictionary(Of String, String), ByVal rowsIsSource As Integer, ByVal rowIndex As Integer, ByVal colIndex As Integer, ByRef regLst As Dictionary(Of Integer, List(Of Integer))) As Boolean
         Dim hasMatch As Boolean = False
 
         Dim sr As New List(Of String)
@@ -92,7 +92,7 @@ Partial Public Class Dimension_Form
             Dim sarr2() As String = kr.Split(CType("|", Char))
             For indexR = 0 To sarr2.Count - 1
 
-                b.SetValue(rowIndex, colIndex, sarr2(indexR))
+                outTable.SetValue(rowIndex, colIndex, sarr2(indexR))
                 If Slst.Count > 0 Then
                     For index = 0 To sr.Count - 1
                         Dim val = sr(index)
@@ -123,7 +123,7 @@ Partial Public Class Dimension_Form
                             ' Values from several source rows in one output cell are joined with
                             ' commas. An empty running value is replaced, not prefixed, so no
                             ' leading comma appears. For example, rows holding 5 and 7 give "5,7".
-                            CellValue = If(CellValue Is Nothing OrElse CellValue.ToString = "", a.data(colSor, col), CellValue.ToString & "," & a.data(colSor, col).ToString)
+                            CellValue = If(CellValue Is Nothing OrElse CellValue.ToString = "", srcData.data(colSor, col), CellValue.ToString & "," & srcData.data(colSor, col).ToString)
 
                             '特殊数据检查
                             Dim svL = RegexHelper.RegexGetLst(CellValue, ",")
@@ -144,7 +144,7 @@ Partial Public Class Dimension_Form
 
                     If CellValue Is Nothing Then
                     Else
-                        b.SetValue(rowIndex, colIndex, CellValue)
+                        outTable.SetValue(rowIndex, colIndex, CellValue)
                         If MatchCnt > 0 Then
                             ' regLst maps an output column to the output rows whose cell holds
                             ' merged values.
@@ -169,7 +169,7 @@ Partial Public Class Dimension_Form
                 Dim MatchCnt As Integer = 0
                 For Each val1 In sr
                     index = CInt(val1)
-                    CellValue = If(CellValue Is Nothing OrElse CellValue.ToString = "", a.data(index, col), CellValue.ToString & "," & a.data(index, col).ToString)
+                    CellValue = If(CellValue Is Nothing OrElse CellValue.ToString = "", srcData.data(index, col), CellValue.ToString & "," & srcData.data(index, col).ToString)
 
                     '特殊数据检查
                     Dim svL = RegexHelper.RegexGetLst(CellValue, ",")
@@ -184,7 +184,7 @@ Partial Public Class Dimension_Form
 
                 If CellValue Is Nothing Then
                 Else
-                    b.SetValue(rowIndex, colIndex, CellValue)
+                    outTable.SetValue(rowIndex, colIndex, CellValue)
                     If MatchCnt > 0 Then
                         If regLst.ContainsKey(colIndex) Then
                             regLst(colIndex).Add(rowIndex)
@@ -200,12 +200,12 @@ Partial Public Class Dimension_Form
         Return hasMatch
     End Function
 
-    Private Sub mergeIndex(ByRef dayR As Dictionary(Of String, String), ByRef dayC As Dictionary(Of String, String), a As UnUseExcelDatar, rlst As List(Of Integer), clst As List(Of Integer))
+    Private Sub mergeIndex(ByRef dayR As Dictionary(Of String, String), ByRef dayC As Dictionary(Of String, String), srcData As UnUseExcelDatar, rlst As List(Of Integer), clst As List(Of Integer))
         ' Row 1 of the range is the header, so grouping starts at row 2. Each key joins the field
         ' values with "|", using blank for Nothing, and maps to the "|"-joined source row numbers
         ' (the split that doit_by_merge and doit_by_byField read). For example, rows 2 and 5
         ' sharing "East|Jan" give "2|5".
-        For rowS = 2 To CInt(a.rows)
+        For rowS = 2 To CInt(srcData.rows)
             If rlst.Count > 0 Then
                 Dim strKey As String = ""
                 Dim cv As String
@@ -213,7 +213,7 @@ Partial Public Class Dimension_Form
                 For index = 0 To rlst.Count - 1
                     Dim colSor As Integer
                     colSor = rlst(index)
-                    cv = a.data(rowS, colSor)
+                    cv = srcData.data(rowS, colSor)
                     If cv Is Nothing Then cv = ""
                     strKey = strKey & If(index = 0, "", "|") & cv
                 Next
@@ -232,7 +232,7 @@ Partial Public Class Dimension_Form
                 For index = 0 To clst.Count - 1
                     Dim colSor As Integer
                     colSor = clst(index)
-                    cv = a.data(rowS, colSor)
+                    cv = srcData.data(rowS, colSor)
                     If cv Is Nothing Then cv = ""
                     strKey = strKey & If(index = 0, "", "|") & cv
                 Next
@@ -266,7 +266,7 @@ Partial Public Class Dimension_Form
         Next
     End Sub
 
-    Private Function doit_by_rexCol(ByVal a As UnUseExcelDatar, ByVal m As Integer, ByVal b As DataTableEx, ByVal rlst As List(Of Integer), ByVal clst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal dvlst As List(Of String)) As List(Of List(Of Integer))
+    Private Function doit_by_rexCol(ByVal srcData As UnUseExcelDatar, ByVal m As Integer, ByVal outTable As DataTableEx, ByVal rlst As List(Of Integer), ByVal clst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal dvlst As List(Of String)) As List(Of List(Of Integer))
 
         ' On Error Resume Next swallows every failure here, so a bad index yields a shorter or
         ' empty list instead of an exception.
@@ -275,23 +275,23 @@ Partial Public Class Dimension_Form
         Dim rowsExc As Integer = rlst.Count
         Dim lst As New List(Of Integer)
         Dim index As Integer
-        Dim txt0 As String = a.data(m, clst(0))
+        Dim txt0 As String = srcData.data(m, clst(0))
         Dim j, k As Integer
         ' Skips the rlst.Count row-field columns and collects columns whose first header row
         ' equals the first column-field value. Later header rows only remove candidates.
-        For k = rowsExc To b.Cols - 1
+        For k = rowsExc To outTable.Cols - 1
             ' Option Compare Text makes this string comparison case-insensitive, so header values
             ' that differ only in case select the same columns. The dictionaries used for grouping
             ' still compare their keys case-sensitively.
-            If txt0 = b.GetValue(0, k) Then
+            If txt0 = outTable.GetValue(0, k) Then
                 lst.Add(k)
             End If
         Next
 
         For index = 1 To clst.Count - 1
-            txt0 = a.data(m, clst(index))
-            For j = rowsExc To b.Cols - 1
-                If txt0 = b.GetValue(index, j) Then
+            txt0 = srcData.data(m, clst(index))
+            For j = rowsExc To outTable.Cols - 1
+                If txt0 = outTable.GetValue(index, j) Then
                 Else
                     If lst.Contains(j) Then lst.Remove(j)
                 End If
@@ -307,8 +307,8 @@ Partial Public Class Dimension_Form
             ' Header row clst.Count holds the data field names. One candidate list is returned per
             ' dvlst entry, in dvlst order.
             Dim rowDv As Integer = clst.Count
-            For j = rowsExc To b.Cols - 1
-                Dim sv = CStr(b.GetValue(rowDv, j))
+            For j = rowsExc To outTable.Cols - 1
+                Dim sv = CStr(outTable.GetValue(rowDv, j))
                 If sr = sv Then
 
                 Else
@@ -323,7 +323,7 @@ Partial Public Class Dimension_Form
         Return resL
     End Function
 
-    Private Function getCol(ByVal a As UnUseExcelDatar, ByVal m As Integer, ByVal b As DataTableEx, ByVal rlst As List(Of Integer), ByVal clst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal dvlst As List(Of String)) As List(Of Integer)
+    Private Function getCol(ByVal srcData As UnUseExcelDatar, ByVal m As Integer, ByVal outTable As DataTableEx, ByVal rlst As List(Of Integer), ByVal clst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal dvlst As List(Of String)) As List(Of Integer)
 
         On Error Resume Next
 
@@ -331,17 +331,17 @@ Partial Public Class Dimension_Form
         Dim rowsExc As Integer = clst.Count + 1
         Dim lst As New List(Of Integer)
         Dim index As Integer
-        Dim txt0 As String = a.data(m, rlst(0))
-        For index = rowsExc To b.Rows - 1
-            If txt0 = b.GetValue(index, 0) Then
+        Dim txt0 As String = srcData.data(m, rlst(0))
+        For index = rowsExc To outTable.Rows - 1
+            If txt0 = outTable.GetValue(index, 0) Then
                 lst.Add(index)
             End If
         Next
 
         For rowIn = 1 To rlst.Count - 1
-            txt0 = a.data(m, rlst(rowIn))
-            For index = rowsExc To b.Rows - 1
-                If txt0 = b.GetValue(index, rowIn) Then
+            txt0 = srcData.data(m, rlst(rowIn))
+            For index = rowsExc To outTable.Rows - 1
+                If txt0 = outTable.GetValue(index, rowIn) Then
 
                 Else
                     If lst.Contains(index) Then lst.Remove(index)
@@ -413,12 +413,12 @@ Partial Public Class Dimension_Form
     ''' <param name="dlst"></param>
     ''' <param name="dvlst"></param>
     ''' <returns></returns>
-    Private Function find_rowAddress(a As UnUseExcelDatar, rowsIsSource As Integer, im1 As UnionAllDataTable, rlst As List(Of Integer), dlst As List(Of Integer), dvlst As List(Of String)) As List(Of Integer)
+    Private Function find_rowAddress(srcData As UnUseExcelDatar, rowsIsSource As Integer, im1 As UnionAllDataTable, rlst As List(Of Integer), dlst As List(Of Integer), dvlst As List(Of String)) As List(Of Integer)
         On Error Resume Next
         Dim iEnd As Integer = 0
         Dim resAdr As New List(Of Integer)
         Dim iStart As Integer = rlst(0)
-        Dim s0 As String = a.data(rowsIsSource, iStart)
+        Dim s0 As String = srcData.data(rowsIsSource, iStart)
 
         ' iEnd is 0, so all of im1 is searched. A row stays in resAdr only if it equals the source
         ' row in every rlst position.
@@ -431,7 +431,7 @@ Partial Public Class Dimension_Form
         ' Loop through the columns to remove any non-matching rows from resAdr
         For j = 1 To rlst.Count - 1
             iStart = rlst(j)
-            s0 = a.data(rowsIsSource, iStart)
+            s0 = srcData.data(rowsIsSource, iStart)
             For k = iEnd To im1.Rows - 1
                 If s0 = im1.GetValue(k, j) Then
                 Else
@@ -535,26 +535,26 @@ Partial Public Class Dimension_Form
 
     End Sub
 
-    Private Function findColByDim(ByVal a As UnUseExcelDatar, ByVal m As Integer, ByVal b As DyRowsDataTable, ByVal clst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal dvlst As List(Of String)) As List(Of List(Of Integer))
+    Private Function findColByDim(ByVal srcData As UnUseExcelDatar, ByVal m As Integer, ByVal outTable As DyRowsDataTable, ByVal clst As List(Of Integer), ByVal dlst As List(Of Integer), ByVal dvlst As List(Of String)) As List(Of List(Of Integer))
 
         On Error Resume Next
 
         Dim colStart As Integer = 0
         Dim lst As New List(Of Integer)
         Dim index As Integer
-        Dim txt0 As String = a.data(m, clst(0))
+        Dim txt0 As String = srcData.data(m, clst(0))
         Dim j, k As Integer
         ' This table has no leading row-field columns, so matching starts at column 0.
-        For k = colStart To b.Cols - 1
-            If txt0 = b.GetValue(0, k) Then
+        For k = colStart To outTable.Cols - 1
+            If txt0 = outTable.GetValue(0, k) Then
                 lst.Add(k)
             End If
         Next
 
         For index = 1 To clst.Count - 1
-            txt0 = a.data(m, clst(index))
-            For j = colStart To b.Cols - 1
-                If txt0 = b.GetValue(index, j) Then
+            txt0 = srcData.data(m, clst(index))
+            For j = colStart To outTable.Cols - 1
+                If txt0 = outTable.GetValue(index, j) Then
                 Else
                     If lst.Contains(j) Then lst.Remove(j)
                 End If
@@ -568,8 +568,8 @@ Partial Public Class Dimension_Form
 
             Dim sr As String = dvlst(indexdv)
             Dim rowDv As Integer = clst.Count
-            For j = colStart To b.Cols - 1
-                Dim sv = CStr(b.GetValue(rowDv, j))
+            For j = colStart To outTable.Cols - 1
+                Dim sv = CStr(outTable.GetValue(rowDv, j))
                 If sr = sv Then
 
                 Else

@@ -193,9 +193,9 @@ Partial Public Class Dimension_Form
         ShowSample(TabControl1.SelectedTab)
     End Sub
 
-    Private Sub ShowSample(a As TabPage)
+    Private Sub ShowSample(tab As TabPage)
         ' A non-zero Tag shows the preview grid; a missing or zero Tag shows the picture.
-        picSample.Visible = If(a.Tag IsNot Nothing AndAlso a.Tag <> 0, 0, 1)
+        picSample.Visible = If(tab.Tag IsNot Nothing AndAlso tab.Tag <> 0, 0, 1)
         dgCols.Visible = Not picSample.Visible
 
         If TabControl1.SelectedIndex = 1 Then
