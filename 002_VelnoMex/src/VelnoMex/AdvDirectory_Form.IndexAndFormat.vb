@@ -12,18 +12,18 @@ Partial Public Class AdvDirectory_Form
     ''' <summary>
     ''' 删除sheets后要修改序号
     ''' </summary>
-    Private Sub DeleteSheetThenChangeIndex(a As Microsoft.Office.Interop.Excel.Range,
+    Private Sub DeleteSheetThenChangeIndex(dirRange As Microsoft.Office.Interop.Excel.Range,
                                            updateWsList As List(Of String))
         Try
-            a = a.Resize(, 2)
+            dirRange = dirRange.Resize(, 2)
             Dim newindex As Integer = 0
             ' Entries with no matching sheet are numbered from Count + 1, after the kept entries'
             ' 1..Count, so they sort to the end. With 3 sheets they get 4, 5, and so on.
             newindex = updateWsList.Count + 1
             Dim start_pos As Integer
-            For i = 1 To a.Rows.Count
-                Dim cell1 As Excel.Range = a(i, 1) ' 序号位置
-                Dim cell2 As Excel.Range = a(i, 2) '超链接位置
+            For i = 1 To dirRange.Rows.Count
+                Dim cell1 As Excel.Range = dirRange(i, 1) ' 序号位置
+                Dim cell2 As Excel.Range = dirRange(i, 2) '超链接位置
                 Dim temp As String = Nothing
                 If cell1.Hyperlinks.Count > 0 Then
                     ' Linked entries are matched by ScreenTip, which MakeAdvDirItemFormat sets to
@@ -52,8 +52,8 @@ Partial Public Class AdvDirectory_Form
 
             Next
 
-            start_pos = a.Rows.Count
-            MakeAdvDirItemFormat(a, updateWsList)
+            start_pos = dirRange.Rows.Count
+            MakeAdvDirItemFormat(dirRange, updateWsList)
             Return
         Catch ex As Exception
             Log.Err(ex.Message & GetResString("vbCrLfStackTrace") & ex.StackTrace)
@@ -61,27 +61,27 @@ Partial Public Class AdvDirectory_Form
     End Sub
 
     '生成高级目录后续格式
-    Private Sub MakeAdvDirItemFormat(a As Excel.Range,
+    Private Sub MakeAdvDirItemFormat(dirRange As Excel.Range,
                                          updateWsList As List(Of String))
         Try
             Dim ws As Excel.Worksheet = GLB.xlApp.ActiveWorkbook.ActiveSheet
-            Dim row0 = a.Row
+            Dim row0 = dirRange.Row
             Dim sar = New SingleAreaDatar
-            Dim endcol = a.Column + 1
-            Dim endrow = a.Rows.Count
-            a = a.Resize()
+            Dim endcol = dirRange.Column + 1
+            Dim endrow = dirRange.Rows.Count
+            dirRange = dirRange.Resize()
             For r = 1 To endrow
-                Dim cell2 As Range = a(r, 2)
+                Dim cell2 As Range = dirRange(r, 2)
                 Dim row As Range = ws.Rows(cell2.Row)
                 FFAppBase.Utils.UtilBaseMethods.SetRowBorder(row, cell2.Value + row0 - 1)
             Next
-            If Not SortARangeByIndex(a, endrow, ws) Then
+            If Not SortARangeByIndex(dirRange, endrow, ws) Then
                 CommHelper.MSGTT(GetResString("ProMsg1410"))
             End If
-            sar.Read(a, False)
+            sar.Read(dirRange, False)
 
             For r = 1 To endrow
-                Dim cell1 As Excel.Range = a(r, 1)
+                Dim cell1 As Excel.Range = dirRange(r, 1)
                 ' Only unlinked entries that name a current sheet get a link, so entries for
                 ' removed sheets stay unlinked.
                 If cell1.Hyperlinks.Count = 0 And
@@ -94,13 +94,13 @@ Partial Public Class AdvDirectory_Form
             Next
             If cbDelInvaild.Checked = True Then
 
-                a = a.Resize(endrow, 1)
-                sar.Read(a, False)
+                dirRange = dirRange.Resize(endrow, 1)
+                sar.Read(dirRange, False)
                 ' Rows are deleted bottom-up so removing one does not shift the rows still to be
                 ' visited.
                 For r = endrow To 1 Step -1
 
-                    Dim cell1 As Excel.Range = a(r, 1)
+                    Dim cell1 As Excel.Range = dirRange(r, 1)
                     If cell1.Hyperlinks.Count = 0 Then
                         ws.Rows(cell1.Row).Delete()
                     End If
@@ -115,16 +115,16 @@ Partial Public Class AdvDirectory_Form
     End Sub
 
     '按序号排列
-    Private Function SortARangeByIndex(a As Microsoft.Office.Interop.Excel.Range,
+    Private Function SortARangeByIndex(dirRange As Microsoft.Office.Interop.Excel.Range,
                              endrow As Integer,
                              ws As Microsoft.Office.Interop.Excel.Worksheet) As Boolean
 
         Try
-            Dim row0 = a.Row
+            Dim row0 = dirRange.Row
             Dim list = New List(Of Integer)
             For i As Integer = 1 To endrow
 
-                list.Add(a(i, 2).Value)
+                list.Add(dirRange(i, 2).Value)
 
             Next
             ' Fewer than two entries are already in order, so the loop is skipped.
@@ -140,14 +140,14 @@ Partial Public Class AdvDirectory_Form
                     If list(i) > list(i + 1) Then
                         changed = False
                         For r = 1 To endrow
-                            Dim cell2 As Range = a(r, 2)
+                            Dim cell2 As Range = dirRange(r, 2)
                             Dim row As Range = ws.Rows(cell2.Row)
                             FFAppBase.Utils.UtilBaseMethods.SetRowBorder(row, cell2.Value + row0 - 1)
                         Next
                         list.Clear()
                         For i1 As Integer = 1 To endrow
                             '更新序号
-                            list.Add(a(i1, 2).Value)
+                            list.Add(dirRange(i1, 2).Value)
                         Next
                         Exit For
                     End If
