@@ -271,8 +271,7 @@ Module ScriptHelpers
             ' A single bracketed name returns the variable's value with its own type, with no
             ' substitution or computing.
             If IsBracketedName(source) Then
-                Dim result As Object = Common.GetVarPropertyValue(source, args)
-                Return result
+                Return Common.GetVarPropertyValue(source, args)
             Else
 
                 Dim varArray() As String = {"[", "]"}
@@ -318,8 +317,7 @@ Module ScriptHelpers
             ' Text without brackets is returned as a Decimal when it parses as one, and otherwise
             ' as the original string.
             If IsDecimal(source) Then
-                Dim rtn As Object = ParseDecimalOrZero(source)
-                Return rtn
+                Return ParseDecimalOrZero(source)
             Else
 
                 Return source
@@ -603,15 +601,13 @@ Module ScriptHelpers
     Public Function EvaluateToWorksheet(ByVal name As String, ByVal formCaller As Object) As Excel.Worksheet
         Dim value As Object = EvaluateExpression(name, formCaller)
         ' Any other result, such as a string or a number, gives Nothing instead of throwing.
-        Dim sheet As Excel.Worksheet = TryCast(value, Excel.Worksheet)
-        Return sheet
+        Return TryCast(value, Excel.Worksheet)
     End Function
 
 
     Public Function EvaluateToRange(ByVal name As String, ByVal formCaller As Object) As Excel.Range
         Dim value As Object = EvaluateExpression(name, formCaller)
-        Dim range As Excel.Range = TryCast(value, Excel.Range)
-        Return range
+        Return TryCast(value, Excel.Range)
     End Function
 
     Public Function ResolveSpecialPropertyChain(ByVal ivname As String, ByVal dic As Dictionary(Of String, List(Of SpecialProperty)), ByVal firstValue As Object, Optional currentIndex As Integer = 0, Optional totalCount As Integer = 0) As Object
