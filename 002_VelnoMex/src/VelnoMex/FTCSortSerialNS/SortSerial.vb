@@ -61,8 +61,7 @@ End Class
 
 Public Class FTCSortSerialConfiger
     Private Shared Function GetUserDropboxDir() As String
-        Dim userDir As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
-        Return userDir
+        Return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
     End Function
 
     Private Shared Function GetConFileFullName() As String
@@ -76,9 +75,7 @@ Public Class FTCSortSerialConfiger
             System.IO.Directory.CreateDirectory(dr)
         End If
 
-        Dim fn As String = System.IO.Path.Combine(dr, AppCst.FTC_SORTSERIAL_FILENAME)
-
-        Return fn
+        Return System.IO.Path.Combine(dr, AppCst.FTC_SORTSERIAL_FILENAME)
     End Function
 
     Public Shared Sub SaveConfig(lst As List(Of FTCSortSerialItem))
