@@ -65,8 +65,7 @@ Partial Public Class MatchOneCol_Form
             ' The column comes from leftR's first cell and the rows from the trimmed rigthR, on
             ' leftR's sheet. Example: leftR starts in column C and rigthR covers row 5 to 14, so
             ' the result is C5:C14.
-            Dim sr As Microsoft.Office.Interop.Excel.Range = leftR.Worksheet.Range(sa & rigthR.Row).Resize(rigthR.Rows.Count)
-            Return sr
+            Return leftR.Worksheet.Range(sa & rigthR.Row).Resize(rigthR.Rows.Count)
         Catch ex As Exception
             Log.Err(StringDecoder.Decode(269304) & ex.ToString)
             ' Callers must check for Nothing. If the failure came after the resize, rigthR stays
