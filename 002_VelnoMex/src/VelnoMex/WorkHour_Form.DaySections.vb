@@ -340,9 +340,7 @@ Partial Public Class WorkHour_Form
     ''' <param name="period"></param>
     ''' <returns></returns>
     Private Function GetStatisItem(ByVal period As WorkPeriod) As StatisItem
-        Dim res As StatisItem = InitStatisItem(period)
-
-        Return res
+        Return InitStatisItem(period)
     End Function
     ''' <summary>
     ''' 遍历开始-》》》》结束
