@@ -164,8 +164,7 @@ Partial Public Class WsSplit_Form
         Else
             Dim allStr = s.Split(","c)
             Dim pattern As String = "^[a-zA-Z]+(,[a-zA-Z]+)*$"
-            Dim ismatch As Boolean = System.Text.RegularExpressions.Regex.IsMatch(s, pattern)
-            Return ismatch
+            Return System.Text.RegularExpressions.Regex.IsMatch(s, pattern)
         End If
 
     End Function
