@@ -49,12 +49,12 @@ Partial Public Class WsSplit_Form
 
         ' After the insert, the new blank column is CCol and the original column has moved to CCol
         ' + 1.
-        Dim RG_eDEst As Range = ws_.Range(ws_.Cells(Rc, CCol), ws_.Cells(Rc + n - 1, CCol))
+        Dim rg_Dest As Range = ws_.Range(ws_.Cells(Rc, CCol), ws_.Cells(Rc + n - 1, CCol))
 
         If cpy Then  '////格式填充////
             Dim rg_Copy As Range = ws_.Range(ws_.Cells(Rc, CCol + 1), ws_.Cells(Rc + n - 1, CCol + 1))
             rg_Copy.Copy()
-            RG_eDEst.PasteSpecial(XlPasteType.xlPasteFormats, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
+            rg_Dest.PasteSpecial(XlPasteType.xlPasteFormats, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
         End If
 
         Dim X As Integer = 1

@@ -169,12 +169,12 @@ For rStart = r0 + HdCnt To rEnd - TailCnt Step LineCntEachFile
     SumCol = ""
 
     If HdCnt > 0 And ckFormula Then
-        Dim rng3998 As Range
-        rng3998 = xlWsNew.Range(xlWsNew.Rows(r0), xlWsNew.Rows(r0 + HdCnt - 1))
-        Dim rng0356 As Range
-        rng0356 = xlWs.Range(xlWs.Rows(r0), xlWs.Rows(r0 + HdCnt - 1))
-        rng0356.Copy()
-        rng3998.PasteSpecial(XlPasteType.xlPasteFormulas, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
+        Dim newHeadRng As Range
+        newHeadRng = xlWsNew.Range(xlWsNew.Rows(r0), xlWsNew.Rows(r0 + HdCnt - 1))
+        Dim srcHeadRng As Range
+        srcHeadRng = xlWs.Range(xlWs.Rows(r0), xlWs.Rows(r0 + HdCnt - 1))
+        srcHeadRng.Copy()
+        newHeadRng.PasteSpecial(XlPasteType.xlPasteFormulas, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
     End If
 
     If ckAddSumfx2.Checked Then
@@ -260,11 +260,11 @@ If ckSaveToWb Then
     TopMost = False
 End If
 
-Dim cxx1 As String
-cxx1 = CStr(ResText.FormatArray("辛苦了，用时{1}秒，成功拆分成了文件{0}份", " {0} files got, with  {1} s", New Object() {iCount, Math.Round((DateTime.Now - t0).TotalSeconds, 2)}))
-UpdState(100, cxx1)
+Dim doneMsg As String
+doneMsg = CStr(ResText.FormatArray("辛苦了，用时{1}秒，成功拆分成了文件{0}份", " {0} files got, with  {1} s", New Object() {iCount, Math.Round((DateTime.Now - t0).TotalSeconds, 2)}))
+UpdState(100, doneMsg)
 
-CommHelper.MSGTT(cxx1, MsgBoxStyle.Information, ResText.CH("产品提示", "Product Notice"))
+CommHelper.MSGTT(doneMsg, MsgBoxStyle.Information, ResText.CH("产品提示", "Product Notice"))
 
 End Sub
 
