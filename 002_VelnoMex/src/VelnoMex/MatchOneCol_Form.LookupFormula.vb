@@ -25,7 +25,7 @@ Partial Public Class MatchOneCol_Form
                 Task.ShowError(LangText.ColumnOrderError(), MsgBoxStyle.OkOnly, "")
                 Exit Sub
             End If
-            Dim Flag As Boolean = True
+            Dim SameWorkbook As Boolean = True
             Try
 
                 Task.Start(AppFastType.Calculate, CLng(Rng2.CountLarge) > GLB.WaitShowMinCount, True)
@@ -49,12 +49,12 @@ Partial Public Class MatchOneCol_Form
                             RngList3.Add(CurRng)
                             ' The backup is only taken when every target sheet belongs to the
                             ' target's own workbook.
-                            If pSht.Parent.Name <> Rng3WB Then Flag = False
+                            If pSht.Parent.Name <> Rng3WB Then SameWorkbook = False
                         End If
                     Next pSht
                 End If
 
-                If Flag Then Backup.Backup_Rng(Rng3)
+                If SameWorkbook Then Backup.Backup_Rng(Rng3)
                 Dim LeftColumn As Integer
                 Dim LeftRow As Integer
                 For Each Rng3 In RngList3
@@ -138,7 +138,7 @@ Partial Public Class MatchOneCol_Form
 
                 Next Rng3
 
-                If Flag Then Backup.Backup_DoOK(SheetName)
+                If SameWorkbook Then Backup.Backup_DoOK(SheetName)
 
             Catch ex As Exception
                 Task.AddError(CStr(ResText.FormatArray(LangText.ErrorFormat(), "", ex.Message)))
