@@ -1240,10 +1240,10 @@ Partial Public Class Multisort_Form
             Dim ccolMsw = godic.Where(Function(w) w.IsMerged).GroupBy(Function(model) model.MerageAreaAddress & model.AfterCellRow)
 
 
-            Dim aaa As Integer = 0
+            Dim groupNo As Integer = 0
             For Each c As IGrouping(Of String, CellModel) In ccolMsw
-                aaa += 1
-                Waiter.ShowMsg(ResText.FormatArray(Days.取消和合并, "{0}/{1}", New Object() {aaa, ccolMsw.Count}))
+                groupNo += 1
+                Waiter.ShowMsg(ResText.FormatArray(Days.取消和合并, "{0}/{1}", New Object() {groupNo, ccolMsw.Count}))
                 ' A single cell in the group means the area lay in one column, which 1016 already
                 ' handled.
                 If Not (c.Count > 1) Then Continue For
