@@ -317,12 +317,12 @@ Partial Public Class MultiReplace_Form
                                     End With
                                 Else
                                     '字符
-                                    Dim iii As Integer = If(kv.Value.Length = 0, -1, fst.Value.ToString.IndexOf(kv.Value))
-                                    While iii >= 0
+                                    Dim charPos As Integer = If(kv.Value.Length = 0, -1, fst.Value.ToString.IndexOf(kv.Value))
+                                    While charPos >= 0
                                         ' Characters is 1-based while IndexOf is 0-based. For
                                         ' example, in "abXcd" with replacement "X", IndexOf gives
                                         ' 2 and the call is Characters(3, 1).
-                                        With fst.Characters(iii + 1, kv.Value.Length).Font
+                                        With fst.Characters(charPos + 1, kv.Value.Length).Font
                                             .Name = rfont.Name
                                             .Color = rfont.Color
                                             .FontStyle = rfont.FontStyle
@@ -344,8 +344,8 @@ Partial Public Class MultiReplace_Form
                                         End With
                                         ' The search resumes just past the formatted occurrence,
                                         ' so occurrences never overlap. An empty replacement
-                                        ' starts iii at -1 and skips the loop.
-                                        iii = fst.Value.ToString.IndexOf(kv.Value, iii + kv.Value.Length)
+                                        ' starts charPos at -1 and skips the loop.
+                                        charPos = fst.Value.ToString.IndexOf(kv.Value, charPos + kv.Value.Length)
                                     End While
 
                                 End If
