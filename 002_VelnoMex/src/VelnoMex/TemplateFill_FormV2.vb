@@ -51,7 +51,7 @@ Partial Public Class TemplateFill_FormV2
     End Sub
 
     '' 检查范围是否包含合并单元格，如果包含，自动转换成合并单元格
-    Private Sub sub1()
+    Private Sub AddTemplateCells()
         ' Any failing statement is skipped and the next one runs.
         On Error Resume Next
         Dim sheet_bg As Excel.Worksheet = TbsData.GetSheet()
@@ -60,13 +60,13 @@ Partial Public Class TemplateFill_FormV2
             Exit Sub
         End If
 
-        Dim sheet1 As Excel.Worksheet = TbsTemplate.GetSheet()
-        If sheet1 Is Nothing Then
+        Dim templateSheet As Excel.Worksheet = TbsTemplate.GetSheet()
+        If templateSheet Is Nothing Then
             CommHelper.MSGTT(Lan.GetText("targetnotfound"), MsgBoxStyle.OkOnly, "FFCell小助手")
             Exit Sub
         End If
         ' The template sheet is brought to front so the user picks cells from it.
-        sheet1.Activate()
+        templateSheet.Activate()
 
         Dim rng As Excel.Range = RangeHelper.InputBoxRange(Me, Lan.GetText("fillmag2"), Lan.GetText("tempmag14"), "", 8)
         If rng Is Nothing Then
@@ -88,26 +88,26 @@ Partial Public Class TemplateFill_FormV2
                 ' block adds one row, not four.
                 cell = cell.MergeArea
             End If
-            Dim str1 As String = cell.Address(False, False)
+            Dim cellAddr As String = cell.Address(False, False)
             ' p_rng_termary mirrors column 0 of the grid and keeps an address from being listed
             ' twice; every row removal must also remove its address here.
-            If p_rng_termary.Contains(str1) Then
+            If p_rng_termary.Contains(cellAddr) Then
                 Continue For
             End If
 
-            p_rng_termary.Add(str1)
+            p_rng_termary.Add(cellAddr)
             ' New rows default to filling a single cell.
-            Dim num1 As Integer = RowMergeView1.Rows.Add()
-            RowMergeView1.Rows(num1).Cells(0).Value = str1
-            RowMergeView1.Rows(num1).Cells(1).Value = True
-            RowMergeView1.Rows(num1).Cells(2).Value = False
-            RowMergeView1.Rows(num1).Cells(3).Value = False
+            Dim rowIdx As Integer = RowMergeView1.Rows.Add()
+            RowMergeView1.Rows(rowIdx).Cells(0).Value = cellAddr
+            RowMergeView1.Rows(rowIdx).Cells(1).Value = True
+            RowMergeView1.Rows(rowIdx).Cells(2).Value = False
+            RowMergeView1.Rows(rowIdx).Cells(3).Value = False
 
 
             Dim combocolumn As DataGridViewComboBoxColumn = RowMergeView1.Columns(4)
             ' Groups are handed out in turn by row index, e.g. with 3 groups row 4 gets the second
             ' group (4 Mod 3 = 1).
-            RowMergeView1.Rows(num1).Cells(4).Value = combocolumn.Items(num1 Mod combocolumn.Items.Count)
+            RowMergeView1.Rows(rowIdx).Cells(4).Value = combocolumn.Items(rowIdx Mod combocolumn.Items.Count)
         Next
 
         RowMergeView1.EndEdit()
@@ -115,11 +115,11 @@ Partial Public Class TemplateFill_FormV2
     End Sub
 
     '' 删除行
-    Private Sub sub2()
+    Private Sub DeleteSelectedRows()
         On Error Resume Next
         If RowMergeView1.SelectedRows.Count = 0 Then Exit Sub
         For Each row As DataGridViewRow In RowMergeView1.SelectedRows
-            Dim rng As String = CType(row, DataGridViewRow).Cells(0).Value
+            Dim rng As String = row.Cells(0).Value
             ' Frees the address so the same cell can be added again later.
             p_rng_termary.Remove(rng)
             RowMergeView1.Rows.Remove(row)
@@ -127,19 +127,19 @@ Partial Public Class TemplateFill_FormV2
     End Sub
 
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
-        sub1()
+        AddTemplateCells()
     End Sub
 
     Private Sub btnDel_Click(sender As Object, e As EventArgs) Handles btnDel.Click
-        sub2()
+        DeleteSelectedRows()
     End Sub
 
     Private Sub 添加当前选中单元格ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
-        sub1()
+        AddTemplateCells()
     End Sub
 
     Private Sub 删除当前行也持久配置ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 重置本行ToolStripMenuItem.Click
-        sub2()
+        DeleteSelectedRows()
     End Sub
 
     Private Sub 所有空白行ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 删除全部ToolStripMenuItem.Click
