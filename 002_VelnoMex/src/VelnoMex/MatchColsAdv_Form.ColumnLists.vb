@@ -244,20 +244,20 @@ Partial Public Class MatchColsAdv_Form
             ' At least two rows are needed, one for the source side and one for the current side.
             Return msg.VLookupReuiredData
         End If
-        ' num1 and num2 count the rows tagged OrgData and CurData. Each side needs at least one
+        ' orgCount and curCount count the rows tagged OrgData and CurData. Each side needs at least one
         ' row.
-        Dim num1 As Integer = 0
-        Dim num2 As Integer = 0
+        Dim orgCount As Integer = 0
+        Dim curCount As Integer = 0
 
 
         For rowIndex = 0 To dgview.Rows.Count - 1 Step 1
 
             If dgvPre.Rows(rowIndex).Cells(0).Tag.ToString() = msg.OrgData() Then
-                num1 = num1 + 1
+                orgCount = orgCount + 1
             End If
 
             If dgvPre.Rows(rowIndex).Cells(0).Tag.ToString() = msg.CurData() Then
-                num2 = num2 + 1
+                curCount = curCount + 1
             End If
 
 
@@ -296,11 +296,11 @@ Partial Public Class MatchColsAdv_Form
 
         Next
 
-        If num1 <= 0 Then
+        If orgCount <= 0 Then
             Return msg.OrgCondRequired()
         End If
 
-        If num2 <= 0 Then
+        If curCount <= 0 Then
             Return msg.CurCondRequired()
         End If
 
