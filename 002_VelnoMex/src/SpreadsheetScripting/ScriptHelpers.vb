@@ -365,7 +365,7 @@ Module ScriptHelpers
                         Case VariableType.Int
                             If IsDecimal(newval.ToString) Then
                                 ' Int variables are stored as Decimal.
-                                scriptVar.variableValue = Convert.ToDecimal(CType(newval, Object))
+                                scriptVar.variableValue = Convert.ToDecimal(newval)
                             Else
                                 Throw New Exception(name + "不是指定的int类型.")
                             End If
