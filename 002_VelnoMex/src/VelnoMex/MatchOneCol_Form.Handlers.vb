@@ -126,7 +126,7 @@ Partial Public Class MatchOneCol_Form
                         ' example "D" & 5 gives D5. It is then stretched over all target rows.
                         Dim TitleCol As String = write_col & TarWrt_Row
                         Dim TitleRngToWrite As Range
-                        TitleRngToWrite = DirectCast(ws, Worksheet).Range(TitleCol).Resize(TarWrt_Rows, 1)
+                        TitleRngToWrite = ws.Range(TitleCol).Resize(TarWrt_Rows, 1)
                         ' Text format is set before writing, so joined values like 001,002 are
                         ' stored as typed and not converted to numbers or dates.
                         TitleRngToWrite.NumberFormat = "@"
@@ -146,7 +146,7 @@ Partial Public Class MatchOneCol_Form
                                 ' list leaves str as Nothing, which clears the cell.
                                 str = String.Join(",", colValueList)
                             End If
-                            DirectCast(ws, Worksheet).Range(write_col & (TarWrt_Row + row - 1)).Value = str
+                            ws.Range(write_col & (TarWrt_Row + row - 1)).Value = str
                         Next
                     Next
                 ElseIf PlaceDirection = 1 Then  '向下单元格
@@ -158,7 +158,7 @@ Partial Public Class MatchOneCol_Form
                     For Row As Integer = TarWrt_Rows To 1 Step -1
                         Dim TitleCol As String = Col & (TarWrt_Row + Row - 1)
                         Dim TitleRngToWrite As Range
-                        TitleRngToWrite = DirectCast(ws, Worksheet).Range(TitleCol)
+                        TitleRngToWrite = ws.Range(TitleCol)
                         Dim result_1 As DataTableEx = rlt(Row - 1)
                         ' A row with no matches has its cell cleared, so no stale value stays in
                         ' it.
