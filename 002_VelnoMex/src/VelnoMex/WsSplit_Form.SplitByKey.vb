@@ -207,7 +207,7 @@ Partial Public Class WsSplit_Form
                     allMergedRngsAppeared += b.MergeArea.Rows.Count
                 Next
             End If
-            Dim usdRng = CType(theWs, Excel.Worksheet).UsedRange
+            Dim usdRng = theWs.UsedRange
             Dim firstInsertTgtRowIdx As Integer = usdRng.Row + usdRng.Rows.Count - rCntInsert
             Dim refCol = ""
             If rCntIgnore > 0 Then
@@ -224,7 +224,7 @@ Partial Public Class WsSplit_Form
             End If
             If rCntInsert > 0 Then
                 If needFormula = True Then
-                    Dim prevRng As Excel.Range = VelnoMex.Component.RangeHelper.GetUsedRange(CType(theWs, Excel.Worksheet), True)
+                    Dim prevRng As Excel.Range = VelnoMex.Component.RangeHelper.GetUsedRange(theWs, True)
                     ' After the row deletions the footer sits right under the kept data. The
                     ' source footer is pasted back at its original rows, then everything from the
                     ' old footer position down to the pasted copy is deleted. Example: idxR2=20
@@ -248,7 +248,7 @@ Partial Public Class WsSplit_Form
                 End If
                 ' The last argument is the data row count. Example: used range starting at row 1,
                 ' 2 header rows and the first footer row at 8 gives 8-2-1 = 5.
-                AddSumFx(theWs, refCol, firstInsertTgtRowIdx, firstInsertTgtRowIdx - rCntIgnore - CType(theWs, Excel.Worksheet).UsedRange.Row)
+                AddSumFx(theWs, refCol, firstInsertTgtRowIdx, firstInsertTgtRowIdx - rCntIgnore - theWs.UsedRange.Row)
             End If
 
             If ckDelCol.Checked Then
@@ -256,7 +256,7 @@ Partial Public Class WsSplit_Form
                 DelColumns(theWs, refCol)
             End If
 
-            usdRng = CType(theWs, Excel.Worksheet).UsedRange
+            usdRng = theWs.UsedRange
             If ckAddNum.Checked Then
                 Dim usmident As Integer = rCntInsert '合计与序号的错行
                 ' The serial-number offset from the bottom covers the footer rows, plus the sum
@@ -268,12 +268,12 @@ Partial Public Class WsSplit_Form
             End If
 
             '格式和公式  添加批注
-            usdRng = CType(theWs, Excel.Worksheet).UsedRange
+            usdRng = theWs.UsedRange
             ApplyKeepOptions(needFmt, needNote, needFormula, usdRng)
 
             '滚到顶部
-            CType(theWs, Excel.Worksheet).Application.ActiveWindow.ScrollRow = CType(theWs, Excel.Worksheet).UsedRange.Cells(1, 1).Row
-            CType(theWs, Excel.Worksheet).UsedRange.Cells(1, 1).Select()
+            theWs.Application.ActiveWindow.ScrollRow = theWs.UsedRange.Cells(1, 1).Row
+            theWs.UsedRange.Cells(1, 1).Select()
 
             '保存为
             If needSaveToWb Then
