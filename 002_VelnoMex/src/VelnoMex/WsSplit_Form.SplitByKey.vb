@@ -166,9 +166,9 @@ Partial Public Class WsSplit_Form
             Dim curDelRng As Excel.Range = Nothing
             For Each referRow1Andcnt In v
                 If referRow1Andcnt.Trim = "" Then Continue For
-                Dim tempvv As String() = referRow1Andcnt.Split("|"c)
-                Dim rowidx As Integer = idxR1 + Convert.ToInt32(tempvv(0)) - 1
-                Dim cntrows As Integer = Convert.ToInt32(tempvv(1))
+                Dim parts As String() = referRow1Andcnt.Split("|"c)
+                Dim rowidx As Integer = idxR1 + Convert.ToInt32(parts(0)) - 1
+                Dim cntrows As Integer = Convert.ToInt32(parts(1))
                 If rowidx = preRowDel Then
                     preRowDel += cntrows
                 Else
