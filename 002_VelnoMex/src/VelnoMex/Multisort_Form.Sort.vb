@@ -40,7 +40,7 @@ Partial Public Class Multisort_Form
                 ' When IsIncludeTitle is set, the first row of NeedRng is left out of the sort, so
                 ' NeedRng A1:D10 becomes A2:D10. Every position below is relative to hlxZ2.Rng,
                 ' not NeedRng.
-                hlxZ2.Rng = CType(NeedRng.Worksheet, Excel.Worksheet).Range(NeedRng.Cells(2, 1), NeedRng.Cells(NeedRng.Rows.Count, NeedRng.Columns.Count))
+                hlxZ2.Rng = NeedRng.Worksheet.Range(NeedRng.Cells(2, 1), NeedRng.Cells(NeedRng.Rows.Count, NeedRng.Columns.Count))
             End If
 
 
