@@ -8,7 +8,7 @@ Module PicShow
     Private ZPShowRange As Excel.Range = Nothing
 
     Private PicShapes As New List(Of ShapeBounds)
-    Private TarKgt As New List(Of Microsoft.Office.Interop.Excel.Shape)
+    Private VisiblePictures As New List(Of Microsoft.Office.Interop.Excel.Shape)
 
     ''' <summary>
     ''' Reports the stored flag only; it does not check whether the form is still open or disposed.
@@ -73,13 +73,13 @@ Module PicShow
  "" & _
 p.X & LocalizedText.StringTable.GetString(76712) & p.Y _
  )
-        ' PicShapes and TarKgt are filled in the same order, so index i names the same picture in
+        ' PicShapes and VisiblePictures are filled in the same order, so index i names the same picture in
         ' both. Bounds are inclusive, and the first match in sheet order wins.
         For i As Integer = 0 To PicShapes.Count - 1
-            Dim oo = PicShapes(i)
-            If p.X >= oo.Left And p.X <= oo.Right And p.Y >= oo.Top And p.Y <= oo.Bottom Then
+            Dim bounds = PicShapes(i)
+            If p.X >= bounds.Left And p.X <= bounds.Right And p.Y >= bounds.Top And p.Y <= bounds.Bottom Then
 
-                Return TarKgt(i).Name
+                Return VisiblePictures(i).Name
             End If
         Next
 
@@ -88,48 +88,48 @@ p.X & LocalizedText.StringTable.GetString(76712) & p.Y _
     End Function
 
     Private Function CollectVisibleShapes()
-        Dim k As Integer
-        Dim pp As Microsoft.Office.Interop.Excel.Window = ExcelHost.Application.ActiveWindow
-        Dim pnl As Microsoft.Office.Interop.Excel.Pane = pp.ActivePane
+        Dim hwnd As Integer
+        Dim activeWin As Microsoft.Office.Interop.Excel.Window = ExcelHost.Application.ActiveWindow
+        Dim pnl As Microsoft.Office.Interop.Excel.Pane = activeWin.ActivePane
 
-        Dim ob As Microsoft.Office.Interop.Excel.Worksheet = pp.ActiveSheet
+        Dim activeWs As Microsoft.Office.Interop.Excel.Worksheet = activeWin.ActiveSheet
         Dim r = pnl.VisibleRange
         ' Both lists are rebuilt on every call, so they never hold pictures from an earlier scroll
         ' position or sheet.
-        TarKgt.Clear()
+        VisiblePictures.Clear()
         PicShapes.Clear()
-        For Each s As Microsoft.Office.Interop.Excel.Shape In ob.Shapes
+        For Each s As Microsoft.Office.Interop.Excel.Shape In activeWs.Shapes
 
             ' A shape counts when any cell it spans overlaps the visible range. Intersect returns
             ' Nothing when there is no overlap.
-            If ExcelHost.Application.Intersect(ob.Range(s.TopLeftCell, s.BottomRightCell), r) IsNot Nothing Then
+            If ExcelHost.Application.Intersect(activeWs.Range(s.TopLeftCell, s.BottomRightCell), r) IsNot Nothing Then
 
                 If s.Type = Microsoft.Office.Core.MsoShapeType.msoPicture Or s.Type = Microsoft.Office.Core.MsoShapeType.msoLinkedPicture Then
-                    TarKgt.Add(s)
+                    VisiblePictures.Add(s)
                 End If
             End If
         Next
-        k = ExcelHost.Application.Hwnd
+        hwnd = ExcelHost.Application.Hwnd
         ' Each lookup searches under the previous handle, and FindWindowEx returns 0 when nothing
         ' matches.
-        k = NativeMethods.FindWindowEx(k, 0, LocalizedText.StringTable.GetString(78374), Nothing)
-        k = NativeMethods.FindWindowEx(k, 0, LocalizedText.StringTable.GetString(78390), Nothing)
+        hwnd = NativeMethods.FindWindowEx(hwnd, 0, LocalizedText.StringTable.GetString(78374), Nothing)
+        hwnd = NativeMethods.FindWindowEx(hwnd, 0, LocalizedText.StringTable.GetString(78390), Nothing)
 
 
-        Dim otp As ShapeBounds
-        For Each s As Microsoft.Office.Interop.Excel.Shape In TarKgt
-            otp = New ShapeBounds
+        Dim bounds As ShapeBounds
+        For Each s As Microsoft.Office.Interop.Excel.Shape In VisiblePictures
+            bounds = New ShapeBounds
             ' Points are converted to screen pixels so they compare directly with the cursor
             ' position.
-            otp.Left = pnl.PointsToScreenPixelsX(s.Left)
-            otp.Right = pnl.PointsToScreenPixelsX(s.Left + s.Width)
-            otp.Top = pnl.PointsToScreenPixelsY(s.Top)
-            otp.Bottom = pnl.PointsToScreenPixelsY(s.Top + s.Height)
+            bounds.Left = pnl.PointsToScreenPixelsX(s.Left)
+            bounds.Right = pnl.PointsToScreenPixelsX(s.Left + s.Width)
+            bounds.Top = pnl.PointsToScreenPixelsY(s.Top)
+            bounds.Bottom = pnl.PointsToScreenPixelsY(s.Top + s.Height)
 
-            ShapeBoundsWriter.Apply(k, otp)
-            PicShapes.Add(otp)
+            ShapeBoundsWriter.Apply(hwnd, bounds)
+            PicShapes.Add(bounds)
             MessageBoxService.DebugLog.Write( _
- otp.Left & LocalizedText.StringTable.GetString(76712) & otp.Top & LocalizedText.StringTable.GetString(76712) & otp.Right & LocalizedText.StringTable.GetString(76712) & otp.Bottom _
+ bounds.Left & LocalizedText.StringTable.GetString(76712) & bounds.Top & LocalizedText.StringTable.GetString(76712) & bounds.Right & LocalizedText.StringTable.GetString(76712) & bounds.Bottom _
  )
         Next
 
