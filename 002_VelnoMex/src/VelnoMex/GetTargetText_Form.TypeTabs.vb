@@ -27,12 +27,12 @@ Partial Public Class GetTargetText_Form
         cmbFontFamily.Items.Clear()
         fontFamilyList = New List(Of String)
         Dim _fonts = New System.Drawing.Text.InstalledFontCollection()
-        For Each _ff In _fonts.Families
-            cmbFontFamily.Items.Add(_ff.Name)
+        For Each _family In _fonts.Families
+            cmbFontFamily.Items.Add(_family.Name)
             ' Both lists are filled in the same loop, so index i in the combo box and in
             ' fontFamilyList refer to the same family. The combo box shows the default name, and
             ' the list keeps the US-English (LCID 1033) name.
-            fontFamilyList.Add(_ff.GetName(1033))
+            fontFamilyList.Add(_family.GetName(1033))
         Next
     End Sub
 
@@ -485,14 +485,14 @@ Partial Public Class GetTargetText_Form
             _key_info.IncludeEnd = ckEnd2.Checked
             '############################################################################
             ' 取起始点和结束点
-            Dim _i1 As Integer = GetPosIndex(_sep, True, _key_info)
-            Dim _i2 As Integer = GetPosIndex(_sep, False, _key_info)
+            Dim _startPos As Integer = GetPosIndex(_sep, True, _key_info)
+            Dim _endPos As Integer = GetPosIndex(_sep, False, _key_info)
             ' A negative start, or an end before the start, means no match and gives an empty
             ' preview.
-            If _i1 >= 0 AndAlso _i2 >= _i1 Then
-                ' The start and end positions are both inclusive. With _i1 = 2 and _i2 = 5 the
+            If _startPos >= 0 AndAlso _endPos >= _startPos Then
+                ' The start and end positions are both inclusive. With _startPos = 2 and _endPos = 5 the
                 ' result is 4 characters from index 2.
-                _targetText = _sep.Substring(_i1, _i2 - _i1 + 1)
+                _targetText = _sep.Substring(_startPos, _endPos - _startPos + 1)
             Else
                 _targetText = ""
             End If
