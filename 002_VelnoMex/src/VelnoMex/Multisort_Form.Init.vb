@@ -75,7 +75,7 @@ Partial Public Class Multisort_Form
     End Sub
 
     ''' <summary>The sort options and conditions of a run (one model: the check boxes set it, the sort reads it).</summary>
-    Private Property hlxZ2 As SortModel
+    Private Property SortOptions As SortModel
         Get
             Return model
         End Get
@@ -92,17 +92,17 @@ Partial Public Class Multisort_Form
     End Property
 
     ' Column letters, column texts ("列A") and texts with the first row's value: the three key lists.
-    Private ReadOnly Property Z2Col1 As String()
+    Private ReadOnly Property ColLetters As String()
         Get
             Return Header_Texts
         End Get
     End Property
-    Private ReadOnly Property Z2Col2 As String()
+    Private ReadOnly Property ColTexts As String()
         Get
             Return Header_Texts1
         End Get
     End Property
-    Private ReadOnly Property Z2Col3 As String()
+    Private ReadOnly Property ColTitleTexts As String()
         Get
             Return Header_Texts2
         End Get

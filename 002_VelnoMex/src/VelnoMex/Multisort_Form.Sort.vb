@@ -33,14 +33,14 @@ Partial Public Class Multisort_Form
             Dim rngDic As Dictionary(Of String, Excel.Range) = New Dictionary(Of String, Excel.Range)
 
             '需要排序的列范围-集合
-            hlxZ2.Rng = NeedRng
+            SortOptions.Rng = NeedRng
 
             '如果要忽略标题行
-            If hlxZ2.IsIncludeTitle Then
+            If SortOptions.IsIncludeTitle Then
                 ' When IsIncludeTitle is set, the first row of NeedRng is left out of the sort, so
-                ' NeedRng A1:D10 becomes A2:D10. Every position below is relative to hlxZ2.Rng,
+                ' NeedRng A1:D10 becomes A2:D10. Every position below is relative to SortOptions.Rng,
                 ' not NeedRng.
-                hlxZ2.Rng = NeedRng.Worksheet.Range(NeedRng.Cells(2, 1), NeedRng.Cells(NeedRng.Rows.Count, NeedRng.Columns.Count))
+                SortOptions.Rng = NeedRng.Worksheet.Range(NeedRng.Cells(2, 1), NeedRng.Cells(NeedRng.Rows.Count, NeedRng.Columns.Count))
             End If
 
 
@@ -50,12 +50,12 @@ Partial Public Class Multisort_Form
                 Dim cond As SortCondition = New SortCondition
                 Dim colText As String = CStr(DGV1.Rows(i).Cells(0).Value)
                 ' Array.IndexOf returns -1 when the text is missing, so the text is expected in
-                ' exactly one of Z2Col3 and Z2Col2. Found at 3 in Z2Col2 and absent from Z2Col3
-                ' gives 3 + (-1) + 1 = 3, which selects Z2Col1(3). Text found in neither gives -1,
+                ' exactly one of ColTitleTexts and ColTexts. Found at 3 in ColTexts and absent from ColTitleTexts
+                ' gives 3 + (-1) + 1 = 3, which selects ColLetters(3). Text found in neither gives -1,
                 ' the lookup throws and the Catch logs it. ColName has to be a column letter as
                 ' IntToLetter writes it, because it is matched against colDic keys at 182 and
                 ' passed to LetterToInt at 941.
-                cond.ColName = Z2Col1(Array.IndexOf(Z2Col3, colText) + Array.IndexOf(Z2Col2, colText) + 1) '排序条件
+                cond.ColName = ColLetters(Array.IndexOf(ColTitleTexts, colText) + Array.IndexOf(ColTexts, colText) + 1) '排序条件
                 ' A text matching no Case leaves SorWay, and at 84 Order, as the new SortCondition
                 ' had them. String comparisons in this file ignore case because of Option Compare
                 ' Text, including the ColName matches at 182 and 963 and the value counts at 719.
@@ -100,7 +100,7 @@ Partial Public Class Multisort_Form
                 End Select
 
                 '=========添加到排序条件中=========
-                hlxZ2.SortConditions.Add(cond)
+                SortOptions.SortConditions.Add(cond)
 
             Next
 
@@ -118,11 +118,11 @@ Partial Public Class Multisort_Form
 
             Dim colname_str As String = String.Empty '列的名称，用来判断列类同
 
-            Dim ColCount As Integer = hlxZ2.Rng.Columns.Count
-            Dim RowCount As Integer = hlxZ2.Rng.Rows.Count
+            Dim ColCount As Integer = SortOptions.Rng.Columns.Count
+            Dim RowCount As Integer = SortOptions.Rng.Rows.Count
             ' ColIndex is the sheet column number of the range's first column. It is used at 942
             ' to turn a condition's letter into a column of the range.
-            Dim ColIndex As Integer = hlxZ2.Rng.Column
+            Dim ColIndex As Integer = SortOptions.Rng.Column
 
             For i = 1 To ColCount
                 Waiter.ShowMsg(ResText.FormatArray(Days.一列列中取出数据写入缓存, "{0}/{1}", New Object() {i, ColCount}))
@@ -130,11 +130,11 @@ Partial Public Class Multisort_Form
 
                 ' The sheet column's letter, not its position in the range, is the key, so a range
                 ' starting at column C gives keys "C", "D" and so on.
-                Dim excColName As String = RangeHelper.IntToLetter(hlxZ2.Rng.Cells(1, i).Column)
+                Dim excColName As String = RangeHelper.IntToLetter(SortOptions.Rng.Cells(1, i).Column)
 
                 '增加隐藏的内容，最后处理：字典包含target，集合包含子范围
-                If hlxZ2.IsHidden AndAlso Not rngDic.Keys.Contains(excColName) AndAlso hlxZ2.Rng.Cells(1, i).EntireColumn.Hidden Then
-                    rngDic.Add(excColName, hlxZ2.Rng.Cells(1, i).EntireColumn)
+                If SortOptions.IsHidden AndAlso Not rngDic.Keys.Contains(excColName) AndAlso SortOptions.Rng.Cells(1, i).EntireColumn.Hidden Then
+                    rngDic.Add(excColName, SortOptions.Rng.Cells(1, i).EntireColumn)
                 End If
 
 
@@ -146,10 +146,10 @@ Partial Public Class Multisort_Form
 
                 '=============获取每一行数据，回填数据到列名中-集合中==============
                 For j As Integer = 1 To RowCount
-                    Dim cell As Excel.Range = CType(hlxZ2.Rng.Cells(j, i), Excel.Range)
+                    Dim cell As Excel.Range = CType(SortOptions.Rng.Cells(j, i), Excel.Range)
 
                     '增加隐藏的内容，最后处理--即行隐藏,而列没有隐藏
-                    If hlxZ2.IsHidden AndAlso Not rngDic.Keys.Contains(CStr(j)) AndAlso cell.EntireRow.Hidden Then
+                    If SortOptions.IsHidden AndAlso Not rngDic.Keys.Contains(CStr(j)) AndAlso cell.EntireRow.Hidden Then
                         rngDic.Add(CStr(j), cell.EntireRow)
                     End If
 
@@ -202,10 +202,10 @@ Partial Public Class Multisort_Form
             Waiter.ShowMsg(Days.显示隐藏内容)
             ' Only when IsHidden is set; the rows and columns recorded in rngDic are hidden again
             ' at 1045.
-            If hlxZ2.IsHidden = True Then
+            If SortOptions.IsHidden = True Then
 
-                hlxZ2.Rng.EntireColumn.Hidden = False
-                hlxZ2.Rng.EntireRow.Hidden = False
+                SortOptions.Rng.EntireColumn.Hidden = False
+                SortOptions.Rng.EntireRow.Hidden = False
 
             End If
 
@@ -213,7 +213,7 @@ Partial Public Class Multisort_Form
             ' Excel's sort rejects a range holding merged cells of differing sizes, and each cell
             ' needs its own rank or Id, so the range is unmerged first. Merges are rebuilt from
             ' MerageAreaAddress at 1006 and 1030.
-            hlxZ2.Rng.UnMerge() '取消单元格合并--各个列
+            SortOptions.Rng.UnMerge() '取消单元格合并--各个列
 
             For j As Integer = 0 To colDic.Count - 1
 
@@ -227,7 +227,7 @@ Partial Public Class Multisort_Form
                 ' Nothing means this column is not a sort key, so its cells keep their Id and are
                 ' matched by it. If two condition rows name the same column, FirstOrDefault ranks
                 ' by the first one here, while 938 adds a sort field for each.
-                Dim cond As SortCondition = hlxZ2.SortConditions.FirstOrDefault(Function(c) c.ColName = colKey)      '全局就用一个
+                Dim cond As SortCondition = SortOptions.SortConditions.FirstOrDefault(Function(c) c.ColName = colKey)      '全局就用一个
                 '====================集合存储排序信息====================
                 If cond IsNot Nothing Then
                     '====================集合存储排序信息====================
@@ -238,7 +238,7 @@ Partial Public Class Multisort_Form
                                 For Each item In colDic(colKey)
                                     ' With IsEmptyCellTop, Double.MinValue ranks blanks before
                                     ' every number in ascending order.
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最小值
                                         item.CellNum = Double.MinValue
                                         Continue For
@@ -274,7 +274,7 @@ Partial Public Class Multisort_Form
                                     ' take Double.MaxValue and come first in descending order.
                                     ' Anything TryParse rejects takes Double.MinValue and comes
                                     ' last.
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最大值
                                         item.CellNum = Double.MaxValue
                                         Continue For
@@ -298,7 +298,7 @@ Partial Public Class Multisort_Form
                                 ' comparer and GroupBy exact equality, so "abc" and "ABC" get
                                 ' separate ranks. The other branch orders and groups by ToUpper,
                                 ' so they share one.
-                                If hlxZ2.IsCaseSensitive Then
+                                If SortOptions.IsCaseSensitive Then
                                     colDic(colKey) = colDic(colKey).OrderBy(Function(c) c.SzTxt).GroupBy(Function(c) c.SzTxt).SelectMany(Function(grp)
                                                                                                                                            osrt += 1
                                                                                                                                            For Each m In grp
@@ -316,7 +316,7 @@ Partial Public Class Multisort_Form
                                                                                                                                                        End Function).ToList()
                                 End If
                                 '默认排序--倒序
-                                If Not hlxZ2.IsEmptyCellTop Then
+                                If Not SortOptions.IsEmptyCellTop Then
                                     For Each item In colDic(colKey)
                                         ' Without IsEmptyCellTop, blank cells take
                                         ' Integer.MaxValue and so rank after every text. With it,
@@ -330,7 +330,7 @@ Partial Public Class Multisort_Form
                                     colDic(colKey) = colDic(colKey).OrderBy(Function(c) c.SortNum).ToList()
                                 End If
                             Else
-                                If hlxZ2.IsCaseSensitive Then
+                                If SortOptions.IsCaseSensitive Then
                                     colDic(colKey) = colDic(colKey).OrderByDescending(Function(c) c.SzTxt).GroupBy(Function(c) c.SzTxt).SelectMany(Function(grp)
                                                                                                                                                      osrt += 1
                                                                                                                                                      For Each m In grp
@@ -347,7 +347,7 @@ Partial Public Class Multisort_Form
                                                                                                                                                                      Return grp
                                                                                                                                                                  End Function).ToList()
                                 End If
-                                If hlxZ2.IsEmptyCellTop Then
+                                If SortOptions.IsEmptyCellTop Then
                                     For Each item In colDic(colKey)
                                         ' Descending: with IsEmptyCellTop, blanks take
                                         ' Integer.MinValue and move to the front. Without it, they
@@ -361,7 +361,7 @@ Partial Public Class Multisort_Form
                             End If
                         Case MultiSortType.SurnamePY
                             If cond.Order = SortOrder.Asc Then
-                                If hlxZ2.IsCaseSensitive Then
+                                If SortOptions.IsCaseSensitive Then
                                     ' Ordered by the first character, then by length, then by the
                                     ' rest of the text, and grouped by the whole text. Here the
                                     ' first character is compared as a Char, by code unit. The
@@ -385,7 +385,7 @@ Partial Public Class Multisort_Form
 
                                 End If
                                 '默认排序--倒序
-                                If Not hlxZ2.IsEmptyCellTop Then
+                                If Not SortOptions.IsEmptyCellTop Then
                                     For Each item In colDic(colKey)
                                         If String.IsNullOrEmpty(item.SzValue) Then
                                             item.SortNum = Integer.MaxValue
@@ -394,7 +394,7 @@ Partial Public Class Multisort_Form
                                     colDic(colKey) = colDic(colKey).OrderBy(Function(c) c.SortNum).ToList()
                                 End If
                             Else
-                                If hlxZ2.IsCaseSensitive Then
+                                If SortOptions.IsCaseSensitive Then
                                     ' Only the first character is reversed for descending. Length
                                     ' and the rest still order ascending as tie-breakers.
                                     colDic(colKey) = colDic(colKey).OrderByDescending(Function(c) c.SzTxt.FirstOrDefault).ThenBy(Function(t) t.SzTxt.Length).ThenBy(Function(t) t.SzTxt.Substring(1)).GroupBy(Function(c) c.SzTxt).SelectMany(Function(grp)
@@ -413,7 +413,7 @@ Partial Public Class Multisort_Form
                                                                                                                                                                                                                                                             Return grp
                                                                                                                                                                                                                                                         End Function).ToList()
                                 End If
-                                If hlxZ2.IsEmptyCellTop Then
+                                If SortOptions.IsEmptyCellTop Then
                                     For Each item In colDic(colKey)
                                         If String.IsNullOrEmpty(item.SzValue) Then
                                             item.SortNum = Integer.MinValue
@@ -424,7 +424,7 @@ Partial Public Class Multisort_Form
                             End If
                         Case MultiSortType.SurnameBH
                             If cond.Order = SortOrder.Asc Then
-                                If hlxZ2.IsCaseSensitive Then
+                                If SortOptions.IsCaseSensitive Then
                                     ' Ranked by ChineseChar.GetStrokeNumber of the first
                                     ' character. Ties are broken by that character, then by
                                     ' length, and the whole text decides the group.
@@ -444,7 +444,7 @@ Partial Public Class Multisort_Form
                                                                                                                                                                                                                                                                    Return grp
                                                                                                                                                                                                                                                                End Function).ToList()
                                 End If
-                                If Not hlxZ2.IsEmptyCellTop Then
+                                If Not SortOptions.IsEmptyCellTop Then
                                     For Each item In colDic(colKey)
                                         If String.IsNullOrEmpty(item.SzValue) Then
                                             item.SortNum = Integer.MaxValue
@@ -453,7 +453,7 @@ Partial Public Class Multisort_Form
                                     colDic(colKey) = colDic(colKey).OrderBy(Function(c) c.SortNum).ToList()
                                 End If
                             Else
-                                If hlxZ2.IsCaseSensitive Then
+                                If SortOptions.IsCaseSensitive Then
                                     ' Only the stroke count is reversed for descending; the
                                     ' tie-breakers stay ascending.
                                     colDic(colKey) = colDic(colKey).OrderByDescending(Function(c) ChineseChar.GetStrokeNumber(c.SzTxt.FirstOrDefault)).ThenBy(Function(c) c.SzTxt.FirstOrDefault).ThenBy(Function(t) t.SzTxt.Length).GroupBy(Function(c) c.SzTxt).SelectMany(Function(grp)
@@ -472,7 +472,7 @@ Partial Public Class Multisort_Form
                                                                                                                                                                                                                                                                              Return grp
                                                                                                                                                                                                                                                                          End Function).ToList()
                                 End If
-                                If hlxZ2.IsEmptyCellTop Then
+                                If SortOptions.IsEmptyCellTop Then
                                     For Each item In colDic(colKey)
                                         If String.IsNullOrEmpty(item.SzValue) Then
                                             item.SortNum = Integer.MinValue
@@ -487,7 +487,7 @@ Partial Public Class Multisort_Form
                                     ' With IsEmptyCellTop, blanks take Integer.MinValue and come
                                     ' first. Without it, they take Integer.MaxValue at 403 and
                                     ' come last.
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最小值
                                         item.CellNum = Integer.MinValue
                                         Continue For
@@ -512,7 +512,7 @@ Partial Public Class Multisort_Form
                                 For Each item In colDic(colKey)
                                     ' Descending mirror: blanks lead with IsEmptyCellTop and
                                     ' otherwise come last.
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最大值
                                         item.CellNum = Integer.MaxValue
                                         Continue For
@@ -538,7 +538,7 @@ Partial Public Class Multisort_Form
                             If cond.Order = SortOrder.Asc Then
                                 '默认排序--倒序
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最小值
                                         item.CellNum = Integer.MinValue
                                         Continue For
@@ -569,7 +569,7 @@ Partial Public Class Multisort_Form
                                     ' Integer.MaxValue and lead, and text IsDate rejects takes
                                     ' Integer.MinValue at 471 and comes last. Day, weekday and
                                     ' quarter below follow the same pattern.
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最大值
                                         item.CellNum = Integer.MaxValue
                                         Continue For
@@ -594,7 +594,7 @@ Partial Public Class Multisort_Form
                             If cond.Order = SortOrder.Asc Then
                                 '默认排序--倒序
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最小值
                                         item.CellNum = Integer.MinValue
                                         Continue For
@@ -617,7 +617,7 @@ Partial Public Class Multisort_Form
                                                                                                                                          End Function).ToList()
                             Else
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最大值
                                         item.CellNum = Integer.MaxValue
                                         Continue For
@@ -642,7 +642,7 @@ Partial Public Class Multisort_Form
                                 For Each item In colDic(colKey)
                                     ' Zero is the smallest absolute value, so blanks placed on top
                                     ' share the rank of real zeros.
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最小值
                                         item.CellNum = 0
                                         Continue For
@@ -667,7 +667,7 @@ Partial Public Class Multisort_Form
                                 For Each item In colDic(colKey)
                                     ' Descending: blanks on top take Integer.MaxValue. Non-numbers
                                     ' take 0 at 561 and so share the last rank with zeros.
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最大值
                                         item.CellNum = Integer.MaxValue
                                         Continue For
@@ -689,7 +689,7 @@ Partial Public Class Multisort_Form
                         Case MultiSortType.OddAndEven
                             If cond.Order = SortOrder.Asc Then
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最小值
                                         item.CellNum = Integer.MinValue
                                         Continue For
@@ -718,7 +718,7 @@ Partial Public Class Multisort_Form
                                                                                                                                          End Function).ToList()
                             Else
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最大值
                                         item.CellNum = Integer.MaxValue
                                         Continue For
@@ -742,7 +742,7 @@ Partial Public Class Multisort_Form
                         Case MultiSortType.EmailName
                             '其他的先排序--邮件排序
                             If cond.Order = SortOrder.Asc Then
-                                If hlxZ2.IsCaseSensitive Then
+                                If SortOptions.IsCaseSensitive Then
                                     colDic(colKey) = colDic(colKey).OrderBy(Function(c)
                                                                                 ' The key is the part after the first "@", so
                                                                                 ' "name@host" gives "host". Cells without "@" and
@@ -783,7 +783,7 @@ Partial Public Class Multisort_Form
                                     ' non-addresses sit just above the blanks at the bottom. With
                                     ' IsEmptyCellTop, blanks keep the first rank that the "" key
                                     ' gave them.
-                                    If Not hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If Not SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         item.SortNum = Integer.MaxValue
                                         Continue For
                                     End If
@@ -793,7 +793,7 @@ Partial Public Class Multisort_Form
                                     End If
                                 Next
                             Else
-                                If hlxZ2.IsCaseSensitive Then
+                                If SortOptions.IsCaseSensitive Then
                                     colDic(colKey) = colDic(colKey).OrderByDescending(Function(c)
                                                                                           If String.IsNullOrEmpty(c.SzValue) OrElse Not c.SzValue.Contains("@") Then Return ""
                                                                                           Return c.SzValue.Split("@"c)(1)
@@ -829,7 +829,7 @@ Partial Public Class Multisort_Form
                                 ' 2147483646.
                                 For Each item In colDic(colKey)
                                     If String.IsNullOrEmpty(item.SzValue) Then
-                                        If hlxZ2.IsEmptyCellTop Then
+                                        If SortOptions.IsEmptyCellTop Then
                                             item.SortNum = Integer.MinValue
                                         Else
                                             item.SortNum = Integer.MaxValue
@@ -853,7 +853,7 @@ Partial Public Class Multisort_Form
                                     ' A local copy so the lambda does not capture the loop
                                     ' variable; Count runs the query at once.
                                     Dim c2 = item
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(c2.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(c2.SzValue) Then
                                         '取最小值
                                         c2.CellNum = Integer.MinValue
                                     Else
@@ -878,7 +878,7 @@ Partial Public Class Multisort_Form
                                     ' With IsEmptyCellTop, blanks take Integer.MaxValue and lead.
                                     ' Everything else, including blanks when the flag is off, is
                                     ' ranked by its count, most frequent first.
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(c2.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(c2.SzValue) Then
                                         '取最大值
                                         c2.CellNum = Integer.MaxValue
                                     Else
@@ -898,7 +898,7 @@ Partial Public Class Multisort_Form
                             If cond.Order = SortOrder.Asc Then
                                 '默认排序--倒序
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最小值
                                         item.CellNum = Integer.MinValue
                                         Continue For
@@ -920,7 +920,7 @@ Partial Public Class Multisort_Form
                                                                                                                                          End Function).ToList()
                             Else
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最大值
                                         item.CellNum = Integer.MaxValue
                                         Continue For
@@ -944,7 +944,7 @@ Partial Public Class Multisort_Form
                             If cond.Order = SortOrder.Asc Then
                                 '默认排序--倒序
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最小值
                                         item.CellNum = Integer.MinValue
                                         Continue For
@@ -967,7 +967,7 @@ Partial Public Class Multisort_Form
                                                                                                                                          End Function).ToList()
                             Else
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最大值
                                         item.CellNum = Integer.MaxValue
                                         Continue For
@@ -1013,7 +1013,7 @@ Partial Public Class Multisort_Form
                         Case MultiSortType.TxtNum
                             If cond.Order = SortOrder.Asc Then
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最小值
                                         item.CellNum = Integer.MinValue
                                         Continue For
@@ -1045,7 +1045,7 @@ Partial Public Class Multisort_Form
                                                                                                                                          End Function).ToList()
                             Else
                                 For Each item In colDic(colKey)
-                                    If hlxZ2.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
+                                    If SortOptions.IsEmptyCellTop AndAlso String.IsNullOrEmpty(item.SzValue) Then
                                         '取最大值
                                         item.CellNum = Integer.MaxValue
                                         Continue For
@@ -1079,24 +1079,24 @@ Partial Public Class Multisort_Form
                 '=======设置好集合数据============
                 For Each item In colDic(colKey)
                     '写入排序号到单元格中
-                    If hlxZ2.SortConditions.Any(Function(c) c.ColName = colKey) Then
+                    If SortOptions.SortConditions.Any(Function(c) c.ColName = colKey) Then
                         ' Cells in a sort column get their rank and every other cell gets its Id.
                         ' Excel then moves whole rows, and the loop at 970 finds each cell's model
                         ' again from this value. From here until the write-back at 989 the sheet
                         ' shows ranks and Ids. The original values, formulas and formats exist
                         ' only in the models until then.
-                        hlxZ2.Rng.Worksheet.Range(item.BeforeCellAddress).Value = item.SortNum
+                        SortOptions.Rng.Worksheet.Range(item.BeforeCellAddress).Value = item.SortNum
                     Else
-                        hlxZ2.Rng.Worksheet.Range(item.BeforeCellAddress).Value = item.Id
+                        SortOptions.Rng.Worksheet.Range(item.BeforeCellAddress).Value = item.Id
                     End If
                     ' The Id is also stored in Excel's Range.ID property. The matching at 980
                     ' reads the cell value, not this property.
-                    hlxZ2.Rng.Worksheet.Range(item.BeforeCellAddress).ID = item.Id
+                    SortOptions.Rng.Worksheet.Range(item.BeforeCellAddress).ID = item.Id
                 Next
                 '写入排序号到单元格中---不管是隐藏（取消合并不用移动），还是不隐藏，只要是排序，那么就移动--否则不移动
                 If cond IsNot Nothing Then
                     Dim columnIndex = j + 1
-                    ' (was: hlxZ2.Rng.Columns(columnIndex).insert = Type.Missing: a value assigned to the Insert
+                    ' (was: SortOptions.Rng.Columns(columnIndex).insert = Type.Missing: a value assigned to the Insert
                     ' method throws, so the sort stopped with ranks and Ids left in the cells.)
                 End If
             Next
@@ -1105,7 +1105,7 @@ Partial Public Class Multisort_Form
             Waiter.ShowMsg(Days.重新排序)
 
             '————————————按照列顺序再重新排序，排序完成在设置序号单元格,为了后面的函数恢复，需要设置序号--Start————————————
-            Dim rngSort As Excel.Sort = hlxZ2.Rng.Worksheet.Sort
+            Dim rngSort As Excel.Sort = SortOptions.Rng.Worksheet.Sort
             '缓存区域重新排序，列的先后顺序没有了，确定范围，这一定重新设置范围，不然后面的设置不生效(跟02模型设置的范围一样)
             rngSort.SortFields.Clear()
             ' The worksheet's Sort object keeps its fields between sorts, which is why they are
@@ -1113,16 +1113,16 @@ Partial Public Class Multisort_Form
             ' primary key. Every field is ascending because descending conditions already gave
             ' rank 1 to the largest key: numbers 9, 5, 3 ranked descending carry 1, 2, 3 and still
             ' come out as 9, 5, 3.
-            For Each c As SortCondition In hlxZ2.SortConditions
+            For Each c As SortCondition In SortOptions.SortConditions
                 '排序跳转的时候，设置升序，不管排序的时候是啥，按照xlAscending排序，则就一定不是降序，但是序号写入的排序值，可以在排序的过程中写入一个正序
                 '排序依次乱码，都是xlSortOnValues这个参数导致的，，改为默认的，写空就可以了
                 Dim indextemp = RangeHelper.LetterToInt(c.ColName)
                 ' Keys are columns of the range, not of the sheet. With the range starting in
                 ' column C (ColIndex 3) and a condition on column E, indextemp is 5 and the key is
                 ' the range's column 5 - 3 + 1 = 3.
-                rngSort.SortFields.Add(hlxZ2.Rng.Cells(1, indextemp - ColIndex + 1), Order:=XlSortOrder.xlAscending)
+                rngSort.SortFields.Add(SortOptions.Rng.Cells(1, indextemp - ColIndex + 1), Order:=XlSortOrder.xlAscending)
             Next
-            rngSort.SetRange(hlxZ2.Rng)
+            rngSort.SetRange(SortOptions.Rng)
             ' When IsIncludeTitle is set, the title row was already cut from the range at 41.
             ' Otherwise the first row of NeedRng is sorted as data.
             rngSort.Header = Microsoft.Office.Interop.Excel.XlYesNoGuess.xlNo
@@ -1137,7 +1137,7 @@ Partial Public Class Multisort_Form
             For k As Integer = 1 To ColCount
                 '\\\\\\\\\\\\\\\\\\\\\重新设置索引\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\
                 '（空行还那个空行，没有更换，所以索引还是刚开始的索引，现在更换了ID，所以无法找哪些），替换字典信息，对应的集合修改，不用增加key，直接修改key值就可以了，不要增加key,直接修改，防止重复
-                Dim letter As String = RangeHelper.IntToLetter(hlxZ2.Rng.Cells(1, k).Column)
+                Dim letter As String = RangeHelper.IntToLetter(SortOptions.Rng.Cells(1, k).Column)
                 Waiter.ShowMsg(ResText.FormatArray(Days.写入排序号, "{0}/{1}", New Object() {letter, ColCount}))
 
                 '\\\\\\\\\\\\\\\\\\\\\重新设置索引End\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\\
@@ -1145,7 +1145,7 @@ Partial Public Class Multisort_Form
                 Dim rowNeed = colDic(letter)
                 If rowNeed Is Nothing Then Continue For '没有数据直接返回
 
-                If hlxZ2.SortConditions.Any(Function(c) c.ColName = letter) Then
+                If SortOptions.SortConditions.Any(Function(c) c.ColName = letter) Then
                     ' Sort columns are keyed by rank and the other columns by Id, matching what
                     ' 918 and 920 wrote. The rank key is SortNum as text, so rank 3 becomes "3",
                     ' the same text the Double 3 read back from the cell gives. Only models not
@@ -1158,7 +1158,7 @@ Partial Public Class Multisort_Form
 
                 For r As Integer = 1 To RowCount
 
-                    Dim c1 As Excel.Range = CType(hlxZ2.Rng.Cells(r, k), Excel.Range)
+                    Dim c1 As Excel.Range = CType(SortOptions.Rng.Cells(r, k), Excel.Range)
 
                     '现在的ID值改变了，所以根据单元格范围起始位置来找--列的范围
                     Dim cellText = c1.Value(Reflection.Missing.Value).ToString()
@@ -1187,7 +1187,7 @@ Partial Public Class Multisort_Form
                             '写入排序号到单元格中
                             c1.Value = model.SzValue
                             c1.NumberFormat = model.CellFormat
-                            If hlxZ2.IsSaveFormula Then
+                            If SortOptions.IsSaveFormula Then
                                 c1.Formula = model.SzFoumal
                             End If
 
@@ -1223,7 +1223,7 @@ Partial Public Class Multisort_Form
                         ' Every cell of the run received the same value and formula at 147 and
                         ' 989, and Merge keeps only the top-left value. With alerts off, Excel
                         ' does not ask before discarding the others.
-                        hlxZ2.Rng.Worksheet.Range(sitem.FirstOrDefault.AfterCellAddress & ":" & sitem.LastOrDefault.AfterCellAddress).Merge(Reflection.Missing.Value)
+                        SortOptions.Rng.Worksheet.Range(sitem.FirstOrDefault.AfterCellAddress & ":" & sitem.LastOrDefault.AfterCellAddress).Merge(Reflection.Missing.Value)
                     Next
 
                 Next
@@ -1249,7 +1249,7 @@ Partial Public Class Multisort_Form
                 If Not (c.Count > 1) Then Continue For
                 Dim lsts = c.OrderBy(Function(m) m.AfterCellCol).ToList()
 
-                Dim scell = hlxZ2.Rng.Worksheet.Range(lsts.FirstOrDefault.AfterCellAddress)
+                Dim scell = SortOptions.Rng.Worksheet.Range(lsts.FirstOrDefault.AfterCellAddress)
                 ' A cell already inside a merge wider than one column is skipped, so an area
                 ' widened by an earlier group is not merged again.
                 If scell.MergeArea.Columns.Count > 1 Then Continue For
@@ -1258,25 +1258,25 @@ Partial Public Class Multisort_Form
                 ' range. For area B5:D5 with a range starting at column C, the leftmost model is
                 ' in C and the offset is 2 - 3 = -1. The merge then runs from B to D in the cell's
                 ' new row.
-                scell = scell.Offset(0, hlxZ2.Rng.Worksheet.Range(lsts.FirstOrDefault.MerageAreaAddress).Column - scell.Column)
+                scell = scell.Offset(0, SortOptions.Rng.Worksheet.Range(lsts.FirstOrDefault.MerageAreaAddress).Column - scell.Column)
                 ' The end cell is the start moved right by the area's column count minus one, so a
                 ' three-column area ends two columns to the right.
-                Dim ecell = scell.Offset(0, hlxZ2.Rng.Worksheet.Range(lsts.FirstOrDefault.MerageAreaAddress).Columns.Count - 1)
+                Dim ecell = scell.Offset(0, SortOptions.Rng.Worksheet.Range(lsts.FirstOrDefault.MerageAreaAddress).Columns.Count - 1)
 
                 GLB.xlApp.DisplayAlerts = False
-                hlxZ2.Rng.Worksheet.Range(scell, ecell).Merge(Reflection.Missing.Value)
+                SortOptions.Rng.Worksheet.Range(scell, ecell).Merge(Reflection.Missing.Value)
             Next
 
             ' The rows and columns recorded in rngDic are hidden again through the same Range
             ' objects.
-            If hlxZ2.IsHidden Then
+            If SortOptions.IsHidden Then
                 For Each item In rngDic
                     item.Value.Hidden = True
                 Next
             End If
 
             ' With IsAddBorder, every edge and inside line of the range gets a continuous border.
-            If hlxZ2.IsAddBorder Then hlxZ2.Rng.Borders.LineStyle = XlLineStyle.xlContinuous
+            If SortOptions.IsAddBorder Then SortOptions.Rng.Borders.LineStyle = XlLineStyle.xlContinuous
 
         Catch ex As Exception
             ' The error is only logged. Finally still restores the application, and Me.Close at
@@ -1293,7 +1293,7 @@ Partial Public Class Multisort_Form
             ' A fresh SortModel replaces the one whose SortConditions were filled in the first
             ' loop, so conditions do not pile up across runs. Only the check box options are
             ' copied over.
-            hlxZ2 = New SortModel With {
+            SortOptions = New SortModel With {
         .IsCaseSensitive = Check_Case.Checked,
         .IsSaveFormula = Check_Formula.Checked,
         .IsEmptyCellTop = Check_blank.Checked,
