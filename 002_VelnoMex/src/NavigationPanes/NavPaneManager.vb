@@ -275,50 +275,50 @@ Namespace NavigationPanes
 
             DebugLog.DebugLog.Log("线程 其他任务窗格 设置宽度")
         End Sub
-        Private Sub OnWindowActivate(a As Microsoft.Office.Interop.Excel.Workbook, b As Microsoft.Office.Interop.Excel.Window)
+        Private Sub OnWindowActivate(wb As Microsoft.Office.Interop.Excel.Workbook, wn As Microsoft.Office.Interop.Excel.Window)
             On Error Resume Next
             RefreshActivePane()
         End Sub
 
-        Private Sub OnSheetSelectionChange(a As Object, b As Microsoft.Office.Interop.Excel.Range)
+        Private Sub OnSheetSelectionChange(sh As Object, target As Microsoft.Office.Interop.Excel.Range)
             On Error Resume Next
 
             Return
         End Sub
 
 
-        Private Sub OnSheetActivate(a As Object)
+        Private Sub OnSheetActivate(sh As Object)
             On Error Resume Next
 
             RefreshActivePane()
         End Sub
 
-        Private Sub OnWorkbookOpen(a As Microsoft.Office.Interop.Excel.Workbook)
+        Private Sub OnWorkbookOpen(wb As Microsoft.Office.Interop.Excel.Workbook)
             Return
         End Sub
 
-        Private Sub OnNewWorkbook(a As Microsoft.Office.Interop.Excel.Workbook)
+        Private Sub OnNewWorkbook(wb As Microsoft.Office.Interop.Excel.Workbook)
             Return
         End Sub
 
-        Private Sub OnWorkbookActivate(a As Microsoft.Office.Interop.Excel.Workbook)
+        Private Sub OnWorkbookActivate(wb As Microsoft.Office.Interop.Excel.Workbook)
             On Error Resume Next
 
             Return
         End Sub
 
 
-        Private Sub OnWorkbookDeactivate(a As Microsoft.Office.Interop.Excel.Workbook)
+        Private Sub OnWorkbookDeactivate(wb As Microsoft.Office.Interop.Excel.Workbook)
 
             Return
         End Sub
 
-        Private Sub OnWorkbookBeforeSave(a As Microsoft.Office.Interop.Excel.Workbook, b As Boolean, ByRef c As Boolean)
+        Private Sub OnWorkbookBeforeSave(wb As Microsoft.Office.Interop.Excel.Workbook, saveAsUI As Boolean, ByRef cancel As Boolean)
             Return
         End Sub
 
 
-        Private Sub OnWorkbookBeforeClose(a As Microsoft.Office.Interop.Excel.Workbook, ByRef b As Boolean)
+        Private Sub OnWorkbookBeforeClose(wb As Microsoft.Office.Interop.Excel.Workbook, ByRef cancel As Boolean)
             Return
         End Sub
 
