@@ -40,9 +40,9 @@ Partial Module Module_CellMap
             ' From Excel 2013 on, each window gets its own pane; older versions share the single
             ' pane held in thePane.
             If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
-                Dim a = GetTaskPane()
-                If a Is Nothing Then Return False
-                Return a.Visible
+                Dim pane = GetTaskPane()
+                If pane Is Nothing Then Return False
+                Return pane.Visible
             ElseIf thePane IsNot Nothing Then
                 Return thePane.Visible
             End If
@@ -71,7 +71,7 @@ Partial Module Module_CellMap
 
     Private Sub RefreshDataCellMap()
         Try
-            Dim a As CellMapPanel = Nothing
+            Dim panel As CellMapPanel = Nothing
             If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then
                 Dim p = GetTaskPane()
                 If p Is Nothing Then Exit Sub
@@ -79,15 +79,15 @@ Partial Module Module_CellMap
                 ' visibility and width are applied to it, so every window shows the same state.
                 p.Visible = bCellMapVisible
                 p.Width = iWith
-                a = CustomPanesMag.GetUserControl(p)
+                panel = CustomPanesMag.GetUserControl(p)
 
             Else
                 If thePane IsNot Nothing Then
-                    a = CustomPanesMag.GetUserControl(thePane)
+                    panel = CustomPanesMag.GetUserControl(thePane)
                 End If
             End If
-            If a IsNot Nothing Then
-                a.RefreshData(GLB.xlApp.Selection)
+            If panel IsNot Nothing Then
+                panel.RefreshData(GLB.xlApp.Selection)
             End If
 
 
@@ -103,8 +103,8 @@ Partial Module Module_CellMap
 
             ' Panes are keyed by window handle and created only when a window is first used.
             If dictCustomTaskPanes.TryGetValue(ap.Hwnd, p) = False Then
-                Dim a As New CellMapPanel()
-                p = CustomPanesMag.AddPane(a, Language.CellMapTitle(), ap)
+                Dim panel As New CellMapPanel()
+                p = CustomPanesMag.AddPane(panel, Language.CellMapTitle(), ap)
                 If p Is Nothing Then Return Nothing
                 p.DockPosition = Microsoft.Office.Core.MsoCTPDockPosition.msoCTPDockPositionLeft
 
@@ -154,8 +154,8 @@ Partial Module Module_CellMap
         Try
             If bCellMapVisible Then
                 If thePane Is Nothing Then
-                    Dim a As New CellMapPanel()
-                    thePane = CustomPanesMag.AddPane(a, Language.CellMapTitle(), GLB.xlApp.ActiveWindow)
+                    Dim panel As New CellMapPanel()
+                    thePane = CustomPanesMag.AddPane(panel, Language.CellMapTitle(), GLB.xlApp.ActiveWindow)
                     If thePane Is Nothing Then Exit Sub
                     thePane.DockPosition = Microsoft.Office.Core.MsoCTPDockPosition.msoCTPDockPositionLeft
 
