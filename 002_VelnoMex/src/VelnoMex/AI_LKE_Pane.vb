@@ -11,7 +11,7 @@ Public Class AI_LKE_Pane
     Dim m_user_id As String = Utils.RandomHelper.GetRandomStr(10, "")
     Dim m_conversation_id As String = System.Guid.NewGuid().ToString()
 
-    Private mt_camera_incoming As New MtReplyDemo(AddressOf HandleMsg)
+    Private m_msg_handler As New MtReplyDemo(AddressOf HandleMsg)
 
     Private Delegate Sub MtReplyDemo(ByVal evt As String, ByVal txt As String)
 
@@ -225,7 +225,7 @@ Public Class AI_LKE_Pane
     Private Sub HandleMsgCallBack(ByVal evt As String, ByVal txt As String)
 
         Dim s As String = txt.ToString()
-        Dim d As MtReplyDemo = mt_camera_incoming
+        Dim d As MtReplyDemo = m_msg_handler
 
         If Me.InvokeRequired Then
             Me.Invoke(d, New Object() {evt, s})
