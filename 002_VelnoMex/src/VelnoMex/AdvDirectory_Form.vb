@@ -331,30 +331,30 @@ Partial Public Class AdvDirectory_Form
             Dim WS As Excel.Worksheet = Nothing
             WS = Worbook.Worksheets.Item(SheetName)
 
-            Dim RngMerge As Excel.Range = Nothing
+            Dim cell As Excel.Range = Nothing
             '0 按行 非0 按列
             If remdFlg = 0 Then
                 ' Item(i, j) counts from the used range's top-left cell, so a used range starting
                 ' below row 1 is still scanned fully.
                 For i As Integer = 1 To WS.UsedRange.Rows.Count
                     For j As Integer = 1 To WS.UsedRange.Columns.Count
-                        RngMerge = WS.UsedRange.Item(i, j)
-                        If String.IsNullOrWhiteSpace(RngMerge.Value) Then Continue For
+                        cell = WS.UsedRange.Item(i, j)
+                        If String.IsNullOrWhiteSpace(cell.Value) Then Continue For
                         ' The first occurrence wins; later duplicates are ignored.
-                        If Dic.ContainsKey(RngMerge.Value) = True Then Continue For
+                        If Dic.ContainsKey(cell.Value) = True Then Continue For
 
-                        Dic.Add(RngMerge.Value, RngMerge.Address)
+                        Dic.Add(cell.Value, cell.Address)
                     Next
                 Next
                 Return Dic
             Else
                 For j As Integer = 1 To WS.UsedRange.Columns.Count
                     For i As Integer = 1 To WS.UsedRange.Rows.Count
-                        RngMerge = WS.UsedRange.Item(i, j)
-                        If String.IsNullOrWhiteSpace(RngMerge.Value) Then Continue For
-                        If Dic.ContainsKey(RngMerge.Value) = True Then Continue For
+                        cell = WS.UsedRange.Item(i, j)
+                        If String.IsNullOrWhiteSpace(cell.Value) Then Continue For
+                        If Dic.ContainsKey(cell.Value) = True Then Continue For
 
-                        Dic.Add(RngMerge.Value, RngMerge.Address)
+                        Dic.Add(cell.Value, cell.Address)
                     Next
                 Next
                 Return Dic
