@@ -677,25 +677,25 @@ err:
         Dim Path As String
         Dim i As Integer
         Dim KeyOfe As Microsoft.Win32.RegistryKey
-        Dim KeyOfCU As Microsoft.Win32.RegistryKey
-        Dim exception As Double = 0
+        Dim KeyOfLM As Microsoft.Win32.RegistryKey
+        Dim installedVersion As Double = 0
 
-        KeyOfCU = Microsoft.Win32.Registry.LocalMachine
+        KeyOfLM = Microsoft.Win32.Registry.LocalMachine
 
         ' Every listed version is checked and later ones overwrite earlier ones, so the highest
         ' installed of these four is returned, or 0 if none is found.
         For i = 0 To UBound(versions)
-            KeyOfe = KeyOfCU.OpenSubKey("SOFTWARE\\Microsoft\\Office\\" & versions(i) & "\\Excel\\InstallRoot\\")
+            KeyOfe = KeyOfLM.OpenSubKey("SOFTWARE\\Microsoft\\Office\\" & versions(i) & "\\Excel\\InstallRoot\\")
             If Not KeyOfe Is Nothing Then
                 Path = KeyOfe.GetValue("Path").ToString
                 ' Path is expected to end with a separator, because Excel.exe is appended
                 ' directly.
                 If File.Exists(Path & "Excel.exe") Then
-                    exception = Convert.ToDouble(versions(i))
+                    installedVersion = Convert.ToDouble(versions(i))
                 End If
             End If
         Next
-        Return exception
+        Return installedVersion
     End Function
 
     ''' <summary>
@@ -707,14 +707,14 @@ err:
     Public Shared Function GetExcelVersion_ByApp(xlApp As Excel.Application) As Double
         If xlApp Is Nothing Then Return 0
 
-        Dim exception As Double = 0
+        Dim appVersion As Double = 0
         Try
             ' Returns 0 when Version does not convert to a number.
-            exception = Convert.ToDouble(xlApp.Version, System.Globalization.CultureInfo.InvariantCulture)
+            appVersion = Convert.ToDouble(xlApp.Version, System.Globalization.CultureInfo.InvariantCulture)
         Catch ex As Exception
-            exception = 0
+            appVersion = 0
         End Try
-        Return exception
+        Return appVersion
     End Function
 
 
