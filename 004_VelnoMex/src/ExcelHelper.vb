@@ -830,20 +830,20 @@ err:
         If firstRange Is Nothing Or lastRange Is Nothing Then
             Return ws.Cells(1, 1)
         End If
-        Dim firstRowNew As Integer = lastRange.Row
-        Dim firstColumnNew As Integer = firstRange.Column
+        Dim lastDataRow As Integer = lastRange.Row
+        Dim lastDataColumn As Integer = firstRange.Column
 
-        ' maxRow and maxCol hold the top-left corner of UsedRange. The result always keeps that
+        ' startRow and startCol hold the top-left corner of UsedRange. The result always keeps that
         ' corner; only the bottom-right end is trimmed.
-        Dim maxRow As Integer = tRange.Cells(1, 1).Row
-        Dim maxCol As Integer = tRange.Cells(1, 1).Column
+        Dim startRow As Integer = tRange.Cells(1, 1).Row
+        Dim startCol As Integer = tRange.Cells(1, 1).Column
         Dim endRowNew As Integer = tRange.Row + tRange.Rows.Count - 1
         Dim endColumnNew As Integer = tRange.Column + tRange.Columns.Count - 1
         ' Here UsedRange already ends on the last row and column with content, so nothing is
         ' trimmed.
-        If endRowNew = firstRowNew And endColumnNew = firstColumnNew Then
-            If firstRowNew >= maxRow And firstColumnNew >= maxCol Then
-                Return ws.Range(ws.Cells(maxRow, maxCol), ws.Cells(firstRowNew, firstColumnNew))
+        If endRowNew = lastDataRow And endColumnNew = lastDataColumn Then
+            If lastDataRow >= startRow And lastDataColumn >= startCol Then
+                Return ws.Range(ws.Cells(startRow, startCol), ws.Cells(lastDataRow, lastDataColumn))
             Else
                 Return tRange
             End If
@@ -853,9 +853,9 @@ err:
             ' Rows and columns past the last content can still hold merged cells, which
             ' isBlankRange counts as non-blank. GetRealRow and GetRealCol put the end on the last
             ' such row or column, somewhere between the content end and the UsedRange end.
-            newEndRow = GetRealRow(ws, firstRowNew, endRowNew)
-            newEndCol = GetRealCol(ws, firstColumnNew, endColumnNew)
-            Return ws.Range(ws.Cells(maxRow, maxCol), ws.Cells(newEndRow, newEndCol))
+            newEndRow = GetRealRow(ws, lastDataRow, endRowNew)
+            newEndCol = GetRealCol(ws, lastDataColumn, endColumnNew)
+            Return ws.Range(ws.Cells(startRow, startCol), ws.Cells(newEndRow, newEndCol))
         End If
 
     End Function
