@@ -534,11 +534,11 @@ err:
     ''' <remarks></remarks>
     Public Shared Function GetTargetWsName(wb As Excel.Workbook, wsName As String) As Excel.Worksheet
         On Error Resume Next
-        Dim rnw As Excel.Worksheet
+        Dim ws As Excel.Worksheet
         ' Names are compared with =, while GetWs lowercases both sides.
-        For Each rnw In wb.Worksheets
-            If rnw.Name = wsName Then
-                Return rnw
+        For Each ws In wb.Worksheets
+            If ws.Name = wsName Then
+                Return ws
             End If
         Next
         Return Nothing
@@ -554,10 +554,10 @@ err:
     Public Shared Function GetTargetWbName(xlApp As Excel.Application, wbName As String) As Excel.Workbook
         On Error Resume Next
         If xlApp Is Nothing Then Return Nothing
-        Dim reb As Excel.Workbook
-        For Each reb In xlApp.Workbooks
-            If reb.Name = wbName Then
-                Return reb
+        Dim wb As Excel.Workbook
+        For Each wb In xlApp.Workbooks
+            If wb.Name = wbName Then
+                Return wb
             End If
         Next
         Return Nothing
@@ -573,10 +573,10 @@ err:
     Public Shared Function GetTargetWbFullName(xlApp As Excel.Application, wbFullName As String) As Excel.Workbook
         On Error Resume Next
         If xlApp Is Nothing Then Return Nothing
-        Dim reb As Excel.Workbook
-        For Each reb In xlApp.Workbooks
-            If reb.FullName = wbFullName Then
-                Return reb
+        Dim wb As Excel.Workbook
+        For Each wb In xlApp.Workbooks
+            If wb.FullName = wbFullName Then
+                Return wb
             End If
         Next
         Return Nothing
