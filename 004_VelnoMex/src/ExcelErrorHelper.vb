@@ -31,8 +31,7 @@ Public Class ExcelErrorHelper
             Return False
         End If
 
-        ' These literals must match the ExcelErrorType values.
-        If (num = -2146826281 Or num = -2146826246 Or num = -2146826259 Or num = -2146826288 Or num = -2146826252 Or num = -2146826265 Or num = -2146826273) Then
+        If (num = ExcelErrorType.ErrDiv0 Or num = ExcelErrorType.ErrNA Or num = ExcelErrorType.ErrName Or num = ExcelErrorType.ErrNull Or num = ExcelErrorType.ErrNum Or num = ExcelErrorType.ErrRef Or num = ExcelErrorType.ErrValue) Then
             Return True
         End If
 
