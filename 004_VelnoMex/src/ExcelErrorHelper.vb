@@ -24,14 +24,14 @@ Public Class ExcelErrorHelper
             Return False
         End If
 
-        ' An out-of-range value throws here; Resume Next skips the assignment, so num stays 0 and
-        ' the result is False.
-        Dim num As Integer = Convert.ToInt32(v)
-        If (num = 0) Then
+        ' An out-of-range value throws here; Resume Next skips the assignment, so errorCode stays 0
+        ' and the result is False.
+        Dim errorCode As Integer = Convert.ToInt32(v)
+        If (errorCode = 0) Then
             Return False
         End If
 
-        If (num = ExcelErrorType.ErrDiv0 Or num = ExcelErrorType.ErrNA Or num = ExcelErrorType.ErrName Or num = ExcelErrorType.ErrNull Or num = ExcelErrorType.ErrNum Or num = ExcelErrorType.ErrRef Or num = ExcelErrorType.ErrValue) Then
+        If (errorCode = ExcelErrorType.ErrDiv0 Or errorCode = ExcelErrorType.ErrNA Or errorCode = ExcelErrorType.ErrName Or errorCode = ExcelErrorType.ErrNull Or errorCode = ExcelErrorType.ErrNum Or errorCode = ExcelErrorType.ErrRef Or errorCode = ExcelErrorType.ErrValue) Then
             Return True
         End If
 
