@@ -202,13 +202,13 @@ Partial Public Class UDF
         End Try
 
     End Function
-    Private Function CheckValue(ByRef obj As Object, ByVal od As Integer, ByVal orgChars As String()) As Boolean
+    Private Function CheckValue(ByRef value As Object, ByVal od As Integer, ByVal orgChars As String()) As Boolean
         Try
             Dim inputString As String
-            inputString = obj?.ToString()
+            inputString = value?.ToString()
             ' Excel error values and dates are rejected before any character checks.
-            If ExcelErrorHelper.IsError(obj) Then Return False
-            If TypeOf obj Is DateTime Then Return False
+            If ExcelErrorHelper.IsError(value) Then Return False
+            If TypeOf value Is DateTime Then Return False
             ' Negative numbers are not supported.
             If inputString(0) = "-" Then Return False
             If od >= 19 AndAlso orgChars(18) <> "I" Then inputString = inputString.Replace("I", orgChars(18))
@@ -219,7 +219,7 @@ Partial Public Class UDF
                 If inputString(i) <> "." AndAlso Array.IndexOf(orgChars, inputString(i).ToString()) >= od Then Return False
             Next
 
-            obj = inputString
+            value = inputString
             Return True
         Catch ex As Exception
             Return False
