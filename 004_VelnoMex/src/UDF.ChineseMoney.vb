@@ -14,8 +14,8 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim num As Double = Convert.ToDouble(orgValue)
-        Return DecToZhMoney(CDec(num))
+        Dim amount As Double = Convert.ToDouble(orgValue)
+        Return DecToZhMoney(CDec(amount))
     End Function
 
     Private Shared Function DecToZhMoney(ByVal Number As Decimal) As String
@@ -230,7 +230,7 @@ Partial Public Class UDF
         ' index 10, so its factor is 10^8.
         Dim units As String = "分角元拾佰仟万   亿"
         Dim digits As String = "零壹贰叁肆伍陆柒捌玖 "
-        Dim flag As Integer = 1
+        Dim noGroupYet As Integer = 1
         A = Replace(A, "整", "")
         ' Each 亿 or 万 group is closed with ")", and the loop below opens it with "(". This makes
         ' the group multiply by its unit as a whole.
@@ -244,13 +244,13 @@ Partial Public Class UDF
         Dim aLen As Integer = Len(A)
         Dim i, k As Integer
         For i = 1 To aLen
-            If Mid(A, i, 1) = "万" And flag = 1 Then
+            If Mid(A, i, 1) = "万" And noGroupYet = 1 Then
                 A = "(" & A
-                flag = 0
+                noGroupYet = 0
             End If
             If Mid(A, i, 1) = "亿" Then
                 A = "(" & A
-                flag = 0
+                noGroupYet = 0
                 For k = i + 3 To aLen + 2
                     If Mid(A, k, 1) = "万" Then
                         A = Replace(A, "亿", "亿(")
@@ -288,8 +288,8 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim num As Decimal = CDec(orgValue)
-        Return Math.Round(num, n)
+        Dim number As Decimal = CDec(orgValue)
+        Return Math.Round(number, n)
     End Function
 
 End Class

@@ -145,37 +145,37 @@ Partial Public Class UDF
             Return ExcelErrorHelper.ToComError(ExcelErrorHelper.ExcelErrorType.ErrNA)
         End If
 
-        Dim num As Double = Convert.ToDouble(orgValue)
+        Dim number As Double = Convert.ToDouble(orgValue)
         Dim rlt As String = ""
-        rlt = IsInSection(sp1, num)
+        rlt = IsInSection(sp1, number)
         If rlt <> "" Then
             Return rlt
         End If
-        rlt = IsInSection(sp2, num)
+        rlt = IsInSection(sp2, number)
         If rlt <> "" Then
             Return rlt
         End If
-        rlt = IsInSection(sp3, num)
+        rlt = IsInSection(sp3, number)
         If rlt <> "" Then
             Return rlt
         End If
-        rlt = IsInSection(sp4, num)
+        rlt = IsInSection(sp4, number)
         If rlt <> "" Then
             Return rlt
         End If
-        rlt = IsInSection(sp5, num)
+        rlt = IsInSection(sp5, number)
         If rlt <> "" Then
             Return rlt
         End If
-        rlt = IsInSection(sp6, num)
+        rlt = IsInSection(sp6, number)
         If rlt <> "" Then
             Return rlt
         End If
-        rlt = IsInSection(sp7, num)
+        rlt = IsInSection(sp7, number)
         If rlt <> "" Then
             Return rlt
         End If
-        rlt = IsInSection(sp8, num)
+        rlt = IsInSection(sp8, number)
         If rlt <> "" Then
             Return rlt
         End If
