@@ -530,8 +530,8 @@ NextCell:
                 Exit Sub
             End If
 
-            Dim Neroder As Integer
-            Dim ltmp$
+            Dim decimals As Integer
+            Dim roundFormat$
             Dim inputValue As Object
             ' Type 1 accepts a number, with 2 as the default. Cancel returns False, which the
             ' Boolean test catches.
@@ -540,15 +540,15 @@ NextCell:
 
             ' A negative entry counts as positive, so -3 gives 3. Convert.ToInt32 rounds a
             ' fractional entry to the nearest even number, so 2.5 gives 2.
-            Neroder = Math.Abs(Convert.ToInt32(inputValue))
+            decimals = Math.Abs(Convert.ToInt32(inputValue))
 
             ' The format is ROUND0 alone for zero places. Otherwise it is ROUND0, ROUND1, then one
             ' ROUND0 per place: for 2, ROUND0 ROUND1 ROUND0 ROUND0.
-            ltmp = Parameters5.ROUND0
-            If Neroder > 0 Then
-                ltmp = ltmp + Parameters5.ROUND1
-                For i As Integer = 1 To Neroder
-                    ltmp = ltmp + Parameters5.ROUND0
+            roundFormat = Parameters5.ROUND0
+            If decimals > 0 Then
+                roundFormat = roundFormat + Parameters5.ROUND1
+                For i As Integer = 1 To decimals
+                    roundFormat = roundFormat + Parameters5.ROUND0
                 Next
             End If
 
@@ -556,15 +556,15 @@ NextCell:
             thisRngOp = New RangeOp(thisRng)
             thisRngOp.Read()
 
-            Dim checkName$
+            Dim cellValue$
             For i As Long = 1 To thisRngOp.rows
                 For j As Long = 1 To thisRngOp.cols
-                    checkName = thisRngOp.data(i, j)
-                    If IsNothing(checkName) Then Continue For
-                    If IsNumeric(checkName) And Not checkName.ToString.Trim = "" Then
+                    cellValue = thisRngOp.data(i, j)
+                    If IsNothing(cellValue) Then Continue For
+                    If IsNumeric(cellValue) And Not cellValue.ToString.Trim = "" Then
                         ' Excel's ROUND rounds halves away from zero, so 2.345 to 2 places gives
                         ' 2.35 and -2.345 gives -2.35.
-                        thisRngOp.data(i, j) = AddInState._excelApp.WorksheetFunction.Round(checkName, Neroder)
+                        thisRngOp.data(i, j) = AddInState._excelApp.WorksheetFunction.Round(cellValue, decimals)
                     End If
                 Next j
             Next i
@@ -572,7 +572,7 @@ NextCell:
             BackupManager.BackupRangeValue(thisRng)
             thisRngOp.Write(False)
             ' The format goes on the whole selection, text cells included.
-            thisRng.NumberFormat = ltmp
+            thisRng.NumberFormat = roundFormat
 
 
             BackupManager.RegisterUndo(cq颢24)
