@@ -1592,7 +1592,7 @@ objerror:
             Dim key As String, row As Integer
             Dim namerange, keyrange As Range
             Dim aname$, akey$, aext$
-            Dim newfile, ttt As String
+            Dim oldFile, newFileName As String
 
             preArr = New Dictionary(Of String, String)
             arrFiles = New Dictionary(Of String, String)
@@ -1628,22 +1628,22 @@ objerror:
                     End If
                     ' For folder C:\data, name old and extension .csv, the key is C:\data\old.csv.
                     ' A new name of new gives the target new.csv.
-                    newfile = System.IO.Path.Combine(key, aname + aext)
+                    oldFile = System.IO.Path.Combine(key, aname + aext)
                     If akey = "" Then
-                        ttt = ""
+                        newFileName = ""
                     Else
-                        ttt = akey + aext
+                        newFileName = akey + aext
                     End If
                     ' If the same file is listed twice, only its first row counts.
-                    If arrFiles.ContainsKey(newfile) = False Then
-                        arrFiles.Add(newfile, ttt)
+                    If arrFiles.ContainsKey(oldFile) = False Then
+                        arrFiles.Add(oldFile, newFileName)
                     End If
 
                 Next row
 
             End With
 
-            Dim bs As Integer
+            Dim doneCount As Integer
             Dim eq As KeyValuePair(Of String, String)
 
             ' Any row without a new name, or any repeated new name, makes the counts differ and
@@ -1655,10 +1655,10 @@ objerror:
             End If
             On Error GoTo objerror
 
-            bs = 0
+            doneCount = 0
             For Each eq In arrFiles
                 If eq.Value <> "" Then
-                    ' Files that no longer exist are skipped and are not counted in bs.
+                    ' Files that no longer exist are skipped and are not counted in doneCount.
                     If System.IO.File.Exists(eq.Key) = True Then
                         If System.IO.Path.GetFileName(eq.Key) <> eq.Value Then
                             ' RenameFile takes a bare file name as its second argument, so the
@@ -1666,7 +1666,7 @@ objerror:
                             ' raises an error and jumps to objerror.
                             Microsoft.VisualBasic.FileIO.FileSystem.RenameFile(eq.Key, eq.Value)
                         End If
-                        bs = bs + 1
+                        doneCount = doneCount + 1
                     End If
                 Else
                 End If
@@ -1674,7 +1674,7 @@ objerror:
 
             If BackupManager.Enabled Then BackupManager.RegisterUndo(cq颢81)
 
-            MessageDialogs.ShowMessage(cq颢82 + bs.ToString, vbOKOnly, cq颢17)
+            MessageDialogs.ShowMessage(cq颢82 + doneCount.ToString, vbOKOnly, cq颢17)
 
             Exit Sub
 objerror:
