@@ -54,7 +54,7 @@ Namespace ExcelTools
     End Module
 
     ''' <summary>Number formats the tools set: digit, decimal point and text.</summary>
-    Friend Module Parameters5
+    Friend Module NumberFormatParts
         Public Const ROUND0 As String = "0"
         Public Const ROUND1 As String = "."
         Public Const LINKFILL As String = "@"

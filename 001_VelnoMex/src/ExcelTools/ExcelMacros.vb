@@ -544,11 +544,11 @@ NextCell:
 
             ' The format is ROUND0 alone for zero places. Otherwise it is ROUND0, ROUND1, then one
             ' ROUND0 per place: for 2, ROUND0 ROUND1 ROUND0 ROUND0.
-            roundFormat = Parameters5.ROUND0
+            roundFormat = NumberFormatParts.ROUND0
             If decimals > 0 Then
-                roundFormat = roundFormat + Parameters5.ROUND1
+                roundFormat = roundFormat + NumberFormatParts.ROUND1
                 For i As Integer = 1 To decimals
-                    roundFormat = roundFormat + Parameters5.ROUND0
+                    roundFormat = roundFormat + NumberFormatParts.ROUND0
                 Next
             End If
 
@@ -916,7 +916,7 @@ NextCell:
                 ' left out.
                 If isSheet.Visible = True Then
                     thisRng = myRng.Offset(thisRow, 0)
-                    thisRng.NumberFormat = Parameters5.LINKFILL
+                    thisRng.NumberFormat = NumberFormatParts.LINKFILL
                     thisRng.Value = isSheet.Name
                     thisws.Hyperlinks.Add(thisRng, "", cq颢31 & isSheet.Name & cq颢35, isSheet.Name)
                     thisRow = thisRow + 1
@@ -1044,7 +1044,7 @@ NextCell:
                 If isSheet.Visible = True Then
 
                     thisRng = myRng.Offset(thisline, 0)
-                    thisRng.NumberFormat = Parameters5.LINKFILL
+                    thisRng.NumberFormat = NumberFormatParts.LINKFILL
                     thisRng.Value = isSheet.Name
                     thisws.Hyperlinks.Add(thisRng, "", cq颢31 & isSheet.Name & cq颢35, isSheet.Name)
                     thisline = thisline + 1
