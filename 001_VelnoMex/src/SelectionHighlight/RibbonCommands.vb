@@ -17,8 +17,8 @@ Module RibbonCommands
     End Function
     
     Public Sub ShowPasteDialog()
-        Dim obj As VelnoMex.HL_Form = New VelnoMex.HL_Form
-        obj.ShowDialog()
+        Dim hlForm As VelnoMex.HL_Form = New VelnoMex.HL_Form
+        hlForm.ShowDialog()
     End Sub
     
     Public Function ClearHighlightedCells() As Boolean
