@@ -121,9 +121,9 @@ Public Class ExtractFile_Form
     ''' </summary>
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         On Error Resume Next '如果出现错误，代码不会中断，而是转到下一行运行。继续执行以下对象
-        Dim obj As Object
-        For Each obj In New System.Collections.ArrayList(Me.ListBox1.SelectedItems)
-            Me.ListBox1.Items.Remove(obj.ToString)
+        Dim item As Object
+        For Each item In New System.Collections.ArrayList(Me.ListBox1.SelectedItems)
+            Me.ListBox1.Items.Remove(item.ToString)
         Next
         EnableNext()
     End Sub
@@ -216,12 +216,12 @@ Public Class ExtractFile_Form
             sheetnames = NPOIHelper.GetSheetList(filePath, file_path)
 
             intFileCount += 1
-            For Each wb In sheetnames
+            For Each sheetName In sheetnames
 
-                If dictSheetCount.ContainsKey(wb) Then
-                    dictSheetCount(wb) += 1
+                If dictSheetCount.ContainsKey(sheetName) Then
+                    dictSheetCount(sheetName) += 1
                 Else
-                    dictSheetCount.Add(wb, 1)
+                    dictSheetCount.Add(sheetName, 1)
                 End If
 
             Next
