@@ -38,9 +38,9 @@ Public Class Disparity_Form
 
 
         Dim r As Long
-        Dim _cell0 As Microsoft.Office.Interop.Excel.Range
-        Dim _tmp As String
-        Dim n2 As Double
+        Dim cell As Microsoft.Office.Interop.Excel.Range
+        Dim cellText As String
+        Dim cellNumber As Double
 
 
         Dim Ws As Microsoft.Office.Interop.Excel.Worksheet, wb As Microsoft.Office.Interop.Excel.Workbook
@@ -51,8 +51,8 @@ Public Class Disparity_Form
 
             Dim wsname As String = "[" & wb.FullName & "]'" & .Name.Replace("'", "''") & "'!"
 
-            Dim flag As Boolean = CheckBox1.Checked
-            Dim val As Integer = TextBox_Num1.GetNum
+            Dim markSource As Boolean = CheckBox1.Checked
+            Dim decimals As Integer = TextBox_Num1.GetNum
 
 
             '----
@@ -95,22 +95,22 @@ Public Class Disparity_Form
 
             targetcell = Ws.Range("A2")
 
-            For Each _cell0 In targetrng
-                _tmp = _cell0.Value
-                If _tmp Is Nothing Then Continue For
-                If Not IsNumeric(_tmp) Then Continue For
-                n2 = Convert.ToDouble(_tmp)
-                ' A cell is listed when rounding to val decimals changes it; with val = 2, 3.14159
+            For Each cell In targetrng
+                cellText = cell.Value
+                If cellText Is Nothing Then Continue For
+                If Not IsNumeric(cellText) Then Continue For
+                cellNumber = Convert.ToDouble(cellText)
+                ' A cell is listed when rounding to decimals places changes it; with decimals = 2, 3.14159
                 ' becomes 3.14 and is listed, while 3.1 is not.
-                If n2 <> Math.Round(n2, Math.Min(val, 15)) Then
+                If cellNumber <> Math.Round(cellNumber, Math.Min(decimals, 15)) Then
                     ' Removing "$" gives a plain address such as B3 for both the link and its
                     ' caption.
-                    Dim sAddress As String = _cell0.Address.ToString.Replace("$", "")
+                    Dim sAddress As String = cell.Address.ToString.Replace("$", "")
                     targetcell.Offset(r, 0).Formula = "=HYPERLINK(""" & wsname & "" & sAddress & """,""" & sAddress & """)"
-                    targetcell.Offset(r, 1).Value = _tmp
+                    targetcell.Offset(r, 1).Value = cellText
                     r += 1
 
-                    If flag Then
+                    If markSource Then
                         ' .Range resolves against the source worksheet of the With block, not the
                         ' report sheet activated above.
                         .Range(sAddress).Interior.Color = ComponentInitializer.HighlightColor
