@@ -58,12 +58,11 @@ Public Class MyForm
         ' are ignored.
         Select Case ctl.GetType().FullName
             Case GetType(TextBox).FullName
-                Dim textBox1 As TextBox = CType(ctl, TextBox)
-                Dim text1 As String = textBox1.Text
+                Dim box As TextBox = CType(ctl, TextBox)
 
                 ' Values are stored under a section named after the form, keyed by the control's
                 ' Name. Two forms with the same Name share entries.
-                RegistryHelper.SetValue("VelnoMex2006", Me.Name, textBox1.Name, text1)
+                RegistryHelper.SetValue("VelnoMex2006", Me.Name, box.Name, box.Text)
 
         End Select
     End Sub
@@ -77,15 +76,15 @@ Public Class MyForm
         On Error Resume Next
         Select Case ctl.GetType().FullName
             Case GetType(TextBox).FullName
-                Dim textBox1 As TextBox = CType(ctl, TextBox)
+                Dim box As TextBox = CType(ctl, TextBox)
 
-                Dim text1 As String = RegistryHelper.GetValue("VelnoMex2006", Me.Name, textBox1.Name, "")
+                Dim storedText As String = RegistryHelper.GetValue("VelnoMex2006", Me.Name, box.Name, "")
                 ' A stored empty string looks the same as no entry, so a box saved empty comes
                 ' back with the default. If the default is Nothing, the box ends up empty.
-                If text1 = "" Then
-                    text1 = defalutVale.ToString()
+                If storedText = "" Then
+                    storedText = defalutVale.ToString()
                 End If
-                textBox1.Text = text1
+                box.Text = storedText
         End Select
     End Sub
 
@@ -93,22 +92,22 @@ Public Class MyForm
     ''' <summary>
     ''' 保存窗体上的TextBox的值
     ''' </summary>
-    ''' <param name="textbox1"></param>
+    ''' <param name="box"></param>
     ''' <remarks></remarks>
-    Protected Sub SaveTextboxValue(ByVal textbox1 As TextBox)
+    Protected Sub SaveTextboxValue(ByVal box As TextBox)
         On Error Resume Next
-        RegistryHelper.SetValue("VelnoMex2006", Me.Name, textbox1.Name, textbox1.Text)
+        RegistryHelper.SetValue("VelnoMex2006", Me.Name, box.Name, box.Text)
     End Sub
     ''' <summary>
     ''' 加载窗体上的TextBox的值
     ''' </summary>
-    ''' <param name="textbox1"></param>
+    ''' <param name="box"></param>
     ''' <remarks></remarks>
-    Protected Sub LoadTextboxValue(ByVal textbox1 As TextBox, ByVal defalutVale As Object)
+    Protected Sub LoadTextboxValue(ByVal box As TextBox, ByVal defalutVale As Object)
         On Error Resume Next
-        Dim text1 As String = RegistryHelper.GetValue("VelnoMex2006", Me.Name, textbox1.Name, "")
-        If text1 = "" Then text1 = defalutVale.ToString
-        textbox1.Text = text1
+        Dim storedText As String = RegistryHelper.GetValue("VelnoMex2006", Me.Name, box.Name, "")
+        If storedText = "" Then storedText = defalutVale.ToString
+        box.Text = storedText
     End Sub
 
     ''' <summary>
@@ -127,10 +126,10 @@ Public Class MyForm
     ''' <remarks></remarks>
     Protected Sub LoadRichTextboxValue(ByVal ctl As RichTextBox, ByVal defalutVale As Object)
         On Error Resume Next
-        Dim text1 As String = RegistryHelper.GetValue("VelnoMex2006", Me.Name, ctl.Name, "")
-        If text1 = "" Then text1 = defalutVale.ToString()
+        Dim storedText As String = RegistryHelper.GetValue("VelnoMex2006", Me.Name, ctl.Name, "")
+        If storedText = "" Then storedText = defalutVale.ToString()
 
-        ctl.Text = text1
+        ctl.Text = storedText
     End Sub
 
     ''' <summary>
