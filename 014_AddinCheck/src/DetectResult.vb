@@ -16,7 +16,7 @@ Public Class DetectResult
     Public hasNet20 As Boolean = False
     Public hasNet35 As Boolean = False
     Public hasNet40 As Boolean = False
-    Public hasNet45Plush As Boolean = False
+    Public hasNet45Plus As Boolean = False
 
     Public hasPIA2007 As Boolean = False
     Public hasPIA2010 As Boolean = False

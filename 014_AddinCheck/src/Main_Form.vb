@@ -16,7 +16,7 @@ Public Class Main_Form
         Dim s As String = "Office版本：" & If(d.officeVer = "", "未找到", d.officeVer & "（" & d.officeBits & "位）" & d.officeSP) & vbCrLf &
             "完整版：" & yn(d.isOfficeFull) & "    家庭学生版：" & yn(d.isOfficeStudentVer) & "    绿色版：" & yn(d.isOfficeGreen) & vbCrLf &
             ".Net2.0：" & yn(d.hasNet20) & "    .Net3.5：" & yn(d.hasNet35) & "    .Net4.0：" & yn(d.hasNet40) &
-            "    .Net4.5+：" & If(d.hasNet45Plush, ver45, "否") & vbCrLf &
+            "    .Net4.5+：" & If(d.hasNet45Plus, ver45, "否") & vbCrLf &
             "PIA2007：" & yn(d.hasPIA2007) & "    PIA2010：" & yn(d.hasPIA2010) & vbCrLf &
             "加载项：" & If(d.isVelnoMexInstalled, AddinReger.GetAddinFullPath(glb.AddinName), "未安装") & vbCrLf &
             "加载项注册（LoadBehavior）：" & AddinReger.GetAddinLoadBehavior(glb.AddinName) & "    正常：" & yn(d.isVelnoMexRegOK) & vbCrLf

@@ -28,7 +28,7 @@ Public Class ShowSolution_Form
                 "高级》插件注册 》注册FFCell加载项（学生版）" & vbCrLf
             i = i + 1
         End If
-        If glb.gDet.hasNet40 = False And glb.gDet.hasNet45Plush = False Then
+        If glb.gDet.hasNet40 = False And glb.gDet.hasNet45Plus = False Then
             solutionCont = solutionCont & i & _
             ".下载安装.Net4.0：" & _
             "https://download.microsoft.com/download/9/5/A/95A9616B-7A37-4AF6-BC36-D6EA96C8DAAE/dotNetFx40_Full_x86_x64.exe" & vbCrLf

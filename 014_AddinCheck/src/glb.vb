@@ -24,7 +24,7 @@ Public Module glb
         d.hasNet20 = DetectNet.isInstalledV2_0()
         d.hasNet35 = DetectNet.isInstalledV3_5()
         d.hasNet40 = DetectNet.isInstalledV4_Full() Or DetectNet.isInstalledV4_Client()
-        d.hasNet45Plush = DetectNet.IsNet45PlusInstalled(ver45)
+        d.hasNet45Plus = DetectNet.IsNet45PlusInstalled(ver45)
         d.hasPIA2007 = IsInGac("Microsoft.Office.Interop.Excel, Version=12.0.0.0, Culture=neutral, PublicKeyToken=71e9bce111e9429c")
         d.hasPIA2010 = IsInGac("Microsoft.Office.Interop.Excel, Version=14.0.0.0, Culture=neutral, PublicKeyToken=71e9bce111e9429c")
 

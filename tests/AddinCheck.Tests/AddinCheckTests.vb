@@ -59,7 +59,7 @@ Public Class AddinCheckTests
 
         Dim d = glb.Detect()
         Assert.Same(d, glb.gDet)
-        Assert.True(d.isDetected And d.hasNet20 And d.hasNet40 And d.hasNet45Plush And Not d.hasNet35)
+        Assert.True(d.isDetected And d.hasNet20 And d.hasNet40 And d.hasNet45Plus And Not d.hasNet35)
         Assert.Equal("2010", d.officeVer)
         Assert.True(d.officeBits > 0 And d.isOfficeFull And d.isOfficeStudentVer And Not d.isOfficeGreen)
         Assert.True(d.isVelnoMexInstalled And d.isVelnoMexRegOK)
