@@ -30,7 +30,7 @@ Public Class AddinReger
                 Exit Sub
             End If
 
-            Using classesRoot As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey( _
+            Using rgKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -39,11 +39,11 @@ Public Class AddinReger
                 addinName, RegistryKeyPermissionCheck.ReadWriteSubTree _
             )
 
-            classesRoot.SetValue("Description", addinName)
-            classesRoot.SetValue("FriendlyName", addinName)
+            rgKey.SetValue("Description", addinName)
+            rgKey.SetValue("FriendlyName", addinName)
             ' 3 makes Excel load the add-in at startup.
-            classesRoot.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
-            classesRoot.SetValue("Manifest", "file:///" & sAddinFullName & "|vstolocal")
+            rgKey.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
+            rgKey.SetValue("Manifest", "file:///" & sAddinFullName & "|vstolocal")
             End Using
             ' This clears Excel's whole disabled list, including entries for other add-ins, so a
             ' previously disabled copy does not keep this one off.
@@ -55,7 +55,7 @@ Public Class AddinReger
     End Sub
     Public Shared Sub DoUnRegAddin(ByVal addinName As String)
         On Error Resume Next
-        Dim classesRoot As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey( _
+        Dim rgKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -65,8 +65,8 @@ Public Class AddinReger
             )
         ' Only LoadBehavior is set to 0 and the key is kept, so the Manifest stays and DoRegAddin
         ' can still read the path afterwards. CreateSubKey creates the key if it is missing.
-        classesRoot.SetValue("LoadBehavior", 0, RegistryValueKind.DWord)
-        classesRoot.Close()
+        rgKey.SetValue("LoadBehavior", 0, RegistryValueKind.DWord)
+        rgKey.Close()
 
     End Sub
 
@@ -87,10 +87,10 @@ Public Class AddinReger
             ' Both keys are in LocalMachine, one per registry view, so 32-bit and 64-bit Excel
             ' each find the entry. Writing here needs administrator rights; a denied write lands
             ' in the Catch.
-            Using hkcu32 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
-            Using hkcu64 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
+            Using rgKeyx86 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
+            Using rgKeyx64 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
 
-            Using classesRoot As Microsoft.Win32.RegistryKey = hkcu32.CreateSubKey( _
+            Using rgKey As Microsoft.Win32.RegistryKey = rgKeyx86.CreateSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -98,13 +98,13 @@ Public Class AddinReger
                 "Addins" & Chr(92) & _
                 addinName, RegistryKeyPermissionCheck.ReadWriteSubTree _
             )
-            classesRoot.SetValue("Description", addinName)
-            classesRoot.SetValue("FriendlyName", addinName)
-            classesRoot.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
-            classesRoot.SetValue("Manifest", "file:///" & sAddinFullName & "|vstolocal")
+            rgKey.SetValue("Description", addinName)
+            rgKey.SetValue("FriendlyName", addinName)
+            rgKey.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
+            rgKey.SetValue("Manifest", "file:///" & sAddinFullName & "|vstolocal")
             End Using
 
-            Using classesRoot64 As Microsoft.Win32.RegistryKey = hkcu64.CreateSubKey( _
+            Using rgKey64 As Microsoft.Win32.RegistryKey = rgKeyx64.CreateSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -112,10 +112,10 @@ Public Class AddinReger
                 "Addins" & Chr(92) & _
                 addinName, RegistryKeyPermissionCheck.ReadWriteSubTree _
             )
-            classesRoot64.SetValue("Description", addinName)
-            classesRoot64.SetValue("FriendlyName", addinName)
-            classesRoot64.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
-            classesRoot64.SetValue("Manifest", "file:///" & sAddinFullName & "|vstolocal")
+            rgKey64.SetValue("Description", addinName)
+            rgKey64.SetValue("FriendlyName", addinName)
+            rgKey64.SetValue("LoadBehavior", 3, RegistryValueKind.DWord)
+            rgKey64.SetValue("Manifest", "file:///" & sAddinFullName & "|vstolocal")
             End Using
             End Using
             End Using
@@ -129,9 +129,9 @@ Public Class AddinReger
         On Error Resume Next
         ' With Resume Next, a failed first delete does not stop the second. On 32-bit Windows both
         ' views are the same key, so the second delete fails and is skipped.
-        Dim hkcu32 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
-        Dim hkcu64 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
-        hkcu32.DeleteSubKey( _
+        Dim rgKeyx86 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
+        Dim rgKeyx64 As RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
+        rgKeyx86.DeleteSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -139,7 +139,7 @@ Public Class AddinReger
                 "Addins" & Chr(92) & _
                 addinName, True _
             )
-        hkcu64.DeleteSubKey( _
+        rgKeyx64.DeleteSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -147,18 +147,18 @@ Public Class AddinReger
                 "Addins" & Chr(92) & _
                 addinName, True _
             )
-        hkcu32.Close()
-        hkcu64.Close()
+        rgKeyx86.Close()
+        rgKeyx64.Close()
 
     End Sub
     Public Shared Function GetAddinFullPath(ByVal addinName As String) As String
-        ' If the add-in key is missing, classesRoot is Nothing, GetValue fails and is skipped, and
+        ' If the add-in key is missing, rgKey is Nothing, GetValue fails and is skipped, and
         ' the function returns "".
         On Error Resume Next
         Dim s1 As String = "file:///"
         Dim s2 As String = "|vstolocal"
 
-        Dim classesRoot As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
+        Dim rgKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
             "Software" & Chr(92) & _
             "Microsoft" & Chr(92) & _
             "Office" & Chr(92) & _
@@ -166,8 +166,8 @@ Public Class AddinReger
             "Addins" & Chr(92) & _
             addinName _
             )
-        Dim manUrl As String = TryCast(classesRoot.GetValue("Manifest"), String)
-        classesRoot.Close()
+        Dim manUrl As String = TryCast(rgKey.GetValue("Manifest"), String)
+        rgKey.Close()
         If Not String.IsNullOrEmpty(manUrl) Then
             If (manUrl.Length > s1.Length + s2.Length) Then
                 Return manUrl.Substring(s1.Length, manUrl.Length - s1.Length - s2.Length)
@@ -177,7 +177,7 @@ Public Class AddinReger
     End Function
     Public Shared Function GetAddinIsExistReg(ByVal addinName As String) As Boolean
         On Error Resume Next
-        Dim classesRoot As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
+        Dim rgKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
                         "Software" & Chr(92) & _
                         "Microsoft" & Chr(92) & _
                         "Office" & Chr(92) & _
@@ -187,9 +187,9 @@ Public Class AddinReger
                     )
         ' True whenever LoadBehavior exists, whatever its value, so an add-in set to 0 by
         ' DoUnRegAddin still counts as registered.
-        If (Not classesRoot Is Nothing) Then
-            Dim vv As Object = classesRoot.GetValue("LoadBehavior")
-            classesRoot.Close()
+        If (Not rgKey Is Nothing) Then
+            Dim vv As Object = rgKey.GetValue("LoadBehavior")
+            rgKey.Close()
             If Not vv Is Nothing Then
                 Return True
             End If
@@ -198,7 +198,7 @@ Public Class AddinReger
     End Function
     Public Shared Function GetAddinLoadBehavior(ByVal addinName As String) As String
         On Error Resume Next
-        Dim classesRoot As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
+        Dim rgKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
             "Software" & Chr(92) & _
             "Microsoft" & Chr(92) & _
             "Office" & Chr(92) & _
@@ -208,9 +208,9 @@ Public Class AddinReger
             )
         ' Returns "" when the key or value is missing; otherwise the value as text, for example
         ' "3".
-        If (Not classesRoot Is Nothing) Then
-            Dim vv As Object = classesRoot.GetValue("LoadBehavior")
-            classesRoot.Close()
+        If (Not rgKey Is Nothing) Then
+            Dim vv As Object = rgKey.GetValue("LoadBehavior")
+            rgKey.Close()
             If Not vv Is Nothing Then
                 Return vv.ToString()
             End If
