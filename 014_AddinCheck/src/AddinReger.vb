@@ -155,8 +155,8 @@ Public Class AddinReger
         ' If the add-in key is missing, rgKey is Nothing, GetValue fails and is skipped, and
         ' the function returns "".
         On Error Resume Next
-        Dim s1 As String = "file:///"
-        Dim s2 As String = "|vstolocal"
+        Dim prefix As String = "file:///"
+        Dim suffix As String = "|vstolocal"
 
         Dim rgKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
             "Software" & Chr(92) & _
@@ -169,8 +169,8 @@ Public Class AddinReger
         Dim manUrl As String = TryCast(rgKey.GetValue("Manifest"), String)
         rgKey.Close()
         If Not String.IsNullOrEmpty(manUrl) Then
-            If (manUrl.Length > s1.Length + s2.Length) Then
-                Return manUrl.Substring(s1.Length, manUrl.Length - s1.Length - s2.Length)
+            If (manUrl.Length > prefix.Length + suffix.Length) Then
+                Return manUrl.Substring(prefix.Length, manUrl.Length - prefix.Length - suffix.Length)
             End If
         End If
         Return ""
@@ -188,9 +188,9 @@ Public Class AddinReger
         ' True whenever LoadBehavior exists, whatever its value, so an add-in set to 0 by
         ' DoUnRegAddin still counts as registered.
         If (Not rgKey Is Nothing) Then
-            Dim vv As Object = rgKey.GetValue("LoadBehavior")
+            Dim loadBh As Object = rgKey.GetValue("LoadBehavior")
             rgKey.Close()
-            If Not vv Is Nothing Then
+            If Not loadBh Is Nothing Then
                 Return True
             End If
         End If
@@ -209,10 +209,10 @@ Public Class AddinReger
         ' Returns "" when the key or value is missing; otherwise the value as text, for example
         ' "3".
         If (Not rgKey Is Nothing) Then
-            Dim vv As Object = rgKey.GetValue("LoadBehavior")
+            Dim loadBh As Object = rgKey.GetValue("LoadBehavior")
             rgKey.Close()
-            If Not vv Is Nothing Then
-                Return vv.ToString()
+            If Not loadBh Is Nothing Then
+                Return loadBh.ToString()
             End If
         End If
         Return ""
@@ -225,7 +225,7 @@ Public Class AddinReger
         ' Each listed Office version keeps its own disabled list.
         Dim sVersion() As String = {"12.0", "14.0", "15.0", "16.0"}
         For Each v In sVersion
-            Dim divce As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
+            Dim rgKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
                         "Software" & Chr(92) & _
                         "Microsoft" & Chr(92) & _
                         "Office" & Chr(92) & _
@@ -236,9 +236,9 @@ Public Class AddinReger
                     )
             ' The read-only open only tests whether DisabledItems exists. The parent is then
             ' reopened writable because a subkey can only be deleted through a writable parent.
-            If (divce Is Nothing) Then Continue For
-            divce.Close()
-            divce = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
+            If (rgKey Is Nothing) Then Continue For
+            rgKey.Close()
+            rgKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey( _
                 "Software" & Chr(92) & _
                 "Microsoft" & Chr(92) & _
                 "Office" & Chr(92) & _
@@ -246,9 +246,9 @@ Public Class AddinReger
                 "Excel" & Chr(92) & _
                 "Resiliency" _
             , True)
-            divce.DeleteSubKey("DisabledItems")
-            divce.Close()
-            divce = Nothing
+            rgKey.DeleteSubKey("DisabledItems")
+            rgKey.Close()
+            rgKey = Nothing
         Next
         Return ret
     End Function
