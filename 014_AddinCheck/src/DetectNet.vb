@@ -77,23 +77,23 @@ Public Class DetectNet
     ''' number placed in value. Otherwise it returns False.
     ''' </summary>
     Private Shared Function HKLM_RegQueryDWordValue(ByVal path As String, ByVal valueName As String, ByRef value As Integer) As Boolean
-        Dim flag As Boolean = False
+        Dim found As Boolean = False
         Try
             Dim rk As RegistryKey = Registry.LocalMachine
             Using subKey As RegistryKey = rk.OpenSubKey(path)
             If subKey IsNot Nothing Then
                 ' A DWORD comes back as an Integer, and CStr turns it into text for TryParse. For
                 ' example, 1 becomes "1".
-                Dim value1 As String = CStr(subKey.GetValue(valueName, ""))
-                If Not value1 = "" Then
-                    Return Integer.TryParse(value1, value)
+                Dim valueText As String = CStr(subKey.GetValue(valueName, ""))
+                If Not valueText = "" Then
+                    Return Integer.TryParse(valueText, value)
                 End If
             End If
             End Using
         Catch ex As Exception
-            flag = False
+            found = False
         End Try
-        Return flag
+        Return found
     End Function
     ''' <summary>
     ''' 用来列出运行了以后，主机上安装的版本
