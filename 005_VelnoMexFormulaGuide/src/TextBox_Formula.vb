@@ -155,7 +155,7 @@ Public Class TextBox_Formula
 
             ' Rewrites the entry as A1 relative references, then drops the leading "=" so the box
             ' holds the bare expression.
-            Dim aaa As String = GLB.xlApp.ConvertFormula(exp2, -4150, Excel.XlReferenceStyle.xlA1, Excel.XlReferenceType.xlRelative)
+            Dim aaa As String = GLB.xlApp.ConvertFormula(exp2, Excel.XlReferenceStyle.xlR1C1, Excel.XlReferenceStyle.xlA1, Excel.XlReferenceType.xlRelative)
             If IsError(aaa) Then
                 aaa = exp2
             End If
