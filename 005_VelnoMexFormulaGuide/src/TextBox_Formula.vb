@@ -59,12 +59,12 @@ Public Class TextBox_Formula
             isNumberExp = True
         Else
             '公式 ，区分： range或 标量
-            Dim obj = GLB.xlApp.Evaluate("=" & s)
+            Dim evalResult = GLB.xlApp.Evaluate("=" & s)
 
             ' A reference evaluates to a Range, so its value is tested instead.
-            If (TypeName(obj)).ToLower = "range" Then
+            If (TypeName(evalResult)).ToLower = "range" Then
 
-                If IsNumeric(obj.value) AndAlso Not TypeOf obj.value Is Integer Then
+                If IsNumeric(evalResult.value) AndAlso Not TypeOf evalResult.value Is Integer Then
                     '11 22
                     isNumberExp = True
                 Else
@@ -72,7 +72,7 @@ Public Class TextBox_Formula
                 End If
 
             Else
-                If IsNumeric(obj) AndAlso Not TypeOf obj Is Integer Then
+                If IsNumeric(evalResult) AndAlso Not TypeOf evalResult Is Integer Then
                     '11 22
                     isNumberExp = True
                 Else
@@ -155,17 +155,17 @@ Public Class TextBox_Formula
 
             ' Rewrites the entry as A1 relative references, then drops the leading "=" so the box
             ' holds the bare expression.
-            Dim aaa As String = GLB.xlApp.ConvertFormula(exp2, Excel.XlReferenceStyle.xlR1C1, Excel.XlReferenceStyle.xlA1, Excel.XlReferenceType.xlRelative)
-            If IsError(aaa) Then
-                aaa = exp2
+            Dim converted As String = GLB.xlApp.ConvertFormula(exp2, Excel.XlReferenceStyle.xlR1C1, Excel.XlReferenceStyle.xlA1, Excel.XlReferenceType.xlRelative)
+            If IsError(converted) Then
+                converted = exp2
             End If
-            If aaa.Length > 0 Then
-                aaa = aaa.Substring(1)
+            If converted.Length > 0 Then
+                converted = converted.Substring(1)
             End If
 
             ' Setting the text raises ExpTextChanged through TextChanged before mIsExpression is
             ' updated below, so handlers see the event twice and the first time with the old flag.
-            TextBox1.Text = aaa
+            TextBox1.Text = converted
 
             If exp2 = "" Then
                 mIsExpression = False
