@@ -45,7 +45,6 @@ Module FastUDF
             FastInputFormula_Init()
         End If
 
-        Dim res As String = ""
         Dim prefix As String = "<menu xmlns=" & Chr(34) & "http://schemas.microsoft.com/office/2006/01/customui" & Chr(34) & ">"
         Dim endfix As String = "</menu>"
 
@@ -74,8 +73,7 @@ Module FastUDF
         t_item &= "<button id=" & Chr(34) & "btn_UDFFastItem003" & Chr(34) & " onAction=" & Chr(34) & "btn_FastInputFormula_act" & Chr(34) & " label=" & Chr(34) & "管理..." & Chr(34) & " imageMso=" & Chr(34) & ribbon_fast_NameManager & Chr(34) & "   tag=" & Chr(34) & "Manage" & Chr(34) & "  screentip=" & Chr(34) & "管理公式" & Chr(34) & " />"
         t_item &= "<button id=" & Chr(34) & "btn_UDFFastItem004" & Chr(34) & " onAction=" & Chr(34) & "btn_FastInputFormula_act" & Chr(34) & " label=" & Chr(34) & "刷新列表" & Chr(34) & " imageMso=" & Chr(34) & ribbon_fast_AccessRefreshAllLists & Chr(34) & "    tag=" & Chr(34) & "Refresh" & Chr(34) & " />"
 
-        res = prefix & t_item & endfix
-        Return res
+        Return prefix & t_item & endfix
     End Function
 
 
