@@ -2,7 +2,7 @@ Imports VelnoMex.Utils.CommHelper
 
 ''' <summary>
 ''' Adds one quick formula: a name and a formula whose parameters stand as {name}
-''' (found with FastUDF.RegexText). Saved through FastUDF_SaveSetting.
+''' (found with FastUDF.RegexText). Saved through FastUDF.FastInputFormula_SaveSetting.
 ''' </summary>
 Public Class FastFormulaAdd_Form
     Inherits Form
