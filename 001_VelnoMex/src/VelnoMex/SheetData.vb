@@ -38,43 +38,43 @@ Namespace VelnoMex
         End Sub
         Public Function GetText(ByVal address As String) As Object
             On Error Resume Next
-            Dim o As Object
+            Dim value As Object
             If fastMode = True Then
-                o = GetValueByAddress(address)
-                Return o
+                value = GetValueByAddress(address)
+                Return value
             End If
-            o = TargetSheet.Range(address).Text
-            Return o
+            value = TargetSheet.Range(address).Text
+            Return value
         End Function
         Public Function GetText(ByVal address As String, ByVal rowOffset As Integer, ByVal colOffset As Integer) As Object
             On Error Resume Next
-            Dim o As Object
+            Dim value As Object
             If fastMode = True Then
-                o = GetValueByOffset(address, rowOffset, colOffset)
-                Return o
+                value = GetValueByOffset(address, rowOffset, colOffset)
+                Return value
             End If
 
             Dim firstCell As Object = TargetSheet.Range(address).Cells(1, 1)
-            Dim f As Object = firstCell.Offset(rowOffset, colOffset)
-            o = f.Text
-            Return o
+            Dim cell As Object = firstCell.Offset(rowOffset, colOffset)
+            value = cell.Text
+            Return value
         End Function
 
         Private Sub LoadUsedRange()
             On Error Resume Next
-            Dim d As Excel.Range
-            d = TargetSheet.UsedRange
+            Dim usedRange As Excel.Range
+            usedRange = TargetSheet.UsedRange
             Err.Clear()
-            ReadRangeToArray(d, areaData)
+            ReadRangeToArray(usedRange, areaData)
             If Err.Number <> 0 Then
                 fastMode = False
             End If
             ' The used range's origin and size are kept so GetCellValue can map sheet coordinates
             ' to array indexes.
-            startRow = d.Row
-            startColumn = d.Column
-            rowCount = d.Rows.Count
-            columnCount = d.Columns.Count
+            startRow = usedRange.Row
+            startColumn = usedRange.Column
+            rowCount = usedRange.Rows.Count
+            columnCount = usedRange.Columns.Count
         End Sub
 
         Private Function ReadRangeToArray(ByVal rng As Excel.Range, ByRef data(,) As Object) As Boolean
@@ -100,22 +100,22 @@ Namespace VelnoMex
                 System.Windows.Forms.Clipboard.Clear()
                 rng.Copy()
                 '复制到剪贴板
-                Dim o As System.Windows.Forms.IDataObject = System.Windows.Forms.Clipboard.GetDataObject()
-                If o.GetDataPresent(System.Windows.Forms.DataFormats.UnicodeText) Then
-                    Dim ResultValue As String = o.GetData(System.Windows.Forms.DataFormats.UnicodeText)
+                Dim dataObject As System.Windows.Forms.IDataObject = System.Windows.Forms.Clipboard.GetDataObject()
+                If dataObject.GetDataPresent(System.Windows.Forms.DataFormats.UnicodeText) Then
+                    Dim clipText As String = dataObject.GetData(System.Windows.Forms.DataFormats.UnicodeText)
                     ' Lines are split on CR LF, so a line break inside a cell stays in its row. Lines
                     ' and fields past the range size are ignored, such as a trailing empty line.
-                    Dim arr1() As String = ResultValue.Split(New String() {ControlChars.CrLf}, StringSplitOptions.None)
-                    For i As Integer = 0 To arr1.Count - 1
+                    Dim lines() As String = clipText.Split(New String() {ControlChars.CrLf}, StringSplitOptions.None)
+                    For i As Integer = 0 To lines.Count - 1
                         If i + 1 > rowTotal Then
                             Exit For
                         End If
-                        Dim tarr2() As String = arr1(i).TrimEnd(ControlChars.Cr).Split(ControlChars.Tab)
-                        For j As Integer = 0 To tarr2.Count - 1
+                        Dim fields() As String = lines(i).TrimEnd(ControlChars.Cr).Split(ControlChars.Tab)
+                        For j As Integer = 0 To fields.Count - 1
                             If j + 1 > colTotal Then
                                 Exit For
                             End If
-                            data(i + 1, j + 1) = tarr2(j)
+                            data(i + 1, j + 1) = fields(j)
                         Next
                     Next
                 End If
@@ -125,75 +125,75 @@ Namespace VelnoMex
 
         Private Function GetCellValue(ByVal row As Integer, ByVal column As Integer) As Object
             On Error Resume Next
-            Dim m As Integer
-            Dim o As Integer
+            Dim arrayRow As Integer
+            Dim arrayColumn As Integer
             ' For a used range starting at row 3, column 2, cell (5, 4) maps to areaData(3, 3).
             ' Cells outside the range give Nothing.
-            m = row - startRow + 1
-            o = column - startColumn + 1
-            If m >= 1 And m <= rowCount And o >= 1 And o <= columnCount Then
-                Return areaData(m, o)
+            arrayRow = row - startRow + 1
+            arrayColumn = column - startColumn + 1
+            If arrayRow >= 1 And arrayRow <= rowCount And arrayColumn >= 1 And arrayColumn <= columnCount Then
+                Return areaData(arrayRow, arrayColumn)
             End If
             Return Nothing
         End Function
         Private Function GetValueByAddress(ByVal address As String) As Object
             On Error Resume Next
             Dim colIdx As Integer
-            Dim o As String
-            Dim m As Integer
-            Dim r As String
+            Dim columnLetters As String
+            Dim row As Integer
+            Dim rowDigits As String
 
-            Dim s As String = address.Replace("$", "")
+            Dim plainAddress As String = address.Replace("$", "")
             ' An address containing "]" is not looked up and gives Nothing.
-            If s.IndexOf("]") >= 0 Then
+            If plainAddress.IndexOf("]") >= 0 Then
                 Return Nothing
             End If
             ' Removing letters leaves the row digits, and removing digits leaves the column
             ' letters. For example, "$C$12" gives "12" and "C".
-            r = Regex.Replace(s, "[A-Za-z]", "")
-            o = Regex.Replace(s, "[0-9]", "")
-            m = Convert.ToInt32(r)
-            colIdx = ColumnLettersToNumber(o)
-            Return GetCellValue(m, colIdx)
+            rowDigits = Regex.Replace(plainAddress, "[A-Za-z]", "")
+            columnLetters = Regex.Replace(plainAddress, "[0-9]", "")
+            row = Convert.ToInt32(rowDigits)
+            colIdx = ColumnLettersToNumber(columnLetters)
+            Return GetCellValue(row, colIdx)
 
         End Function
         Private Function GetValueByOffset(ByVal address As String, ByVal rowOffset As Integer, ByVal colOffset As Integer) As Object
             On Error Resume Next
-            Dim o As Object
+            Dim value As Object
 
-            Dim r_ As String = address.Replace("$", "")
-            If r_.IndexOf("]") >= 0 Then
+            Dim plainAddress As String = address.Replace("$", "")
+            If plainAddress.IndexOf("]") >= 0 Then
                 Return Nothing
             End If
 
 
             ' Offsets are added after conversion. For example, "B2" with offsets 1 and 2 reads row
             ' 3, column 4.
-            Dim s_ As String = Regex.Replace(r_, "[A-Za-z]", "")
-            Dim o_ As String = Regex.Replace(r_, "[0-9]", "")
+            Dim rowDigits As String = Regex.Replace(plainAddress, "[A-Za-z]", "")
+            Dim columnLetters As String = Regex.Replace(plainAddress, "[0-9]", "")
 
             '计算列号:
-            Dim sColIdx As Integer = ColumnLettersToNumber(o_) + colOffset
+            Dim sColIdx As Integer = ColumnLettersToNumber(columnLetters) + colOffset
             '计算行号:
-            Dim sRowIdx As Integer = Convert.ToInt32(s_) + rowOffset
+            Dim sRowIdx As Integer = Convert.ToInt32(rowDigits) + rowOffset
 
-            o = GetCellValue(sRowIdx, sColIdx)
-            Return o
+            value = GetCellValue(sRowIdx, sColIdx)
+            Return value
 
         End Function
 
         '有意义的数，转字母：
         Private Shared Function ColumnNumberToLetters(ByVal number As Integer) As String
-            Dim o As Integer = CInt(Int(number / 27))
-            Dim m As Integer = number - o * 26
-            Dim s As String = ""
-            If o > 0 Then
-                s = Chr(o + 64)
+            Dim firstIndex As Integer = CInt(Int(number / 27))
+            Dim secondIndex As Integer = number - firstIndex * 26
+            Dim letters As String = ""
+            If firstIndex > 0 Then
+                letters = Chr(firstIndex + 64)
             End If
-            If m > 0 Then
-                s = s & Chr(m + 64)
+            If secondIndex > 0 Then
+                letters = letters & Chr(secondIndex + 64)
             End If
-            Return s
+            Return letters
         End Function
 
         '列字母转序号
@@ -201,16 +201,16 @@ Namespace VelnoMex
             On Error Resume Next
             ' Upper-casing first makes ASCII 'A' (65) map to 1.
             letters = letters.Trim.ToUpper
-            Dim e As Byte()
-            Dim o As New System.Text.ASCIIEncoding
-            e = o.GetBytes(letters)
-            Array.Reverse(e)
+            Dim letterBytes As Byte()
+            Dim ascii As New System.Text.ASCIIEncoding
+            letterBytes = ascii.GetBytes(letters)
+            Array.Reverse(letterBytes)
 
             Dim result As Integer = 0
             '把结果保存在这，初始化0非常重要。。。
-            For m As Integer = 0 To e.Length - 1
-                Dim i As Integer = Convert.ToInt32(e(m)) - 64
-                result = result + i * Math.Pow(26, m)
+            For position As Integer = 0 To letterBytes.Length - 1
+                Dim i As Integer = Convert.ToInt32(letterBytes(position)) - 64
+                result = result + i * Math.Pow(26, position)
             Next
             Return result
         End Function
