@@ -26,18 +26,18 @@ Friend Module NumberFormatter
         EnsureLoaded()
         If (Formats.Count <> 3) Then Exit Sub
 
-        Dim b As Excel.Range
-        Dim aC As String = Formats(0)
+        Dim targetRng As Excel.Range
+        Dim numberFormat As String = Formats(0)
         ' An empty stored format falls back to this built-in default.
-        If aC = "" Then aC = "(#)Mpemba"
+        If numberFormat = "" Then numberFormat = "(#)Mpemba"
 
-        b = AddInGlobals.AddInState._excelApp.Selection
-        With b.Worksheet
+        targetRng = AddInGlobals.AddInState._excelApp.Selection
+        With targetRng.Worksheet
             ' Intersect with the used range keeps only filled cells of the selection, and gives
             ' Nothing when the selection lies wholly outside it, which the check below reports.
-            b = AddInGlobals.AddInState._excelApp.Intersect(.UsedRange, b)
+            targetRng = AddInGlobals.AddInState._excelApp.Intersect(.UsedRange, targetRng)
         End With
-        If (b Is Nothing) Then
+        If (targetRng Is Nothing) Then
             Dialogs.MessageDialogs.MsgBox("Vui lòng chọn ô cần nhập dữ liệu", MsgBoxStyle.OkOnly, "Thông báo")
             Exit Sub
         End If
@@ -46,9 +46,9 @@ Friend Module NumberFormatter
 
         ' The prior formats must be recorded before the format is changed, or undo would restore
         ' the new format instead of the old one.
-        WorkbookBackup.BackupManager.BackupRangeFormat(b)
+        WorkbookBackup.BackupManager.BackupRangeFormat(targetRng)
 
-        b.NumberFormat = aC
+        targetRng.NumberFormat = numberFormat
 
         ' Registered only after the change, so undo reverts this whole step.
         WorkbookBackup.BackupManager.RegisterUndo("SetFormat")
@@ -62,24 +62,24 @@ Friend Module NumberFormatter
         EnsureLoaded()
         If (Formats.Count <> 3) Then Exit Sub
 
-        Dim b As Excel.Range
-        Dim aC As String = Formats(1)
-        If aC = "" Then aC = "(#)Double"
+        Dim targetRng As Excel.Range
+        Dim numberFormat As String = Formats(1)
+        If numberFormat = "" Then numberFormat = "(#)Double"
 
-        b = AddInGlobals.AddInState._excelApp.Selection
-        With b.Worksheet
-            b = AddInGlobals.AddInState._excelApp.Intersect(.UsedRange, b)
+        targetRng = AddInGlobals.AddInState._excelApp.Selection
+        With targetRng.Worksheet
+            targetRng = AddInGlobals.AddInState._excelApp.Intersect(.UsedRange, targetRng)
         End With
-        If (b Is Nothing) Then
+        If (targetRng Is Nothing) Then
             Dialogs.MessageDialogs.MsgBox("Vui lòng chọn ô cần nhập dữ liệu", MsgBoxStyle.OkOnly, "Thông báo")
             Exit Sub
         End If
 
         AddInGlobals.AddInState._excelApp.ScreenUpdating = False
 
-        WorkbookBackup.BackupManager.BackupRangeFormat(b)
+        WorkbookBackup.BackupManager.BackupRangeFormat(targetRng)
 
-        b.NumberFormat = aC
+        targetRng.NumberFormat = numberFormat
 
         WorkbookBackup.BackupManager.RegisterUndo("SetFormat")
 
@@ -92,24 +92,24 @@ Friend Module NumberFormatter
         EnsureLoaded()
         If (Formats.Count <> 3) Then Exit Sub
 
-        Dim b As Excel.Range
-        Dim aC As String = Formats(2)
-        If aC = "" Then aC = "[Blue](#)0"
+        Dim targetRng As Excel.Range
+        Dim numberFormat As String = Formats(2)
+        If numberFormat = "" Then numberFormat = "[Blue](#)0"
 
-        b = AddInGlobals.AddInState._excelApp.Selection
-        With b.Worksheet
-            b = AddInGlobals.AddInState._excelApp.Intersect(.UsedRange, b)
+        targetRng = AddInGlobals.AddInState._excelApp.Selection
+        With targetRng.Worksheet
+            targetRng = AddInGlobals.AddInState._excelApp.Intersect(.UsedRange, targetRng)
         End With
-        If (b Is Nothing) Then
+        If (targetRng Is Nothing) Then
             Dialogs.MessageDialogs.MsgBox("Vui lòng chọn ô cần nhập dữ liệu", MsgBoxStyle.OkOnly, "Thông báo")
             Exit Sub
         End If
 
         AddInGlobals.AddInState._excelApp.ScreenUpdating = False
 
-        WorkbookBackup.BackupManager.BackupRangeFormat(b)
+        WorkbookBackup.BackupManager.BackupRangeFormat(targetRng)
 
-        b.NumberFormat = aC
+        targetRng.NumberFormat = numberFormat
 
         WorkbookBackup.BackupManager.RegisterUndo("SetFormat")
 
@@ -123,14 +123,14 @@ Friend Module NumberFormatter
 
         ' A key that was never saved reads as "", so on first use all three formats fall back to
         ' their defaults.
-        Dim aC As String = GetSetting(AppName, "1## Select Format", "Format 0", "")
-        Dim bC As String = GetSetting(AppName, "1## Select Format", "Format 1", "")
-        Dim cC As String = GetSetting(AppName, "1## Select Format", "Format 2", "")
+        Dim format0 As String = GetSetting(AppName, "1## Select Format", "Format 0", "")
+        Dim format1 As String = GetSetting(AppName, "1## Select Format", "Format 1", "")
+        Dim format2 As String = GetSetting(AppName, "1## Select Format", "Format 2", "")
 
         lst = New List(Of String)
-        lst.Add(aC)
-        lst.Add(bC)
-        lst.Add(cC)
+        lst.Add(format0)
+        lst.Add(format1)
+        lst.Add(format2)
 
         Return lst
     End Function
