@@ -50,15 +50,15 @@ Module BackupManager
 #End Region
 
 #Region "1.8 文件/路径处理函数"
-    Private Function GetFileName(ByVal b As Object)
+    Private Function GetFileName(ByVal path As Object)
         On Error Resume Next
-        Dim b1 As String = "", o1 As String
-        o1 = b
+        Dim fileName As String = "", nameText As String
+        nameText = path
         ' This keeps the text after the last backslash. With no backslash InStrRev is 0 and the
         ' whole name is kept, and an empty result becomes "NoName".
-        b1 = Right(o1, Len(o1) - InStrRev(o1, "\"))
-        If b1.Trim.Length = 0 Then b1 = "NoName" '141127
-        Return b1
+        fileName = Right(nameText, Len(nameText) - InStrRev(nameText, "\"))
+        If fileName.Trim.Length = 0 Then fileName = "NoName" '141127
+        Return fileName
     End Function
 
 #End Region
@@ -68,7 +68,7 @@ Module BackupManager
     '额外功能：存档全部内容
 
     '第一次备份，直接另存为一个文件，如果工作簿尚未保存为文件，那么询问是否要继续
-    Public Function SaveBackupCopy(Optional ByVal b As Workbook = Nothing) As Boolean '141126 141129
+    Public Function SaveBackupCopy(Optional ByVal wb As Workbook = Nothing) As Boolean '141126 141129
         '直接另存为一个文件
         On Error GoTo out1
 
@@ -76,16 +76,16 @@ Module BackupManager
             Return False
         End If
 
-        If b Is Nothing Then
-            b = AddInState._excelApp.ActiveWorkbook
+        If wb Is Nothing Then
+            wb = AddInState._excelApp.ActiveWorkbook
         End If
-        Dim ws As Worksheet = b.ActiveSheet
+        Dim ws As Worksheet = wb.ActiveSheet
         ' The flag is cleared before any work, so a failed backup never leaves Restore pointing at
         ' mixed old and new fields.
         _hasBackup = False
         ' An empty Path means the workbook was never saved. SaveCopyAs and a later file restore
         ' both need a file on disk.
-        If b.Path = "" Then '未保存过的xlsx文件
+        If wb.Path = "" Then '未保存过的xlsx文件
             If _askForUnsavedWorkbook = False Then Return False
             Dim mm As New VelnoMex.CustomMessageBox
             If mm.ShowDlg("提示", "当前工作簿尚未保存为文件，请选择后续操作：", "保存为文件并继续", "取消", "不再弹出对话框此选项自动选择本选项----在完成对话框中修改") = System.Windows.Forms.DialogResult.OK Then
@@ -100,7 +100,7 @@ Module BackupManager
                             sfile = dlg.FileName
                         End If
                         If sfile <> "" Then
-                            b.SaveAs(sfile)
+                            wb.SaveAs(sfile)
                         Else '取消
                             Return False
                         End If
@@ -117,10 +117,10 @@ Module BackupManager
         ' The backup goes into the settings folder as "VBA_" plus the file name, so
         ' C:\x\Book1.xlsx is copied to that folder as VBA_Book1.xlsx. Workbooks with the same name
         ' share one backup file.
-        Dim sNewPath As String = System.IO.Path.Combine(AddInState.SettingValueOne, "VBA_" & GetFileName(b.Name))
-        b.SaveCopyAs(sNewPath)
-        _backupWorkbookName = b.Name
-        _backupWorkbookPath = b.Path
+        Dim sNewPath As String = System.IO.Path.Combine(AddInState.SettingValueOne, "VBA_" & GetFileName(wb.Name))
+        wb.SaveCopyAs(sNewPath)
+        _backupWorkbookName = wb.Name
+        _backupWorkbookPath = wb.Path
         _backupSheetName = ws.Name
         _backupFilePath = sNewPath
 
@@ -135,32 +135,32 @@ out1:
     End Function
 
     '备份单元格区域的数值（公式）
-    Public Function BackupRangeValue(ByVal b As Range) As Boolean
+    Public Function BackupRangeValue(ByVal rng As Range) As Boolean
         On Error GoTo out1
 
         If Not Enabled Then  '检测不通过的话直接返回
             Return False
         End If
 
-        If b Is Nothing Then
+        If rng Is Nothing Then
             Return False
         End If
-        Dim ws As Worksheet = b.Worksheet
+        Dim ws As Worksheet = rng.Worksheet
         Dim wb As Workbook = ws.Parent
         _hasBackup = False
-        _backupCellCount = b.Cells.Count
+        _backupCellCount = rng.Cells.Count
         ' For one cell Range.Formula gives a scalar, and for several cells a 2-D array, so the two
         ' cases are kept apart and _backupCellCount later picks the matching restore path.
         If _backupCellCount > 1 Then
-            _backupFormulas = b.Formula
+            _backupFormulas = rng.Formula
         Else
-            _backupSingleValue = b.Cells(1, 1).Formula
+            _backupSingleValue = rng.Cells(1, 1).Formula
         End If
 
         _backupWorkbookName = wb.Name
         _backupWorkbookPath = wb.Path
         _backupSheetName = ws.Name
-        _backupAddress = b.Address
+        _backupAddress = rng.Address
         _backupType = VelnoMex.Component.BakType.RngValue
         _hasBackup = True
         Return True
@@ -171,7 +171,7 @@ out1:
         Return False
     End Function
 
-    Public Function BackupRangeFormat(ByVal b As Range) As Boolean
+    Public Function BackupRangeFormat(ByVal rng As Range) As Boolean
 
         Dim r As Range
         Dim ws As Worksheet
@@ -181,23 +181,23 @@ out1:
             Return False
         End If
 
-        If b Is Nothing Then
+        If rng Is Nothing Then
             Return False
         End If
-        ws = b.Worksheet
+        ws = rng.Worksheet
         wb = ws.Parent
         _hasBackup = False
         ' The format backup lives in the first sheet of the temp workbook at the same address, so
         ' B2:D5 is mirrored on B2:D5 there.
         If OpenTempWorkbook() = False Then Return False
         Dim ws1 As Worksheet = _tempWorkbook.Worksheets(1)
-        r = ws1.Range(b.Address)
+        r = ws1.Range(rng.Address)
         SuspendAppState()
         ' Merges and formats from the previous backup are removed first so they do not mix with,
         ' or block, the newly pasted formats.
         r.UnMerge()
         r.Clear()
-        b.Copy()
+        rng.Copy()
         r.PasteSpecial(Paste:=XlPasteType.xlPasteFormats)
         ' This ends copy mode so the source range no longer shows as copied.
         AddInState._excelApp.CutCopyMode = CType(False, XlCutCopyMode)
@@ -205,7 +205,7 @@ out1:
         _backupWorkbookName = wb.Name
         _backupWorkbookPath = wb.Path
         _backupSheetName = ws.Name
-        _backupAddress = b.Address
+        _backupAddress = rng.Address
         _backupType = VelnoMex.Component.BakType.RngFmt
         _hasBackup = True
         ResumeAppState()
@@ -218,7 +218,7 @@ out1:
         Return False
     End Function
 
-    Public Function BackupRange(ByVal b As Range) As Boolean
+    Public Function BackupRange(ByVal rng As Range) As Boolean
 
         Dim r As Range
         Dim ws As Worksheet
@@ -228,33 +228,33 @@ out1:
             Return False
         End If
 
-        If b Is Nothing Then
+        If rng Is Nothing Then
             Return False
         End If
-        ws = b.Worksheet
+        ws = rng.Worksheet
         wb = ws.Parent
         _hasBackup = False
         If OpenTempWorkbook() = False Then Return False
         Dim ws1 As Worksheet = _tempWorkbook.Worksheets(1)
-        r = ws1.Range(b.Address)
+        r = ws1.Range(rng.Address)
         ' DisplayAlerts is forced back to True at the end, not restored to its earlier value.
         AddInState._excelApp.DisplayAlerts = False
         r.UnMerge()
         r.Clear()
-        b.Copy()
+        rng.Copy()
         r.PasteSpecial(Paste:=XlPasteType.xlPasteFormats)
         AddInState._excelApp.CutCopyMode = CType(False, XlCutCopyMode)
-        _backupCellCount = b.Cells.Count
+        _backupCellCount = rng.Cells.Count
         If _backupCellCount > 1 Then
-            _backupFormulas = b.Formula
+            _backupFormulas = rng.Formula
         Else
-            _backupSingleValue = b.Cells(1, 1).Formula
+            _backupSingleValue = rng.Cells(1, 1).Formula
         End If
 
         _backupWorkbookName = wb.Name
         _backupWorkbookPath = wb.Path
         _backupSheetName = ws.Name
-        _backupAddress = b.Address
+        _backupAddress = rng.Address
         AddInState._excelApp.DisplayAlerts = True
         _backupType = VelnoMex.Component.BakType.Rng
         _hasBackup = True
@@ -268,7 +268,7 @@ out1:
 
     End Function
 
-    Public Function RegisterUndo(Optional ByVal b As String = "撤销上一步VBA") As Boolean
+    Public Function RegisterUndo(Optional ByVal undoText As String = "撤销上一步VBA") As Boolean
         If Not Enabled Then  '检测不通过的话直接返回
             Return False '141126 141129
         End If
@@ -276,9 +276,9 @@ out1:
 
         On Error GoTo err1
         If OpenTempWorkbook() = False Then Return False
-        ' Excel shows the text b in its Undo command and runs the named procedure when the user
+        ' Excel shows undoText in its Undo command and runs the named procedure when the user
         ' picks it. The temp workbook is opened first so a format restore can find it.
-        AddInState._excelApp.OnUndo(b, "Mod00_undoEventInfo")
+        AddInState._excelApp.OnUndo(undoText, "Mod00_undoEventInfo")
         Return True
 err1:
         ' This is harmless if the state was never suspended, because ResumeAppState checks its own
@@ -582,12 +582,12 @@ out1:
         Return False
     End Function
 
-    Public Function WriteEnabledSetting(ByVal b As Boolean) As Boolean '141203
+    Public Function WriteEnabledSetting(ByVal isEnabled As Boolean) As Boolean '141203
         On Error GoTo out1
         Dim xstr As Object = AddInState.SettingValueOne & "\RibbonFx.INI"
         Dim xstr1 As String
 
-        If b Then xstr1 = "1" Else xstr1 = "0"
+        If isEnabled Then xstr1 = "1" Else xstr1 = "0"
 
         ' False is returned both when SetINI reports failure and when it raises an error.
         If VelnoMex.FastINI.SetINI(xstr, "Option", "AllowFF_VBA_Undo", xstr1) Then
