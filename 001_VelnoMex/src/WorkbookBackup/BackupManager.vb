@@ -571,12 +571,12 @@ out1:
 
     Public Function ReadEnabledSetting() As Boolean '141203
         On Error GoTo out1
-        Dim xstr As Object = AddInState.SettingValueOne & "\RibbonFx.INI"
-        Dim xstr1 As String
+        Dim iniPath As Object = AddInState.SettingValueOne & "\RibbonFx.INI"
+        Dim settingText As String
         Dim i As Integer
-        xstr1 = VelnoMex.FastINI.GetINI(xstr, "Option", "AllowFF_VBA_Undo")
+        settingText = VelnoMex.FastINI.GetINI(iniPath, "Option", "AllowFF_VBA_Undo")
         '首先检测不同类型备份单元格格式是否开启
-        If IsNumeric(xstr1) Then i = CType(xstr1, Integer) Else GoTo out1
+        If IsNumeric(settingText) Then i = CType(settingText, Integer) Else GoTo out1
         If i = 0 Then Return False Else Return True
 out1:
         Return False
@@ -584,13 +584,13 @@ out1:
 
     Public Function WriteEnabledSetting(ByVal isEnabled As Boolean) As Boolean '141203
         On Error GoTo out1
-        Dim xstr As Object = AddInState.SettingValueOne & "\RibbonFx.INI"
-        Dim xstr1 As String
+        Dim iniPath As Object = AddInState.SettingValueOne & "\RibbonFx.INI"
+        Dim settingText As String
 
-        If isEnabled Then xstr1 = "1" Else xstr1 = "0"
+        If isEnabled Then settingText = "1" Else settingText = "0"
 
         ' False is returned both when SetINI reports failure and when it raises an error.
-        If VelnoMex.FastINI.SetINI(xstr, "Option", "AllowFF_VBA_Undo", xstr1) Then
+        If VelnoMex.FastINI.SetINI(iniPath, "Option", "AllowFF_VBA_Undo", settingText) Then
             Return True
         End If
 out1:
