@@ -57,7 +57,7 @@ Namespace ExcelTools
             '开始粘贴
             Dim tempWs As Worksheet
             Dim tempRng As Range
-            Dim data_ As Object(,)
+            Dim pastedData As Object(,)
             Dim rowCount, colCount As Long
             '新建临时工作表
             tempWs = AddInState._excelApp.ActiveWorkbook.Worksheets.Add()
@@ -69,7 +69,7 @@ Namespace ExcelTools
             ' column counts used below.
             tempRng = AddInState._excelApp.Selection
 
-            ExcelHelper.ReadRange(tempRng, data_)
+            ExcelHelper.ReadRange(tempRng, pastedData)
             rowCount = tempRng.Rows.Count
             colCount = tempRng.Columns.Count
 
@@ -91,7 +91,7 @@ Namespace ExcelTools
             If BackupManager.Enabled Then BackupManager.BackupRangeValue(copyRng)
             For i = 1 To rowCount
                 For j = 1 To colCount
-                    cellValue = data_(i, j)
+                    cellValue = pastedData(i, j)
                     cCell = thisRng.Offset(i - 1, j - 1)
                     ' Locked is a cell format flag that is True by default. It is checked whether
                     ' or not the sheet is protected, so cells still at the default are never
@@ -203,17 +203,17 @@ Namespace ExcelTools
                 Exit Sub
             End If
 
-            Dim readData_ As Object(,)
-            Dim readFormula_ As Object(,)
+            Dim cellValues As Object(,)
+            Dim cellFormulas As Object(,)
             Dim tmpFormula As String
             Dim i&, j&
             Dim cellValue As String, eq As Double
 
-            readData_ = Nothing
-            readFormula_ = Nothing
+            cellValues = Nothing
+            cellFormulas = Nothing
 
-            ExcelHelper.ReadRange(thisRng, readData_)
-            ExcelHelper.ReadRangeFormula(thisRng, readFormula_)
+            ExcelHelper.ReadRange(thisRng, cellValues)
+            ExcelHelper.ReadRangeFormula(thisRng, cellFormulas)
 
             rowCount = thisRng.Rows.Count
             colCount = thisRng.Columns.Count
@@ -221,8 +221,8 @@ Namespace ExcelTools
             For i = 1 To rowCount
                 For j = 1 To colCount
 
-                    cellValue = readData_(i, j)
-                    tmpFormula = readFormula_(i, j)
+                    cellValue = cellValues(i, j)
+                    tmpFormula = cellFormulas(i, j)
                     If IsNothing(cellValue) Or IsNothing(tmpFormula) Then GoTo NextCell
                     If IsNumeric(cellValue) And cellValue.Length > 0 Then
 
@@ -252,10 +252,10 @@ Namespace ExcelTools
                                 tmpFormula = cq洁0_中括号0 + tmpFormula.Substring(1) + cq洁1_中括号1
                             End If
 setfml:
-                            readFormula_(i, j) = tmpFormula
+                            cellFormulas(i, j) = tmpFormula
                         Else '常量 
                             ' A constant becomes its negation: 5 becomes -5.
-                            readFormula_(i, j) = -eq
+                            cellFormulas(i, j) = -eq
                         End If
                     End If
 NextCell:
@@ -265,7 +265,7 @@ NextCell:
             If BackupManager.Enabled Then BackupManager.BackupRangeValue(thisRng)
             ' The array holds every cell's formula or value, so the whole block is rewritten,
             ' including cells that were skipped.
-            ExcelHelper.WriteRangeFormula(thisRng, readFormula_, rowCount, colCount)
+            ExcelHelper.WriteRangeFormula(thisRng, cellFormulas, rowCount, colCount)
             If BackupManager.Enabled Then BackupManager.RegisterUndo(cq相反数完成)
 
         End Sub
