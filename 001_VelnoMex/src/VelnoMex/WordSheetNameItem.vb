@@ -42,12 +42,12 @@ Namespace VelnoMex
             End If
             For i As Integer = 1 To arr.Length - 1
                 Dim ln As String = arr(i)
-                Dim arr_ As String() = System.Text.RegularExpressions.Regex.Split(ln, "=")
+                Dim pairParts As String() = System.Text.RegularExpressions.Regex.Split(ln, "=")
                 ' A field with more or fewer than one "=" is dropped. For duplicate keys, the
                 ' first value is kept.
-                If arr_.Length = 2 Then
-                    Dim k As String = arr_(0)
-                    Dim v As String = arr_(1)
+                If pairParts.Length = 2 Then
+                    Dim k As String = pairParts(0)
+                    Dim v As String = pairParts(1)
                     If SheetNameMap.ContainsKey(k) = False Then
                         SheetNameMap.Add(k, v)
                     End If
