@@ -90,20 +90,20 @@ Public Class Tip
         '-------------临时的使用url直接显示帮助内容，选项卡，按钮等有子菜单的不合理，应在窗体中使用子菜单显示-------================
         On Error Resume Next
         ' The control id goes into the query string as is, without URL encoding.
-        Dim tempxml As String = "http://" & _FF_CELL_SERVER & "/Cyneza_Front/Data/SERVERConfigs/help_left.aspx?strCmoName=" & controlID
+        Dim requestUrl As String = "http://" & _FF_CELL_SERVER & "/Cyneza_Front/Data/SERVERConfigs/help_left.aspx?strCmoName=" & controlID
 
         Dim res As String = ""
         Dim encoder As Encoding = Encoding.UTF8
 
         ' Create HttpWebRequest object.
-        Dim re As HttpWebRequest = HttpWebRequest.Create(tempxml)
+        Dim request As HttpWebRequest = HttpWebRequest.Create(requestUrl)
         ' Timeout is in milliseconds, so the server has 0.6 seconds. A timeout or any other
         ' failure leaves res empty, and the caller gets an empty string.
-        re.Timeout = 600
+        request.Timeout = 600
 
         '获取数据
-        Dim Hp As HttpWebResponse = re.GetResponse()
-        Dim Stream As Stream = Hp.GetResponseStream()
+        Dim response As HttpWebResponse = request.GetResponse()
+        Dim Stream As Stream = response.GetResponseStream()
         Dim MyStreamReader As New StreamReader(Stream, encoder)
         res = MyStreamReader.ReadToEnd()
         MyStreamReader.Close()
@@ -127,19 +127,19 @@ Public Class Tip
     Public Shared Function GetHelpUrl_ByFormName(ByVal formName As String) As String
         On Error Resume Next
 
-        Dim tempxml As String = "http://" & _FF_CELL_SERVER & "/Cyneza_Front/Data/SERVERConfigs/help_content.aspx?strCmoName=" & formName
+        Dim requestUrl As String = "http://" & _FF_CELL_SERVER & "/Cyneza_Front/Data/SERVERConfigs/help_content.aspx?strCmoName=" & formName
 
         Dim res As String = ""
         Dim encoder As Encoding = Encoding.UTF8
 
         ' Create HttpWebRequest object.
-        Dim re As HttpWebRequest = HttpWebRequest.Create(tempxml)
+        Dim request As HttpWebRequest = HttpWebRequest.Create(requestUrl)
         ' Allows 2000 ms, longer than the ribbon control lookup.
-        re.Timeout = 2000
+        request.Timeout = 2000
 
         '获取数据
-        Dim Hp As HttpWebResponse = re.GetResponse()
-        Dim Stream As Stream = Hp.GetResponseStream()
+        Dim response As HttpWebResponse = request.GetResponse()
+        Dim Stream As Stream = response.GetResponseStream()
         Dim MyStreamReader As New StreamReader(Stream, encoder)
         res = MyStreamReader.ReadToEnd()
         MyStreamReader.Close()
