@@ -478,7 +478,7 @@ Public Class ExtractFile_Form
         Dim rngTarget As Range = Nothing
         Dim rngHead As Range
         Dim rngBody As Range
-        Dim rng As Range = CType(rang_Output.Worksheet.Range(rang_Output.Worksheet.Range(strStart), rang_Output.Worksheet.Range(strEnd)), Range)
+        Dim rng As Range = rang_Output.Worksheet.Range(rang_Output.Worksheet.Range(strStart), rang_Output.Worksheet.Range(strEnd))
         Dim rowcnt, colcnt As Integer
 
         If rng Is Nothing Then
@@ -574,7 +574,7 @@ Public Class ExtractFile_Form
                 Me.Label7.Text = "Do Extract Data from " & intIndex & "/" & (vList.Count * selectedSheetName.Count) & " File(s)..."
 
                 ' The same start and end addresses are read on the source sheet.
-                rng = CType(ws.Range(ws.Range(strStart), ws.Range(strEnd)), Range)
+                rng = ws.Range(ws.Range(strStart), ws.Range(strEnd))
                 If rng Is Nothing Then Continue For
                 rng.Copy()
                 ' xlPasteAll carries formats too, so the body border is drawn after the paste.
