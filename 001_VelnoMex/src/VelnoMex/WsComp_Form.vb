@@ -6,7 +6,7 @@ Public Class WsComp_Form
         Me.Close()
     End Sub
 
-    Private Sub FormC_shlgk_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub WsComp_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         '初始化表格（下拉框）
         cb_refresh()
     End Sub
