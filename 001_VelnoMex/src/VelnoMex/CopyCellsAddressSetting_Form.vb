@@ -78,7 +78,7 @@ Public Class CopyCellsAddressSetting_Form
         End If
     End Sub
 
-    Private Sub btClose_Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub CopyCellsAddressSetting_Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
         ' Stops listening so Excel selection events no longer reach this form after it closes.
         If _isListen = True Then
