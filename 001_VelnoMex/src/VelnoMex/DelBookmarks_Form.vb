@@ -35,7 +35,7 @@ Public Class DelBookmarks_Form
     End Sub
 
     '关闭窗口事件
-    Private Sub OutputTestList_Form_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub DelBookmarks_Form_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If (Not MyThread Is Nothing) Then
 
