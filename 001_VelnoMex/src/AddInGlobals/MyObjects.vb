@@ -28,7 +28,7 @@ Module AddInState
         End Set
     End Property
     ''' <summary>The install folder (GLB.AppPath).</summary>
-    Public Property SettingValueOne As String
+    Public Property InstallFolder As String
         Get
             Return GLB.AppPath
         End Get

@@ -1467,7 +1467,7 @@ objerror:
 
             On Error Resume Next
 
-            Dim myfile As String = System.IO.Path.Combine(AddInState.SettingValueOne, cq颢66)
+            Dim myfile As String = System.IO.Path.Combine(AddInState.InstallFolder, cq颢66)
             Process.Start(cq颢34, myfile + cq颢67)
 
         End Sub
@@ -1690,7 +1690,7 @@ objerror:
 
             On Error Resume Next
 
-            Dim myfile As String = System.IO.Path.Combine(AddInState.SettingValueOne, cq颢66)
+            Dim myfile As String = System.IO.Path.Combine(AddInState.InstallFolder, cq颢66)
             Process.Start(cq颢34, myfile + cq颢83)
 
         End Sub

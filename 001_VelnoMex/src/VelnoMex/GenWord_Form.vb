@@ -797,13 +797,13 @@ Public Class GenWord_Form
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Process.Start(IO.Path.Combine(AddInState.SettingValueOne, "3.tt_.xlsx"))
+        Process.Start(IO.Path.Combine(AddInState.InstallFolder, "3.tt_.xlsx"))
     End Sub
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        Process.Start(IO.Path.Combine(AddInState.SettingValueOne, "3.tt_.docx"))
+        Process.Start(IO.Path.Combine(AddInState.InstallFolder, "3.tt_.docx"))
     End Sub
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        Process.Start(IO.Path.Combine(AddInState.SettingValueOne, "3.tt_.docx"))
+        Process.Start(IO.Path.Combine(AddInState.InstallFolder, "3.tt_.docx"))
     End Sub
 
     Private Sub changeOffsetStatus()

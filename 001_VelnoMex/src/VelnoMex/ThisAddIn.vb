@@ -177,7 +177,7 @@ Namespace VelnoMex
             ' Shared state is filled before the feature initializers below run.
             AddInState._excelApp = Application
             ' The AppDomain base directory is the add-in's install folder.
-            AddInState.SettingValueOne = AppDomain.CurrentDomain.BaseDirectory
+            AddInState.InstallFolder = AppDomain.CurrentDomain.BaseDirectory
             GLB.Addin = Me
             GLB.ExcelVersion = Val(Application.Version)
             BackupManager.Initialize()

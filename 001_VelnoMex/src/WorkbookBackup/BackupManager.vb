@@ -117,7 +117,7 @@ Module BackupManager
         ' The backup goes into the settings folder as "VBA_" plus the file name, so
         ' C:\x\Book1.xlsx is copied to that folder as VBA_Book1.xlsx. Workbooks with the same name
         ' share one backup file.
-        Dim sNewPath As String = System.IO.Path.Combine(AddInState.SettingValueOne, "VBA_" & GetFileName(wb.Name))
+        Dim sNewPath As String = System.IO.Path.Combine(AddInState.InstallFolder, "VBA_" & GetFileName(wb.Name))
         wb.SaveCopyAs(sNewPath)
         _backupWorkbookName = wb.Name
         _backupWorkbookPath = wb.Path
@@ -292,7 +292,7 @@ err1:
         ' The workbook is reopened when either the flag or the reference is missing. If the file
         ' is absent, Open raises an error and the function returns False.
         If _tempWorkbookOpen = False Or _tempWorkbook Is Nothing Then
-            _tempWorkbook = AddInState._excelApp.Workbooks.Open(AddInState.SettingValueOne & "\NA31RSTMP9.XLS")
+            _tempWorkbook = AddInState._excelApp.Workbooks.Open(AddInState.InstallFolder & "\NA31RSTMP9.XLS")
             If _tempWorkbook Is Nothing Then Return False
             _tempWorkbookOpen = True
         End If
@@ -370,7 +370,7 @@ out1:
 out0:
         On Error Resume Next
         AddInState._excelApp.Workbooks.Open(sfile1)
-        Call Process.Start("Explorer", AddInState.SettingValueOne)
+        Call Process.Start("Explorer", AddInState.InstallFolder)
         MessageDialogs.ShowMessage("恢复撤销文件时出错：" & _backupFilePath, MsgBoxStyle.OkOnly, "")
 out1:
         On Error Resume Next
@@ -571,7 +571,7 @@ out1:
 
     Public Function ReadEnabledSetting() As Boolean '141203
         On Error GoTo out1
-        Dim iniPath As Object = AddInState.SettingValueOne & "\RibbonFx.INI"
+        Dim iniPath As Object = AddInState.InstallFolder & "\RibbonFx.INI"
         Dim settingText As String
         Dim i As Integer
         settingText = VelnoMex.FastINI.GetINI(iniPath, "Option", "AllowFF_VBA_Undo")
@@ -584,7 +584,7 @@ out1:
 
     Public Function WriteEnabledSetting(ByVal isEnabled As Boolean) As Boolean '141203
         On Error GoTo out1
-        Dim iniPath As Object = AddInState.SettingValueOne & "\RibbonFx.INI"
+        Dim iniPath As Object = AddInState.InstallFolder & "\RibbonFx.INI"
         Dim settingText As String
 
         If isEnabled Then settingText = "1" Else settingText = "0"
