@@ -43,7 +43,7 @@ Module AddInState
     ''' One shared Lan instance, starting with ZH as its language.
     ''' </summary>
     Public Language As New VelnoMex.Lan
-    Public ConfigVersion As Integer = 37
+    Public HeaderColorIndex As Integer = 37
 End Module
 
 End Namespace

@@ -1036,8 +1036,8 @@ NextCell:
             ' This header is what ImportSheetsFromIndex checks before trusting the stored anchor.
             myRng.Offset(thisline, 0).Value = cq颢37
             myRng.Offset(thisline, 1).Value = cq颢39
-            myRng.Offset(thisline, 0).Interior.ColorIndex = AddInState.ConfigVersion
-            myRng.Offset(thisline, 1).Interior.ColorIndex = AddInState.ConfigVersion
+            myRng.Offset(thisline, 0).Interior.ColorIndex = AddInState.HeaderColorIndex
+            myRng.Offset(thisline, 1).Interior.ColorIndex = AddInState.HeaderColorIndex
             thisline = thisline + 1
 
             For Each isSheet In thiswb.Worksheets
@@ -1312,7 +1312,7 @@ NextCell:
 
             thisws.Range(cq颢52).Value = cq颢53
             thisws.Range(cq颢54).Value = cq颢55
-            thisws.Range(cq颢56).Interior.ColorIndex = AddInState.ConfigVersion
+            thisws.Range(cq颢56).Interior.ColorIndex = AddInState.HeaderColorIndex
             thisws.Range(cq颢56).EntireColumn.ColumnWidth = 25
 
             linkCount = 0
@@ -1540,7 +1540,7 @@ objerror:
             thisws.Range(cq颢75).Value = cq颢74
             thisws.Range(cq颢77).Value = cq颢76
 
-            thisws.Range(cq表头区域2).Interior.ColorIndex = AddInState.ConfigVersion
+            thisws.Range(cq表头区域2).Interior.ColorIndex = AddInState.HeaderColorIndex
 
             thisws.Range(cq颢52).EntireColumn.ColumnWidth = 32
 

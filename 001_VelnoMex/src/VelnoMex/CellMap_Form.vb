@@ -86,7 +86,7 @@ Public Class CellMap_Form
         oRng.Offset(1, 1).Value = "值"
         oRng.Offset(1, 2).Value = "公式"
 
-        oRng.Worksheet.Range(oRng, oRng.Offset(1, 2)).Interior.ColorIndex = AddInGlobals.AddInState.ConfigVersion
+        oRng.Worksheet.Range(oRng, oRng.Offset(1, 2)).Interior.ColorIndex = AddInGlobals.AddInState.HeaderColorIndex
 
         ' Rows 0 and 1 hold the title and header.
         Dim I As Integer = 2

@@ -417,7 +417,7 @@ Public Class ExtractFile_Form
                     rngHead = rngHead.Resize(1, colcnt)
                 End If
 
-                rngHead.Interior.ColorIndex = AddInState.ConfigVersion
+                rngHead.Interior.ColorIndex = AddInState.HeaderColorIndex
                 rngHead.Formula = refstr
                 Call ExcelHelper.SetBorder(rngHead, True)
                 Call ExcelHelper.SetBorder(rngBody, True)
@@ -565,7 +565,7 @@ Public Class ExtractFile_Form
                     rngBody = rh.Offset(1, 0).Resize(rowcnt, colcnt)
                 End If
 
-                rngHead.Interior.ColorIndex = AddInState.ConfigVersion
+                rngHead.Interior.ColorIndex = AddInState.HeaderColorIndex
                 rngHead.Formula = refstr
                 Call ExcelHelper.SetBorder(rngHead, True)
 

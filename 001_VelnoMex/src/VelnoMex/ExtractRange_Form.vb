@@ -216,7 +216,7 @@ Public Class ExtractRange_Form
                     orng = orng.Resize(rows, cols)
                     drng = drng.Resize(1, cols)
                 End If
-                drng.Interior.ColorIndex = AddInState.ConfigVersion
+                drng.Interior.ColorIndex = AddInState.HeaderColorIndex
                 drng.Formula = txt
 
                 ExcelHelper.SetBorder(drng, True)

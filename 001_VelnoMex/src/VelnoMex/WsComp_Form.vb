@@ -318,7 +318,7 @@ Public Class WsComp_Form
 
         '----------------
         '设置单元格色彩
-        ws.Range("a5:h5").Interior.ColorIndex = AddInGlobals.AddInState.ConfigVersion
+        ws.Range("a5:h5").Interior.ColorIndex = AddInGlobals.AddInState.HeaderColorIndex
     End Sub
 
     ''' <summary>
