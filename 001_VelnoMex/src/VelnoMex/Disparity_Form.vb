@@ -142,7 +142,7 @@ Public Class Disparity_Form
             .Range("A2").Value = "地址"
             .Range("B2").Value = "值"
 
-            .Range("C2").Interior.ColorIndex = 37
+            .Range("C2").Interior.ColorIndex = AddInState.HeaderColorIndex
         End With
 
 
