@@ -644,10 +644,8 @@ err:
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function isExcelInstalled() As Boolean
-        Dim isExist As Boolean = False
         ' Only checks that the ProgID is registered; no Excel process is started.
-        isExist = Not Type.GetTypeFromProgID("Excel.Application") Is Nothing
-        Return isExist
+        Return Not Type.GetTypeFromProgID("Excel.Application") Is Nothing
     End Function
 
     ''' <summary>
@@ -1344,9 +1342,7 @@ err:
         End If
 
 
-        Dim retRng = all.Worksheet.Range(firstCell, lastCell)
-
-        Return retRng
+        Return all.Worksheet.Range(firstCell, lastCell)
     End Function
 
     ''' <summary>
