@@ -235,14 +235,12 @@ Partial Public Class UDF
     ''' The inverse: expects four digits and adds 160 back to each half.
     ''' </summary>
     Private Shared Function CodingToChinese(ByVal coding As String) As String
-        Dim rlt As String = ""
         Dim bytes(1) As Byte
         Dim areaCode As String = coding.Substring(0, 2)
         Dim posCode As String = coding.Substring(2, 2)
         bytes(0) = CByte(Convert.ToInt16(areaCode) + 160)
         bytes(1) = CByte(Convert.ToInt16(posCode) + 160)
-        rlt = System.Text.Encoding.GetEncoding(936).GetString(bytes)
-        Return rlt
+        Return System.Text.Encoding.GetEncoding(936).GetString(bytes)
     End Function
 
     ''' <summary>
