@@ -29,19 +29,15 @@ Public Class FastINI
     ''' 写入INI字符串的函数
     ''' </summary>
     Public Shared Function SetINI(ByVal iniFilePath As String, ByVal Section As String, ByVal AppName As String, ByVal lpString As String) As Boolean
-        Dim b As Boolean
         Try
             If WritePrivateProfileString(Section, AppName, lpString, iniFilePath) = 0 Then
-                b = False
-                Return b
+                Return False
             End If
         Catch ex As Exception
-            b = False
-            Return b
+            Return False
         End Try
 
-        b = True
-        Return b
+        Return True
     End Function
 
 End Class
