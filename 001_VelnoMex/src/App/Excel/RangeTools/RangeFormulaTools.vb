@@ -11,7 +11,7 @@ Module RangeFormulaTools
         On Error Resume Next
         Dim rsltRng As Range
         Dim oSrcRng As Range
-        Dim oJustLength As Range
+        Dim oLastCell As Range
 
         Dim oSelectRng As Range
         oSelectRng = AddInState._excelApp.Selection
@@ -37,23 +37,23 @@ Module RangeFormulaTools
 
         rsltRng = Nothing
         oSrcRng = Nothing
-        oJustLength = Nothing
+        oLastCell = Nothing
 
         If oSelectRng.Rows.Count > 1 Then
             '选择区域为一列
             If oSelectRng.Rows.Count > 1 Then
-                oJustLength = oSelectRng.Cells(oSelectRng.Rows.Count, 1)
+                oLastCell = oSelectRng.Cells(oSelectRng.Rows.Count, 1)
                 ' The sum covers every selected cell except the last, and the result lands in the
                 ' last selected cell. For example, A1:A5 gives =SUM(A1:A4) in A5.
                 oSrcRng = oSelectRng.Worksheet.Range(oSelectRng.Cells(1, 1), oSelectRng.Cells(oSelectRng.Rows.Count - 1, 1))
-                rsltRng = oJustLength
+                rsltRng = oLastCell
             End If
         Else
             '选择区域为一行
             If oSelectRng.Columns.Count > 1 Then
-                oJustLength = oSelectRng.Cells(1, oSelectRng.Columns.Count)
+                oLastCell = oSelectRng.Cells(1, oSelectRng.Columns.Count)
                 oSrcRng = oSelectRng.Worksheet.Range(oSelectRng.Cells(1, 1), oSelectRng.Cells(1, oSelectRng.Columns.Count - 1))
-                rsltRng = oJustLength
+                rsltRng = oLastCell
             End If
         End If
 
