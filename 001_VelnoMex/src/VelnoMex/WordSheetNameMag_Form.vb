@@ -80,9 +80,9 @@ Public Class WordSheetNameMag_Form
                 item.SheetNameMap.Clear()
                 For i As Integer = 0 To Me.DataGridView1.Rows.Count - 1
                     If Me.DataGridView1.Rows(i).IsNewRow Then Continue For
-                    Dim a As String = Me.DataGridView1.Rows(i).Cells(0).Value.ToString
-                    Dim b As String = Me.DataGridView1.Rows(i).Cells(1).Value.ToString
-                    item.SheetNameMap.Add(a, b)
+                    Dim mapKey As String = Me.DataGridView1.Rows(i).Cells(0).Value.ToString
+                    Dim mapValue As String = Me.DataGridView1.Rows(i).Cells(1).Value.ToString
+                    item.SheetNameMap.Add(mapKey, mapValue)
                 Next
                 ' The whole list is written back, not just this section. A failed write is
                 ' reported instead of the success message.
