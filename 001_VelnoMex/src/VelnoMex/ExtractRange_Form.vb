@@ -108,8 +108,8 @@ Public Class ExtractRange_Form
         On Error Resume Next
         Dim lists As New List(Of String)
         For j As Integer = 0 To ListBox2.Items.Count - 1
-            Dim bb As Boolean = ListBox2.GetSelected(j)
-            If bb = True Then
+            Dim isSelected As Boolean = ListBox2.GetSelected(j)
+            If isSelected = True Then
                 lists.Add(ListBox2.Items.Item(j).ToString)
             End If
         Next
