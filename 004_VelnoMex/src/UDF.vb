@@ -25,34 +25,34 @@ Partial Public Class UDF
 
         ' An index past the last row returns the one-element array {0} instead of calling INDEX.
         If index > rowsCount Then Return New Integer(0) {}
-        Dim tmp As Double = 0  '求和临时变量
+        Dim total As Double = 0  '求和临时变量
         Dim numR(rowsCount - 1) As Double '每行数据累计角度
-        Dim tmp2 As Double = 0  '数据比例
+        Dim ratio As Double = 0  '数据比例
         Dim j As Integer
 
         '计算每行的数据比例和角度
         If type = 1 Then
             ' 获取行数
-            tmp = rowsCount - 1
+            total = rowsCount - 1
 
             ' With type 1 every data row gets an equal slice. With 5 rows there are 4 data rows,
             ' ending at 90, 180, 270 and 360 degrees. numR(0) stays 0 as the start.
-            For i = 1 To CInt(tmp)
-                tmp2 = i / tmp
-                numR(i) = tmp2 * 360
+            For i = 1 To CInt(total)
+                ratio = i / total
+                numR(i) = ratio * 360
             Next
         Else
             '求所有的和，用于求任一行所占的比例
             For i = 2 To rowsCount
                 ' The weights come from the last column. For values 1 and 3 the cumulative angles
                 ' are 90 and 360.
-                tmp += Double.Parse(arrRows(i, columnsCount))
+                total += Double.Parse(arrRows(i, columnsCount))
             Next
 
             '计算各行的比例和角度
             For i = 2 To rowsCount
-                tmp2 += Double.Parse(arrRows(i, columnsCount)) / tmp
-                numR(i - 1) = tmp2 * 360   'tmp2=（每个行值/求”行值“的和）*360
+                ratio += Double.Parse(arrRows(i, columnsCount)) / total
+                numR(i - 1) = ratio * 360   'ratio=（每个行值/求”行值“的和）*360
             Next
 
         End If
