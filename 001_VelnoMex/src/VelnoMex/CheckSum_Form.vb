@@ -2,7 +2,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace VelnoMex
 Public Class CheckSum_Form
-    Private Sub 调整待检测数_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub CheckSum_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
         Me.Textbox_rng1.Init(AddInGlobals.AddInState._excelApp.Selection)
     End Sub
