@@ -45,7 +45,7 @@ Module FormAndMailEnv
     End Sub
 End Module
 
-Public Class TeamWorkTests2
+Public Class TeamWorkFormAndMailTests
     Public Sub New()
         Env.Init()
     End Sub

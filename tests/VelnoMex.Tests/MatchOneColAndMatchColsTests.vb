@@ -5,7 +5,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>More of 002's tool forms, driven in the shared stand-in host (past the licence gate).</summary>
 <Collection("AddIn")>
-Public Class Part002bTests
+Public Class MatchOneColAndMatchColsTests
     Private ReadOnly f As AddInFixture
 
     Public Sub New(fixture As AddInFixture)

@@ -84,7 +84,7 @@ Module DialogAndPaneEnv
     End Sub
 End Module
 
-Public Class TeamWorkTests3
+Public Class TeamWorkDialogAndPaneTests
     Public Sub New()
         Env.Init()
     End Sub

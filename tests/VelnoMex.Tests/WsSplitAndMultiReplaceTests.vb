@@ -5,7 +5,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>002's sheet-split and multi-replace forms, driven in the shared stand-in host (past the licence gate).</summary>
 <Collection("AddIn")>
-Public Class P002WsTests
+Public Class WsSplitAndMultiReplaceTests
     Private ReadOnly f As AddInFixture
 
     Public Sub New(fixture As AddInFixture)

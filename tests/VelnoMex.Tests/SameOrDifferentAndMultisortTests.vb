@@ -5,7 +5,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>002's compare and sort forms, driven in the shared stand-in host (past the licence gate).</summary>
 <Collection("AddIn")>
-Public Class Part002cTests
+Public Class SameOrDifferentAndMultisortTests
     Private ReadOnly f As AddInFixture
 
     Public Sub New(fixture As AddInFixture)

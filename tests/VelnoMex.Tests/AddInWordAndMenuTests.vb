@@ -5,7 +5,7 @@ Imports Word = Microsoft.Office.Interop.Word
 
 ''' <summary>001's Word template fill, help menu and settings form, in the shared stand-in host.</summary>
 <Collection("AddIn")>
-Public Class AddIn3Tests
+Public Class AddInWordAndMenuTests
     Private ReadOnly f As AddInFixture
 
     Public Sub New(fixture As AddInFixture)

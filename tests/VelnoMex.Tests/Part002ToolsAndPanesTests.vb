@@ -5,7 +5,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>002's remaining tools (text replace tabs, sync, count grades, reconciliation, filters, pictures, AI panes), past the licence gate.</summary>
 <Collection("AddIn")>
-Public Class Part002dTests
+Public Class Part002ToolsAndPanesTests
     Private ReadOnly f As AddInFixture
 
     Public Sub New(fixture As AddInFixture)
