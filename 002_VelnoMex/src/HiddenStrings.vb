@@ -1,5 +1,5 @@
 ' Hidden-string lookups that 002's code calls. The tables these read are not in the repo and are not
-' to be made (DEVELOPERS.md): each lookup finds nothing and yields an empty string.
+' to be made: each lookup finds nothing and yields an empty string.
 Imports System.Collections.Generic
 
 Namespace nOISMmvmrKMpuXtXEDh
