@@ -5,7 +5,7 @@ Namespace VelnoMex.Utils
 Public Class WorkBookHelper
 
     Public Shared Function GetMaxRows(fp As String) As Integer
-        If fp.EndsWith(XlsExt) Then
+        If fp.EndsWith(XlsExt, StringComparison.OrdinalIgnoreCase) Then
             Return 65536
         Else
             Return 1048576
@@ -13,7 +13,7 @@ Public Class WorkBookHelper
     End Function
 
     Public Shared Function GetMaxCols(fp As String) As Integer
-        If fp.EndsWith(XlsExt) Then
+        If fp.EndsWith(XlsExt, StringComparison.OrdinalIgnoreCase) Then
             Return 256
         Else
             Return 16384

@@ -34,6 +34,19 @@ Public Class BookSheetHelperTests
     End Sub
 
     <Fact>
+    Public Sub GridLimits_FollowTheWorkbookName_WhateverTheExtensionsCase()
+        Dim app As New Excel.Application
+        Dim dir = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "utils-test-" & Guid.NewGuid().ToString("N"))).FullName
+        For Each name In {"book.xls", "BOOK.XLS", "book.xlsx", "BOOK.XLSX"}
+            Dim wb = app.Workbooks.Add()
+            wb.SaveAs(IO.Path.Combine(dir, name))
+            Dim ws As Excel.Worksheet = wb.Worksheets(1)
+            Assert.Equal(ws.Rows.Count, WorkBookHelper.GetMaxRows(wb.Name))
+            Assert.Equal(ws.Columns.Count, WorkBookHelper.GetMaxCols(wb.Name))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub DataMatrixOfChineseAndLatinTextReadsBack()
         For Each t In {"中文测试", "café"}
             Dim bmp = QrCodeZXingNs.QrCoder.GenerateDataMatrix(t, 200, 200, ZXing.Datamatrix.Encoder.SymbolShapeHint.FORCE_NONE)
