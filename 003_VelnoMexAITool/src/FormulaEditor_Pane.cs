@@ -204,12 +204,13 @@ namespace VelnoMex.AITool
         }
 
         /// <summary>
-        /// Drops every line feed and tab, including any inside quoted text, and keeps all other
-        /// characters in order.
+        /// Drops every carriage return, line feed and tab, including any inside quoted text, and
+        /// keeps all other characters in order.
         /// </summary>
         private StringBuilder RemoveWrap(string text)
         {
             var output = new StringBuilder();
+            var carriageReturnCode = Strings.Asc("\r");
             var lineFeedCode = Strings.Asc("\n");
             var tabCode = Strings.Asc("\t");
 
@@ -218,7 +219,7 @@ namespace VelnoMex.AITool
 
                 foreach (char c in text)
                 {
-                    if (Strings.Asc(c) == lineFeedCode || Strings.Asc(c) == tabCode)
+                    if (Strings.Asc(c) == carriageReturnCode || Strings.Asc(c) == lineFeedCode || Strings.Asc(c) == tabCode)
                     {
                         continue;
                     }

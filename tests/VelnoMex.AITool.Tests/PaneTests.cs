@@ -75,6 +75,19 @@ namespace VelnoMex.AITool.Tests
         }
 
         [Fact]
+        public void FormulaEditor_WritesBackLinesBrokenWithEnter()
+        {
+            var ws = Env.NewSheet();
+            var cell = ws.Range["A1"];
+            cell.Select();
+            var pane = new FormulaEditor_Pane();
+            var editor = Env.Get<ScintillaNET.Scintilla>(pane, "Scintilla1");
+            editor.Text = "=SUM(\r\n\tB1:B3\r\n)";
+            Env.Get<ToolStripButton>(pane, "Finsh").PerformClick();
+            Assert.Equal("=SUM(B1:B3)", (string)cell.Formula);
+        }
+
+        [Fact]
         public void ChatPane_OpensTheChosenSite()
         {
             Env.NewSheet();
