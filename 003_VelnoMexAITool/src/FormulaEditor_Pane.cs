@@ -192,14 +192,15 @@ namespace VelnoMex.AITool
                 // runs only after the assignment succeeds, and an exception there skips it.
                 Backup.Backup_RngValue(range);
                 // 将输入的公式写入该单元格
-                    Scintilla1.Text = output.ToString();
                 range.Formula = output.ToString();
+                    Scintilla1.Text = output.ToString();
 
                 Backup.Backup_DoOK("撤销上一步操作");
             }
             catch (Exception ex)
             {
                 Console.Write(ex.StackTrace + Environment.NewLine + ex.Message);
+                MessageBox.Show("写入公式时出错：" + ex.Message);
             }
         }
 

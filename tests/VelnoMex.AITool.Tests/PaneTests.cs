@@ -88,6 +88,22 @@ namespace VelnoMex.AITool.Tests
         }
 
         [Fact]
+        public void FormulaEditor_TellsTheUserWhenTheFormulaIsRejected_AndKeepsTheLayout()
+        {
+            var ws = Env.NewSheet();
+            var cell = ws.Range["A1"];
+            cell.Formula = "=SUM(B1:B3)";
+            cell.Select();
+            var pane = new FormulaEditor_Pane();
+            var editor = Env.Get<ScintillaNET.Scintilla>(pane, "Scintilla1");
+            editor.Text = "=SUM(\n\tB1:B3";
+            var shown = Env.Dismissing(() => Env.Get<ToolStripButton>(pane, "Finsh").PerformClick());
+            Assert.Single(shown);
+            Assert.Equal("=SUM(\n\tB1:B3", editor.Text);
+            Assert.Equal("=SUM(B1:B3)", (string)cell.Formula);
+        }
+
+        [Fact]
         public void ChatPane_OpensTheChosenSite()
         {
             Env.NewSheet();
