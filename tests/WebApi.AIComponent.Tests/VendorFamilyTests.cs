@@ -80,6 +80,19 @@ namespace WebApi.AIComponent.Tests
         }
 
         [Fact]
+        public void TencentWorkflow_FailsOnARefusedKeyOrAnUnreachableService_InsteadOfAnswering()
+        {
+            var refused = Assert.ThrowsAny<Exception>(() => new Tencent.APP.WorkFlowAsk("").SendMsg("1+1?").Result);
+            Assert.Contains("bot_app_key is empty", refused.GetBaseException().Message);
+
+            var l = new TcpListener(IPAddress.Loopback, 0); l.Start(); var closed = ((IPEndPoint)l.LocalEndpoint).Port; l.Stop();
+            var url = VendorUrls.LkeSse;
+            VendorUrls.LkeSse = "http://127.0.0.1:" + closed + "/v1/qbot/chat/sse";
+            try { Assert.ThrowsAny<Exception>(() => new Tencent.APP.WorkFlowAsk("bot").SendMsg("1+1?").Result); }
+            finally { VendorUrls.LkeSse = url; }
+        }
+
+        [Fact]
         public void TencentLkeForward_StreamsRepliesEndingFinal()
         {
             var lines = new Tencent.Lke.AILkeForward(VendorUrls.LkeSse, "bot").SendMsg_Stream("v1", "s1", "你好", CancellationToken.None).Select(t => t.Result).ToList();

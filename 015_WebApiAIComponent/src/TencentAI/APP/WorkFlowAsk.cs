@@ -27,8 +27,7 @@ namespace WebApi.AIComponent.TencentAI.APP
 
             Dictionary<string, string> customVariables = new Dictionary<string, string>();
 
-            // Failures come back as the exception message, not thrown, so callers get error text
-            // and results through the same string.
+            // Failures are thrown to the caller, so an error text never comes back as the answer.
             try
             {
                 customVariables["question"] = question;
@@ -36,9 +35,9 @@ namespace WebApi.AIComponent.TencentAI.APP
 
                 return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
-            catch(Exception e)
+            catch(Exception)
             {
-                return e.Message;
+                throw;
             }
         }
     }

@@ -34,9 +34,9 @@ namespace WebApi.AIComponent.TencentAI.APP
 
                 return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
-            catch (Exception e)
+            catch (Exception)
             {
-                return e.Message;
+                throw;
             }
         }
     }

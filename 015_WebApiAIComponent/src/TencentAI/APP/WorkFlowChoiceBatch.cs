@@ -35,9 +35,9 @@ namespace WebApi.AIComponent.TencentAI.APP
 
                 return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
-            catch (Exception e)
+            catch (Exception)
             {
-                return e.Message;
+                throw;
             }
         }
     }

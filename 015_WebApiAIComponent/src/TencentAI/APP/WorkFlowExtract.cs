@@ -24,8 +24,7 @@ namespace WebApi.AIComponent.TencentAI.APP
 
             Dictionary<string, string> customVariables = new Dictionary<string, string>();
 
-            // Errors are returned as text, so the result may be an exception message rather than
-            // extracted content.
+            // Errors are thrown to the caller, so the result is never an exception message.
             try
             {
                 customVariables["txt"] = txt;
@@ -33,9 +32,9 @@ namespace WebApi.AIComponent.TencentAI.APP
 
                 return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
-            catch (Exception e)
+            catch (Exception)
             {
-                return e.Message;
+                throw;
             }
         }
     }

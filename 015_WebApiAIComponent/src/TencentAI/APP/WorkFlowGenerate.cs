@@ -25,16 +25,16 @@ namespace WebApi.AIComponent.TencentAI.APP
 
             Dictionary<string, string> customVariables = new Dictionary<string, string>();
 
-            // Any exception, including from the stream reader, comes back as the returned string.
+            // Any exception, including from the stream reader, is thrown to the caller.
             try
             {
                 customVariables["txt"] = txt;
 
                 return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
-            catch(Exception e)
+            catch(Exception)
             {
-                return e.Message;
+                throw;
             }
         }
     }

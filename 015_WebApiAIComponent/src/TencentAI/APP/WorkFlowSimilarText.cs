@@ -28,7 +28,7 @@ namespace WebApi.AIComponent.TencentAI.APP
             try
             {
                 // Both lists go over as JSON array strings; a null list becomes "[]". A null req
-                // fails here and its message is returned.
+                // fails here and is thrown to the caller.
                 string txtListStr = JsonHelper.ToJsonArrayString(req.TxtList);
                 string allTxtListStr = JsonHelper.ToJsonArrayString(req.AllTxtList);
 
@@ -37,9 +37,9 @@ namespace WebApi.AIComponent.TencentAI.APP
 
                 return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
-            catch (Exception e)
+            catch (Exception)
             {
-                return e.Message;
+                throw;
             }
         }
     }

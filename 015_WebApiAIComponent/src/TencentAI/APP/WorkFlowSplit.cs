@@ -24,7 +24,7 @@ namespace WebApi.AIComponent.TencentAI.APP
 
             Dictionary<string, string> customVariables = new Dictionary<string, string>();
 
-            // Failures are reported as the exception message in the returned string.
+            // Failures are thrown to the caller, not returned as text.
             try
             {
                 customVariables["txt"] = txt;
@@ -32,9 +32,9 @@ namespace WebApi.AIComponent.TencentAI.APP
 
                 return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
-            catch (Exception e)
+            catch (Exception)
             {
-                return e.Message;
+                throw;
             }
         }
     }

@@ -32,9 +32,9 @@ namespace WebApi.AIComponent.TencentAI.APP
 
                 return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
-            catch (Exception e)
+            catch (Exception)
             {
-                return e.Message;
+                throw;
             }
         }
     }

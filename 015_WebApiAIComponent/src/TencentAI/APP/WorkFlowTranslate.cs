@@ -24,7 +24,7 @@ namespace WebApi.AIComponent.TencentAI.APP
 
             Dictionary<string, string> customVariables = new Dictionary<string, string>();
 
-            // On error the exception message is returned in place of a translation.
+            // On error the exception is thrown in place of a translation.
             try
             {
                 customVariables["txt"] = txt;
@@ -32,9 +32,9 @@ namespace WebApi.AIComponent.TencentAI.APP
 
                 return await lke.SendMsg(visitorId, sessionId, customVariables);
             }
-            catch (Exception e)
+            catch (Exception)
             {
-                return e.Message;
+                throw;
             }
         }
     }

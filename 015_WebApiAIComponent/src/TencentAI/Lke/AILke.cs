@@ -85,9 +85,9 @@ namespace WebApi.AIComponent.TencentAI.Lke
 
                 return result;
             }
-            catch (Exception e)
+            catch (Exception)
             {
-                return e.Message;
+                throw;
             }
         }
 
@@ -126,15 +126,14 @@ namespace WebApi.AIComponent.TencentAI.Lke
                     // line by line while it streams.
                     HttpResponseMessage response = await client.SendAsync(request, HttpCompletionOption.ResponseHeadersRead);
 
-                    // A non-success status raises RecvErrorMsg and returns "", so callers cannot
-                    // tell this from an empty result.
+                    // A non-success status is thrown with its error body, which the catch below
+                    // raises through RecvErrorMsg.
                     if (!response.IsSuccessStatusCode)
                     {
                         int statusCode = (int)response.StatusCode;
                         string errorContent = await response.Content.ReadAsStringAsync();
 
-                        RecvErrorMsg?.Invoke(errorContent);
-                        return "";
+                        throw new HttpRequestException(errorContent);
                     }
 
                     // SSE sends an "event:" line before its "data:" line, so the event name is
@@ -171,6 +170,12 @@ namespace WebApi.AIComponent.TencentAI.Lke
                                 }
 
                                 RecvDataMsg?.Invoke(data);
+
+                                // The service refused the request (a wrong key, for one).
+                                if (currentEvent == "error")
+                                {
+                                    throw new HttpRequestException(data);
+                                }
                             }
                             else if (line.StartsWith("reply:"))
                             {
@@ -185,9 +190,10 @@ namespace WebApi.AIComponent.TencentAI.Lke
             }
             catch (Exception ex)
             {
-                // Network and stream failures also return "", after raising RecvErrorMsg.
+                // Network, status and stream failures are thrown on to the caller, after raising
+                // RecvErrorMsg.
                 RecvErrorMsg?.Invoke(ex.Message);
-                return "";
+                throw;
             }
 
             string extractedContent = "";
