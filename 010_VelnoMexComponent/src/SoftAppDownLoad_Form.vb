@@ -62,14 +62,14 @@ Public Class SoftAppDownLoad_Form
 
     Public Sub CheckVersion()
         On Error Resume Next
-        lblProgress.Text = My.Resources.MulLang.正在获取信息__
+        BeginInvoke(New Action(Of String)(AddressOf SetProgressText), My.Resources.MulLang.正在获取信息__)
         Application.DoEvents()
 
         If UrlFp.Trim.Length = 0 Then
             CommHelper.MSGTT(My.Resources.MulLang.获取安装程序出错_, MsgBoxStyle.OkOnly, "表格工具")
-            Me.Close()
+            mContextPost.Post(AddressOf CloseMe, Nothing)
         Else
-            lblProgress.Text = My.Resources.MulLang.已成功获取安装信息
+            BeginInvoke(New Action(Of String)(AddressOf SetProgressText), My.Resources.MulLang.已成功获取安装信息)
             Application.DoEvents()
 
             If UrlFp.ToLower().EndsWith(".exe") Then
@@ -116,10 +116,10 @@ Public Class SoftAppDownLoad_Form
                 System.Diagnostics.Process.Start(urlFp)
             End If
         Else
-            lblProgress.Text = My.Resources.MulLang.正在执行安装程序__
+            BeginInvoke(New Action(Of String)(AddressOf SetProgressText), My.Resources.MulLang.正在执行安装程序__)
             Application.DoEvents()
             System.Diagnostics.Process.Start(localFp).WaitForExit()
-            lblProgress.Text = My.Resources.MulLang.完成安装
+            BeginInvoke(New Action(Of String)(AddressOf SetProgressText), My.Resources.MulLang.完成安装)
             Application.DoEvents()
             IsInstallOK = True
         End If
@@ -155,7 +155,7 @@ Public Class SoftAppDownLoad_Form
                 System.Diagnostics.Process.Start(urlFp)
             End If
         Else
-            lblProgress.Text = My.Resources.MulLang.正在执行安装程序__
+            BeginInvoke(New Action(Of String)(AddressOf SetProgressText), My.Resources.MulLang.正在执行安装程序__)
             Application.DoEvents()
             Dim fz As FastZip = New FastZip()
             Waiter.ShowMsg(My.Resources.MulLang.解压中, "", False, 0L, False, False)
@@ -163,9 +163,9 @@ Public Class SoftAppDownLoad_Form
             fz.ExtractZip(localFp, IO.Path.Combine(GLB.AppPath, "Tools\"), "")
             Dim unzipFailed As Boolean = (Err.Number <> 0)
             Waiter.CloseForm()
-            Me.Focus()
+            BeginInvoke(New Func(Of Boolean)(AddressOf Focus))
             If unzipFailed Then Exit Sub
-            lblProgress.Text = My.Resources.MulLang.完成安装
+            BeginInvoke(New Action(Of String)(AddressOf SetProgressText), My.Resources.MulLang.完成安装)
             System.IO.File.Delete(localFp)
             Application.DoEvents()
             IsInstallOK = True

@@ -481,6 +481,51 @@ Public Class ComponentTests
     End Sub
 
     <Fact>
+    Public Sub ToolDownloadDialogShowsItsStepsOnItsOwnThread()
+        NewSheet()
+        ' A tool archive, as the tool market names it, served from this machine.
+        Dim src = IO.Path.Combine(IO.Path.GetTempPath(), "vmx-tool-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(src, "Calc"))
+        IO.File.WriteAllText(IO.Path.Combine(src, "Calc\Calc.txt"), "calc")
+        Dim zipPath = src & ".zip"
+        Call New ICSharpCode.SharpZipLib.Zip.FastZip().CreateZip(zipPath, src, True, "")
+        Dim body = IO.File.ReadAllBytes(zipPath)
+        Dim listener = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port = DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port
+        Dim server = Threading.Tasks.Task.Run(
+            Sub()
+                Using client = listener.AcceptTcpClient()
+                    Dim st = client.GetStream()
+                    Dim buf(4095) As Byte
+                    st.Read(buf, 0, buf.Length)
+                    Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                    st.Write(head, 0, head.Length)
+                    st.Write(body, 0, body.Length)
+                    st.Flush()
+                End Using
+            End Sub)
+
+        Dim ui = Threading.Thread.CurrentThread.ManagedThreadId
+        Dim threads As New Concurrent.ConcurrentQueue(Of Integer)
+        Using dlg As New SoftAppDownLoad_Form()
+            dlg.UrlFp = "http://127.0.0.1:" & port & "/Calc.zip"
+            dlg.AppTitle = "Calc"
+            Dim lbl = dlg.Controls.Find("lblProgress", True)(0)
+            lbl.Text = "..."
+            AddHandler lbl.TextChanged, Sub() threads.Enqueue(Threading.Thread.CurrentThread.ManagedThreadId)
+            dlg.ShowDialog()
+            Assert.True(dlg.IsInstallOK)
+        End Using
+        server.Wait(5000)
+        listener.Stop()
+        Assert.True(IO.File.Exists(IO.Path.Combine(GLB.AppPath, "Tools\Calc\Calc.txt")))
+        ' The step texts the worker gives reach the label on the dialog's own thread.
+        Assert.NotEmpty(threads)
+        Assert.All(threads, Sub(t) Assert.Equal(ui, t))
+    End Sub
+
+    <Fact>
     Public Sub BlankRowSearchAndTableReadStayInsideTheSheetAndItsVisibleColumns()
         Dim ws = NewSheet()
         ' Three columns from XFC would reach past the sheet's last column (16384).
