@@ -324,6 +324,10 @@ Public Class UserTask
             rpt.ShowReportDialog()
         Catch ex As Exception
             Log.Err("ShowReportDialog: " + ex.ToString)
+            Waiter.CloseForm()
+            If af IsNot Nothing Then
+                af.Quit()
+            End If
         Finally
             af = Nothing
             ' Reset in Finally so a failure in any ending step still frees the slot for the next
@@ -362,6 +366,10 @@ Public Class UserTask
             MSGTT(prompt, buttons, title)
         Catch ex As Exception
             Log.Err("ShowCheckError: " + ex.ToString)
+            Waiter.CloseForm()
+            If af IsNot Nothing Then
+                af.Quit()
+            End If
         Finally
             af = Nothing
             _state = TaskState.OK
@@ -396,6 +404,10 @@ Public Class UserTask
 
         Catch ex As Exception
             Log.Err("ShowNone: " + ex.ToString)
+            Waiter.CloseForm()
+            If af IsNot Nothing Then
+                af.Quit()
+            End If
         Finally
             af = Nothing
             _state = TaskState.OK
