@@ -101,6 +101,23 @@ Public Class Part002Tests
         Assert.Contains("9", texts)
         f.Run("CellMap.Module_CellMap", "ShowCellMapVisible", False)
     End Sub
+
+    ''' <summary>A pane width saved in an earlier session is the width the cell map opens with when the add-in starts again.</summary>
+    <Fact>
+    Public Sub CellMapPaneOpensWithTheSavedWidth()
+        f.NewSheet(1)
+        VelnoMex.Component.AppSettingHelper.SetValue("CellMap", "With", "450")
+        Try
+            ' The module starts afresh, as in a new session of the add-in.
+            GetType(Global.VelnoMex.ThisAddIn).Assembly.GetType("CellMap.Module_CellMap", True).TypeInitializer.Invoke(Nothing, Nothing)
+            f.Run("CellMap.Module_CellMap", "ShowCellMapVisible", True)
+            Dim pane = f.AddIn.CustomTaskPanes.Cast(Of Object)().Last(Function(p) p.Control.GetType().Name = "CellMapPanel")
+            Assert.Equal(450, CInt(pane.Width))
+            f.Run("CellMap.Module_CellMap", "ShowCellMapVisible", False)
+        Finally
+            VelnoMex.Component.AppSettingHelper.SetValue("CellMap", "With", "")
+        End Try
+    End Sub
     <Fact>
     Public Sub TemplateFillMakesOneFilledCopyPerRecord()
         Dim data = f.NewSheet("Name", "Ann", "Bob")

@@ -12,7 +12,7 @@ Partial Module Module_CellMap
     Dim dictCustomTaskPanes As New Dictionary(Of Integer, Microsoft.Office.Tools.CustomTaskPane)
     Dim bCellMapVisible As Boolean = False
     Dim bGetSetting As Boolean = False
-    Dim iWith As Integer = 380
+    Dim iWith As Integer = GetLastWith(380)
 
     Dim iRealWith As Integer = 0
 
