@@ -236,9 +236,9 @@ Partial Module Module_CellMap
 
     Private Sub xlApp_WorkbookDeactivate(ByVal Wb As Microsoft.Office.Interop.Excel.Workbook, ByRef Cancel As Boolean)
 
-        ' With the reference cleared, SaveCellWith does nothing until a refresh sets thePane
-        ' again.
-        thePane = Nothing
+        ' From Excel 2013 on, with the reference cleared, SaveCellWith does nothing until a
+        ' refresh sets thePane again; older versions keep their single pane.
+        If VelnoMex.Component.ExcelHelper.IsExcel2013More() Then thePane = Nothing
     End Sub
 End Module
 End Namespace
