@@ -55,6 +55,22 @@ Public Class WorkViewTests
         Assert.Equal("b", CStr(ws.Range("A2").Value))
     End Sub
 
+    ''' <summary>The start/end tab's 计算 with no ranges given only says so: Excel keeps updating its screen.</summary>
+    <Fact>
+    Public Sub WorkHourStartEndWithoutRangesLeavesTheScreenUpdating()
+        f.NewSheet("开始", "2026-01-05 08:00")
+        Try
+            Using frm As New Global.VelnoMex.WorkHour_Form()
+                frm.Show()
+                Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                ClosingReports(Sub() Ctl(Of Button)(frm, "Button11").PerformClick())
+            End Using
+            Assert.True(f.App.ScreenUpdating)
+        Finally
+            f.App.ScreenUpdating = True
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SelectSameTextSelectsTheCellsHoldingTheText()
         Dim ws = f.NewSheet("a", "b", "a")

@@ -224,7 +224,6 @@ Partial Public Class WorkHour_Form
     End Sub
 
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
-        SwitchAppState()
         Dim a_check_rng As Range = Textbox_rng5.GetRange
         Dim a_data_rng As Range = Textbox_rng1.GetRange
         If a_check_rng Is Nothing OrElse a_data_rng Is Nothing Then
@@ -270,6 +269,7 @@ Partial Public Class WorkHour_Form
             Return
         End If
         ''开始给结果了
+        SwitchAppState()
         WriteWorkHourResult(targetRng, ComboBox2.SelectedIndex)
         SwitchAppState()
     End Sub
