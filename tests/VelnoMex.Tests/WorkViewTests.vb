@@ -38,6 +38,32 @@ Public Class WorkViewTests
         Assert.Equal(7.5, CDbl(sums.Range("B2").Value))
     End Sub
 
+    ''' <summary>A record with no end time is marked as an error and one with no name is summed under a blank name; the others are still counted.</summary>
+    <Fact>
+    Public Sub WorkHourMarksRecordsWithBlankCells()
+        Dim ws = f.NewSheet("姓名", "a", "a", Nothing)
+        ws.Range("B1:C1").Value = New Object(,) {{"开始", "结束"}}
+        ws.Range("B2:C4").Value = New Object(,) {{"2026-01-05 08:00", "2026-01-05 11:30"}, {"2026-01-05 13:00", Nothing}, {"2026-01-05 09:00", "2026-01-05 17:00"}}
+        Dim wb As Excel.Workbook = ws.Parent
+        Using frm As New Global.VelnoMex.WorkHour_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+            Ctl(Of TextBox)(frm, "TextBox9").Text = "上午"
+            Ctl(Of TextBox)(frm, "TextBox7").Text = "08:00"
+            Ctl(Of TextBox)(frm, "TextBox8").Text = "12:00"
+            Ctl(Of Button)(frm, "Button6").PerformClick()
+            SetRange(frm, "Textbox_rng2", ws.Range("A1"))
+            SetRange(frm, "Textbox_rng3", ws.Range("B1"))
+            SetRange(frm, "Textbox_rng4", ws.Range("C1"))
+            Ctl(Of Button)(frm, "Button5").PerformClick()
+        End Using
+        Assert.Equal(3, wb.Worksheets.Count)
+        Dim detail As Excel.Worksheet = wb.Worksheets(3), sums As Excel.Worksheet = wb.Worksheets(2)
+        Assert.Equal({3.5, 8.0}, {CDbl(detail.Range("D2").Value), CDbl(detail.Range("D4").Value)})
+        Assert.NotEqual("", CStr(detail.Range("G3").Value))
+        Assert.Equal(8.0, CDbl(sums.Range("B3").Value))
+    End Sub
+
     <Fact>
     Public Sub WorkHourPairsEachPersonsClockRecords()
         Dim ws = f.NewSheet("姓名", "b", "a", "a")

@@ -247,8 +247,8 @@ Partial Public Class WorkHour_Form
             Dim tmpWP As New WorkPeriod
             Dim tmpSI As New StatisItem
 
-            If Date.TryParse(WorkTimeList.data(i, 2).ToString.Replace("时", ":"), tmpWP.st) And
-            Date.TryParse(WorkTimeList.data(i, 3).ToString.Replace("时", ":"), tmpWP.et) Then
+            If Date.TryParse(Convert.ToString(WorkTimeList.data(i, 2)).Replace("时", ":"), tmpWP.st) And
+            Date.TryParse(Convert.ToString(WorkTimeList.data(i, 3)).Replace("时", ":"), tmpWP.et) Then
                 '正确的时间 进行计算
 
 
@@ -463,7 +463,7 @@ Partial Public Class WorkHour_Form
 
             ' Option Compare Text does not reach Dictionary keys, so names that differ only in
             ' case are summed apart.
-            Dim tmpName As String = FullSIR.data(n, 1)
+            Dim tmpName As String = Convert.ToString(FullSIR.data(n, 1))
 
             If WDict.ContainsKey(tmpName) Then
                 WDict(tmpName).hours += WTDD(n).hours

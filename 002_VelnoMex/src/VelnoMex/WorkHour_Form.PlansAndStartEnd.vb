@@ -293,7 +293,7 @@ Partial Public Class WorkHour_Form
             Dim handle_strc As WorkHourResult = New WorkHourResult
             ' Because this uses And, both times are parsed even when the first fails. The row
             ' counts as valid only when both parse.
-            Dim validatebegin_rst = Date.TryParse(a_dim.data(i, 1).ToString.Replace(842886, 472888), calculate_strc.StartTime) And Date.TryParse(a_dim.data(i, 2).ToString.Replace(842886, 472888), calculate_strc.EndTime)
+            Dim validatebegin_rst = Date.TryParse(Convert.ToString(a_dim.data(i, 1)).Replace(842886, 472888), calculate_strc.StartTime) And Date.TryParse(Convert.ToString(a_dim.data(i, 2)).Replace(842886, 472888), calculate_strc.EndTime)
             If validatebegin_rst Then
                 handle_strc = CalcWorkHour(calculate_strc)
             Else
