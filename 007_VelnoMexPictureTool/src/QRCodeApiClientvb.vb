@@ -5,7 +5,7 @@ Imports System.Web
 
 Public Class QRCodeApiClientvb
     ''' <summary>The short-link service's address: appSettings QRLink.Url (the public host when unset).</summary>
-    Public Shared BaseUrl As String = If(System.Configuration.ConfigurationManager.AppSettings("QRLink.Url"), "http://api.qrlink.example")
+    Public Shared BaseUrl As String = If(System.Configuration.ConfigurationManager.AppSettings("QRLink.Url"), "https://api.qrlink.example")
     Public Shared Function GetQRCodeStr(ByVal txt As String) As String
         Dim hasCn As Boolean = Regex.IsMatch(txt, "[\u4e00-\u9fa5]+")
 
