@@ -322,6 +322,21 @@ Public Class PictureToolTests
     End Sub
 
     <Fact>
+    Public Sub PictureInfos_IntersectWithOneRowBound_LeavesOutPicturesBeyondIt()
+        Dim ws = NewSheet()
+        AddPic(ws, "B2", Color.Red)
+        Dim saved = Path.Combine(dir, "bound.xlsx")
+        app.ActiveWorkbook.SaveCopyAs(saved)
+        Using fs As New FileStream(saved, FileMode.Open, FileAccess.Read)
+            Dim sheet = New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheet(ws.Name)
+            ' The picture starts on row 1 (zero-based); rows from 10 down, or up to 0, miss it.
+            Assert.Empty(NPOIHelperNS.NpoiExtend.GetAllPictureInfos(sheet, 10, Nothing, Nothing, Nothing, False))
+            Assert.Empty(NPOIHelperNS.NpoiExtend.GetAllPictureInfos(sheet, Nothing, 0, Nothing, Nothing, False))
+            Assert.Single(NPOIHelperNS.NpoiExtend.GetAllPictureInfos(sheet, 1, Nothing, Nothing, Nothing, False))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PicShow_ShowsThePictureTheCellNames()
         Dim ws = NewSheet()
         MakePng("seen", Color.Red)

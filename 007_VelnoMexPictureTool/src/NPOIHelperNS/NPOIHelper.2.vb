@@ -55,15 +55,16 @@ End Class
 
 Partial Public Class NpoiExtend
     ''' <summary>
-    ''' A bound given as Nothing falls back to the picture's own bound, so that side never excludes
-    ''' it. onlyInternal asks for full containment; otherwise any overlap counts, and touching edges
+    ''' A bound given as Nothing falls back to the picture's own bound, or to the other bound where
+    ''' that lies beyond the picture, so that side never excludes it nor turns the range round.
+    ''' onlyInternal asks for full containment; otherwise any overlap counts, and touching edges
     ''' count too.
     ''' </summary>
     Private Shared Function IsInternalOrIntersect(rangeMinRow As Integer?, rangeMaxRow As Integer?, rangeMinCol As Integer?, rangeMaxCol As Integer?, pictureMinRow As Integer, pictureMaxRow As Integer, pictureMinCol As Integer, pictureMaxCol As Integer, onlyInternal As Boolean) As Boolean
-        Dim minR As Integer = If(rangeMinRow, pictureMinRow)
-        Dim maxR As Integer = If(rangeMaxRow, pictureMaxRow)
-        Dim minC As Integer = If(rangeMinCol, pictureMinCol)
-        Dim maxC As Integer = If(rangeMaxCol, pictureMaxCol)
+        Dim minR As Integer = If(rangeMinRow, Math.Min(pictureMinRow, If(rangeMaxRow, pictureMinRow)))
+        Dim maxR As Integer = If(rangeMaxRow, Math.Max(pictureMaxRow, If(rangeMinRow, pictureMaxRow)))
+        Dim minC As Integer = If(rangeMinCol, Math.Min(pictureMinCol, If(rangeMaxCol, pictureMinCol)))
+        Dim maxC As Integer = If(rangeMaxCol, Math.Max(pictureMaxCol, If(rangeMinCol, pictureMaxCol)))
 
         If onlyInternal Then
             Return minR <= pictureMinRow AndAlso maxR >= pictureMaxRow AndAlso minC <= pictureMinCol AndAlso Not maxC < pictureMaxCol

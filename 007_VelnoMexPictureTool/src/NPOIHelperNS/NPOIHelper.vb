@@ -188,12 +188,13 @@ Namespace NPOIHelperNS
 
         Private Shared Function IsInternalOrIntersect(rangeMinRow As Integer?, rangeMaxRow As Integer?, rangeMinCol As Integer?, rangeMaxCol As Integer?, pictureMinRow As Integer, pictureMaxRow As Integer, pictureMinCol As Integer, pictureMaxCol As Integer, onlyInternal As Boolean) As Boolean
 
-            ' A bound left as Nothing takes the picture's own value, so a missing bound never
-            ' excludes a picture. Passing all four as Nothing accepts every picture.
-            Dim rangeMinRowValue As Integer = rangeMinRow.GetValueOrDefault(pictureMinRow)
-            Dim rangeMaxRowValue As Integer = rangeMaxRow.GetValueOrDefault(pictureMaxRow)
-            Dim rangeMinColValue As Integer = rangeMinCol.GetValueOrDefault(pictureMinCol)
-            Dim rangeMaxColValue As Integer = rangeMaxCol.GetValueOrDefault(pictureMaxCol)
+            ' A bound left as Nothing takes the picture's own value, or the other bound where that
+            ' lies beyond the picture, so a missing bound never excludes a picture on its side nor
+            ' turns the range round. Passing all four as Nothing accepts every picture.
+            Dim rangeMinRowValue As Integer = rangeMinRow.GetValueOrDefault(Math.Min(pictureMinRow, rangeMaxRow.GetValueOrDefault(pictureMinRow)))
+            Dim rangeMaxRowValue As Integer = rangeMaxRow.GetValueOrDefault(Math.Max(pictureMaxRow, rangeMinRow.GetValueOrDefault(pictureMaxRow)))
+            Dim rangeMinColValue As Integer = rangeMinCol.GetValueOrDefault(Math.Min(pictureMinCol, rangeMaxCol.GetValueOrDefault(pictureMinCol)))
+            Dim rangeMaxColValue As Integer = rangeMaxCol.GetValueOrDefault(Math.Max(pictureMaxCol, rangeMinCol.GetValueOrDefault(pictureMaxCol)))
 
             If onlyInternal Then '判断Internal（完全包括）
                 Return rangeMinRowValue <= pictureMinRow AndAlso rangeMaxRowValue >= pictureMaxRow AndAlso rangeMinColValue <= pictureMinCol AndAlso rangeMaxColValue >= pictureMaxCol
