@@ -64,7 +64,7 @@ Public Class AddInWordAndMenuTests
         Dim tpl = IO.Path.Combine(IO.Path.GetTempPath(), "AddIn3_AddBookmarks.docx")
         Dim word As New Word.ApplicationClass
         Dim doc = word.Documents.Add()
-        doc.Range(0, 0).Text = "姓名：____name____。"
+        doc.Range(0, 0).Text = "姓名：____name____，____name____。"
         doc.SaveAs(tpl)
         word.Quit()
         ' GenWord_Form hands a template without BM4T bookmarks to AddBookmarks_Form, whose worker marks each ____x____
@@ -79,7 +79,7 @@ Public Class AddInWordAndMenuTests
         doc = word.Documents.Open(tpl)
         Dim marks = doc.Bookmarks.Cast(Of Word.Bookmark)().Select(Function(b) b.Name & "=" & b.Range.Text).ToArray()
         word.Quit()
-        Assert.Equal({"_-name--一=____name____"}, marks)
+        Assert.Equal({"_name_一=____name____", "_name_2=____name____"}, marks)
     End Sub
 
     <Fact>

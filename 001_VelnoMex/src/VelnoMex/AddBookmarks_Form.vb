@@ -167,19 +167,19 @@ Public Class AddBookmarks_Form
                         bt = bt.Substring(1, bt.Length - 2)
                         '全文截取
                         Dim bookmarkName As String = match.Value
-                        ' Example: "____ab____" becomes "-_ab-_", then "-ab-", then "_-ab-".
-                        bookmarkName = "_" & bookmarkName.Replace("___", "-").Replace("_", "").Replace("_", "")
+                        ' Example: "____ab____" becomes "_ab_", then "ab", then "_ab" (a hidden bookmark's name).
+                        bookmarkName = "_" & bookmarkName.Replace("___", "").Replace("_", "").Replace("_", "")
 
-                        ' The first occurrence of a name gets the suffix -一, later ones -2, -3 and
+                        ' The first occurrence of a name gets the suffix _一, later ones _2, _3 and
                         ' so on, keeping names distinct within one run.
                         If dicIgnore.ContainsKey(bookmarkName) Then
                             Dim ignoreIndex As Integer = dicIgnore(bookmarkName)
                             ignoreIndex = ignoreIndex + 1
                             dicIgnore(bookmarkName) = ignoreIndex
-                            bookmarkName = bookmarkName & "-" & ignoreIndex
+                            bookmarkName = bookmarkName & "_" & ignoreIndex
                         Else
                             dicIgnore.Add(bookmarkName, 1)
-                            bookmarkName = bookmarkName & "-一"
+                            bookmarkName = bookmarkName & "_一"
                         End If
 
 

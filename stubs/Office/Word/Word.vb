@@ -305,7 +305,10 @@ Namespace Microsoft.Office.Interop.Word
                 Return _doc.Marks.Count
             End Get
         End Property
+        ''' <summary>As Word, a name of 1 to 40 letters, digits and underscores, not starting with a digit (a leading
+        ''' underscore makes a hidden bookmark); any other name fails with Word's "Bad bookmark name." error.</summary>
         Public Function Add(Name As String, Optional Range As Object = Nothing) As Bookmark
+            If Not System.Text.RegularExpressions.Regex.IsMatch(If(Name, ""), "^(?!\d)\w{1,40}$") Then Throw New COMException("Bad bookmark name.", &H800A16C4)
             Dim r = DirectCast(Range, Range)
             _doc.Marks.RemoveAll(Function(m) m.Name = Name)
             Dim b As New Bookmark(_doc) With {.Name = Name, .Start = If(r Is Nothing, 0, r.Start), .End = If(r Is Nothing, 0, r.End)}
