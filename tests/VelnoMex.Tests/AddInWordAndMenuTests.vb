@@ -83,6 +83,26 @@ Public Class AddInWordAndMenuTests
     End Sub
 
     <Fact>
+    Public Sub AddBookmarksMarksAPlaceholderThatBeginsTheParagraph()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "AddIn3_AddBookmarksFirst.docx")
+        Dim word As New Word.ApplicationClass
+        Dim doc = word.Documents.Add()
+        doc.Range(0, 0).Text = "____sign____（签字）"
+        doc.SaveAs(file)
+        word.Quit()
+        word = New Word.ApplicationClass
+        Using frm As New Global.VelnoMex.AddBookmarks_Form With {.myDoc = word.Documents.Open(file)}
+            ClickClosingBoxes(Sub() frm.ShowDialog())
+        End Using
+        word.Quit()
+        word = New Word.ApplicationClass
+        doc = word.Documents.Open(file)
+        Dim marks = doc.Bookmarks.Cast(Of Word.Bookmark)().Select(Function(b) b.Name & "=" & b.Range.Text).ToArray()
+        word.Quit()
+        Assert.Equal({"_sign_一=____sign____"}, marks)
+    End Sub
+
+    <Fact>
     Public Sub DelBookmarksDeletesTheFillBookmarksAndSavesTheDocument()
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "AddIn3_DelBookmarks.docx")
         Dim word As New Word.ApplicationClass

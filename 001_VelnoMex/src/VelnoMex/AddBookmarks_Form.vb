@@ -149,9 +149,8 @@ Public Class AddBookmarks_Form
                 If paraText.Length <= 3 Then
                     Continue For
                 End If
-                ' Skips paragraphs with no underscore, and also those whose first character is an
-                ' underscore.
-                If paraText.IndexOf("_") <= 0 Then
+                ' Skips paragraphs with no underscore.
+                If paraText.IndexOf("_") < 0 Then
                     Continue For
                 End If
                 ' Four or more underscores, a name of word characters, slashes or hyphens, then
