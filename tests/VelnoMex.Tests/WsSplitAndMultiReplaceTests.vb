@@ -46,4 +46,26 @@ Public Class WsSplitAndMultiReplaceTests
         Assert.Equal({"a dog", "cow"}, {CStr(ws.Range("A1").Value), CStr(ws.Range("A2").Value)})
         Assert.Equal("cat", CStr(rules.Range("A7").Value))
     End Sub
+
+    <Fact>
+    Public Sub MultiReplaceTagsOnlyTheDatesHoldingTheKey()
+        Dim rules As Excel.Worksheet = f.App.Workbooks.Add().Worksheets(1)
+        rules.Range("A6").Value = "find" : rules.Range("B6").Value = "replace"
+        rules.Range("A7").Value = "cat" : rules.Range("B7").Value = "dog"
+        Dim ws = f.NewSheet("a cat", New Date(2024, 1, 5))
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "P002ws_MultiReplaceDates.xlsx"))
+        Dim plain = CInt(ws.Range("A2").Interior.Color)
+        Using frm As New Global.VelnoMex.MultiReplace_Form()
+            frm.Show()
+            Ctl(Of TextBox)(frm, "tbWbWsName").Text = "[" & CType(rules.Parent, Excel.Workbook).Name & "]" & rules.Name
+            Ctl(Of CheckBox)(frm, "ckDateTime").Checked = True
+            Ctl(Of CheckBox)(frm, "ckTagColor").Checked = True
+            ClosingReports(Sub() Ctl(Of Button)(frm, "btnOk").PerformClick())
+        End Using
+        ' The text cell held the key and is tagged; the date did not and keeps its fill.
+        Assert.Equal("a dog", CStr(ws.Range("A1").Value))
+        Assert.NotEqual(plain, CInt(ws.Range("A1").Interior.Color))
+        Assert.Equal(plain, CInt(ws.Range("A2").Interior.Color))
+    End Sub
+
 End Class

@@ -384,7 +384,7 @@ Partial Public Class MultiReplace_Form
                         ' dropped only when it prints exactly " 00:00:00".
                         fst.NumberFormat = "yyyy-MM-dd"
                         fst.Value = vDate.ToString().Replace(" 00:00:00", "")
-                        If replaceOnce Or Tag Then
+                        If (replaceOnce Or Tag) AndAlso If(isUpper, fst.Value.ToString.IndexOf(kv.Key), fst.Value.ToString.ToLower.IndexOf(kv.Key.ToLower)) >= 0 Then
                             If Not CellsNum.ContainsKey(fst.Address) Then
                                 CellsNum.Add(fst.Address, 1)
                                 fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
