@@ -68,4 +68,38 @@ Public Class WsSplitAndMultiReplaceTests
         Assert.Equal(plain, CInt(ws.Range("A2").Interior.Color))
     End Sub
 
+    <Fact>
+    Public Sub MultiReplaceInAnAreaRunsEveryPassOfARule()
+        Dim rules As Excel.Worksheet = f.App.Workbooks.Add().Worksheets(1)
+        rules.Range("A6").Value = "find" : rules.Range("B6").Value = "replace"
+        rules.Range("A7").Value = "cat" : rules.Range("B7").Value = "dog"
+        Dim rulesName = "[" & CType(rules.Parent, Excel.Workbook).Name & "]" & rules.Name
+        ' Links and values: the only ".htm" formula lies outside the area.
+        Dim ws = f.NewSheet("a cat", "cow", "cat.htm")
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "P002ws_MultiReplaceArea1.xlsx"))
+        Using frm As New Global.VelnoMex.MultiReplace_Form()
+            frm.Show()
+            Ctl(Of TextBox)(frm, "tbWbWsName").Text = rulesName
+            Ctl(Of CheckBox)(frm, "ckLink").Checked = True
+            Ctl(Of CheckBox)(frm, "ckSpecifiedArea").Checked = True
+            SetRange(frm, "tbRngSpecified", ws.Range("A1:A2"))
+            ClosingReports(Sub() Ctl(Of Button)(frm, "btnOk").PerformClick())
+        End Using
+        Assert.Equal({"a dog", "cow", "cat.htm"}, {CStr(ws.Range("A1").Value), CStr(ws.Range("A2").Value), CStr(ws.Range("A3").Value)})
+        ' Formulas and comments: the key is also in a cell outside the area.
+        Dim ws2 = f.NewSheet("a cat", "cow", "cat")
+        ws2.Range("A2").AddComment("my cat")
+        CType(ws2.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "P002ws_MultiReplaceArea2.xlsx"))
+        Using frm As New Global.VelnoMex.MultiReplace_Form()
+            frm.Show()
+            Ctl(Of TextBox)(frm, "tbWbWsName").Text = rulesName
+            Ctl(Of CheckBox)(frm, "ckFormula").Checked = True
+            Ctl(Of CheckBox)(frm, "ckComment").Checked = True
+            Ctl(Of CheckBox)(frm, "ckSpecifiedArea").Checked = True
+            SetRange(frm, "tbRngSpecified", ws2.Range("A1:A2"))
+            ClosingReports(Sub() Ctl(Of Button)(frm, "btnOk").PerformClick())
+        End Using
+        Assert.Equal({"a dog", "cat"}, {CStr(ws2.Range("A1").Value), CStr(ws2.Range("A3").Value)})
+        Assert.Equal("my dog", ws2.Range("A2").Comment.Text())
+    End Sub
 End Class

@@ -53,11 +53,13 @@ Partial Public Class MultiReplace_Form
                             Do While Not IsIntersect(ara, fst)
                                 fst = c.FindNext(fst)
                                 ' If FindNext wraps back to the first outside hit, no match lies
-                                ' in the area. Continue For then moves to the next rule, so this
-                                ' rule's remaining passes are skipped as well.
-                                If fst.Address = firstTime.Address Then Continue For
+                                ' in the area. fst is cleared, so this pass ends and the rule's
+                                ' remaining passes still run.
+                                If fst.Address = firstTime.Address Then fst = Nothing : Exit Do
                             Loop
                         End If
+                    End If
+                    If fst IsNot Nothing Then
                         fstAddr = fst.Address
                         Do
                             If replaceOnce Or Tag Then
@@ -103,7 +105,7 @@ Partial Public Class MultiReplace_Form
                                 Dim nextFirst As Excel.Range = fst
                                 Do While Not IsIntersect(ara, fst)
                                     fst = c.FindNext(fst)
-                                    If fst.Address = nextFirst.Address Then Continue For
+                                    If fst.Address = nextFirst.Address Then fst = Nothing : Exit Do
                                 Loop
                             End If
                         Loop While fst IsNot Nothing AndAlso fst.Address <> fstAddr
@@ -117,9 +119,11 @@ Partial Public Class MultiReplace_Form
                             Dim firstTime As Excel.Range = fst
                             Do While Not IsIntersect(ara, fst)
                                 fst = c.FindNext(fst)
-                                If fst.Address = firstTime.Address Then Continue For
+                                If fst.Address = firstTime.Address Then fst = Nothing : Exit Do
                             Loop
                         End If
+                    End If
+                    If fst IsNot Nothing Then
                         fstAddr = fst.Address
                         Do
                             If replaceOnce Or Tag Then
@@ -145,7 +149,7 @@ Partial Public Class MultiReplace_Form
                                 Dim nextFirst As Excel.Range = fst
                                 Do While Not IsIntersect(ara, fst)
                                     fst = c.FindNext(fst)
-                                    If fst.Address = nextFirst.Address Then Continue For
+                                    If fst.Address = nextFirst.Address Then fst = Nothing : Exit Do
                                 Loop
                             End If
                         Loop While fst IsNot Nothing AndAlso fst.Address <> fstAddr
@@ -160,7 +164,7 @@ Partial Public Class MultiReplace_Form
                         Dim firstTime As Excel.Range = fst
                         Do While Not IsIntersect(ara, fst)
                             fst = c.FindNext(fst)
-                            If fst.Address = firstTime.Address Then Continue For
+                            If fst.Address = firstTime.Address Then fst = Nothing : Exit Do
                         Loop
                     End If
                     If fst IsNot Nothing Then
@@ -198,7 +202,7 @@ Partial Public Class MultiReplace_Form
                                 Dim nextFirst As Excel.Range = fst
                                 Do While Not IsIntersect(ara, fst)
                                     fst = c.FindNext(fst)
-                                    If fst.Address = nextFirst.Address Then Continue For
+                                    If fst.Address = nextFirst.Address Then fst = Nothing : Exit Do
                                 Loop
                             End If
                         Loop While fst IsNot Nothing AndAlso fst.Address <> fstAddr
@@ -259,9 +263,11 @@ Partial Public Class MultiReplace_Form
                             Dim firstTime As Excel.Range = fst
                             Do While Not IsIntersect(ara, fst)
                                 fst = c.FindNext(fst)
-                                If fst.Address = firstTime.Address Then Continue For
+                                If fst.Address = firstTime.Address Then fst = Nothing : Exit Do
                             Loop
                         End If
+                    End If
+                    If fst IsNot Nothing Then
                         fstAddr = fst.Address
                         ' Reset for every rule. After one ThemeColor assignment throws, ThemeColor
                         ' is left alone for the rest of this rule's value pass, so the other font
@@ -355,7 +361,7 @@ Partial Public Class MultiReplace_Form
                                 Dim nextFirst As Excel.Range = fst
                                 Do While Not IsIntersect(ara, fst)
                                     fst = c.FindNext(fst)
-                                    If fst.Address = nextFirst.Address Then Continue For
+                                    If fst.Address = nextFirst.Address Then fst = Nothing : Exit Do
                                 Loop
                             End If
                         Loop While fst IsNot Nothing AndAlso fst.Address <> fstAddr
