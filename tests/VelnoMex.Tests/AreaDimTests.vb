@@ -81,4 +81,24 @@ Public Class AreaDimTests
         End Using
         Assert.Equal({"A", "1", "", "B", "3", "4"}, Texts(ws, "E2", "F2", "G2", "E3", "F3", "G3"))
     End Sub
+
+    <Fact>
+    Public Sub DimensionExportThatFailsGivesExcelBackItsSettings()
+        ' A band label starting with "=" is no formula Excel can take, so writing the table fails.
+        Dim ws = f.NewSheet("Band", "'=>100", "<100")
+        ws.Range("B1").Value = "Amt" : ws.Range("B2").Value = 1 : ws.Range("B3").Value = 2
+        ws.Range("A1:B3").Select()
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "AreaDim_DimensionFails.xlsx"))
+        Using frm As New Global.VelnoMex.Dimension_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 0
+            Ctl(Of ListView)(frm, "lvRow").Items.Add("Band")
+            Ctl(Of ListView)(frm, "lvData").Items.Add("Amt")
+            Ctl(Of Button)(frm, "btnView").PerformClick()
+            Assert.ThrowsAny(Of Exception)(Sub() ClickInto(Ctl(Of Button)(frm, "btnExport"), "E1"))
+        End Using
+        Assert.True(f.App.ScreenUpdating)
+        Assert.True(f.App.DisplayAlerts)
+        Assert.Equal(Excel.XlCalculation.xlCalculationAutomatic, f.App.Calculation)
+    End Sub
 End Class

@@ -124,29 +124,31 @@ Partial Public Class Dimension_Form
         End With
 
 
-        RangeHelper.WriteTable(xlRng, dtView, 0)
-        ' Each entry holds a source address on rngSource's sheet and a row and column offset
-        ' from the anchor. Entries without both offsets are skipped. Each copy goes through the
-        ' clipboard.
-        If isComment And lstComment.Count > 0 Then
-            For Each ele() As String In lstComment
-                Dim xlSource As Range = rngSource.Worksheet.Range(ele(0))
-                If ele(1) Is Nothing Or ele(2) Is Nothing Then
-                    Continue For
-                Else
-                    Dim xlTarget As Range = xlRng.Offset(CInt(ele(1)), CInt(ele(2)))
-                    xlSource.Copy()
-                    xlTarget.PasteSpecial(XlPasteType.xlPasteComments, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                End If
-            Next
-        End If
-
-        Backup.Backup_DoOK(R.commit_Result)
-        With GLB.xlApp
-            .DisplayAlerts = True
-            .ScreenUpdating = True
-            .Calculation = XlCalculation.xlCalculationAutomatic
-        End With
+        Try
+            RangeHelper.WriteTable(xlRng, dtView, 0)
+            ' Each entry holds a source address on rngSource's sheet and a row and column offset
+            ' from the anchor. Entries without both offsets are skipped. Each copy goes through the
+            ' clipboard.
+            If isComment And lstComment.Count > 0 Then
+                For Each ele() As String In lstComment
+                    Dim xlSource As Range = rngSource.Worksheet.Range(ele(0))
+                    If ele(1) Is Nothing Or ele(2) Is Nothing Then
+                        Continue For
+                    Else
+                        Dim xlTarget As Range = xlRng.Offset(CInt(ele(1)), CInt(ele(2)))
+                        xlSource.Copy()
+                        xlTarget.PasteSpecial(XlPasteType.xlPasteComments, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
+                    End If
+                Next
+            End If
+        Finally
+            Backup.Backup_DoOK(R.commit_Result)
+            With GLB.xlApp
+                .DisplayAlerts = True
+                .ScreenUpdating = True
+                .Calculation = XlCalculation.xlCalculationAutomatic
+            End With
+        End Try
         Me.Close()
     End Sub
 
