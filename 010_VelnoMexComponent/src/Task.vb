@@ -291,6 +291,10 @@ Public Class Task
 
 		Catch ex As Exception
 			Log.Err(Lang.GetString(25506) + ex.ToString())
+			Waiter.CloseForm()
+			If app_fast_all IsNot Nothing Then
+				app_fast_all.Quit()
+			End If
 		Finally
 			' These run even when the report fails, so a crash here cannot leave the next task
 			' blocked.
@@ -331,6 +335,10 @@ Public Class Task
 			MSGTT(prompt, buttons, title)
 		Catch ex As Exception
 			Log.Err(Lang.GetString(25546) + ex.ToString())
+			Waiter.CloseForm()
+			If app_fast_all IsNot Nothing Then
+				app_fast_all.Quit()
+			End If
 		Finally
 			app_fast_all = Nothing
 			taskState = Action.None
@@ -365,6 +373,10 @@ Public Class Task
 			End If
 		Catch ex As Exception
 			Log.Err(Lang.GetString(25582) + ex.ToString())
+			Waiter.CloseForm()
+			If app_fast_all IsNot Nothing Then
+				app_fast_all.Quit()
+			End If
 		Finally
 			app_fast_all = Nothing
 			taskState = Action.None
