@@ -398,6 +398,26 @@ Public Class ComponentTests
         Waiter.CloseForm()
     End Sub
 
+    ''' <summary>Answers one HTTP request on a free loopback port with reply, then stops listening; reset drops the
+    ''' connection at once instead of closing it.</summary>
+    Private Shared Function ServeOnce(reply As Byte(), reset As Boolean) As (Port As Integer, Served As Threading.Tasks.Task)
+        Dim listener = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim served = Threading.Tasks.Task.Run(
+            Sub()
+                Using client = listener.AcceptTcpClient()
+                    Dim st = client.GetStream()
+                    Dim buf(4095) As Byte
+                    st.Read(buf, 0, buf.Length)
+                    st.Write(reply, 0, reply.Length)
+                    st.Flush()
+                    If reset Then client.Client.LingerState = New Net.Sockets.LingerOption(True, 0)
+                End Using
+                listener.Stop()
+            End Sub)
+        Return (DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port, served)
+    End Function
+
     ''' <summary>The wait window once it is shown on its own thread (or gone), waiting up to 5 s.</summary>
     Private Shared Function WaitWindow(shown As Boolean) As WaitForm
         For i = 1 To 100
@@ -452,30 +472,15 @@ Public Class ComponentTests
     <Fact>
     Public Sub UpdateBrokenOffMidDownloadLeavesNoInstallerToRun()
         NewSheet()
-        Dim listener = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        listener.Start()
-        Dim port = DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port
         ' The server promises 1 MB, sends 4 KB and drops the connection.
-        Dim server = Threading.Tasks.Task.Run(
-            Sub()
-                Using client = listener.AcceptTcpClient()
-                    Dim st = client.GetStream()
-                    Dim buf(4095) As Byte
-                    st.Read(buf, 0, buf.Length)
-                    Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 1048576" & vbCrLf & vbCrLf)
-                    st.Write(head, 0, head.Length)
-                    st.Write(buf, 0, buf.Length)
-                    st.Flush()
-                    client.Client.LingerState = New Net.Sockets.LingerOption(True, 0)
-                End Using
-            End Sub)
+        Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 1048576" & vbCrLf & vbCrLf)
+        Dim server = ServeOnce(head.Concat(New Byte(4095) {}).ToArray(), True)
         Dim bc As New System.ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}
-        Dim args As Object() = {"http://127.0.0.1:" & port & "/setup_new.exe", bc, New System.ComponentModel.DoWorkEventArgs(Nothing)}
+        Dim args As Object() = {"http://127.0.0.1:" & server.Port & "/setup_new.exe", bc, New System.ComponentModel.DoWorkEventArgs(Nothing)}
         Using dlg As New Update_Form()
             GetType(Update_Form).GetMethod("DownLoadRemoteUpdate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, args)
         End Using
-        server.Wait(5000)
-        listener.Stop()
+        server.Served.Wait(5000)
         Assert.NotNull(DirectCast(args(2), System.ComponentModel.DoWorkEventArgs).Result)
         Assert.False(IO.File.Exists(IO.Path.Combine(GLB.AppPath, "tmpfp\setup_new.exe")))
     End Sub
@@ -490,26 +495,13 @@ Public Class ComponentTests
         Dim zipPath = src & ".zip"
         Call New ICSharpCode.SharpZipLib.Zip.FastZip().CreateZip(zipPath, src, True, "")
         Dim body = IO.File.ReadAllBytes(zipPath)
-        Dim listener = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        listener.Start()
-        Dim port = DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port
-        Dim server = Threading.Tasks.Task.Run(
-            Sub()
-                Using client = listener.AcceptTcpClient()
-                    Dim st = client.GetStream()
-                    Dim buf(4095) As Byte
-                    st.Read(buf, 0, buf.Length)
-                    Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
-                    st.Write(head, 0, head.Length)
-                    st.Write(body, 0, body.Length)
-                    st.Flush()
-                End Using
-            End Sub)
+        Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+        Dim server = ServeOnce(head.Concat(body).ToArray(), False)
 
         Dim ui = Threading.Thread.CurrentThread.ManagedThreadId
         Dim threads As New Concurrent.ConcurrentQueue(Of Integer)
         Using dlg As New SoftAppDownLoad_Form()
-            dlg.UrlFp = "http://127.0.0.1:" & port & "/Calc.zip"
+            dlg.UrlFp = "http://127.0.0.1:" & server.Port & "/Calc.zip"
             dlg.AppTitle = "Calc"
             Dim lbl = dlg.Controls.Find("lblProgress", True)(0)
             lbl.Text = "..."
@@ -517,8 +509,7 @@ Public Class ComponentTests
             dlg.ShowDialog()
             Assert.True(dlg.IsInstallOK)
         End Using
-        server.Wait(5000)
-        listener.Stop()
+        server.Served.Wait(5000)
         Assert.True(IO.File.Exists(IO.Path.Combine(GLB.AppPath, "Tools\Calc\Calc.txt")))
         ' The step texts the worker gives reach the label on the dialog's own thread.
         Assert.NotEmpty(threads)

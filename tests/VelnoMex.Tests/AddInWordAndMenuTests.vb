@@ -12,6 +12,15 @@ Public Class AddInWordAndMenuTests
         f = fixture
     End Sub
 
+    ''' <summary>The bookmarks of a saved .docx, each as name=text.</summary>
+    Private Shared Function BookmarksOf(file As String) As String()
+        Dim word As New Word.ApplicationClass
+        Dim doc = word.Documents.Open(file)
+        Dim marks = doc.Bookmarks.Cast(Of Word.Bookmark)().Select(Function(b) b.Name & "=" & b.Range.Text).ToArray()
+        word.Quit()
+        Return marks
+    End Function
+
     ''' <summary>Runs the click while every message box that opens (the tools' reports, on whichever thread) is closed as soon as it shows.</summary>
     Private Shared Sub ClickClosingBoxes(click As Action)
         Dim closer As New Timer With {.Interval = 100}
@@ -75,11 +84,7 @@ Public Class AddInWordAndMenuTests
             Ctl(Of TextBox)(frm, "tbPath").Text = IO.Path.GetTempPath()
             ClickClosingBoxes(Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
         End Using
-        word = New Word.ApplicationClass
-        doc = word.Documents.Open(tpl)
-        Dim marks = doc.Bookmarks.Cast(Of Word.Bookmark)().Select(Function(b) b.Name & "=" & b.Range.Text).ToArray()
-        word.Quit()
-        Assert.Equal({"_name_一=____name____", "_name_2=____name____"}, marks)
+        Assert.Equal({"_name_一=____name____", "_name_2=____name____"}, BookmarksOf(tpl))
     End Sub
 
     <Fact>
@@ -95,11 +100,7 @@ Public Class AddInWordAndMenuTests
             ClickClosingBoxes(Sub() frm.ShowDialog())
         End Using
         word.Quit()
-        word = New Word.ApplicationClass
-        doc = word.Documents.Open(file)
-        Dim marks = doc.Bookmarks.Cast(Of Word.Bookmark)().Select(Function(b) b.Name & "=" & b.Range.Text).ToArray()
-        word.Quit()
-        Assert.Equal({"_sign_一=____sign____"}, marks)
+        Assert.Equal({"_sign_一=____sign____"}, BookmarksOf(file))
     End Sub
 
     <Fact>

@@ -31,11 +31,17 @@ Public Class WsSplitAndMultiReplaceTests
         Assert.Equal({"name", "b", "3", ""}, texts(b, {"A1", "A2", "B2", "B3"}))
     End Sub
 
-    <Fact>
-    Public Sub MultiReplaceReplacesByTheRuleSheet()
+    ''' <summary>A rule sheet in a new book: its one rule replaces cat by dog.</summary>
+    Private Function CatToDogRules() As Excel.Worksheet
         Dim rules As Excel.Worksheet = f.App.Workbooks.Add().Worksheets(1)
         rules.Range("A6").Value = "find" : rules.Range("B6").Value = "replace"
         rules.Range("A7").Value = "cat" : rules.Range("B7").Value = "dog"
+        Return rules
+    End Function
+
+    <Fact>
+    Public Sub MultiReplaceReplacesByTheRuleSheet()
+        Dim rules = CatToDogRules()
         Dim ws = f.NewSheet("a cat", "cow")
         CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "P002ws_MultiReplace.xlsx"))
         Using frm As New Global.VelnoMex.MultiReplace_Form()
@@ -49,9 +55,7 @@ Public Class WsSplitAndMultiReplaceTests
 
     <Fact>
     Public Sub MultiReplaceTagsOnlyTheDatesHoldingTheKey()
-        Dim rules As Excel.Worksheet = f.App.Workbooks.Add().Worksheets(1)
-        rules.Range("A6").Value = "find" : rules.Range("B6").Value = "replace"
-        rules.Range("A7").Value = "cat" : rules.Range("B7").Value = "dog"
+        Dim rules = CatToDogRules()
         Dim ws = f.NewSheet("a cat", New Date(2024, 1, 5))
         CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "P002ws_MultiReplaceDates.xlsx"))
         Dim plain = CInt(ws.Range("A2").Interior.Color)
@@ -70,9 +74,7 @@ Public Class WsSplitAndMultiReplaceTests
 
     <Fact>
     Public Sub MultiReplaceInAnAreaRunsEveryPassOfARule()
-        Dim rules As Excel.Worksheet = f.App.Workbooks.Add().Worksheets(1)
-        rules.Range("A6").Value = "find" : rules.Range("B6").Value = "replace"
-        rules.Range("A7").Value = "cat" : rules.Range("B7").Value = "dog"
+        Dim rules = CatToDogRules()
         Dim rulesName = "[" & CType(rules.Parent, Excel.Workbook).Name & "]" & rules.Name
         ' Links and values: the only ".htm" formula lies outside the area.
         Dim ws = f.NewSheet("a cat", "cow", "cat.htm")
