@@ -39,17 +39,19 @@ Public Class AddInWordAndMenuTests
 
     <Fact>
     Public Sub GenWordFillsTheTemplateBookmarksFromTheWorkbook()
-        Dim ws = f.NewSheet("x", " 张三 ")
+        Dim ws = f.NewSheet("x", " 张三 ", "男")
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "AddIn3_GenWord")
         IO.Directory.CreateDirectory(dir)
         Dim tpl = IO.Path.Combine(dir, "offer.docx")
         Dim outDir = IO.Path.Combine(dir, "out")
         If IO.Directory.Exists(outDir) Then IO.Directory.Delete(outDir, True)
-        ' The template: "姓名：XX。" with XX under a bookmark that names the sheet and cell A2.
+        ' The template: "姓名：XX，性别：YY。" with XX and YY under bookmarks that name the sheet and cells A2 and A3 (Word
+        ' deletes a bookmark whose text is replaced, so the fill must not lose its place among them).
         Dim word As New Word.ApplicationClass
         Dim doc = word.Documents.Add()
-        doc.Range(0, 0).Text = "姓名：XX。"
+        doc.Range(0, 0).Text = "姓名：XX，性别：YY。"
         doc.Bookmarks.Add("BM4T" & ws.Name & "_A2_1", doc.Range(3, 5))
+        doc.Bookmarks.Add("BM4T" & ws.Name & "_A3_1", doc.Range(9, 11))
         doc.SaveAs(tpl)
         word.Quit()
         Using frm As New Global.VelnoMex.GenWord_Form()
@@ -64,7 +66,7 @@ Public Class AddInWordAndMenuTests
         Dim text = doc.Range().Text
         Dim marks = doc.Bookmarks.Count
         word.Quit()
-        Assert.Equal("姓名：张三。" & vbCr, text)
+        Assert.Equal("姓名：张三，性别：男。" & vbCr, text)
         Assert.Equal(0, marks)
     End Sub
 

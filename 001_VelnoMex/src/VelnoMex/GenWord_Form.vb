@@ -490,7 +490,9 @@ Public Class GenWord_Form
         Dim bkHelper As New SheetRangeResolver(WB)
         Dim wordIndex As Integer = 0 '遍历计数
         '遍历Bookmark
-        For Each bkp As Word.Bookmark In wdDoc.Bookmarks
+        ' Filling a bookmark's text deletes the bookmark, so the walk goes from the last one down.
+        For i As Integer = wdDoc.Bookmarks.Count To 1 Step -1
+            Dim bkp As Word.Bookmark = wdDoc.Bookmarks.Item(i)
             '遍历
             If bkp.Name.IndexOf("BM4T") = 0 Then
                 '获取Excel中的Range

@@ -243,7 +243,7 @@ Namespace Microsoft.Office.Interop.Word
             Set(value As String)
                 _doc.Replace(Start, [End], If(value, ""))
                 [End] = Start + If(value, "").Length
-                If Mark IsNot Nothing Then Mark.End = [End]
+                If Mark IsNot Nothing Then Mark.Delete()
             End Set
         End Property
     End Class
@@ -280,7 +280,7 @@ Namespace Microsoft.Office.Interop.Word
         End Sub
         Public Property Name As String
         Friend Start, [End] As Integer
-        ''' <summary>The bookmarked text; setting Range.Text replaces it and the bookmark then holds the new text.</summary>
+        ''' <summary>The bookmarked text; setting Range.Text replaces it and, as in Word, deletes the bookmark.</summary>
         Public ReadOnly Property Range As Range
             Get
                 Return New Range(_doc, Start, [End]) With {.Mark = Me}
@@ -326,8 +326,13 @@ Namespace Microsoft.Office.Interop.Word
                 Return _doc.Marks(CInt(Index) - 1)
             End Get
         End Property
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _doc.Marks.ToArray().GetEnumerator()
+        ''' <summary>As Word's, by index over the live collection: a bookmark deleted during the walk moves the next one into its place, which the walk then passes by.</summary>
+        Public Iterator Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Dim i = 0
+            Do While i < _doc.Marks.Count
+                Yield _doc.Marks(i)
+                i += 1
+            Loop
         End Function
     End Class
 End Namespace
