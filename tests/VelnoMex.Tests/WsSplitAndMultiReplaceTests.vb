@@ -73,6 +73,22 @@ Public Class WsSplitAndMultiReplaceTests
     End Sub
 
     <Fact>
+    Public Sub MultiReplaceKeepsAnInternalLinkInside()
+        Dim rules = CatToDogRules()
+        Dim ws = f.NewSheet("x")
+        ws.Hyperlinks.Add(ws.Range("A1"), "", "cat!A1", , "go")
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "P002ws_MultiReplaceLink.xlsx"))
+        Using frm As New Global.VelnoMex.MultiReplace_Form()
+            frm.Show()
+            Ctl(Of TextBox)(frm, "tbWbWsName").Text = "[" & CType(rules.Parent, Excel.Workbook).Name & "]" & rules.Name
+            Ctl(Of CheckBox)(frm, "ckLink").Checked = True
+            ClosingReports(Sub() Ctl(Of Button)(frm, "btnOk").PerformClick())
+        End Using
+        Dim link As Excel.Hyperlink = ws.Hyperlinks(1)
+        Assert.Equal({"", "dog!A1"}, {link.Address, link.SubAddress})
+    End Sub
+
+    <Fact>
     Public Sub MultiReplaceInAnAreaRunsEveryPassOfARule()
         Dim rules = CatToDogRules()
         Dim rulesName = "[" & CType(rules.Parent, Excel.Workbook).Name & "]" & rules.Name

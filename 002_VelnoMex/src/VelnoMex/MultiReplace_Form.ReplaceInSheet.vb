@@ -217,7 +217,7 @@ Partial Public Class MultiReplace_Form
                         End If
                         Dim addr As String = If(hlink.Address, "")
                         ' Links that point inside the workbook leave Address empty, so SubAddress
-                        ' is matched instead.
+                        ' is matched and rewritten instead.
                         If addr = "" Then addr = hlink.SubAddress
                         isExcel = False
                         If Not isUpper Then
@@ -236,20 +236,20 @@ Partial Public Class MultiReplace_Form
                                 ' rules.Count cut-off never applies to hyperlinks.
                                 If Not CellsNum.ContainsKey(fst.Address) Then
                                     CellsNum.Add(fst.Address, 1)
-                                    hlink.Address = Replace3(addr, kv.Key, kv.Value, isUpper)
+                                    If hlink.Address = "" Then hlink.SubAddress = Replace3(addr, kv.Key, kv.Value, isUpper) Else hlink.Address = Replace3(addr, kv.Key, kv.Value, isUpper)
                                     fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                     If Tag Then
                                         fst.Interior.Color = tagCol
                                     End If
                                 Else
                                     If Not replaceOnce Then
-                                        hlink.Address = Replace3(addr, kv.Key, kv.Value, isUpper)
+                                        If hlink.Address = "" Then hlink.SubAddress = Replace3(addr, kv.Key, kv.Value, isUpper) Else hlink.Address = Replace3(addr, kv.Key, kv.Value, isUpper)
                                         fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                     End If
 
                                 End If
                             Else
-                                hlink.Address = Replace3(addr, kv.Key, kv.Value, isUpper)
+                                If hlink.Address = "" Then hlink.SubAddress = Replace3(addr, kv.Key, kv.Value, isUpper) Else hlink.Address = Replace3(addr, kv.Key, kv.Value, isUpper)
                                 fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                             End If
                         End If

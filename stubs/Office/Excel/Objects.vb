@@ -164,6 +164,11 @@ Namespace Microsoft.Office.Interop.Excel
                 Return If(h Is Nothing OrElse h.Type = HyperlinkType.Document, "", h.Address)
             End Get
             Set(value As String)
+                ' As Excel, an address given to a link inside the workbook makes it a link to that file.
+                If _cell IsNot Nothing AndAlso H.Type = HyperlinkType.Document AndAlso value <> "" Then
+                    _cell.RemoveHyperlink()
+                    _cell.Hyperlink = _ws.WB.Book.GetCreationHelper().CreateHyperlink(HyperlinkType.File)
+                End If
                 H.Address = value
             End Set
         End Property
