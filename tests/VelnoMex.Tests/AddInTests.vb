@@ -66,6 +66,24 @@ Module FormDriving
             closer.Stop()
         End Try
     End Sub
+
+    ''' <summary>As ClosingReports, and gives back the text of each box it closed.</summary>
+    Function ReportsOf(act As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                        texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(box))) : box.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Try
+            act()
+        Finally
+            closer.Stop()
+        End Try
+        Return texts
+    End Function
 End Module
 
 <Collection("AddIn")>

@@ -79,18 +79,22 @@ Public Class Part002ToolsAndPanesTests
         ws.Range("A1").Formula = "=1+1"
         Dim wb = CType(ws.Parent, Excel.Workbook)
         Dim other As Excel.Worksheet = wb.Worksheets.Add(After:=ws)
+        ' A protected sheet refuses the paste and is not counted in the report.
+        CType(wb.Worksheets.Add(After:=other), Excel.Worksheet).Protect()
         ws.Activate()
         ws.Range("A1").Select()
+        Dim report As List(Of String) = Nothing
         Using frm As New Global.VelnoMex.SynOtherWs_Form()
             frm.Show()
             Dim ms = Ctl(Of Object)(frm, "MulSheet1")
             Ctl(Of RadioButton)(ms, "rdCurWb").Checked = True
             Ctl(Of RadioButton)(ms, "rdAllWs").Checked = True
             Ctl(Of RadioButton)(frm, "RadioButton4").Checked = True
-            ClosingReports(Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
+            report = ReportsOf(Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
         End Using
         Assert.Equal(2.0, CDbl(other.Range("A1").Value))
         Assert.False(CBool(other.Range("A1").HasFormula))
+        Assert.Contains("共同步 1 个工作表", report.Single())
     End Sub
 
     <Fact>

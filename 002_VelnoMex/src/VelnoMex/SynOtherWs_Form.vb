@@ -60,13 +60,11 @@ Public Class SynOtherWs_Form
                     End If
 
                     If IsAllSheet Then
-                        Me.copy_to_sheet(rng, ws)
-                        wbsehCount += 1
+                        If Me.copy_to_sheet(rng, ws) Then wbsehCount += 1
 
                     Else
                         If wslist.Contains(ws.Name) Then
-                            Me.copy_to_sheet(rng, ws)
-                            wbsehCount += 1
+                            If Me.copy_to_sheet(rng, ws) Then wbsehCount += 1
                         Else
 
                         End If
@@ -87,7 +85,7 @@ Public Class SynOtherWs_Form
         MsgBox("操作完成  共同步 " & wbsehCount & " 个工作表", MsgBoxStyle.OkOnly, "提示")
 
     End Sub
-    Private Sub copy_to_sheet(ByVal rng As Excel.Range, ByVal ws As Excel.Worksheet)
+    Private Function copy_to_sheet(ByVal rng As Excel.Range, ByVal ws As Excel.Worksheet) As Boolean
         On Error Resume Next
         ' The target is the same address as the source, on the target sheet.
         Dim t_rng As Excel.Range = ws.Range(rng.Address)
@@ -106,8 +104,10 @@ Public Class SynOtherWs_Form
         ElseIf Me.RadioButton2.Checked Then
             rng.Copy() : t_rng.PasteSpecial(Excel.XlPasteType.xlPasteColumnWidths)
         End If
+        ' A copy the target refuses (a protected sheet, for example) does not count as synchronized.
+        copy_to_sheet = (Err.Number = 0)
         GLB.xlApp.CutCopyMode = 0
-    End Sub
+    End Function
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Close()

@@ -1045,6 +1045,8 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Return True
         End Function
         Private Shared Sub PasteFrom(src As Range, dest As Range, what As XlPasteType, op As XlPasteSpecialOperation, skipBlanks As Boolean, transpose As Boolean)
+            ' As Excel, a protected sheet refuses a paste onto its locked cells.
+            If dest.Ws.Sh.Protect AndAlso CBool(dest.Locked) Then Throw New COMException("The cell or chart you're trying to change is on a protected sheet.")
             Dim s = src.A0, d = dest.A0
             ' Read first, so a paste onto an overlapping block uses the old cells.
             Dim cells As New List(Of Tuple(Of Integer, Integer, ICell, Object))
