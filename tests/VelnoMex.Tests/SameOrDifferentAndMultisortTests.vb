@@ -48,4 +48,19 @@ Public Class SameOrDifferentAndMultisortTests
         Assert.Equal({"b", "c", "a"}, {CStr(ws.Range("A1").Value), CStr(ws.Range("A2").Value), CStr(ws.Range("A3").Value)})
         Assert.Equal(1.0, CDbl(ws.Range("B1").Value))
     End Sub
+
+    ''' <summary>A run that fails midway puts the cells back: here the text '=>100' cannot be written back (Excel takes it as a formula).</summary>
+    <Fact>
+    Public Sub MultisortThatFailsPutsTheCellsBack()
+        Dim ws = f.NewSheet("a", "'=>100", "c")
+        ws.Range("B1").Value = 3 : ws.Range("B2").Value = 1 : ws.Range("B3").Value = 2
+        ws.Range("A1:B3").Select()
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "Part002c_MultisortFails.xlsx"))
+        Using frm As New Global.VelnoMex.Multisort_Form()
+            frm.Show()
+            Ctl(Of DataGridView)(frm, "DGV1").Rows(0).Cells(0).Value = "列B"
+            ClosingReports(Sub() Ctl(Of Button)(frm, "Btn_OK").PerformClick())
+        End Using
+        Assert.Equal({"a", "c", "3", "1", "2"}, {"A1", "A3", "B1", "B2", "B3"}.Select(Function(x) CStr(ws.Range(x).Value)).ToArray())
+    End Sub
 End Class

@@ -19,6 +19,8 @@ Partial Public Class Multisort_Form
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub Btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        '真实需要排序的列信息，临时
+        Dim colDic As Dictionary(Of String, List(Of CellModel)) = New Dictionary(Of String, List(Of CellModel))
         Try
             ' Exit Sub inside Try still runs Finally. With no condition rows, Backup_DoOK, the
             ' option reset and Waiter.CloseForm still run, but Me.Close at 1073 is skipped and the
@@ -27,8 +29,6 @@ Partial Public Class Multisort_Form
 
             Waiter.ShowMsg(Days.排序开始)
             '3.0--多列排序问题Start
-            '真实需要排序的列信息，临时
-            Dim colDic As Dictionary(Of String, List(Of CellModel)) = New Dictionary(Of String, List(Of CellModel))
             '需要排序的范围，如果是隐藏的内容
             Dim rngDic As Dictionary(Of String, Excel.Range) = New Dictionary(Of String, Excel.Range)
 
@@ -1279,9 +1279,24 @@ Partial Public Class Multisort_Form
             If SortOptions.IsAddBorder Then SortOptions.Rng.Borders.LineStyle = XlLineStyle.xlContinuous
 
         Catch ex As Exception
-            ' The error is only logged. Finally still restores the application, and Me.Close at
-            ' 1073 still runs.
+            ' The error is logged and shown. While a model is still unplaced, the range holds ranks
+            ' and Ids and each cell's formula or constant and number format are kept only in its
+            ' model, so every cell read is put back from its model where it stood before the sort,
+            ' and its merge area merged again (a cell refusing its old content keeps what it
+            ' holds). Finally still restores the application, and Me.Close at 1073 still runs.
             Log.Err(ex.ToString + vbCrLf + ex.StackTrace)
+            If colDic.Values.Any(Function(l) l.Any(Function(m) String.IsNullOrEmpty(m.AfterCellAddress))) Then
+                For Each m As CellModel In colDic.Values.SelectMany(Function(l) l)
+                    Try
+                        Dim bc As Excel.Range = NeedRng.Worksheet.Range(m.BeforeCellAddress)
+                        bc.NumberFormat = m.CellFormat
+                        bc.Formula = m.SzFoumal
+                        If m.IsMerged Then NeedRng.Worksheet.Range(m.MerageAreaAddress).Merge()
+                    Catch
+                    End Try
+                Next
+            End If
+            Task.MSGTT(ex.Message, MsgBoxStyle.Exclamation)
         Finally
             Backup.Backup_DoOK(Days.排序)
             Me.Activate()
