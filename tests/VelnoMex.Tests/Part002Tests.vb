@@ -102,6 +102,15 @@ Public Class Part002Tests
         f.Run("CellMap.Module_CellMap", "ShowCellMapVisible", False)
     End Sub
 
+    ''' <summary>Hiding the map after a workbook with a pane was closed (its pane went with its window) hides the rest without an error.</summary>
+    <Fact>
+    Public Sub CellMapHidesAfterAWorkbookWithAPaneIsClosed()
+        Dim wb As Excel.Workbook = f.NewSheet(1).Parent
+        f.Run("CellMap.Module_CellMap", "ShowCellMapVisible", True)
+        wb.Close(False)
+        Assert.Empty(ReportsOf(Sub() f.Run("CellMap.Module_CellMap", "ShowCellMapVisible", False)))
+    End Sub
+
     ''' <summary>A pane width saved in an earlier session is the width the cell map opens with when the add-in starts again.</summary>
     <Fact>
     Public Sub CellMapPaneOpensWithTheSavedWidth()

@@ -130,12 +130,15 @@ Partial Module Module_CellMap
             p.Visible = bCellMapVisible
             If bCellMapVisible Then p.Width = iWith
             p = Nothing
-            ' Hiding goes to every window's pane, not just the active one.
+            ' Hiding goes to every window's pane, not just the active one. A pane whose window was
+            ' closed went with it (disposed), so its entry is dropped instead.
             If bCellMapVisible = False Then
-                For Each p In dictCustomTaskPanes.Values
-                    If p IsNot Nothing Then
-                        p.Visible = False
-                    End If
+                For Each kv In dictCustomTaskPanes.ToList()
+                    Try
+                        If kv.Value IsNot Nothing Then kv.Value.Visible = False
+                    Catch ex As ObjectDisposedException
+                        dictCustomTaskPanes.Remove(kv.Key)
+                    End Try
                 Next
             End If
 

@@ -413,6 +413,7 @@ Namespace Microsoft.Office.Interop.Excel
             End If
             Dim i = App.Books.IndexOf(Me)
             App.Books.Remove(Me)
+            Global.Microsoft.Office.Tools.CustomTaskPane.WindowClosed(_window)
             If App.ActiveBook Is Me Then App.ActivateBook(If(App.Books.Count = 0, Nothing, App.Books(Math.Min(i, App.Books.Count - 1))))
             If App.ClipRange IsNot Nothing AndAlso App.ClipRange.Ws.WB Is Me Then App.ClipRange = Nothing
         End Sub

@@ -103,10 +103,20 @@ Namespace Microsoft.Office.Tools
         ''' <summary>The host raises this to re-lay out its window.</summary>
         Public Event LayoutChanged As EventHandler
 
+        Private _disposed As Boolean
+        ''' <summary>The panes not yet disposed: one on a workbook's window goes when that workbook closes (Excel 2013 on, one window per workbook).</summary>
+        Private Shared ReadOnly _open As New List(Of CustomTaskPane)
+        Friend Shared Sub WindowClosed(window As Object)
+            For Each p In _open.Where(Function(x) x.Window IsNot Nothing AndAlso x.Window Is window).ToArray()
+                p.Dispose()
+            Next
+        End Sub
+
         Public Sub New(control As UserControl, title As String, window As Object)
             Me.Control = control
             Me.Title = title
             Me.Window = window
+            _open.Add(Me)
         End Sub
         Public ReadOnly Property Control As UserControl
         Public ReadOnly Property Title As String
@@ -114,9 +124,11 @@ Namespace Microsoft.Office.Tools
         Public Property DockPositionRestrict As MsoCTPDockPositionRestrict
         Public Property Visible As Boolean
             Get
+                If _disposed Then Throw New ObjectDisposedException("CustomTaskPane")
                 Return _visible
             End Get
             Set(value As Boolean)
+                If _disposed Then Throw New ObjectDisposedException("CustomTaskPane")
                 If _visible = value Then Return
                 _visible = value
                 RaiseEvent LayoutChanged(Me, EventArgs.Empty)
@@ -152,7 +164,10 @@ Namespace Microsoft.Office.Tools
             End Set
         End Property
         Public Sub Dispose() Implements IDisposable.Dispose
+            If _disposed Then Return
             Visible = False
+            _disposed = True
+            _open.Remove(Me)
             CustomTaskPaneCollection.RaiseRemoved(Me)
         End Sub
     End Class
