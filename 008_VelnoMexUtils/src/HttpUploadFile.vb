@@ -27,7 +27,7 @@ Public Class HttpUploadFile
         ' becomes the name; "C:\docs\a.pdb" gives pos 7 and "a.pdb".
         Dim pos As Integer = localFp.LastIndexOf("\")
         Dim fileName = localFp.Substring(pos + 1)
-        Dim strml As New StringBuilder(String.Format("Content-Disposition: form-data; name=""file1""; file1name=""{0}""" & vbCrLf & "Content-Type: application/x-pdb" & vbCrLf & vbCrLf, fileName))
+        Dim strml As New StringBuilder(String.Format("Content-Disposition: form-data; name=""file1""; filename=""{0}""" & vbCrLf & "Content-Type: application/x-pdb" & vbCrLf & vbCrLf, fileName))
         Dim streamHead As Byte() = System.Text.Encoding.UTF8.GetBytes(strml.ToString)
         Dim fileStream As New FileStream(localFp, FileMode.Open, FileAccess.Read)
         ' The array bound is length minus one, so an empty file gives a zero-length array; a file

@@ -53,4 +53,45 @@ Public Class BookSheetHelperTests
             Assert.Equal(t, QrCodeZXingNs.QrCoder.Decode(bmp))
         Next
     End Sub
+
+    <Fact>
+    Public Sub UploadedFilePart_IsNamedAsAFile_ForTheServersParser()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "utils-test-" & Guid.NewGuid().ToString("N") & ".pdb")
+        IO.File.WriteAllText(path, "log")
+        Dim served = ServeUploadOnce()
+        Assert.Equal("ok", HttpUploadFile.HttpUploadFile(served.Url, path, "logs/a.pdb", "user", "pwd"))
+        Assert.Equal(IO.Path.GetFileName(path), IO.Path.GetFileName(served.FileName.Result))
+    End Sub
+
+    ''' <summary>Takes one multipart POST on a free loopback port and answers "ok"; gives the file name that the
+    ''' part named file1 declares, read from its Content-Disposition as a server's parser reads it ("" without one).</summary>
+    Private Shared Function ServeUploadOnce() As (Url As String, FileName As Threading.Tasks.Task(Of String))
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim url = "http://127.0.0.1:" & DirectCast(probe.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        probe.Stop()
+        Dim listener As New Net.HttpListener()
+        listener.Prefixes.Add(url)
+        listener.Start()
+        Dim named = Threading.Tasks.Task.Run(
+            Function()
+                Dim c = listener.GetContext()
+                Dim boundary = "--" & c.Request.ContentType.Split("="c).Last()
+                Dim body = New IO.StreamReader(c.Request.InputStream, Text.Encoding.UTF8).ReadToEnd()
+                Dim ok = Text.Encoding.UTF8.GetBytes("ok")
+                c.Response.ContentLength64 = ok.Length
+                c.Response.OutputStream.Write(ok, 0, ok.Length)
+                c.Response.Close()
+                listener.Stop()
+                For Each part In body.Split({boundary}, StringSplitOptions.None)
+                    For Each line In part.TrimStart().Split({vbCrLf & vbCrLf}, 2, StringSplitOptions.None)(0).Split({vbCrLf}, StringSplitOptions.None)
+                        If Not line.StartsWith("Content-Disposition:", StringComparison.OrdinalIgnoreCase) Then Continue For
+                        Dim disposition As New Net.Mime.ContentDisposition(line.Substring(20).Trim())
+                        If disposition.Parameters("name") = "file1" Then Return If(disposition.FileName, "")
+                    Next
+                Next
+                Return ""
+            End Function)
+        Return (url, named)
+    End Function
 End Class
