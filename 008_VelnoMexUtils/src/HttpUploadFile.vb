@@ -71,7 +71,7 @@ Public Class HttpUploadFile
         Dim mimeEndBoundary As Byte() = System.Text.Encoding.UTF8.GetBytes(vbCrLf & "--" & mimeBoundary & "--" & vbCrLf)
         Dim pos As Integer = path.LastIndexOf("\")
         Dim fileName = path.Substring(pos + 1)
-        Dim strml As New StringBuilder(String.Format("Content-Disposition: form-data; name=""file1""; file1name=""{0}""" & vbCrLf & "Content-Type: application/x-pdb" & vbCrLf & vbCrLf, fileName))
+        Dim strml As New StringBuilder(String.Format("Content-Disposition: form-data; name=""file1""; filename=""{0}""" & vbCrLf & "Content-Type: application/x-pdb" & vbCrLf & vbCrLf, fileName))
         Dim streamHead As Byte() = System.Text.Encoding.UTF8.GetBytes(strml.ToString)
         Dim fileStream As New FileStream(path, FileMode.Open, FileAccess.Read)
         Dim arry(CInt(fileStream.Length) - 1) As Byte

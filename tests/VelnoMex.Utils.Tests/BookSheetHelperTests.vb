@@ -61,6 +61,10 @@ Public Class BookSheetHelperTests
         Dim served = ServeUploadOnce()
         Assert.Equal("ok", HttpUploadFile.HttpUploadFile(served.Url, path, "logs/a.pdb", "user", "pwd"))
         Assert.Equal(IO.Path.GetFileName(path), IO.Path.GetFileName(served.FileName.Result))
+        ' The file alone, as the add-in's message files are uploaded.
+        served = ServeUploadOnce()
+        Assert.Equal("ok", HttpUploadFile.HttpUploadFile(served.Url, path))
+        Assert.Equal(IO.Path.GetFileName(path), IO.Path.GetFileName(served.FileName.Result))
     End Sub
 
     ''' <summary>Takes one multipart POST on a free loopback port and answers "ok"; gives the file name that the
@@ -80,6 +84,7 @@ Public Class BookSheetHelperTests
                 Dim body = New IO.StreamReader(c.Request.InputStream, Text.Encoding.UTF8).ReadToEnd()
                 Dim ok = Text.Encoding.UTF8.GetBytes("ok")
                 c.Response.ContentLength64 = ok.Length
+                c.Response.KeepAlive = False
                 c.Response.OutputStream.Write(ok, 0, ok.Length)
                 c.Response.Close()
                 listener.Stop()
