@@ -144,5 +144,19 @@ Public Class FinanceTests
             Click(f, "Button1")
         End Using
         Assert.Contains("Twenty One", CStr(ws.Range("B1").Value))
+        ' Where the decimal separator is a comma, the amount is spelled all the same.
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            AnswerInputBox("C1")
+            Using f As New Fin_NumToEMoney_Form
+                f.Show()
+                SetBox(f, ws.Range("A1"))
+                Click(f, "Button1")
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal("US Dollars Twenty One And Cents Fifty Only", ws.Range("C1").Value)
     End Sub
 End Class

@@ -334,7 +334,7 @@ namespace VelnoMex.Utils.ChineseNumber
 
             string strM;
             string[] strMSplit;
-            strM = System.Math.Abs(m).ToString();
+            strM = System.Math.Abs(m).ToString(System.Globalization.CultureInfo.InvariantCulture);
 
             strMSplit = strM.Split('.');
 
