@@ -137,7 +137,7 @@ Public Class CheckUtil
                 Dim LockCellValue As Object = rng.Locked
                 ' Only a range that is uniformly locked on a contents-protected sheet counts. A
                 ' mixed lock state gives a non-Boolean value, and the result is then False.
-                res = CBool(LockCellValue IsNot Nothing AndAlso LockCellValue <> DBNull.Value AndAlso Convert.ToBoolean(LockCellValue))
+                res = CBool(LockCellValue IsNot Nothing AndAlso LockCellValue IsNot DBNull.Value AndAlso Convert.ToBoolean(LockCellValue))
             End If
         Catch ex As Exception
             Log.Err("IsProtectRange 异常:" & ex.Message)

@@ -537,6 +537,13 @@ Public Class ComponentTests
     End Sub
 
     <Fact>
+    Public Sub RangeChecksSeeALockedRangeOnAProtectedSheet()
+        Dim ws = NewSheet()
+        ws.Protect()
+        Assert.True(CheckUtil.IsProtectRange(ws.Range("A1:B2")))
+    End Sub
+
+    <Fact>
     Public Sub RangeActionThatFailsLeavesTheSheetAsItWas()
         Dim ws = NewSheet()
         ws.Range("A1:A2").Value = New Object(,) {{1}, {2}}
