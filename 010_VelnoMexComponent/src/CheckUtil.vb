@@ -318,7 +318,7 @@ Public Class CheckUtil
         Dim hasFormula As Boolean = False
         ' A single cell is tested with HasFormula directly. A larger range's HasFormula is True
         ' when every cell holds a formula and Null when only some do.
-        If range.Count = 1 Then
+        If range.CountLarge = 1 Then
             If range.HasFormula IsNot Nothing AndAlso CBool(range.HasFormula) Then
                 hasFormula = True
             End If

@@ -537,8 +537,11 @@ Public Class ComponentTests
     End Sub
 
     <Fact>
-    Public Sub RangeChecksSeeALockedRangeOnAProtectedSheet()
+    Public Sub RangeChecksSeeFormulasInAWholeSheetAndALockedRangeOnAProtectedSheet()
         Dim ws = NewSheet()
+        ws.Range("A1").Formula = "=1+1"
+        ' A whole sheet holds more cells than an Integer counts.
+        Assert.True(CheckUtil.HasFormulaCells(ws.Cells))
         ws.Protect()
         Assert.True(CheckUtil.IsProtectRange(ws.Range("A1:B2")))
     End Sub

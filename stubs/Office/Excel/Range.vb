@@ -406,9 +406,10 @@ Namespace Microsoft.Office.Interop.Excel.Impl
                 Return Nothing
             End Get
         End Property
+        ''' <summary>Past Integer.MaxValue cells (a whole sheet) Excel's Count overflows: OverflowException, as Excel's overflow error comes through interop.</summary>
         Public ReadOnly Property Count As Integer Implements XL.Range.Count
             Get
-                Return CInt(Math.Min(Integer.MaxValue, CLng(CountLarge)))
+                Return CInt(CountLarge)
             End Get
         End Property
         Public ReadOnly Property CountLarge As Object Implements XL.Range.CountLarge
@@ -499,7 +500,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
             Get
                 Dim n = CellRC().Count(Function(p) If(Ws.GetCell(p(0), p(1))?.CellType = CellType.Formula, False))
                 If n = 0 Then Return False
-                If n = Count Then Return True
+                If n = CLng(CountLarge) Then Return True
                 Return DBNull.Value
             End Get
         End Property
@@ -1108,7 +1109,7 @@ Namespace Microsoft.Office.Interop.Excel.Impl
 
         ''' <summary>Cells of one kind in the range (a single cell means the used range); an error when there are none.</summary>
         Public Function SpecialCells(Type As XlCellType, Optional Value As Object = Nothing) As XL.Range Implements XL.Range.SpecialCells
-            Dim scope As Range = If(Count = 1, DirectCast(Ws.UsedRange, Range), Me)
+            Dim scope As Range = If(CLng(CountLarge) = 1, DirectCast(Ws.UsedRange, Range), Me)
             If Type = XlCellType.xlCellTypeLastCell Then
                 Dim u = Ws.UsedArea()
                 Return OneCell(u.R2, u.C2)
