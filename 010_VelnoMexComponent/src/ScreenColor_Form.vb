@@ -78,9 +78,12 @@ Public Class ScreenColor_Form
             Dim p As Pen = New Pen(System.Drawing.Color.Red)
             g.DrawLine(p, New Point(_bitmap.Width \ 2, 0), New Point(_bitmap.Width \ 2, _bitmap.Height)) '画竖线
             g.DrawLine(p, New Point(0, _bitmap.Height \ 2), New Point(_bitmap.Width, _bitmap.Height \ 2)) '画横线
+            p.Dispose()
         End Using
-        ' A copy, because _bitmap is redrawn on every mouse move.
+        ' A copy, because _bitmap is redrawn on every mouse move; the copy it replaces is released.
+        Dim shown As Image = pb_picture.BackgroundImage
         pb_picture.BackgroundImage = New Bitmap(_bitmap)
+        If shown IsNot Nothing Then shown.Dispose()
 
         Dim r As UInteger = CUInt(color1.R And 255)
         Dim g1 As UInteger = CUInt(color1.G And 255)
