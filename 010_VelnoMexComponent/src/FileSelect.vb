@@ -359,6 +359,12 @@ Public Class FileSelect
                             Exit For
                         End If
 
+                    ElseIf CDbl(CalcNum(x, i)) > CDbl(CalcNum(y, i)) Then
+                        result = 1
+                        Exit For
+                    ElseIf CDbl(CalcNum(x, i)) < CDbl(CalcNum(y, i)) Then
+                        result = -1
+                        Exit For
                     ElseIf IsNumeric(s1) And Not IsNumeric(s2) Then
                         result = -1
                         Exit For

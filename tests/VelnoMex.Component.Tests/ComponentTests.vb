@@ -196,6 +196,8 @@ Public Class ComponentTests
         Dim smart As New FileSelect.StringComparer_Smart
         Assert.True(smart.Compare("第9.xlsx", "第12.xlsx") < 0)
         Assert.True(smart.Compare("第12.xlsx", "第9.xlsx") > 0)
+        ' A letter after the number: 9A before 10A.
+        Assert.True(smart.Compare("第9A.xlsx", "第10A.xlsx") < 0)
         ' Number sort: date-time stamps longer than an Integer.
         Dim num As New FileSelect.StringComparer_Num
         Dim names As New List(Of String) From {"log20240105093000.txt", "log20240105120000.txt"}

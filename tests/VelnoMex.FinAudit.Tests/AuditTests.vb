@@ -67,6 +67,20 @@ Public Class AuditTests
     End Sub
 
     <Fact>
+    Public Sub SmartSheetSortPutsSheet9ABeforeSheet10A()
+        Dim ws = NewSheet()
+        Dim wb As Excel.Workbook = ws.Parent
+        ws.Name = "表10A"
+        wb.Worksheets.Add(, ws).Name = "表9A"
+        Dim sorter As New VelnoMex.FinAudit.Audit.SortWorksheet(wb)
+        sorter.ReadVisibleSheet()
+        sorter.SortBySmart()
+        sorter.DoSort()
+        Assert.Equal("表9A", wb.Worksheets(1).Name)
+        Assert.Equal("表10A", wb.Worksheets(2).Name)
+    End Sub
+
+    <Fact>
     Public Sub SheetListWithLinks()
         Dim ws = NewSheet()
         Dim wb As Excel.Workbook = ws.Parent

@@ -182,8 +182,9 @@ Public Class StringComparer_Smart
                 Dim xFullNum As String
                 Dim yFullNum As String
                 ' Each run includes the character that ends it. Example: "A9B" and "A10B" give
-                ' "9B" and "10B", which IsNumeric rejects, so they are compared as text. "A9" and
-                ' "A10" give 9 and 10 as numbers.
+                ' "9B" and "10B", which IsNumeric rejects, so their digits 9 and 10 decide; only
+                ' equal digits leave them to be compared as text. "A9" and "A10" give 9 and 10 as
+                ' numbers.
                 xFullNum = GetFullNumNext(x, i)
                 yFullNum = GetFullNumNext(y, i)
                 '用数字大小相互比较
@@ -198,6 +199,12 @@ Public Class StringComparer_Smart
                         ' Equal numbers stop the scan, leaving string length to decide.
                         Exit For
                     End If
+                ElseIf CDbl(GetFullNum(x, i)) > CDbl(GetFullNum(y, i)) Then
+                    res = 1
+                    Exit For
+                ElseIf CDbl(GetFullNum(x, i)) < CDbl(GetFullNum(y, i)) Then
+                    res = -1
+                    Exit For
                 ElseIf IsNumeric(xFullNum) And Not IsNumeric(yFullNum) Then
                     res = -1
                     Exit For
