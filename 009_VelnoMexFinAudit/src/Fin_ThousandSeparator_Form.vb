@@ -63,7 +63,7 @@ Public Class Fin_ThousandSeparator_Form
             For i = 1 To .rows
                 For j = 1 To .cols
                     If Not .IsInSelection(i, j) Then Continue For
-                    If Not CheckValue(.rectData(i, j), errMsg) Then Task.AddTip(errMsg, .GetReportCellInfo(i, j)) : Continue For
+                    If Not CheckValue(.rectData(i, j), errMsg) Then Task.AddTip(errMsg, .GetReportCellInfo(i, j)) : .RemoveSelectionFlag(i, j) : Continue For
                     Dim str As String = .rectData(i, j)?.ToString()
                     ' Empty cells are skipped without a tip.
                     If String.IsNullOrEmpty(str) Then Continue For
@@ -78,8 +78,8 @@ Public Class Fin_ThousandSeparator_Form
         ' The backup is taken before the format change and the write.
         Backup.Backup_Rng(rng)
         ' Text format keeps results such as "1,234.50" as typed. Otherwise Excel would turn
-        ' them back into numbers.
-        rng.NumberFormat = "@"
+        ' them back into numbers. Skipped error and date cells are neither formatted nor written.
+        For Each r As Excel.Range In datar.GetWriteFlagRangeLst() : r.NumberFormat = "@" : Next
         datar.Write(rng, True)
         Backup.Backup_DoOK("添加千位符")
 

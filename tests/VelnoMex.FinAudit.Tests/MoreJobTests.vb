@@ -20,16 +20,20 @@ Public Class MoreJobTests
         End Using
         Assert.Equal("合计1,234,567.50元", CStr(ws.Range("A1").Value))
         Assert.Equal("12,345.00", CStr(ws.Range("A2").Value))
-        ' Thirteen integer digits get all four commas.
+        ' Thirteen integer digits get all four commas; the date beside it is skipped and keeps its format.
         ws.Range("A3").Value = "'1234567890123"
+        ws.Range("A4").Value = New Date(2024, 1, 5)
+        ws.Range("A4").NumberFormat = "yyyy-mm-dd"
         Using f As New Fin_ThousandSeparator_Form
             f.Show()
-            Ctl(Of VelnoMex.Component.Textbox_rng)(f, "txtRng").SetRange(ws.Range("A3"))
+            Ctl(Of VelnoMex.Component.Textbox_rng)(f, "txtRng").SetRange(ws.Range("A3:A4"))
             Ctl(Of RadioButton)(f, "rbtnAdd").Checked = True
             Ctl(Of CheckBox)(f, "cbxDecimal").Checked = False
             Dismissing(Sub() Click(f, "btnOK"))
         End Using
         Assert.Equal("1,234,567,890,123", CStr(ws.Range("A3").Value))
+        Assert.Equal("yyyy-mm-dd", CStr(ws.Range("A4").NumberFormat))
+        Assert.Equal(New Date(2024, 1, 5), CDate(ws.Range("A4").Value))
     End Sub
 
     <Fact>
