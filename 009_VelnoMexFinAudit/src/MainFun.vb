@@ -690,6 +690,7 @@ Module MainFun
             If c Is Nothing Then Continue For
             If c = "" Then Continue For
 
+            cur_ws = Nothing
             cur_ws = wb.Worksheets(t)
             If cur_ws Is Nothing Then Continue For
             cur_ws.Range(addr).Value() = c

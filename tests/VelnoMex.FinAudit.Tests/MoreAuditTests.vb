@@ -53,6 +53,12 @@ Public Class MoreAuditTests
         Dismissing(Sub() Audit("btn_WsCoded2"))
         Assert.Equal("编号01", CStr(ws.Range("B1").Value))
         Assert.Equal("编号02", CStr(ws2.Range("B1").Value))
+        ' The second listed sheet renamed since step 1: its row finds no sheet and writes nowhere.
+        ws2.Name = "改名"
+        AnswerInputBox("C1")
+        Dismissing(Sub() Audit("btn_WsCoded2"))
+        Assert.Equal("编号01", CStr(ws.Range("C1").Value))
+        Assert.Null(ws2.Range("C1").Value)
     End Sub
 
     <Fact>
