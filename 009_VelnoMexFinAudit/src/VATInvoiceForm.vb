@@ -53,10 +53,10 @@ Public Class VATInvoiceForm
 
         Dim imgList As List(Of String) = fBrowser.FileNames.ToList
         For Each P As String In imgList
-            If IO.Path.GetExtension(P) = ".pdf" Then    '  判断文件后缀
+            If IO.Path.GetExtension(P).ToLowerInvariant() = ".pdf" Then    '  判断文件后缀
                 ImageSelectCtl1.AddPdf(P)
             Else
-                If IO.Path.GetExtension(P) = ".tif" Or IO.Path.GetExtension(P) = ".tiff" Then    '  判断文件后缀
+                If IO.Path.GetExtension(P).ToLowerInvariant() = ".tif" Or IO.Path.GetExtension(P).ToLowerInvariant() = ".tiff" Then    '  判断文件后缀
                     ImageSelectCtl1.AddTif(P)
                 Else
                     ImageSelectCtl1.AddImage(P)

@@ -72,6 +72,33 @@ Public Class InvoiceHotKeyTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub VatInvoicePicksAnUpperCasePdfAsPdfPages()
+        NewSheet()
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "vmx-scan-" & Guid.NewGuid().ToString("N") & ".PDF")
+        IO.File.WriteAllText(pdf, "%PDF-1.4" & vbLf & "1 0 obj << /Type /Page >> endobj" & vbLf & "%%EOF")
+        ' Mono's open-file dialog: the path typed into its file-name box, then Open.
+        Dim pick As EventHandler = Sub(s, e)
+                                       For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                           Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+                                           all = Function(c) c.Controls.Cast(Of Control)().SelectMany(Function(k) {k}.Concat(all(k)))
+                                           all(d).OfType(Of ComboBox)().First(Function(b) b.GetType() Is GetType(ComboBox) AndAlso b.DropDownStyle = ComboBoxStyle.DropDown).Text = pdf
+                                           d.AcceptButton.PerformClick()
+                                       Next
+                                   End Sub
+        Using f As New VATInvoiceForm
+            f.Show()
+            AddHandler Application.Idle, pick
+            Try
+                Click(f, "BtnSelectImg")
+            Finally
+                RemoveHandler Application.Idle, pick
+            End Try
+            ' The one page, through the PDF loader (the picture loader cannot read a PDF).
+            Assert.Equal(1, Ctl(Of ImageSelect)(f, "ImageSelectCtl1").GetImages().Count)
+        End Using
+    End Sub
+
     ''' <summary>Delivers the hotkey message for name to the add-in's hotkey window, as Windows would.</summary>
     Private Shared Sub PressHotKey(name As String)
         Dim dlg As Form = GetType(HotKeyManager).GetField("hotKeyDispatchDlg", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
