@@ -112,8 +112,9 @@ Public Class userFriendsForm
         Dim node = TreeView1.SelectedNode
         If node Is Nothing Then Exit Sub
         Dim newGroupName As String = ToolStripComboBox1.SelectedItem
-        ' A group name counts as valid only if it is a current root key.
-        If Not TreeView1.Nodes.ContainsKey(newGroupName) Then
+        ' A group name counts as valid only if it is a current root key and not a friend found by a
+        ' search (image 25).
+        If Not TreeView1.Nodes.ContainsKey(newGroupName) OrElse TreeView1.Nodes(newGroupName).ImageIndex = 25 Then
             MsgBox("不存在此分组，请重新打开我的好友或excel")
         Else
             oldGroupMembersToNewGroup(node.Name, newGroupName)
@@ -181,7 +182,7 @@ Public Class userFriendsForm
         Dim node = TreeView1.SelectedNode
         If node Is Nothing Then Exit Sub
 
-        If Not TreeView1.Nodes.ContainsKey(node.Name) Then
+        If Not TreeView1.Nodes.ContainsKey(node.Name) OrElse node.ImageIndex = 25 Then
             MsgBox("选择的不是分组！")
         Else
             DeleteGroup(node.Name)
@@ -220,8 +221,9 @@ Public Class userFriendsForm
         Else
             Dim node = TreeView1.SelectedNode
             If node Is Nothing Then Exit Sub
-            ' A root node is a group, so renaming is refused for it.
-            If TreeView1.Nodes.ContainsKey(node.Name) Then
+            ' A root node is a group, so renaming is refused for it. Search results are root nodes
+            ' too, but they are friends (image 25).
+            If TreeView1.Nodes.ContainsKey(node.Name) AndAlso node.ImageIndex <> 25 Then
                 MsgBox("不可选择分组，请单选用户")
             Else
                 Dim friendList As New List(Of String)
@@ -257,8 +259,8 @@ Public Class userFriendsForm
         Dim node = TreeView1.SelectedNode
         If node Is Nothing Then Exit Sub
         ' Deleting on a group node deletes every friend in that group. The group entry itself is
-        ' not deleted here.
-        If TreeView1.Nodes.ContainsKey(node.Name) Then
+        ' not deleted here. A search result (image 25) is a friend at root level.
+        If TreeView1.Nodes.ContainsKey(node.Name) AndAlso node.ImageIndex <> 25 Then
             Dim BoxRes = MsgBox("是否删除整个分组的好友", MsgBoxStyle.OkCancel)
             If BoxRes = vbCancel Then Exit Sub
             If BoxRes = vbOK Then
@@ -295,8 +297,8 @@ Public Class userFriendsForm
                         Continue For
                     Else
                         ' Matches are added at root level, so results lose their group parent.
-                        ' Only text and images are kept.
-                        newTree.Nodes.Add(node.Text, node.Text, node.ImageIndex, node.SelectedImageIndex)
+                        ' The key (the friend's name), text and images are kept.
+                        newTree.Nodes.Add(node.Name, node.Text, node.ImageIndex, node.SelectedImageIndex)
                         node.Expand()
                     End If
                 End If
@@ -335,6 +337,7 @@ Public Class userFriendsForm
     Private Sub CopyTreeViewData(sourceNode As TreeNode, targetNode As TreeNodeCollection)
 
         Dim newNode As New TreeNode(sourceNode.Text)
+        newNode.Name = sourceNode.Name
         newNode.ImageIndex = sourceNode.ImageIndex
         newNode.SelectedImageIndex = sourceNode.SelectedImageIndex
         targetNode.Add(newNode)

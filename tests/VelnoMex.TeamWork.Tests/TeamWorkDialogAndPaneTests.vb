@@ -408,6 +408,23 @@ Public Class TeamWorkDialogAndPaneTests
     End Sub
 
     <Fact>
+    Sub Friends_DeleteAFriendFoundBySearch()
+        SignIn("tw_sd2")
+        SignIn("tw_sd1")
+        ServerHelp.AddFriends(New Newtonsoft.Json.Linq.JArray("tw_sd2"), "同事", "小张")
+        CallBack.btn_MyAccount_act(New Ctl("btn_MyFriends"))
+        Dim frm = Application.OpenForms.OfType(Of userFriendsForm)().Single()
+        Field(Of TextBox)(frm, "TextBox2").Text = "小张"
+        Field(Of Button)(frm, "Button1").PerformClick()
+        Dim tv = Field(Of TreeView)(frm, "TreeView1")
+        tv.SelectedNode = tv.Nodes(0)
+        Dim shown = Replying(Function(d) False, Sub() Field(Of ToolStripMenuItem)(frm, "删除好友ToolStripMenuItem").PerformClick())
+        frm.Close()
+        Assert.True(shown.Count = 0, String.Join(" | ", shown))
+        Assert.DoesNotContain(Newtonsoft.Json.Linq.JArray.Parse(ServerHelp.GetFriends(Nothing)), Function(f) CStr(f("friendName")) = "tw_sd2")
+    End Sub
+
+    <Fact>
     Sub Friends_NewGroupWithAnEmptyName_IsNotAdded()
         SignIn("tw_grp")
         CallBack.btn_MyAccount_act(New Ctl("btn_MyFriends"))
