@@ -234,6 +234,7 @@ Public Class OSSControl
             ' files edited after download.
             fileinfo.LastWriteTimeUtc = ossObject.Metadata.LastModified
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

@@ -155,6 +155,21 @@ Public Class TeamWorkTests
     End Sub
 
     <Fact>
+    Sub CloudDrive_DownloadIntoALockedFile_IsReportedAsFailed()
+        SignIn("tw_amy")
+        Dim ctl As New OSSControl()
+        Dim key = "tw_amy/云端文件夹/locked.txt"
+        Dim local = Path.Combine(Root, "locked.txt")
+        File.WriteAllText(local, "cloud")
+        OSSControl.UpdataObject(key, local)
+        ' The local copy is held open by another program while the shared file is fetched into it.
+        Dim back = Path.Combine(Root, "locked-back.txt")
+        Using File.Open(back, FileMode.Create, FileAccess.ReadWrite, FileShare.None)
+            Assert.ThrowsAny(Of Exception)(Sub() OSSControl.GetSharedFile(key, back))
+        End Using
+    End Sub
+
+    <Fact>
     Sub CloudPane_OpensWithTheUsersCloudFolderListed()
         Dim local = Path.Combine(Root, "plan.xlsx")
         File.WriteAllText(local, "x")
