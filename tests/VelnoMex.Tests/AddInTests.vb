@@ -55,19 +55,10 @@ Module FormDriving
 
     ''' <summary>Runs an action whose tool ends with a modal report box, closing the box as soon as it shows.</summary>
     Sub ClosingReports(act As Action)
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList() : box.Close() : Next
-                                End Sub
-        closer.Start()
-        Try
-            act()
-        Finally
-            closer.Stop()
-        End Try
+        ReportsOf(act)
     End Sub
 
-    ''' <summary>As ClosingReports, and gives back the text of each box it closed.</summary>
+    ''' <summary>Runs an action, closing each modal report box as soon as it shows, and gives back the text of each box it closed.</summary>
     Function ReportsOf(act As Action) As List(Of String)
         Dim texts As New List(Of String)
         Dim closer As New Timer With {.Interval = 200}
