@@ -59,6 +59,10 @@ Public Class AddInWordAndMenuTests
             Ctl(Of TextBox)(frm, "TextBoxWord").Text = tpl
             Ctl(Of TextBox)(frm, "tbPath").Text = outDir
             ClickClosingBoxes(Sub() Ctl(Of Button)(frm, "Button1").PerformClick())
+            ' A run while another program holds the output open is told that the save failed.
+            Using IO.File.Open(IO.Path.Combine(outDir, "offer_1.docx"), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None)
+                Assert.StartsWith("保存Word失败:", ReportsOf(Sub() Ctl(Of Button)(frm, "Button1").PerformClick()).Single())
+            End Using
             frm.Close()
         End Using
         word = New Word.ApplicationClass

@@ -530,6 +530,7 @@ Public Class GenWord_Form
         ' The output name is the template's name up to its first dot, plus "_" and seq, saved as
         ' .docx in savePath. seq is always 1 here, so "D:\tpl\offer.v2.docx" becomes
         ' "offer_1.docx", and each run writes to that same name.
+        Err.Clear()
         wdDoc.SaveAs(Path.Combine(savePath, GetNakeFileName(filePath) & "_" & seq & ".docx"))
         ' Closing without saving leaves the template on disk unchanged by the filling. Only the
         ' SaveAs copy holds the values.
@@ -537,6 +538,10 @@ Public Class GenWord_Form
         wdDoc = Nothing
         oldWordApp.Quit()
         oldWordApp = Nothing
+        If Err.Number <> 0 Then
+            MsgBox("保存Word失败:" & Err.Description)
+            Exit Sub
+        End If
         ShowStatus("操作完毕!")
         Interaction.MsgBox("生成Word " & setCount & "个成功,失败:" & errorCount & " 个", MsgBoxStyle.OkOnly, "处理结果")
         Return

@@ -202,7 +202,12 @@ Namespace Microsoft.Office.Interop.Word
             Next
             Using ms As New Global.System.IO.MemoryStream()
                 _doc.Write(ms)
-                Global.System.IO.File.WriteAllBytes(path, ms.ToArray())
+                ' Opened before it is emptied: a file another program holds fails as in Word, left whole (Mono would truncate it first).
+                Using fs As New Global.System.IO.FileStream(path, Global.System.IO.FileMode.OpenOrCreate, Global.System.IO.FileAccess.Write, Global.System.IO.FileShare.Read)
+                    fs.SetLength(0)
+                    Dim b = ms.ToArray()
+                    fs.Write(b, 0, b.Length)
+                End Using
             End Using
         End Sub
 
