@@ -120,4 +120,23 @@ Public Class WsSplitAndMultiReplaceTests
         Assert.Equal({"a dog", "cat"}, {CStr(ws2.Range("A1").Value), CStr(ws2.Range("A3").Value)})
         Assert.Equal("my dog", ws2.Range("A2").Comment.Text())
     End Sub
+    ''' <summary>A key at the start of the text: a ".htm" text with links only, then a comment with replace-once.</summary>
+    <Fact>
+    Public Sub MultiReplaceFindsTheKeyAtTheStart()
+        Dim rules = CatToDogRules()
+        Dim ws = f.NewSheet("cat.htm", "a cat")
+        ws.Range("A2").AddComment("cat here")
+        CType(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(IO.Path.GetTempPath(), "P002ws_MultiReplaceStart.xlsx"))
+        For Each boxes In {({"ckLink"}), ({"ckFormula", "ckComment", "ckReplaceOnce"})}
+            Using frm As New Global.VelnoMex.MultiReplace_Form()
+                frm.Show()
+                Ctl(Of TextBox)(frm, "tbWbWsName").Text = "[" & CType(rules.Parent, Excel.Workbook).Name & "]" & rules.Name
+                Ctl(Of CheckBox)(frm, "ckValue").Checked = False
+                For Each b In boxes : Ctl(Of CheckBox)(frm, b).Checked = True : Next
+                ClosingReports(Sub() Ctl(Of Button)(frm, "btnOk").PerformClick())
+            End Using
+            Assert.Equal("dog.htm", CStr(ws.Range("A1").Value))
+        Next
+        Assert.Equal("dog here", ws.Range("A2").Comment.Text())
+    End Sub
 End Class

@@ -70,14 +70,14 @@ Partial Public Class MultiReplace_Form
                                     ' CellsNum. So the comment and value of this cell are
                                     ' rewritten here, on its first visit.
                                     If replaceOnce And (Comment And fst.Comment IsNot Nothing) Then
-                                        If isUpper And fst.Comment.Text.IndexOf(kv.Key) > 0 Or
-                               Not isUpper And fst.Comment.Text.ToLower.IndexOf(kv.Key.ToLower) > 0 Then
+                                        If isUpper And fst.Comment.Text.IndexOf(kv.Key) >= 0 Or
+                               Not isUpper And fst.Comment.Text.ToLower.IndexOf(kv.Key.ToLower) >= 0 Then
                                             fst.Comment.Text(Replace3(fst.Comment.Text, kv.Key, kv.Value, isUpper))
                                         End If
                                     End If
                                     If replaceOnce And Value Then
-                                        If isUpper And fst.Value.ToString.IndexOf(kv.Key) > 0 Or
-                               Not isUpper And fst.Value.ToString.ToLower.IndexOf(kv.Key.ToLower) > 0 Then
+                                        If isUpper And fst.Value.ToString.IndexOf(kv.Key) >= 0 Or
+                               Not isUpper And fst.Value.ToString.ToLower.IndexOf(kv.Key.ToLower) >= 0 Then
                                             fst.Value = Replace3(fst.Value.ToString, kv.Key, kv.Value, isUpper)
                                         End If
                                     End If
@@ -173,7 +173,7 @@ Partial Public Class MultiReplace_Form
                             isExcel = False
                             ' This key test ignores case whatever isUpper says, but the
                             ' replacement itself still honours isUpper.
-                            If fst.Formula.ToString().IndexOf(kv.Key.ToLower, StringComparison.OrdinalIgnoreCase) > 0 Then
+                            If fst.Formula.ToString().IndexOf(kv.Key.ToLower, StringComparison.OrdinalIgnoreCase) >= 0 Then
                                 isExcel = True
                             End If
                             If isExcel Then
