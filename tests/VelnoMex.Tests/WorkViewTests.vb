@@ -81,6 +81,26 @@ Public Class WorkViewTests
         Assert.Equal("b", CStr(ws.Range("A2").Value))
     End Sub
 
+    ''' <summary>Name, start and end columns not side by side: the times are read from the chosen columns.</summary>
+    <Fact>
+    Public Sub WorkHourReadsColumnsThatAreNotSideBySide()
+        Dim ws = f.NewSheet("姓名", "a")
+        ws.Range("B1:D2").Value = New Object(,) {{"开始", "备注", "结束"}, {"2026-01-05 08:00", "x", "2026-01-05 11:30"}}
+        Using frm As New Global.VelnoMex.WorkHour_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+            Ctl(Of TextBox)(frm, "TextBox9").Text = "上午"
+            Ctl(Of TextBox)(frm, "TextBox7").Text = "08:00"
+            Ctl(Of TextBox)(frm, "TextBox8").Text = "12:00"
+            Ctl(Of Button)(frm, "Button6").PerformClick()
+            SetRange(frm, "Textbox_rng2", ws.Range("A1"))
+            SetRange(frm, "Textbox_rng3", ws.Range("B1"))
+            SetRange(frm, "Textbox_rng4", ws.Range("D1"))
+            Ctl(Of Button)(frm, "Button5").PerformClick()
+        End Using
+        Assert.Equal(3.5, CDbl(CType(ws.Parent, Excel.Workbook).Worksheets(3).Range("D2").Value))
+    End Sub
+
     ''' <summary>The start/end tab's 计算 with no ranges given only says so: Excel keeps updating its screen.</summary>
     <Fact>
     Public Sub WorkHourStartEndWithoutRangesLeavesTheScreenUpdating()

@@ -233,9 +233,7 @@ Partial Public Class WorkHour_Form
         Dim WorkTimeList As New SingleAreaDatar
         ' Four extra columns hold hours, workdays, days off and the error note (columns 4 to 7).
         ' Columns 1 to 3 are read as name, start and end.
-        WorkTimeList.Read(
-            FullRng.Resize(FullRng.Rows.Count, FullRng.Columns.Count + 4), False
-            )
+        ReadColumns(WorkTimeList, FullRng, 4)
         '开始添加表头
         Dim mTDict As New Dictionary(Of Integer, StatisItem)  '以行号为键值 用来记录行号
         WorkTimeList.data(1, 4) = LM.Current.Working_hr

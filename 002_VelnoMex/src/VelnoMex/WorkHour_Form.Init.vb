@@ -154,6 +154,25 @@ Partial Public Class WorkHour_Form
         Return New WorkHourResult With {.Hours = s.hours, .FirstCount = s.workdays, .SecondCount = s.holidays}
     End Function
 
+    ''' <summary>Reads the selected columns with extra columns after them; columns not side by side (several areas) go to columns 1, 2, ... in turn.</summary>
+    Private Sub ReadColumns(datar As SingleAreaDatar, rng As Range, extra As Integer)
+        Dim n As Integer = 0
+        For Each a As Range In rng.Areas : n += a.Columns.Count : Next
+        datar.Read(rng.Areas(1).Resize(rng.Areas(1).Rows.Count, n + extra), False)
+        If rng.Areas.Count = 1 Then Return
+        Dim part As New SingleAreaDatar
+        n = 0
+        For Each a As Range In rng.Areas
+            part.Read(a, False)
+            For c As Integer = 1 To part.cols
+                n += 1
+                For r As Integer = 1 To part.rows
+                    datar.data(r, n) = part.data(r, c)
+                Next
+            Next
+        Next
+    End Sub
+
     Private Sub area_unmerge(rng As Range)
         rng.UnMerge()
     End Sub
