@@ -101,6 +101,22 @@ Public Class WorkViewTests
         Assert.Equal(3.5, CDbl(CType(ws.Parent, Excel.Workbook).Worksheets(3).Range("D2").Value))
     End Sub
 
+    ''' <summary>The start/end tab with start and end columns not side by side: the end time is read from the end column.</summary>
+    <Fact>
+    Public Sub WorkHourStartEndReadsColumnsThatAreNotSideBySide()
+        Dim ws = f.NewSheet("开始", "2026-01-05 08:00")
+        ws.Range("B1:C2").Value = New Object(,) {{"备注", "结束"}, {"x", "2026-01-05 11:30"}}
+        Using frm As New Global.VelnoMex.WorkHour_Form()
+            frm.Show()
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+            Ctl(Of ListView)(frm, "ListView4").Items.Add(New ListViewItem({"上午", "08:00", "12:00", ""}))
+            SetRange(frm, "Textbox_rng5", ws.Range("A1"))
+            SetRange(frm, "Textbox_rng1", ws.Range("C1"))
+            Ctl(Of Button)(frm, "Button11").PerformClick()
+        End Using
+        Assert.Equal(3.5, CDbl(CType(ws.Parent, Excel.Workbook).Worksheets(2).Range("C2").Value))
+    End Sub
+
     ''' <summary>The start/end tab's 计算 with no ranges given only says so: Excel keeps updating its screen.</summary>
     <Fact>
     Public Sub WorkHourStartEndWithoutRangesLeavesTheScreenUpdating()

@@ -281,7 +281,7 @@ Partial Public Class WorkHour_Form
         ' The range is widened by four columns so the buffer holds the start and end columns,
         ' result columns 3 to 5 and the error column 6. The whole buffer is later written to a new
         ' sheet.
-        a_dim.Read(targetRng.Resize(targetRng.Rows.Count, targetRng.Columns.Count + 4), False)
+        ReadColumns(a_dim, targetRng, 4)
 
         Dim adjustlist As Dictionary(Of Integer, WorkHourResult) = New Dictionary(Of Integer, WorkHourResult)
         a_dim.data(1, 3) = TIP_TEXT
