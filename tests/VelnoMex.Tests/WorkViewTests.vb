@@ -133,6 +133,27 @@ Public Class WorkViewTests
         End Try
     End Sub
 
+    ''' <summary>The start/end tab's 计算 on a book whose structure is protected cannot add its sheet: the error comes out and Excel keeps updating its screen.</summary>
+    <Fact>
+    Public Sub WorkHourStartEndFailingToWriteLeavesTheScreenUpdating()
+        Dim ws = f.NewSheet("开始", "2026-01-05 08:00")
+        ws.Range("B1:B2").Value = New Object(,) {{"结束"}, {"2026-01-05 11:30"}}
+        CType(ws.Parent, Excel.Workbook).Protect(Structure:=True)
+        Try
+            Using frm As New Global.VelnoMex.WorkHour_Form()
+                frm.Show()
+                Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 2
+                Ctl(Of ListView)(frm, "ListView4").Items.Add(New ListViewItem({"上午", "08:00", "12:00", ""}))
+                SetRange(frm, "Textbox_rng5", ws.Range("A1"))
+                SetRange(frm, "Textbox_rng1", ws.Range("B1"))
+                Assert.ThrowsAny(Of Exception)(Sub() Ctl(Of Button)(frm, "Button11").PerformClick())
+            End Using
+            Assert.True(f.App.ScreenUpdating)
+        Finally
+            f.App.ScreenUpdating = True
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SelectSameTextSelectsTheCellsHoldingTheText()
         Dim ws = f.NewSheet("a", "b", "a")

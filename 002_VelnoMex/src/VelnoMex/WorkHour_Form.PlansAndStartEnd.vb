@@ -270,8 +270,11 @@ Partial Public Class WorkHour_Form
         End If
         ''开始给结果了
         SwitchAppState()
-        WriteWorkHourResult(targetRng, ComboBox2.SelectedIndex)
-        SwitchAppState()
+        Try
+            WriteWorkHourResult(targetRng, ComboBox2.SelectedIndex)
+        Finally
+            SwitchAppState()
+        End Try
     End Sub
 
     Private Sub WriteWorkHourResult(targetRng As Range, pickHourStyle As Integer)

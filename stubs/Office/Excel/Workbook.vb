@@ -469,6 +469,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         ''' <summary>Adds Count new sheets before Before, after After, or before the active sheet; returns the last one added.</summary>
         Public Function Add(Optional Before As Object = Nothing, Optional After As Object = Nothing, Optional Count As Object = Nothing, Optional Type As Object = Nothing) As Object
+            If _wb.ProtectStructure Then Throw New Global.System.Runtime.InteropServices.COMException("Method 'Add' of object 'Sheets' failed")
             Dim pos As Integer
             If Not IsNone(Before) Then
                 pos = _wb.SheetList.IndexOf(DirectCast(Before, Impl.Worksheet))
