@@ -92,8 +92,8 @@ Merged:
                     If Not attrs Is Nothing Then
                         ' The ID lookup replaces the name lookup only when the attribute exists
                         ' and is not empty.
-                        If Not attrs.Item(WordXml.Nodes.ID) Is Nothing AndAlso Not String.IsNullOrEmpty(attrs.Item(WordXml.Nodes.ID).Value) Then
-                            xpath = String.Format(WordXml.Nodes.XpathByNodeNameId, attrs.Item(WordXml.Nodes.ID).Value)
+                        If Not attrs(WordXml.Nodes.ID) Is Nothing AndAlso Not String.IsNullOrEmpty(attrs(WordXml.Nodes.ID).Value) Then
+                            xpath = String.Format(WordXml.Nodes.XpathByNodeNameId, attrs(WordXml.Nodes.ID).Value)
                         End If
                     End If
 

@@ -67,6 +67,12 @@ Public Class BookSheetHelperTests
         Assert.Equal(IO.Path.GetFileName(path), IO.Path.GetFileName(served.FileName.Result))
     End Sub
 
+    <Fact>
+    Public Sub MergedXml_AddsANewTab()
+        Dim merged = XmlHelper.MergedXml(New List(Of String) From {"<customUI><tabs><tab id=""t2""/></tabs></customUI>"}, "<customUI><tabs><tab id=""t1""/></tabs></customUI>")
+        Assert.Equal("<customUI><tabs><tab id=""t1"" /><tab id=""t2"" /></tabs></customUI>", merged)
+    End Sub
+
     ''' <summary>Takes one multipart POST on a free loopback port and answers "ok"; gives the file name that the
     ''' part named file1 declares, read from its Content-Disposition as a server's parser reads it ("" without one).</summary>
     Private Shared Function ServeUploadOnce() As (Url As String, FileName As Threading.Tasks.Task(Of String))
