@@ -6,7 +6,8 @@ Namespace VelnoMex.Utils
 
     ''' <summary>
     ''' Merges and queries XML parts of word-processing documents. Every method catches its own
-    ''' exceptions, so callers get a partial or fallback result instead of an error.
+    ''' exceptions, so callers get a partial or fallback result instead of an error; MergedNodes
+    ''' logs a node that fails and goes on with the next.
     ''' </summary>
     Public Class XmlHelper
         ''' <summary>
@@ -81,10 +82,10 @@ Merged:
         ''' <param name="targeNode">主节点，被合并到的节点Node</param>
         ''' <param name="nodeList">要合并的节点集合nodeList</param>
         Public Shared Sub MergedNodes(mainNs As XmlNamespaceManager, targeXml As XmlDocument, targeNode As XmlNode, nodeList As XmlNodeList)
-            ' An exception stops the remaining siblings at this level, and nodes already appended
-            ' stay. An exception inside a recursive call does not stop the caller's loop.
-            Try
-                For Each node As XmlNode In nodeList
+            ' A node that throws (e.g. an id holding a quote makes its XPath invalid) is logged and
+            ' skipped; its siblings are still merged, and nodes already appended stay.
+            For Each node As XmlNode In nodeList
+                Try
                     If node.NodeType = XmlNodeType.XmlDeclaration Then Continue For
                     Dim xpath As String = String.Format(WordXml.Nodes.XpathByNodeName, node.Name)
 
@@ -108,9 +109,10 @@ Merged:
                         MergedNodes(mainNs, targeXml, findNode, node.ChildNodes)
                     End If
 
-                Next
-            Catch
-            End Try
+                Catch ex As Exception
+                    Log.Err(NameOf(MergedNodes) & "=" & ex.ToString)
+                End Try
+            Next
         End Sub
 
         ''' <summary>

@@ -80,9 +80,11 @@ namespace VelnoMex.Utils
 
         public static void MergedNodes(XmlNamespaceManager mainNs, XmlDocument targeXml, XmlNode targeNode, XmlNodeList nodeList)
         {
-            try
+            // A node that throws (e.g. an id holding a quote makes its XPath invalid) is logged and
+            // skipped; its siblings are still merged.
+            foreach (XmlNode xmlNode in nodeList)
             {
-                foreach (XmlNode xmlNode in nodeList)
+                try
                 {
                     // Nodes without a non-empty id are matched by element name alone, so the first
                     // element anywhere in the target with that local name receives the merge.
@@ -110,9 +112,10 @@ namespace VelnoMex.Utils
                         targeNode.AppendChild(node);
                     }
                 }
-            }
-            catch
-            {
+                catch (Exception ex)
+                {
+                    Log.Err("MergedNodes:" + ex.ToString());
+                }
             }
         }
 

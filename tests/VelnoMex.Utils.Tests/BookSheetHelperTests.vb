@@ -68,8 +68,9 @@ Public Class BookSheetHelperTests
     End Sub
 
     <Fact>
-    Public Sub MergedXml_AddsANewTab()
-        Dim merged = XmlHelper.MergedXml(New List(Of String) From {"<customUI><tabs><tab id=""t2""/></tabs></customUI>"}, "<customUI><tabs><tab id=""t1""/></tabs></customUI>")
+    Public Sub MergedXml_AddsANewTab_PastANodeThatFails()
+        ' An id holding a quote breaks its XPath; the tab after it must still be merged.
+        Dim merged = XmlHelper.MergedXml(New List(Of String) From {"<customUI><tabs><tab id=""a'b""/><tab id=""t2""/></tabs></customUI>"}, "<customUI><tabs><tab id=""t1""/></tabs></customUI>")
         Assert.Equal("<customUI><tabs><tab id=""t1"" /><tab id=""t2"" /></tabs></customUI>", merged)
     End Sub
 
